@@ -1,0 +1,4 @@
+Partial Class ApplicationOptions
+    Inherits System.Windows.Forms.Form
+
+End Class

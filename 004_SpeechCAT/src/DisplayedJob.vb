@@ -1,0 +1,631 @@
+Public Class DisplayedJob
+    Inherits TitledFile
+    Implements IComparable
+
+
+    ''' <summary>
+    ''' Returned by EngineName for engine type 1; the other three constants also serve as the names
+    ''' EngineName returns.
+    ''' </summary>
+    Private Const mksEngineScanSoft As String = "Dragon"
+    Private Const mksEngineViaVoice As String = "ViaVoice"
+    Private Const mksEngineMicrosoft As String = "Microsoft"
+    ''' <summary>
+    ''' Besides naming unsupported engines, this is the default that Room, Judge, Division, UserName
+    ''' and SpeechGateSpeaker return when their key is absent.
+    ''' </summary>
+    Private Const mksEngineUnsupported As String = "None"
+    ''' <summary>
+    ''' Set by the constructor and by the CaseFile setter only when a case path is stored; stays
+    ''' Nothing for a job with no case, which CaseOrJobStyleFileChanged and CaseTitle check for.
+    ''' </summary>
+    Protected mCase As ASCase
+    ''' <summary>
+    ''' Chosen by CaseOrJobStyleFileChanged from either the job's own style file or the case's;
+    ''' StyleTitle and StyleFile read it and return an empty string while it is Nothing.
+    ''' </summary>
+    Protected mStyle As Style
+    Dim jobFil As String
+
+    ''' <summary>
+    ''' Lets the base class open or create the settings file first, because loading the case and
+    ''' choosing the style both read values from it through mIni.
+    ''' </summary>
+    Public Sub New(ByVal sFile As String, Optional ByVal fCreate As Boolean = False)
+        MyBase.New(sFile, fCreate)
+        jobFil = sFile
+        ' A job whose Case File key is empty gets no case object, so the style choice that follows
+        ' returns at once and mStyle stays Nothing.
+        If (Me.CaseFile.Length > 0) Then mCase = New ASCase(CaseFile)
+        CaseOrJobStyleFileChanged()
+    End Sub
+
+    ''' <summary>
+    ''' Only tests equality: CInt of a Boolean gives -1 when the two file paths match ignoring case
+    ''' and 0 when they differ, so it never reports an ordering and never returns 1.
+    ''' </summary>
+    Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
+        If TypeOf obj Is DisplayedJob Then
+            Return CInt(Me.File.ToUpper = CType(obj, DisplayedJob).File.ToUpper)
+        End If
+        ' Any other argument, Nothing included, since TypeOf Nothing Is DisplayedJob is False, is
+        ' logged and then rejected with the same exception.
+        Main.gLogger.WriteException(New ArgumentException("object is not a displayed job"), "DisplayedJob", "CompareTo")
+        Throw New ArgumentException("object is not a displayed job")
+    End Function
+
+    ''' <summary>
+    ''' Compares the file paths case-insensitively by upper-casing both, so "C:\Jobs\A.ini" and
+    ''' "c:\jobs\a.INI" count as equal; both arguments must be non-Nothing.
+    ''' </summary>
+    Public Shared Function IsEqual(ByVal oJob1 As DisplayedJob, ByVal oJob2 As DisplayedJob) As Boolean
+        Return oJob1.File.ToUpper = oJob2.File.ToUpper
+    End Function
+
+    Public Enum jEngineType
+
+        EngineType_DragonNaturallySpeaking = 1
+        EngineType_IBMViaVoice = 2
+        EngineType_NoneAvailable = 0
+        EngineType_Other = 4
+        EngineType_SAPI = 3
+        EngineType_TrialExpired = 5
+    End Enum
+
+    ''' <summary>
+    ''' Every property below points the shared mIni object at a section and key right before reading
+    ''' or writing, so those two assignments must stay directly ahead of each GetValue or SetValue
+    ''' call.
+    ''' </summary>
+    Public Property EngineType() As jEngineType
+        Get
+            Dim etTemp As jEngineType
+            Dim iTemp As Integer
+
+            Dim ini As Ini = Me.mIni
+            ini.Section = "Speech"
+            ini.Key = "Engine"
+            ' A missing Engine key reads as 0, NoneAvailable.
+            ini.GetValue(iTemp, jEngineType.EngineType_NoneAvailable)
+            ' The cast accepts any stored integer, so a value such as 7 comes back as an unnamed
+            ' enum value instead of failing.
+            etTemp = CType(iTemp, jEngineType)
+            Return etTemp
+        End Get
+        Set(ByVal Value As jEngineType)
+            ' The enum is stored as its integer, so renumbering the enum members would change how
+            ' existing settings files are read.
+            Dim current As Integer = CInt(Value)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "Speech"
+            ini.Key = "Engine"
+            ini.SetValue(current)
+        End Set
+    End Property
+
+    Public ReadOnly Property EngineName() As String
+        Get
+            'get type then convert to a string
+            Dim etTemp As jEngineType = EngineType
+            ' Only engine types 1, 2 and 3 have names; NoneAvailable, Other, TrialExpired and any
+            ' unnamed value all map to "None".
+            Select Case etTemp
+                Case jEngineType.EngineType_DragonNaturallySpeaking
+                    Return mksEngineScanSoft
+
+                Case jEngineType.EngineType_IBMViaVoice
+                    Return mksEngineViaVoice
+
+                Case jEngineType.EngineType_SAPI
+                    Return mksEngineMicrosoft
+
+                Case Else
+                    Return mksEngineUnsupported
+            End Select
+        End Get
+
+    End Property
+
+    Public Property Note() As String
+        Get
+            Dim sTemp As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Note"
+            ini.GetValue(sTemp, "", False)
+            Return sTemp
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Note"
+            ini.SetValue(Value, False)
+        End Set
+    End Property
+
+    Public Property RecordTime() As String
+        Get
+            Dim sTemp As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "RecordTime"
+            ini.GetValue(sTemp, "", False)
+            Return sTemp
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "RecordTime"
+            ini.SetValue(Value, False)
+        End Set
+    End Property
+
+    Public Property Version() As String
+        Get
+            Dim sTemp As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Version"
+            ini.GetValue(sTemp, "", False)
+            Return sTemp
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Version"
+            ini.SetValue(Value, False)
+        End Set
+    End Property
+
+
+    ' DISPLAY DATE is for presenting the job date in a custom format.
+    ' if no Display Date is set, return the Created date
+    Public Property DisplayDate() As String
+        Get
+            Dim sDate As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Display Date"
+            ini.GetValue(sDate, "", False)
+            ' An empty or missing Display Date makes the getter fall back to the job's Created
+            ' value.
+            If sDate.Length = 0 Then
+                ' set the date to the Created value and return it.
+                DisplayDate = Me.Created
+                ini.SetValue(Me.Created, False)
+            Else
+                Return sDate
+            End If
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Display Date"
+            ini.SetValue(Value, False)
+        End Set
+    End Property
+
+    Public Property HasCompressedFiles() As Boolean
+        Get
+            Dim bArch As Boolean
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "HasCompressedFiles"
+            ini.GetValue(bArch, False)
+            Return bArch
+        End Get
+        Set(ByVal Value As Boolean)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "HasCompressedFiles"
+            ini.SetValue(Value)
+        End Set
+    End Property
+
+    ' returns a more descriptive value to determine the archive status of a given job
+    Public ReadOnly Property JobArchiveStatus() As String
+        Get
+            If ArchivedJob Then
+                Return "Yes"
+            Else
+                Return "No"
+            End If
+        End Get
+    End Property
+
+    ' returns a more descriptive value to determine the archive status of a given job
+    Public ReadOnly Property AudioArchiveStatus() As String
+        Get
+            If ArchivedAudio Then
+                Return "Yes"
+            Else
+                Return "No"
+            End If
+        End Get
+    End Property
+
+    Public ReadOnly Property CompressedStatus() As String
+        Get
+            ' Like the two archive status properties, this turns the stored flag into the
+            ' "Yes"/"No" text used for display.
+            If Me.HasCompressedFiles Then
+                Return "Yes"
+            Else
+                Return "No"
+            End If
+        End Get
+    End Property
+
+    ' returns a boolean value representing the job archive status
+    Public Property ArchivedJob() As Boolean
+        Get
+            Dim bArch As Boolean
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Archived Job"
+            ini.GetValue(bArch, False)
+            Return bArch
+        End Get
+        Set(ByVal Value As Boolean)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Archived Job"
+            ini.SetValue(Value)
+        End Set
+    End Property
+
+    ' returns a boolean value representing the audio archive status
+    Public Property ArchivedAudio() As Boolean
+        Get
+            Dim bArch As Boolean
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Archived Audio"
+            ini.GetValue(bArch, False)
+            Return bArch
+        End Get
+        Set(ByVal Value As Boolean)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Archived Audio"
+            ini.SetValue(Value)
+        End Set
+    End Property
+
+
+    ' returns the current status of the job
+    Public Property Status() As String
+        Get
+            Dim sStatus As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Status"
+            ' A job that has never had a status written reads as "Not Set", not as an empty
+            ' string.
+            ini.GetValue(sStatus, "Not Set", False)
+            Return sStatus
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Status"
+            ini.SetValue(Value, False)
+        End Set
+    End Property
+
+
+    Public Property CaseFile() As String
+        Get
+            Dim sCase As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Case File"
+            ini.GetValue(sCase, "", False)
+            Return sCase
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Case File"
+            ' The setter writes the path and then rereads it through the getter, so the checks
+            ' below see what the settings file now holds.
+            ini.SetValue(Value, False)
+            ' Clearing the path does not clear mCase, so the previous case object stays in use
+            ' after an empty value is stored.
+            If (Me.CaseFile.Length > 0) Then
+                ' A new case object is built only when the stored path differs from the loaded one
+                ' ignoring case, so writing the same path again keeps the existing object.
+                If (mCase Is Nothing) OrElse (Me.mCase.File.ToUpper <> Me.CaseFile.ToUpper) Then
+                    mCase = New ASCase(CaseFile)
+                End If
+            End If
+            ' Runs after every write, even an unchanged one, so the style is chosen again from the
+            ' current case.
+            CaseOrJobStyleFileChanged()
+        End Set
+    End Property
+
+    Public ReadOnly Property StyleTitle() As String
+        Get
+            Dim sStyle As String = ""
+            ' Errors reading the style title are logged and swallowed, and the caller gets an
+            ' empty string.
+            Try
+                If mStyle Is Nothing = False Then
+                    sStyle = mStyle.Title
+                End If
+            Catch ex As Exception
+                Main.gLogger.WriteException(ex, "Job", "StyleTitle")
+            End Try
+            Return sStyle
+        End Get
+    End Property
+
+    Public Property StyleFileOriginal() As String
+        Get
+            Dim sStyleFile As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "StyleFileOriginal"
+            ini.GetValue(sStyleFile, "", False)
+            Return sStyleFile
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "StyleFileOriginal"
+            ini.SetValue(Value, False)
+        End Set
+    End Property
+
+    'Return the Pages value in the Job.ini file
+    Public Property Pages() As Integer
+        Get
+            Dim iPages As Integer = 0
+            Dim iLines As Integer = countLines()
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Pages"
+            ' Without a stored Pages value the default comes from countLines, so such a job
+            ' reports -1, 0 or -2 pages.
+            ini.GetValue(iPages, iLines)
+            Return iPages
+        End Get
+        Set(ByVal Value As Integer)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Pages"
+            ini.SetValue(Value)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Gives -1 when the Rich Text File key holds a path and 0 when it is empty; -2 marks an
+    ''' exception, which is logged.
+    ''' </summary>
+    Public Function countLines() As Integer
+        Try
+            ' Only tests whether a path is recorded; the file itself is never opened, so no lines
+            ' are actually counted.
+            If Not Me.tempRichTextFile = "" Then
+                Return -1
+            End If
+            Return 0
+        Catch ex As Exception
+            Main.gLogger.WriteException(ex, "DisplayedJob", "countLines")
+            Return -2
+        End Try
+    End Function
+
+    Public ReadOnly Property tempRichTextFile() As String
+        Get
+            Dim sRich As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Rich Text File"
+            ini.GetValue(sRich, "", False)
+            Return sRich
+        End Get
+    End Property
+
+    Public Property StyleFile() As String
+        Get
+            Dim sStyle As String = ""
+            Try
+                If mStyle Is Nothing = False Then
+                    sStyle = mStyle.File
+                End If
+            Catch ex As Exception
+                Main.gLogger.WriteException(ex, "DisplayedJob", "StyleFile")
+            End Try
+            ' Returns the path of the style currently loaded in mStyle, which may be the case's
+            ' style file, not JobStyleFile.
+            Return sStyle
+        End Get
+        Set(ByVal Value As String)
+            ' The value goes wherever the style is currently taken from; the case branch needs
+            ' mCase to exist and writes the case's own settings instead of this job's.
+            If UseJobStyleFile Then
+                JobStyleFile = Value
+            Else
+                mCase.StyleFile = Value
+            End If
+        End Set
+    End Property
+
+    Public Property JobStyleFile() As String
+        Get
+            Dim sStyle As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "JobStyleFile"
+            ini.GetValue(sStyle, "", False)
+            Return sStyle
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "JobStyleFile"
+            ' Writing the job's style path triggers a fresh style choice, which picks up the new
+            ' path if the job style is in effect.
+            ini.SetValue(Value, False)
+            CaseOrJobStyleFileChanged()
+        End Set
+    End Property
+
+    Public Property UseJobStyleFile() As Boolean
+        Get
+            Dim bUseJob As Boolean = False
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "UseJobStyleFile"
+            ini.GetValue(bUseJob, False)
+            Return bUseJob
+        End Get
+        Set(ByVal Value As Boolean)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "UseJobStyleFile"
+            ' Switching this flag redoes the style choice, so toggling it moves mStyle between the
+            ' job's and the case's style file straight away.
+            ini.SetValue(Value)
+            CaseOrJobStyleFileChanged()
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Must follow any change to the case, JobStyleFile or UseJobStyleFile; the constructor and all
+    ''' three setters call it so mStyle never falls behind the stored settings.
+    ''' </summary>
+    Private Sub CaseOrJobStyleFileChanged()
+        'this should get called whenever the mCase object changes, or the UseJobStyleFile
+        'property changes
+        Try
+            'if mCase is NOTHING then there is no CASE selected for this job -- assume NO-CASE
+            'if mCASE.TITLE is NOTHING then maybe the CASE.INI file is not present
+            'if mCase.Title = "NONE" or UseJobStyleFile then use JOB style file
+
+            If mCase Is Nothing OrElse mCase.Title Is Nothing Then Return
+
+            ' Upper-casing and trimming means a case titled " none " also counts as having no
+            ' case, so the job's own style file is tried.
+            If mCase.Title.ToUpper.Trim = "NONE" OrElse UseJobStyleFile Then
+                ' A job style path that points at a missing file is ignored, and control falls
+                ' through to the case's style file.
+                If System.IO.File.Exists(Me.JobStyleFile) Then
+                    mStyle = New Style(Me.JobStyleFile)
+                    Return
+                Else '  e.g.: JOB.INI points at a non-existent file 
+                End If
+            End If
+
+            ' Reached when the job style is not wanted or its file is missing; for example a case
+            ' titled "Smith" with UseJobStyleFile False always loads the case's style file here.
+            mStyle = New Style(Me.mCase.StyleFile) 'If no STYLE.INI file exists, style will be the DEFAULT.ini
+            Return
+
+
+        Catch ex As Exception
+            ' Failures while building the style are logged only, so mStyle keeps whatever style it
+            ' held before the call.
+            Main.gLogger.WriteException(ex, "DisplayedJob", "CaseOrJobStyleFileChanged")
+        End Try
+    End Sub
+
+    Public ReadOnly Property CaseTitle() As String
+        Get
+            ' Returns an empty string both for a job with no case and for a case whose title could
+            ' not be read.
+            If mCase Is Nothing OrElse mCase.Title Is Nothing Then Return ""
+            Return Me.mCase.Title
+        End Get
+    End Property
+
+    Public Property Room() As String
+        Get
+            Dim sRoom As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Room"
+            ' Room and the four properties after it default to "None", the engine constant, when
+            ' their key is missing.
+            ini.GetValue(sRoom, mksEngineUnsupported, False)
+            Return sRoom
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Room"
+            ini.SetValue(Value, False)
+        End Set
+    End Property
+
+    Public Property Judge() As String
+        Get
+            Dim sJudge As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Judge"
+            ini.GetValue(sJudge, mksEngineUnsupported, False)
+            Return sJudge
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Judge"
+            ini.SetValue(Value, False)
+        End Set
+    End Property
+
+    Public Property Division() As String
+        Get
+            Dim sDivision As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Division"
+            ini.GetValue(sDivision, mksEngineUnsupported, False)
+            Return sDivision
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "Division"
+            ini.SetValue(Value, False)
+        End Set
+    End Property
+
+    Public Property UserName() As String
+        Get
+            Dim sUserName As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "UserName"
+            ini.GetValue(sUserName, mksEngineUnsupported, False)
+            Return sUserName
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "UserName"
+            ini.SetValue(Value, False)
+        End Set
+    End Property
+
+    Public Property SpeechGateSpeaker() As String
+        Get
+            Dim sSpeaker As String = ""
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "SpeechGateSpeaker"
+            ini.GetValue(sSpeaker, mksEngineUnsupported, False)
+            Return sSpeaker
+        End Get
+        Set(ByVal Value As String)
+            Dim ini As Ini = Me.mIni
+            ini.Section = "General"
+            ini.Key = "SpeechGateSpeaker"
+            ini.SetValue(Value, False)
+        End Set
+    End Property
+
+End Class

@@ -1,0 +1,7 @@
+Partial Public Class JobEditor
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+#End Region
+
+End Class

@@ -1,0 +1,22 @@
+''' <summary>
+''' Wait notice with a single centred label; callers replace its default "Please Wait..." prompt
+''' through MessageText.
+''' </summary>
+Public Class Message
+    Public Property MessageText() As String
+        Get
+            Dim s As String
+
+            s = lblMessage.Text
+            Return s
+        End Get
+
+        Set(ByVal Text As String)
+            lblMessage.Text = Text
+        End Set
+    End Property
+
+    Private Sub Message_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Call ForceToFront(Me)
+    End Sub
+End Class

@@ -1,0 +1,3 @@
+Public Class TempComm
+
+End Class

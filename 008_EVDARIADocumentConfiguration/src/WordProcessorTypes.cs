@@ -1,0 +1,29 @@
+/*
+ * Value sets for settings. When passed to AddItem they are saved by member name, so
+ * OperationTypes.Both is stored as "Both".
+ */
+namespace EVDARIA.DocumentConfiguration
+{
+    public enum WordProcessorTypes
+    {
+        CorelWordPerfect,   // "CorelWordPerfect"
+        MicrosoftWord,      // "MicrosoftWord"
+        Unknown,            // "Unknown"
+    }
+
+    public enum OperationTypes
+    {
+        Compression,        // "Compression"
+        Indexing,           // "Indexing"
+        Both,               // "Both"
+        Unknown,            // "Unknown"
+    }
+
+    public enum CompressionPageLayoutTypes
+    {
+        LeftToRightThenTopToBottom, // 0
+        TopToBottomThenLeftToRight, // 1
+        Unknown,                    // 2
+    }
+
+}
