@@ -19,7 +19,7 @@ namespace EVDARIA.DocumentConfiguration
         public static string GetApplicationExecutableLocation()
         {
             string localFolder = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData);
-            string configFile = localFolder + @"\CYRIDEX\TranscriptCI\Configuration.xml";
+            string configFile = Path.Combine(localFolder, "CYRIDEX", "TranscriptCI", "Configuration.xml");
             // An empty string comes back when the configuration file or the setting is missing.
             string appExeLocation = XMLHelper.GetConfigurationSettingValue(configFile, "ApplicationExecutableLocation");
             return appExeLocation;
@@ -27,7 +27,7 @@ namespace EVDARIA.DocumentConfiguration
         public static string GetTextFromLatestDocumentConfigurationFile()
         {
             string fileAsText = "";
-            string localFolder = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + @"\CYRIDEX\TranscriptCI\";
+            string localFolder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "CYRIDEX", "TranscriptCI") + Path.DirectorySeparatorChar;
             string documentConfigPath = string.Format(@"{0}LatestDocumentConfiguration.txt", localFolder);
             // load the file for reading
             using (StreamReader reader = new StreamReader(documentConfigPath, System.Text.Encoding.Default))
