@@ -1,9 +1,10 @@
 /*
- * Declares the COM interop surface for a native helper object. It consists of the dual interface
- * ISgUtil, the creatable class SgUtilClass whose extern members the runtime forwards to that
- * object, and the plumbing for its event connection point. Callers create SgUtilClass and call its
- * members directly. Each call is marshaled by COM interop, with strings converted to and from
- * BSTRs. The event provider keeps the object's connection-point container and, after Init, the
+ * Declares the surface of the program maker's helper object SgUtil. It consists of the dual
+ * interface ISgUtil, the creatable class SgUtilClass, and the plumbing for its event connection
+ * point. The native COM server behind SgUtilClass can't be had here (there is no COM), so
+ * SgUtilClass does its work in managed code while keeping the interface and event types. Callers
+ * create SgUtilClass (or SgUtil, whose CoClass it is) and call its members directly or late bound.
+ * The event provider keeps the object's connection-point container and, after Init, the
  * connection point and a list for sink helpers.
  */
 using System;
@@ -11,6 +12,11 @@ using System.Runtime.CompilerServices;
 using System.Runtime.InteropServices;
 using System.Runtime.InteropServices.ComTypes;
 using System.Collections;
+using System.Drawing;
+using System.IO;
+using System.Windows.Forms;
+
+[assembly: InternalsVisibleTo("SgUtilLib.Tests")]
 
 namespace SgUtilLib
 {
@@ -143,54 +149,155 @@ namespace SgUtilLib
     }
 
     /// <summary>
-    /// Its Guid is the class identifier the runtime uses to create the native object. The
-    /// source-interface list is null-separated and ends with an extra null.
+    /// The helper object in managed code, for its native server can't be had here. Its Guid is
+    /// still the class identifier of that server, and the source-interface list (null-separated,
+    /// ending with an extra null) still names the event interface. The process members look at
+    /// this machine's processes, TabStops sets the stops of a rich-text box of this program, and
+    /// LogMessage appends to a log file. The members that spoke to Dragon NaturallySpeaking answer
+    /// as on a machine where it isn't installed.
     /// </summary>
-    [ComImport]
     [ClassInterface(ClassInterfaceType.None)]
     [Guid("D92AD60F-7885-43D8-8888-74CB6B40BE24")]
     [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     [ComSourceInterfaces("SgUtilLib._ISgUtilEvents\0\0")]
     public class SgUtilClass : ISgUtil, SgUtil, _ISgUtilEvents_Event
     {
+        /// <summary>One stop every half inch, as the program's own transcripts use (720 twips).</summary>
+        internal const int TabStopTwips = 720;
+        /// <summary>A rich edit paragraph holds at most 32 tab stops.</summary>
+        internal const int MaxTabStops = 32;
+
+        private static readonly object logLock = new object();
+
         /// <summary>
-        /// Extern members have no managed body; each call is dispatched to the matching native
-        /// method.
+        /// The file LogMessage appends to: SgUtil/SgUtil.log in the user's local application data
+        /// (on Linux ~/.local/share).
         /// </summary>
-        [MethodImpl(MethodImplOptions.InternalCall)]
+        internal string LogFile { get; set; } = Path.Combine(
+            Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "SgUtil", "SgUtil.log");
+
+        /// <summary>The program PreviousInstance looks for: the one this process runs.</summary>
+        internal string ProgramName { get; set; } = ProcessNames.CurrentProgram();
+
+        /// <summary>
+        /// Dragon's Open User dialog can't be hooked without Dragon, so this reports False.
+        /// </summary>
         [DispId(1)]
-        public virtual extern bool HookOpenUser();
+        public virtual bool HookOpenUser()
+        {
+            return false;
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
+        /// <summary>Nothing was hooked, so there is nothing to undo.</summary>
         [DispId(2)]
-        public virtual extern void UnhookOpenUser();
+        public virtual void UnhookOpenUser()
+        {
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
+        /// <summary>
+        /// Appends one line, the time and the message, to LogFile, creating its folder. The
+        /// message comes back unchanged (Nothing as an empty string).
+        /// </summary>
         [DispId(3)]
-        public virtual extern void LogMessage([In, Out, MarshalAs(UnmanagedType.BStr)] ref string sMessage);
+        public virtual void LogMessage([In, Out, MarshalAs(UnmanagedType.BStr)] ref string sMessage)
+        {
+            if (sMessage == null)
+                sMessage = "";
+            string line = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss.fff") + " " + sMessage + Environment.NewLine;
+            lock (logLock)
+            {
+                Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(LogFile)));
+                File.AppendAllText(LogFile, line);
+            }
+        }
 
+        /// <summary>
+        /// Without Dragon there is no results box to show "Ready", so this reports False.
+        /// </summary>
         [DispId(4)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern bool ResultsBoxShowsReady([In, MarshalAs(UnmanagedType.BStr)] string sLastUtterance);
+        public virtual bool ResultsBoxShowsReady([In, MarshalAs(UnmanagedType.BStr)] string sLastUtterance)
+        {
+            return false;
+        }
 
+        /// <summary>
+        /// Gives every paragraph of the rich-text box whose window handle this is a tab stop every
+        /// half inch (32 stops), keeping the selection. A handle that is no rich-text box of this
+        /// program is left alone.
+        /// </summary>
         [DispId(5)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void TabStops([In] int hWnd);
+        public virtual void TabStops([In] int hWnd)
+        {
+            RichTextBox box = Control.FromHandle(new IntPtr(hWnd)) as RichTextBox;
+            if (box == null || box.IsDisposed)
+                return;
+            if (box.InvokeRequired)
+            {
+                box.Invoke(new Action<RichTextBox>(SetTabStops), box);
+                return;
+            }
+            SetTabStops(box);
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
+        private static void SetTabStops(RichTextBox box)
+        {
+            float dpi;
+            using (Graphics g = box.CreateGraphics())
+                dpi = g.DpiX;
+            int start = box.SelectionStart, length = box.SelectionLength;
+            box.SelectAll();
+            box.SelectionTabs = TabStopPixels(dpi);
+            box.Select(start, length);
+        }
+
+        /// <summary>The stops in pixels at the given resolution: at 96 dpi 48, 96, 144 and so on.</summary>
+        internal static int[] TabStopPixels(float dpi)
+        {
+            int[] stops = new int[MaxTabStops];
+            for (int i = 0; i < stops.Length; i++)
+                stops[i] = (int)Math.Round((i + 1) * TabStopTwips * dpi / 1440.0);
+            return stops;
+        }
+
+        /// <summary>
+        /// True when another process runs the same program as this one (another SpeechCAT, say).
+        /// </summary>
         [DispId(6)]
-        public virtual extern bool PreviousInstance();
+        public virtual bool PreviousInstance()
+        {
+            return ProcessNames.IsRunning(ProgramName, true);
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
+        /// <summary>
+        /// True when a process of this name runs on the machine: "garrozo.exe" and "garrozo" both
+        /// find garrozo, whatever the case.
+        /// </summary>
         [DispId(7)]
-        public virtual extern bool IsProcessRunning([In, MarshalAs(UnmanagedType.BStr)] string sProcess);
+        public virtual bool IsProcessRunning([In, MarshalAs(UnmanagedType.BStr)] string sProcess)
+        {
+            return ProcessNames.IsRunning(sProcess, false);
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
+        /// <summary>
+        /// Dragon isn't installed, so this reports False with version 0.0.
+        /// </summary>
         [DispId(8)]
-        public virtual extern bool GetDragonVersion(out int plVersionMajor, out int plVersionMinor);
+        public virtual bool GetDragonVersion(out int plVersionMajor, out int plVersionMinor)
+        {
+            plVersionMajor = 0;
+            plVersionMinor = 0;
+            return false;
+        }
 
-        [MethodImpl(MethodImplOptions.InternalCall)]
+        /// <summary>
+        /// Ends every process of each of the three names (empty names are skipped), never this
+        /// process itself, and waits a little for each to be gone.
+        /// </summary>
         [DispId(9)]
-        public virtual extern void KillProcesses([In, MarshalAs(UnmanagedType.BStr)] string sProcess1, [In, MarshalAs(UnmanagedType.BStr)] string sProcess2, [In, MarshalAs(UnmanagedType.BStr)] string sProcess3);
+        public virtual void KillProcesses([In, MarshalAs(UnmanagedType.BStr)] string sProcess1, [In, MarshalAs(UnmanagedType.BStr)] string sProcess2, [In, MarshalAs(UnmanagedType.BStr)] string sProcess3)
+        {
+            foreach (string name in new[] { sProcess1, sProcess2, sProcess3 })
+                ProcessNames.Kill(name);
+        }
     }
 }
