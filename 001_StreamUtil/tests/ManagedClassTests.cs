@@ -24,6 +24,8 @@ namespace StreamUtil.Tests
             Assert.Equal("a\rb\r", util.StripLF("a\r\nb\r\n"));
             Assert.Equal("a\r\nb\r\n", util.AddLF("a\rb\r"));
             Assert.Null(util.StripLF(null));
+            Assert.Null(util.AddLF(null));
+            Assert.Equal("Q.\r\nA.\r\n", util.AddLF(util.StripLF("Q.\r\nA.\r\n")));
         }
     }
 }
