@@ -25,7 +25,7 @@ namespace SpchGateLib
     [ComSourceInterfaces("SpchGateLib._ISpchGateEvents\x00\x00")]
     [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     [ClassInterface(ClassInterfaceType.None)]
-    public class SpchGateClass : ISpchGate, SpchGate, _ISpchGateEvents_Event {
+    public partial class SpchGateClass : ISpchGate, SpchGate, _ISpchGateEvents_Event {
         
         /// <summary>
         /// InternalCall with extern means there is no managed body, and the call goes straight to
