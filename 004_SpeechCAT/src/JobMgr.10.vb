@@ -46,21 +46,21 @@ Partial Public Class JobMgr
       Dim evdariaValues As New EVDARIAValues
 
       ' The comparison is exact and case-sensitive: only "WORD" selects Microsoft Word, and any
-      ' other value, including "Word" or Nothing, selects NONE.
+      ' other value, including "Word" or Nothing, selects Unknown.
       If m_CLIWordProcessor = "WORD" Then
-        oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessorType, EVDARIA.DocumentConfiguration.WordProcessorTypes.MICROSOFTWORD)
+        oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessor, EVDARIA.DocumentConfiguration.WordProcessorTypes.MicrosoftWord)
       Else
-        oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessorType, EVDARIA.DocumentConfiguration.WordProcessorTypes.NONE)
+        oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessor, EVDARIA.DocumentConfiguration.WordProcessorTypes.Unknown)
       End If
-      ' INDEXING is what separates this request from Condensing, which sends COMPRESSION with the
+      ' Indexing is what separates this request from Condensing, which sends Compression with the
       ' same source, page range, header, footer and layout fields.
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.OperationType, EVDARIA.DocumentConfiguration.OperationTypes.INDEXING)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.SourceFile, oIndexJobs.PresentFile)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.OperationType, EVDARIA.DocumentConfiguration.OperationTypes.Indexing)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.DocumentPath, oIndexJobs.PresentFile)
       ' LowerCase, UpperCase and EndPage are passed through unchanged from the values RunCLI
-      ' returned.
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LowerCase, LowerCase)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.UpperCase, UpperCase)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.EndPage, EndPage)
+      ' returned in their places: the cover's pages, the certificate's pages and the lines per page.
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPreTextPages, LowerCase)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPostTextPages, UpperCase)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LinesPerPage, EndPage)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine1, evdariaValues.LeftHeaderLine1)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine2, evdariaValues.LeftHeaderLine2)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine3, evdariaValues.LeftHeaderLine3)
@@ -84,12 +84,12 @@ Partial Public Class JobMgr
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.AddBorders, evdariaValues.AddBorders)
       ' Every request is marked as a legal document with the BookIndex layout, whatever the job.
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IsLegalDocument, True)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressionPageLayout, EVDARIA.DocumentConfiguration.CompressionPageLayoutTypes.BookIndex)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressionPageLayoutType, EVDARIA.DocumentConfiguration.CompressionPageLayoutTypes.BookIndex)
       ' For indexing, the bookmarked and printable outputs go to the job's own paths, while the
       ' compressed output goes to compress.pdf in PathTemp, the same name on every run.
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.BookmarkedFile, oIndexJobs.BookmarkedFile)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.PrintableFiles, oIndexJobs.PrintableIndexFile)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressedFile, Main.gProduct.PathTemp & "compress.pdf")
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IndexBookmarkOutputPath, oIndexJobs.BookmarkedFile)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IndexPrintableOutputPath, oIndexJobs.PrintableIndexFile)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressionOutputPath, Main.gProduct.PathTemp & "compress.pdf")
       ' The configuration must be written before RunTranscriptCI is called because the tool is
       ' handed only the path of that file; Indexing and Condensing both use the same Config.xml in
       ' PathTemp, so each run replaces the previous configuration.
@@ -135,7 +135,7 @@ Partial Public Class JobMgr
 
   ''' <summary>
   ''' Follows the same sequence as Indexing but only ensures a CondensedFile name and asks the tool
-  ''' for COMPRESSION; the bookmarked and index outputs go to fixed temp files and the compressed
+  ''' for Compression; the bookmarked and index outputs go to fixed temp files and the compressed
   ''' output goes to the job.
   ''' </summary>
   Private Sub Condensing()
@@ -161,15 +161,15 @@ Partial Public Class JobMgr
       Dim evdariaValues As New EVDARIAValues
 
       If m_CLIWordProcessor = "WORD" Then
-        oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessorType, EVDARIA.DocumentConfiguration.WordProcessorTypes.MICROSOFTWORD)
+        oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessor, EVDARIA.DocumentConfiguration.WordProcessorTypes.MicrosoftWord)
       Else
-        oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessorType, EVDARIA.DocumentConfiguration.WordProcessorTypes.NONE)
+        oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessor, EVDARIA.DocumentConfiguration.WordProcessorTypes.Unknown)
       End If
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.OperationType, EVDARIA.DocumentConfiguration.OperationTypes.COMPRESSION)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.SourceFile, oIndexJobs.PresentFile)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LowerCase, LowerCase)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.UpperCase, UpperCase)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.EndPage, EndPage)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.OperationType, EVDARIA.DocumentConfiguration.OperationTypes.Compression)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.DocumentPath, oIndexJobs.PresentFile)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPreTextPages, LowerCase)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPostTextPages, UpperCase)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LinesPerPage, EndPage)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine1, evdariaValues.LeftHeaderLine1)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine2, evdariaValues.LeftHeaderLine2)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine3, evdariaValues.LeftHeaderLine3)
@@ -194,12 +194,12 @@ Partial Public Class JobMgr
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IsLegalDocument, True)
       ' The layout stays BookIndex here too, so the two operations differ only in operation type
       ' and output routing.
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressionPageLayout, EVDARIA.DocumentConfiguration.CompressionPageLayoutTypes.BookIndex)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressionPageLayoutType, EVDARIA.DocumentConfiguration.CompressionPageLayoutTypes.BookIndex)
       ' book.pdf and index.pdf in PathTemp are fixed names shared by every condensing run, while
       ' the compressed result is written to the job's CondensedFile.
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.BookmarkedFile, Main.gProduct.PathTemp & "book.pdf")
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.PrintableFiles, Main.gProduct.PathTemp & "index.pdf")
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressedFile, oIndexJobs.CondensedFile)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IndexBookmarkOutputPath, Main.gProduct.PathTemp & "book.pdf")
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IndexPrintableOutputPath, Main.gProduct.PathTemp & "index.pdf")
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressionOutputPath, oIndexJobs.CondensedFile)
       oConfig.GenerateDocumentConfigurationFile(Main.gProduct.PathTemp & "Config.xml")
       EVDARIA.DocumentConfiguration.IntegrationHelper.RunTranscriptCI(Main.gProduct.PathTemp & "Config.xml")
 

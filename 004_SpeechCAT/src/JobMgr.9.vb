@@ -479,54 +479,54 @@ Partial Public Class JobMgr
             ' RunCLI returns only "WORD" or "WP", so every value other than "WORD" is sent as
             ' WordPerfect.
             If sWordProcessor = "WORD" Then
-                evdariaConfigHelper.AddItem(DocumentConfigurationFields.WORD_PROCESSOR_TYPES, _
-                                        WordProcessorTypes.MICROSOFT_WORD)
+                evdariaConfigHelper.AddItem(DocumentConfigurationFields.WordProcessor, _
+                                        WordProcessorTypes.MicrosoftWord)
             Else
-                evdariaConfigHelper.AddItem(DocumentConfigurationFields.WORD_PROCESSOR_TYPES, _
-                                        WordProcessorTypes.WORDPERFECT)
+                evdariaConfigHelper.AddItem(DocumentConfigurationFields.WordProcessor, _
+                                        WordProcessorTypes.CorelWordPerfect)
             End If
 
-            evdariaConfigHelper.AddItem(DocumentConfigurationFields.OPERATION_TYPE, OperationTypes.CREATE_BOOKMARKFILE_AND_INDEXFILE)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.PRESENT_FILE, j.PresentFile)
-            evdariaConfigHelper.AddItem(Of Integer)(DocumentConfigurationFields.PRE_PAGES, iPrePages)
-            evdariaConfigHelper.AddItem(Of Integer)(DocumentConfigurationFields.POST_PAGES, iPostPages)
-            ' The lines per page measured in RunCLI go into the perforation skip lines field.
-            evdariaConfigHelper.AddItem(Of Integer)(DocumentConfigurationFields.PERFORATION_SKIP_LINES, iLinesPerPage)
+            evdariaConfigHelper.AddItem(DocumentConfigurationFields.OperationType, OperationTypes.Indexing)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.DocumentPath, j.PresentFile)
+            evdariaConfigHelper.AddItem(Of Integer)(DocumentConfigurationFields.NumberPreTextPages, iPrePages)
+            evdariaConfigHelper.AddItem(Of Integer)(DocumentConfigurationFields.NumberPostTextPages, iPostPages)
+            ' The lines per page measured in RunCLI go into the LinesPerPage field.
+            evdariaConfigHelper.AddItem(Of Integer)(DocumentConfigurationFields.LinesPerPage, iLinesPerPage)
 
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LEFT_HEADER_LINE_1, evdariaValues.LeftHeaderLine1)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LEFT_HEADER_LINE_2, evdariaValues.LeftHeaderLine2)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LEFT_HEADER_LINE_3, evdariaValues.LeftHeaderLine3)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LEFT_FOOTER_LINE_1, evdariaValues.LeftFooterLine1)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LEFT_FOOTER_LINE_2, evdariaValues.LeftFooterLine2)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LEFT_FOOTER_LINE_3, evdariaValues.LeftFooterLine3)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LeftHeaderLine1, evdariaValues.LeftHeaderLine1)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LeftHeaderLine2, evdariaValues.LeftHeaderLine2)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LeftHeaderLine3, evdariaValues.LeftHeaderLine3)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LeftFooterLine1, evdariaValues.LeftFooterLine1)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LeftFooterLine2, evdariaValues.LeftFooterLine2)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.LeftFooterLine3, evdariaValues.LeftFooterLine3)
 
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.CENTER_HEADER_LINE_1, evdariaValues.HeaderLine1)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.CENTER_HEADER_LINE_2, evdariaValues.HeaderLine2)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.CENTER_HEADER_LINE_3, evdariaValues.HeaderLine3)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.CENTER_FOOTER_LINE_1, evdariaValues.FooterLine1)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.CENTER_FOOTER_LINE_2, evdariaValues.FooterLine2)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.CENTER_FOOTER_LINE_3, evdariaValues.FooterLine3)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.HeaderLine1, evdariaValues.HeaderLine1)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.HeaderLine2, evdariaValues.HeaderLine2)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.HeaderLine3, evdariaValues.HeaderLine3)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.FooterLine1, evdariaValues.FooterLine1)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.FooterLine2, evdariaValues.FooterLine2)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.FooterLine3, evdariaValues.FooterLine3)
 
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RIGHT_HEADER_LINE_1, evdariaValues.RightHeaderLine1)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RIGHT_HEADER_LINE_2, evdariaValues.RightHeaderLine2)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RIGHT_HEADER_LINE_3, evdariaValues.RightHeaderLine3)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RIGHT_FOOTER_LINE_1, evdariaValues.RightFooterLine1)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RIGHT_FOOTER_LINE_2, evdariaValues.RightFooterLine2)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RIGHT_FOOTER_LINE_3, evdariaValues.RightFooterLine3)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RightHeaderLine1, evdariaValues.RightHeaderLine1)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RightHeaderLine2, evdariaValues.RightHeaderLine2)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RightHeaderLine3, evdariaValues.RightHeaderLine3)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RightFooterLine1, evdariaValues.RightFooterLine1)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RightFooterLine2, evdariaValues.RightFooterLine2)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.RightFooterLine3, evdariaValues.RightFooterLine3)
 
-            evdariaConfigHelper.AddItem(Of Boolean)(DocumentConfigurationFields.ADD_LINE_NUMBERING, evdariaValues.AddLineNumbering)
-            evdariaConfigHelper.AddItem(Of Boolean)(DocumentConfigurationFields.ADD_PAGE_NUMBERING, evdariaValues.AddPageNumbering)
-            evdariaConfigHelper.AddItem(Of Boolean)(DocumentConfigurationFields.ADD_BORDER, evdariaValues.AddBorders)
+            evdariaConfigHelper.AddItem(Of Boolean)(DocumentConfigurationFields.AddLineNumbering, evdariaValues.AddLineNumbering)
+            evdariaConfigHelper.AddItem(Of Boolean)(DocumentConfigurationFields.AddPageNumbering, evdariaValues.AddPageNumbering)
+            evdariaConfigHelper.AddItem(Of Boolean)(DocumentConfigurationFields.AddBorders, evdariaValues.AddBorders)
 
-            evdariaConfigHelper.AddItem(Of Boolean)(DocumentConfigurationFields.WRITE_PAGES_ON_ROW_13_AND_23_FOR_FONT_TOO_BIG, True)
+            evdariaConfigHelper.AddItem(Of Boolean)(DocumentConfigurationFields.WritePagesOnRow13And23ForFontTooBig, True)
 
             ' The page layout is fixed at one page per page, and the option for rows 13 and 23
             ' is always on.
-            evdariaConfigHelper.AddItem(Of CompressionPageLayoutTypes)(DocumentConfigurationFields.PAGE_LAYOUT, CompressionPageLayoutTypes.ONE_PAGE_PER_ONE_PAGE)
+            evdariaConfigHelper.AddItem(Of CompressionPageLayoutTypes)(DocumentConfigurationFields.CompressionPageLayoutType, CompressionPageLayoutTypes.OnePagePerOnePage)
 
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.CREATE_BOOKMARKED_FILE, j.BookmarkedFile)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.CREATE_PRINTABLE_INDEX_FILE, j.PrintableIndexFile)
-            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.CREATE_CONDENSED_FILE, j.CondensedFile)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.IndexBookmarkOutputPath, j.BookmarkedFile)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.IndexPrintableOutputPath, j.PrintableIndexFile)
+            evdariaConfigHelper.AddItem(Of String)(DocumentConfigurationFields.CompressionOutputPath, j.CondensedFile)
 
             ' The config file has the same fixed name on every run, and it is handed straight
             ' to RunTranscriptCI.

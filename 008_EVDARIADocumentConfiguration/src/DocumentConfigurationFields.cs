@@ -45,6 +45,9 @@ namespace EVDARIA.DocumentConfiguration
         IncludeNumbersAndSymbolsInWordIndex,
         NumberOfColumnsInPrintableWordIndex,
         PageNumbersOnQAPagesOnly,
+        // Sent by 004's Indexing and Condensing (JobMgr), for which no member above fits.
+        WritePagesOnRow13And23ForFontTooBig,
+        IsLegalDocument,
     }
 
 }

@@ -24,6 +24,9 @@ namespace EVDARIA.DocumentConfiguration
         LeftToRightThenTopToBottom, // 0
         TopToBottomThenLeftToRight, // 1
         Unknown,                    // 2
+        // Sent by 004's Indexing and Condensing (JobMgr), for which no member above fits.
+        OnePagePerOnePage,          // 3
+        BookIndex,                  // 4
     }
 
 }

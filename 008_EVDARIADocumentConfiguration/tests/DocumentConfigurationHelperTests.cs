@@ -53,6 +53,24 @@ namespace EVDARIA.DocumentConfiguration.Tests
         }
 
         [Fact]
+        public void SettingsOfTheJobManagersIndexingAndCondensing_AreWrittenByName()
+        {
+            string file = Path.Combine(folder, "Config.xml");
+            var writer = new DocumentConfigurationHelper();
+            writer.AddItem(DocumentConfigurationFields.WritePagesOnRow13And23ForFontTooBig, true);
+            writer.AddItem(DocumentConfigurationFields.IsLegalDocument, true);
+            writer.AddItem(DocumentConfigurationFields.CompressionPageLayoutType, CompressionPageLayoutTypes.BookIndex);
+            writer.GenerateDocumentConfigurationFile(file);
+
+            var reader = new DocumentConfigurationHelper();
+            reader.GetConfigurationListFromFile(file);
+            Assert.Equal("True", reader.GetConfigurationValueByKey("WritePagesOnRow13And23ForFontTooBig"));
+            Assert.Equal("True", reader.GetConfigurationValueByKey("IsLegalDocument"));
+            Assert.Equal("BookIndex", reader.GetConfigurationValueByKey("CompressionPageLayoutType"));
+            Assert.Equal("OnePagePerOnePage", CompressionPageLayoutTypes.OnePagePerOnePage.ToString());
+        }
+
+        [Fact]
         public void Lookup_IgnoresCaseAndSurroundingSpaces_AndFallsBackWhenAbsent()
         {
             var helper = new DocumentConfigurationHelper();
