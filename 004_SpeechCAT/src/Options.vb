@@ -2335,6 +2335,13 @@ Public Class Options
         Captioning
     End Enum
     ''' <summary>
+    ''' The kind of the speech engine command waiting in giCmd; None when there is no topic
+    ''' command.
+    ''' </summary>
+    Public Enum CmdType
+        None = -1
+    End Enum
+    ''' <summary>
     ''' Tells whether the stored view equals the requested one. When fIncludeAll is True, it
     ''' also accepts the All view.
     ''' </summary>

@@ -187,6 +187,10 @@ Namespace net.zennero.activate
     End Class
     
     '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9032.0")>  _
+    Public Delegate Sub AuthenticateKeyCompletedEventHandler(ByVal sender As Object, ByVal e As AuthenticateKeyCompletedEventArgs)
+
+    '''<remarks/>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9032.0"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code")>  _
@@ -219,6 +223,10 @@ Namespace net.zennero.activate
         End Property
     End Class
     
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9032.0")>  _
+    Public Delegate Sub AuthenticateKeyWithCustCompletedEventHandler(ByVal sender As Object, ByVal e As AuthenticateKeyWithCustCompletedEventArgs)
+
     '''<remarks/>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9032.0"),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
