@@ -1,0 +1,448 @@
+// Stand-in for TX Text Control .NET for Windows Forms: the TextControl editor, built over the
+// framework's RichTextBox. Positions are zero-based characters of Text, a paragraph break being one
+// position; lines, text characters and pages count from 1. Lengths on the page (scroll location,
+// line bounds, indents, line spacing) are twips, 1440 to the inch; page size and margins are
+// hundredths of an inch; font sizes are twentieths of a point; the zoom factor is a percentage.
+using System;
+using System.Drawing;
+using System.Drawing.Printing;
+using System.IO;
+using System.Text;
+using System.Windows.Forms;
+using Forms = System.Windows.Forms;
+
+namespace TXTextControl
+{
+    public class TextControl : RichTextBox
+    {
+        private ViewMode mViewMode = ViewMode.PageView;
+        private EditMode mEditMode = EditMode.Edit;
+        private int mZoomFactor = 100;
+        private Size mPageSize = new Size(850, 1100);
+        private readonly PageMargins mPageMargins;
+        private readonly ParagraphFormat mParagraphFormat;
+        private int mPrintLine;
+
+        /// <summary>Raised whenever the text changes.</summary>
+        public event EventHandler Changed;
+        /// <summary>Raised whenever the caret or selection moves.</summary>
+        public event EventHandler InputPositionChanged;
+
+        public TextControl()
+        {
+            mPageMargins = new PageMargins(this);
+            mParagraphFormat = new ParagraphFormat();
+            HideSelection = false;
+            ApplyLayout();
+        }
+
+        protected override void OnTextChanged(EventArgs e)
+        {
+            base.OnTextChanged(e);
+            Changed?.Invoke(this, e);
+        }
+
+        protected override void OnSelectionChanged(EventArgs e)
+        {
+            base.OnSelectionChanged(e);
+            InputPositionChanged?.Invoke(this, e);
+        }
+
+        protected override void OnResize(EventArgs e)
+        {
+            base.OnResize(e);
+            ApplyLayout();
+        }
+
+        #region Properties
+
+        public Selection Selection
+        {
+            get { return new Selection(this); }
+            set { if (value != null) value.ApplyTo(this); }
+        }
+
+        /// <summary>The format that new paragraphs take.</summary>
+        public ParagraphFormat ParagraphFormat
+        {
+            get { return mParagraphFormat; }
+        }
+
+        public ViewMode ViewMode
+        {
+            get { return mViewMode; }
+            set
+            {
+                mViewMode = value;
+                ApplyEditState();
+                ApplyLayout();
+            }
+        }
+
+        public EditMode EditMode
+        {
+            get { return mEditMode; }
+            set
+            {
+                mEditMode = value;
+                ApplyEditState();
+            }
+        }
+
+        public new BorderStyle BorderStyle
+        {
+            get { return (BorderStyle)(int)base.BorderStyle; }
+            set { base.BorderStyle = (Forms.BorderStyle)(int)value; }
+        }
+
+        /// <summary>Zoom in percent, 100 being actual size.</summary>
+        public new int ZoomFactor
+        {
+            get { return mZoomFactor; }
+            set
+            {
+                if (value <= 0) throw new ArgumentOutOfRangeException(nameof(value));
+                mZoomFactor = value;
+                try { base.ZoomFactor = value / 100f; } catch (NotImplementedException) { }
+            }
+        }
+
+        public Color TextBackColor
+        {
+            get { return BackColor; }
+            set { BackColor = value; }
+        }
+
+        /// <summary>Name of the printer whose metrics lay out the text; the screen's are used here.</summary>
+        public string FormattingPrinter { get; set; } = "";
+
+        /// <summary>Page size in hundredths of an inch.</summary>
+        public Size PageSize
+        {
+            get { return mPageSize; }
+            set
+            {
+                if (value.Width <= 0 || value.Height <= 0) throw new ArgumentOutOfRangeException(nameof(value));
+                mPageSize = value;
+                ApplyLayout();
+            }
+        }
+
+        /// <summary>Page margins in hundredths of an inch.</summary>
+        public PageMargins PageMargins
+        {
+            get { return mPageMargins; }
+        }
+
+        public new LineCollection Lines
+        {
+            get { return new LineCollection(this); }
+        }
+
+        public TextCharCollection TextChars
+        {
+            get { return new TextCharCollection(this); }
+        }
+
+        public SectionCollection Sections
+        {
+            get { return new SectionCollection(this); }
+        }
+
+        /// <summary>Number of pages the text fills.</summary>
+        public int Pages
+        {
+            get { return Math.Max(1, (LineCount() + LinesPerPage() - 1) / LinesPerPage()); }
+        }
+
+        public PageCollection GetPages()
+        {
+            return new PageCollection(this);
+        }
+
+        /// <summary>The caret's place; setting it moves the caret and collapses the selection.</summary>
+        public InputPosition InputPosition
+        {
+            get { return new InputPosition(this, SelectionStart); }
+            set
+            {
+                if (value == null) throw new ArgumentNullException(nameof(value));
+                int position = value.Resolve(this);
+                Select(position, 0);
+                ScrollToCaret();
+            }
+        }
+
+        /// <summary>Top left of the visible part of the document, in twips.</summary>
+        public Point ScrollLocation
+        {
+            get
+            {
+                if (TextLength == 0) return Point.Empty;
+                Point first = GetPositionFromCharIndex(0);
+                return new Point(Math.Max(0, ToTwips(-first.X)), Math.Max(0, ToTwips(-first.Y)));
+            }
+            set
+            {
+                if (TextLength == 0) return;
+                int line = LineAtDocumentY(value.Y);
+                int target = GetFirstCharIndexFromLine(line);
+                int start = SelectionStart, length = SelectionLength;
+                // Putting the caret at the target line's end and then its start scrolls that line
+                // to the top edge; the selection is then put back as it was.
+                Select(TextLength, 0);
+                ScrollToCaret();
+                Select(target, 0);
+                ScrollToCaret();
+                Select(start, length);
+            }
+        }
+
+        #endregion
+
+        #region Methods
+
+        /// <summary>Empties the control and puts back the default paragraph format.</summary>
+        public void ResetContents()
+        {
+            Clear();
+            mParagraphFormat.CopyFrom(new ParagraphFormat());
+        }
+
+        public void Load(string path, StreamType type)
+        {
+            if (type == StreamType.RichTextFormat)
+                Rtf = File.ReadAllText(path, Encoding.Default);
+            else
+                Text = ToControlText(File.ReadAllText(path, Encoding.Default));
+            Select(0, 0);
+        }
+
+        public void Save(string path, StreamType type)
+        {
+            File.WriteAllText(path, type == StreamType.RichTextFormat ? RtfForSave(Rtf, Text) : ToFileText(Text), Encoding.Default);
+        }
+
+        /// <summary>
+        /// Some rich text writers end the last paragraph with a break that the text does not hold,
+        /// and reading the file back would add it; that break is left out when the text has none.
+        /// </summary>
+        internal static string RtfForSave(string rtf, string text)
+        {
+            if (text.EndsWith("\n", StringComparison.Ordinal)) return rtf;
+            int close = rtf.TrimEnd().LastIndexOf('}');
+            int par = close < 0 ? -1 : rtf.LastIndexOf("\\par", close, StringComparison.Ordinal);
+            if (par < 0 || rtf.Substring(par + 4, close - par - 4).Trim().Length > 0) return rtf;
+            return rtf.Remove(par, 4);
+        }
+
+        /// <summary>Finds and selects text from a position; returns its start, or -1.</summary>
+        public int Find(string text, int start, FindOptions options)
+        {
+            if (string.IsNullOrEmpty(text)) return -1;
+            string all = Text;
+            start = Math.Max(0, Math.Min(start, all.Length));
+            StringComparison comparison = (options & FindOptions.MatchCase) != 0
+                ? StringComparison.Ordinal : StringComparison.OrdinalIgnoreCase;
+            int found;
+            if ((options & FindOptions.Reverse) != 0)
+                found = start < text.Length ? -1 : all.LastIndexOf(text, start - 1, start, comparison);
+            else
+                found = all.IndexOf(text, start, comparison);
+            if (found >= 0)
+            {
+                Select(found, text.Length);
+                ScrollToCaret();
+            }
+            else if ((options & FindOptions.NoMessageBox) == 0)
+            {
+                MessageBox.Show(this, "'" + text + "' was not found.", "Find");
+            }
+            return found;
+        }
+
+        /// <summary>Prints every page through the document, which raises its own page events too.</summary>
+        public void Print(PrintDocument document)
+        {
+            HookPrinting(document);
+            try { document.Print(); }
+            finally { UnhookPrinting(document); }
+        }
+
+        public void PrintPreview(PrintDocument document)
+        {
+            HookPrinting(document);
+            try
+            {
+                using (var dialog = new PrintPreviewDialog())
+                {
+                    dialog.Document = document;
+                    dialog.ShowDialog(FindForm());
+                }
+            }
+            finally { UnhookPrinting(document); }
+        }
+
+        #endregion
+
+        #region Layout
+
+        internal int Dpi
+        {
+            get
+            {
+                using (Graphics g = CreateGraphics()) return (int)Math.Round(g.DpiY);
+            }
+        }
+
+        internal int ToTwips(int pixels)
+        {
+            return pixels * 1440 / Dpi;
+        }
+
+        internal int ToPixels(int twips)
+        {
+            return (int)Math.Round(twips * (double)Dpi / 1440);
+        }
+
+        internal bool IsPageView
+        {
+            get { return mViewMode == ViewMode.PageView || mViewMode == ViewMode.PageView_Fast || mViewMode == ViewMode.Document; }
+        }
+
+        /// <summary>In the page views the text wraps at the page's width less its margins.</summary>
+        internal void ApplyLayout()
+        {
+            if (mPageMargins == null) return;
+            if (!IsPageView) { RightMargin = 0; return; }
+            int hundredths = mPageSize.Width - mPageMargins.Left - mPageMargins.Right;
+            RightMargin = Math.Max(1, hundredths * Dpi / 100);
+        }
+
+        private void ApplyEditState()
+        {
+            base.ReadOnly = mViewMode == ViewMode.ReadOnly || mEditMode != EditMode.Edit;
+        }
+
+        /// <summary>Height of one line in twips: the absolute line spacing when set, else the font's.</summary>
+        internal int LineHeight
+        {
+            get
+            {
+                if (mParagraphFormat.AbsoluteLineSpacing > 0) return mParagraphFormat.AbsoluteLineSpacing;
+                return Math.Max(1, ToTwips(Font.Height));
+            }
+        }
+
+        internal int LinesPerPage()
+        {
+            int textHeight = (mPageSize.Height - mPageMargins.Top - mPageMargins.Bottom) * 1440 / 100;
+            return Math.Max(1, textHeight / LineHeight);
+        }
+
+        /// <summary>Number of display lines, 1 for an empty control.</summary>
+        internal int LineCount()
+        {
+            return TextLength == 0 ? 1 : GetLineFromCharIndex(TextLength) + 1;
+        }
+
+        /// <summary>First position of a zero-based display line.</summary>
+        internal int LineStart(int line)
+        {
+            if (line <= 0) return 0;
+            int start = GetFirstCharIndexFromLine(line);
+            return start < 0 ? TextLength : start;
+        }
+
+        internal int LineEnd(int line)
+        {
+            return line + 1 >= LineCount() ? TextLength : LineStart(line + 1);
+        }
+
+        /// <summary>Top of a zero-based display line from the top of the document, in twips.</summary>
+        internal int LineTop(int line)
+        {
+            if (TextLength == 0) return 0;
+            int top = GetPositionFromCharIndex(0).Y;
+            int start = LineStart(line);
+            if (start >= TextLength)
+            {
+                int last = GetPositionFromCharIndex(TextLength - 1).Y;
+                bool onNewLine = Text[TextLength - 1] == '\n';
+                return ToTwips(last - top) + (onNewLine ? ToTwips(Font.Height) : 0);
+            }
+            return ToTwips(GetPositionFromCharIndex(start).Y - top);
+        }
+
+        /// <summary>Zero-based display line lying at a height from the document's top, in twips.</summary>
+        internal int LineAtDocumentY(int twips)
+        {
+            int count = LineCount();
+            for (int line = 1; line < count; line++)
+            {
+                if (LineTop(line) > twips) return line - 1;
+            }
+            return count - 1;
+        }
+
+        #endregion
+
+        #region Text conversion
+
+        /// <summary>Text as the control holds it: one "\n" for each paragraph break.</summary>
+        internal static string ToControlText(string text)
+        {
+            return text == null ? "" : text.Replace("\r\n", "\n").Replace('\r', '\n');
+        }
+
+        /// <summary>Text as files and callers see it: CR LF for each paragraph break.</summary>
+        internal static string ToFileText(string text)
+        {
+            return text == null ? "" : text.Replace("\n", "\r\n");
+        }
+
+        #endregion
+
+        #region Printing
+
+        private void HookPrinting(PrintDocument document)
+        {
+            document.BeginPrint += Document_BeginPrint;
+            document.PrintPage += Document_PrintPage;
+        }
+
+        private void UnhookPrinting(PrintDocument document)
+        {
+            document.BeginPrint -= Document_BeginPrint;
+            document.PrintPage -= Document_PrintPage;
+        }
+
+        private void Document_BeginPrint(object sender, PrintEventArgs e)
+        {
+            mPrintLine = 0;
+        }
+
+        /// <summary>Draws the next page's lines inside the margins, a page holding LinesPerPage lines.</summary>
+        private void Document_PrintPage(object sender, PrintPageEventArgs e)
+        {
+            Graphics g = e.Graphics;
+            GraphicsUnit unit = g.PageUnit;
+            g.PageUnit = GraphicsUnit.Display;
+            int count = LineCount(), perPage = LinesPerPage();
+            float lineHeight = LineHeight / 14.4f;
+            float x = mPageMargins.Left, y = mPageMargins.Top;
+            using (Brush brush = new SolidBrush(ForeColor))
+            {
+                for (int i = 0; i < perPage && mPrintLine < count; i++, mPrintLine++)
+                {
+                    string line = Text.Substring(LineStart(mPrintLine), LineEnd(mPrintLine) - LineStart(mPrintLine)).TrimEnd('\n');
+                    g.DrawString(line, Font, brush, x, y + i * lineHeight);
+                }
+            }
+            g.PageUnit = unit;
+            e.HasMorePages = mPrintLine < count;
+        }
+
+        #endregion
+    }
+}
