@@ -141,7 +141,7 @@ namespace TXTextControl
         {
             TextControl control = Control("Load");
             if (type == StreamType.RichTextFormat)
-                control.SelectedRtf = File.ReadAllText(path, Encoding.Default);
+                control.InsertRtf(File.ReadAllText(path, Encoding.Default));
             else
                 control.SelectedText = TextControl.ToControlText(File.ReadAllText(path, Encoding.Default));
         }

@@ -212,7 +212,10 @@ namespace TXTextControl
         public void Load(string path, StreamType type)
         {
             if (type == StreamType.RichTextFormat)
+            {
                 Rtf = File.ReadAllText(path, Encoding.Default);
+                if (AddsFinalBreak && TextLength > 0 && Text[TextLength - 1] == '\n') RemoveAt(TextLength - 1);
+            }
             else
                 Text = ToControlText(File.ReadAllText(path, Encoding.Default));
             Select(0, 0);
@@ -220,20 +223,58 @@ namespace TXTextControl
 
         public void Save(string path, StreamType type)
         {
-            File.WriteAllText(path, type == StreamType.RichTextFormat ? RtfForSave(Rtf, Text) : ToFileText(Text), Encoding.Default);
+            File.WriteAllText(path, type == StreamType.RichTextFormat ? Rtf : ToFileText(Text), Encoding.Default);
         }
 
         /// <summary>
-        /// Some rich text writers end the last paragraph with a break that the text does not hold,
-        /// and reading the file back would add it; that break is left out when the text has none.
+        /// In rich text the last paragraph's break ends the document and is no text of its own.
+        /// Some rich text boxes still read it in as a line break; this tells whether this one does.
         /// </summary>
-        internal static string RtfForSave(string rtf, string text)
+        private static bool AddsFinalBreak
         {
-            if (text.EndsWith("\n", StringComparison.Ordinal)) return rtf;
-            int close = rtf.TrimEnd().LastIndexOf('}');
-            int par = close < 0 ? -1 : rtf.LastIndexOf("\\par", close, StringComparison.Ordinal);
-            if (par < 0 || rtf.Substring(par + 4, close - par - 4).Trim().Length > 0) return rtf;
-            return rtf.Remove(par, 4);
+            get
+            {
+                if (!sAddsFinalBreak.HasValue)
+                    using (var probe = new RichTextBox()) { probe.Rtf = @"{\rtf1\ansi a\par}"; sAddsFinalBreak = probe.Text == "a\n"; }
+                return sAddsFinalBreak.Value;
+            }
+        }
+        private static bool? sAddsFinalBreak;
+
+        /// <summary>
+        /// Puts rich text in place of the selection, without a break for its last paragraph. The
+        /// text after the selection is taken off and put back after it, as some rich text boxes
+        /// insert rich text correctly only at the end.
+        /// </summary>
+        internal void InsertRtf(string rtf)
+        {
+            int start = SelectionStart, end = start + SelectionLength;
+            string tail = null;
+            if (end < TextLength)
+            {
+                Select(end, TextLength - end);
+                tail = SelectedRtf;
+            }
+            Select(start, TextLength - start);
+            SelectedText = "";
+            AppendRtf(rtf);
+            int caret = TextLength;
+            if (tail != null) AppendRtf(tail);
+            Select(caret, 0);
+        }
+
+        private void AppendRtf(string rtf)
+        {
+            int length = TextLength;
+            Select(length, 0);
+            SelectedRtf = rtf;
+            if (AddsFinalBreak && TextLength > length && Text[TextLength - 1] == '\n') RemoveAt(TextLength - 1);
+        }
+
+        private void RemoveAt(int position)
+        {
+            Select(position, 1);
+            SelectedText = "";
         }
 
         /// <summary>Finds and selects text from a position; returns its start, or -1.</summary>
