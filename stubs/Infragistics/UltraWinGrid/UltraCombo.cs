@@ -53,7 +53,7 @@ namespace Infragistics.Win.UltraWinGrid
             try
             {
                 DisplayLayout.Bind(dataSource, "");
-                InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
+                if (dataSource != null) InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
                 DisplayLayout.Rows.Sort();
             }
             finally { binding = false; }

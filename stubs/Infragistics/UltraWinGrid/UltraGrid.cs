@@ -58,7 +58,7 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Kept; a committed cell edit is written to the item at once.</summary>
         public UpdateMode UpdateMode { get; set; }
 
-        /// <summary>Binds the list (an array, list, DataTable, DataView …): InitializeLayout, then InitializeRow for each row.</summary>
+        /// <summary>Binds the list (an array, list, DataTable, DataView …): InitializeLayout, then InitializeRow for each row. Nothing empties the grid.</summary>
         public new object DataSource
         {
             get => dataSource;
@@ -129,7 +129,7 @@ namespace Infragistics.Win.UltraWinGrid
             try
             {
                 DisplayLayout.Bind(dataSource, "");
-                InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
+                if (dataSource != null) InitializeLayout?.Invoke(this, new InitializeLayoutEventArgs(DisplayLayout));
                 DisplayLayout.Rows.Sort();
                 RaiseInitializeRows(false);
             }
@@ -213,7 +213,7 @@ namespace Infragistics.Win.UltraWinGrid
         {
             syncPending = true;
             if (syncing || binding || updateDepth > 0) return;
-            if (IsCurrentCellInEditMode) return; // shown again when the edit ends
+            if (IsCurrentCellInEditMode && !EndEdit()) return; // shown again when the edit ends
             syncPending = false;
             syncing = true;
             try
@@ -229,6 +229,7 @@ namespace Infragistics.Win.UltraWinGrid
                 ReadOnly = Setting(o => o.AllowUpdate, DefaultableBoolean.Default) == DefaultableBoolean.False || click == CellClickAction.RowSelect;
                 SelectionMode = click == CellClickAction.RowSelect ? DataGridViewSelectionMode.FullRowSelect
                     : rowSelect == SelectType.None ? DataGridViewSelectionMode.CellSelect : DataGridViewSelectionMode.RowHeaderSelect;
+                EditMode = click == CellClickAction.Edit || click == CellClickAction.EditAndSelectText ? DataGridViewEditMode.EditOnEnter : DataGridViewEditMode.EditOnKeystrokeOrF2;
                 MultiSelect = rowSelect != SelectType.Single && rowSelect != SelectType.None && Setting(o => o.MaxSelectedRows, 0) != 1;
                 int rowHeight = Setting(o => o.DefaultRowHeight, -1);
                 if (rowHeight > 0) RowTemplate.Height = rowHeight;

@@ -37,14 +37,19 @@ namespace Infragistics.Win.UltraWinGrid
 
         internal void Changed() => Layout?.Changed();
 
-        /// <summary>Columns whose key is still a property keep their object and settings; the rest go.</summary>
+        /// <summary>A list-valued property would be a child band, which is not shown here.</summary>
+        private static bool IsList(Type type) =>
+            type != typeof(string) && type != typeof(byte[]) && (typeof(IList).IsAssignableFrom(type) || typeof(IListSource).IsAssignableFrom(type));
+
+        /// <summary>Columns whose key is still a property keep their object and settings; the rest go; list-valued ones start hidden.</summary>
         internal void BindColumns(IList<PropertyDescriptor> props)
         {
             var old = Columns.All.ToDictionary(c => c.Key, StringComparer.OrdinalIgnoreCase);
             var cols = new List<UltraGridColumn>();
             foreach (PropertyDescriptor p in props)
             {
-                if (!old.TryGetValue(p.Name, out UltraGridColumn col)) col = new UltraGridColumn(p.Name);
+                if (!old.TryGetValue(p.Name, out UltraGridColumn col))
+                    col = new UltraGridColumn(p.Name) { hidden = IsList(p.PropertyType) };
                 col.Band = this;
                 col.Property = p;
                 cols.Add(col);
@@ -157,7 +162,7 @@ namespace Infragistics.Win.UltraWinGrid
 
     public class UltraGridColumn
     {
-        private bool hidden;
+        internal bool hidden;
         private int width = 100;
         private SortIndicator sortIndicator;
         private Activation cellActivation;
