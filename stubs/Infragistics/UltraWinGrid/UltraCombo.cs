@@ -184,7 +184,7 @@ namespace Infragistics.Win.UltraWinGrid
             finally { filling = false; }
         }
 
-        /// <summary>Lists the rows again, by their current text, keeping the selection.</summary>
+        /// <summary>Lists the rows again, by their current text, keeping the selection or the text typed (which selects its row if it has one).</summary>
         private void Fill()
         {
             if (binding) return;
@@ -198,8 +198,9 @@ namespace Infragistics.Win.UltraWinGrid
                 EndUpdate();
             }
             finally { filling = false; }
+            if (typed != null) selectedRow = Rows.FirstOrDefault(r => TextOf(r) == typed);
             ShowSelection();
-            if (typed != null) SetTextQuietly(typed);
+            if (typed != null && selectedRow == null) SetTextQuietly(typed);
             lastValue = Value;
         }
 

@@ -47,6 +47,11 @@ namespace Infragistics.Win.UltraWinGrid
         public event EventHandler AfterRowActivate;
         public event EventHandler AfterExitEditMode;
 
+        /// <summary>Keys pressed in the grid, also while a cell's editor has the focus.</summary>
+        public new event KeyEventHandler KeyDown;
+        public new event KeyPressEventHandler KeyPress;
+        public new event KeyEventHandler KeyUp;
+
         public UltraGridLayout DisplayLayout { get; }
 
         /// <summary>The rows of band 0 in their shown order.</summary>
@@ -434,9 +439,44 @@ namespace Infragistics.Win.UltraWinGrid
         protected override void OnEditingControlShowing(DataGridViewEditingControlShowingEventArgs e)
         {
             base.OnEditingControlShowing(e);
-            if (editor != null) editor.TextChanged -= OnEditorTextChanged;
+            DetachEditor();
             editor = e.Control;
             editor.TextChanged += OnEditorTextChanged;
+            editor.KeyDown += OnEditorKeyDown;
+            editor.KeyPress += OnEditorKeyPress;
+            editor.KeyUp += OnEditorKeyUp;
+        }
+
+        private void DetachEditor()
+        {
+            if (editor == null) return;
+            editor.TextChanged -= OnEditorTextChanged;
+            editor.KeyDown -= OnEditorKeyDown;
+            editor.KeyPress -= OnEditorKeyPress;
+            editor.KeyUp -= OnEditorKeyUp;
+            editor = null;
+        }
+
+        private void OnEditorKeyDown(object sender, KeyEventArgs e) => KeyDown?.Invoke(this, e);
+        private void OnEditorKeyPress(object sender, KeyPressEventArgs e) => KeyPress?.Invoke(this, e);
+        private void OnEditorKeyUp(object sender, KeyEventArgs e) => KeyUp?.Invoke(this, e);
+
+        protected override void OnKeyDown(KeyEventArgs e)
+        {
+            KeyDown?.Invoke(this, e);
+            if (!e.Handled) base.OnKeyDown(e);
+        }
+
+        protected override void OnKeyPress(KeyPressEventArgs e)
+        {
+            KeyPress?.Invoke(this, e);
+            if (!e.Handled) base.OnKeyPress(e);
+        }
+
+        protected override void OnKeyUp(KeyEventArgs e)
+        {
+            KeyUp?.Invoke(this, e);
+            if (!e.Handled) base.OnKeyUp(e);
         }
 
         private void OnEditorTextChanged(object sender, EventArgs e)
@@ -454,8 +494,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         protected override void OnCellEndEdit(DataGridViewCellEventArgs e)
         {
-            if (editor != null) editor.TextChanged -= OnEditorTextChanged;
-            editor = null;
+            DetachEditor();
             base.OnCellEndEdit(e);
             AfterExitEditMode?.Invoke(this, EventArgs.Empty);
             if (syncPending && IsHandleCreated) ((ILayoutHost)this).LayoutChanged();
