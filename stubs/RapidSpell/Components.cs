@@ -20,7 +20,16 @@ namespace Keyoti.RapidSpell
             container?.Add(this);
         }
 
-        public TXTextControl.TextControl TextControl { get; set; }
+        public TXTextControl.TextControl TextControl
+        {
+            get { return mTextControl; }
+            set { mTextControl = value; TextControlChanged?.Invoke(this, EventArgs.Empty); }
+        }
+        private TXTextControl.TextControl mTextControl;
+
+        /// <summary>Lets a checker that holds this adapter follow it to a new control.</summary>
+        internal event EventHandler TextControlChanged;
+
         public ContextMenu ContextMenuDefault { get; set; }
         public ContextMenuStrip ContextMenuStripDefault { get; set; }
         public object HeaderFooter { get; set; }
@@ -138,19 +147,78 @@ namespace Keyoti.RapidSpell
         public object TextComponent
         {
             get { return mTextComponent; }
-            set { mTextComponent = value; Hook(); }
+            set
+            {
+                var adapter = mTextComponent as TXTextControlAdapter;
+                if (adapter != null) adapter.TextControlChanged -= Adapter_TextControlChanged;
+                mTextComponent = value;
+                adapter = value as TXTextControlAdapter;
+                if (adapter != null) adapter.TextControlChanged += Adapter_TextControlChanged;
+                Hook();
+            }
+        }
+
+        private void Adapter_TextControlChanged(object sender, EventArgs e)
+        {
+            Hook();
         }
 
         private void Hook()
         {
-            if (mHooked != null) mHooked.MouseUp -= Control_MouseUp;
-            mHooked = null;
+            Unhook();
             TextTarget target = TextTarget.From(mTextComponent);
             if (mCheckAsYouType && target != null)
             {
                 mHooked = target.Control;
                 mHooked.MouseUp += Control_MouseUp;
+                var control = mHooked as TXTextControl.TextControl;
+                if (control != null) control.Painted += Control_Painted;
+                mHooked.Invalidate();
             }
+        }
+
+        private void Unhook()
+        {
+            if (mHooked == null) return;
+            mHooked.MouseUp -= Control_MouseUp;
+            var control = mHooked as TXTextControl.TextControl;
+            if (control != null) control.Painted -= Control_Painted;
+            mHooked.Invalidate();
+            mHooked = null;
+        }
+
+        /// <summary>Underlines the wrong words in view.</summary>
+        private void Control_Painted(object sender, PaintEventArgs e)
+        {
+            var box = (TextBoxBase)sender;
+            string text = box.Text;
+            if (text.Length == 0) return;
+            int first = box.GetFirstCharIndexFromLine(box.GetLineFromCharIndex(box.GetCharIndexFromPosition(Point.Empty)));
+            int last = box.GetCharIndexFromPosition(new Point(box.ClientSize.Width, box.ClientSize.Height)) + 1;
+            int lineHeight = box.Font.Height;
+            using (var pen = new Pen(UnderlineColor))
+            {
+                foreach (var error in Errors(text, Math.Max(0, first), Math.Min(text.Length, last)))
+                {
+                    BadWord bad = error.Key;
+                    Point start = box.GetPositionFromCharIndex(bad.StartPosition);
+                    Point end = box.GetPositionFromCharIndex(bad.EndPosition - 1);
+                    int right = end.Y == start.Y ? end.X + Math.Max(2, lineHeight / 2) : box.ClientSize.Width;
+                    if (bad.EndPosition < text.Length)
+                    {
+                        Point next = box.GetPositionFromCharIndex(bad.EndPosition);
+                        if (next.Y == start.Y) right = next.X;
+                    }
+                    Wave(e.Graphics, pen, start.X, right, start.Y + lineHeight - 2);
+                }
+            }
+        }
+
+        private static void Wave(Graphics g, Pen pen, int left, int right, int y)
+        {
+            var points = new System.Collections.Generic.List<Point>();
+            for (int x = left, i = 0; x <= right; x += 2, i++) points.Add(new Point(x, y + (i % 2 == 0 ? 0 : 2)));
+            if (points.Count > 1) g.DrawLines(pen, points.ToArray());
         }
 
         private void Control_MouseUp(object sender, MouseEventArgs e)
@@ -197,7 +265,7 @@ namespace Keyoti.RapidSpell
 
         protected override void Dispose(bool disposing)
         {
-            if (disposing && mHooked != null) mHooked.MouseUp -= Control_MouseUp;
+            if (disposing) Unhook();
             base.Dispose(disposing);
         }
     }

@@ -62,22 +62,30 @@ namespace Keyoti.RapidSpell
         /// <summary>The first wrong word at or after a position, or Nothing.</summary>
         internal BadWord FindError(string text, int from, out bool duplicate)
         {
+            foreach (var error in Errors(text, from, text.Length))
+            {
+                duplicate = error.Value;
+                return error.Key;
+            }
             duplicate = false;
+            return null;
+        }
+
+        /// <summary>The wrong words starting in a range of the text, each told whether it is a repeat.</summary>
+        internal IEnumerable<KeyValuePair<BadWord, bool>> Errors(string text, int from, int to)
+        {
             var skipped = new List<Match>();
             if (IgnoreURLsAndEmailAddresses) skipped.AddRange(AddressPattern.Matches(text).Cast<Match>());
             Match previous = null;
-            for (Match m = WordPattern.Match(text); m.Success; previous = m, m = m.NextMatch())
+            for (Match m = WordPattern.Match(text); m.Success && m.Index < to; previous = m, m = m.NextMatch())
             {
                 if (m.Index < from) continue;
                 if (skipped.Any(s => m.Index >= s.Index && m.Index < s.Index + s.Length)) continue;
                 if (WarnDuplicates && previous != null && IsRepeat(text, previous, m))
-                {
-                    duplicate = true;
-                    return new BadWord(m.Value, m.Index);
-                }
-                if (!IsCorrect(m.Value)) return new BadWord(m.Value, m.Index);
+                    yield return new KeyValuePair<BadWord, bool>(new BadWord(m.Value, m.Index), true);
+                else if (!IsCorrect(m.Value))
+                    yield return new KeyValuePair<BadWord, bool>(new BadWord(m.Value, m.Index), false);
             }
-            return null;
         }
 
         /// <summary>True when a word is spelt right or is to be let through.</summary>

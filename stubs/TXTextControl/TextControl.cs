@@ -11,6 +11,9 @@ using System.Text;
 using System.Windows.Forms;
 using Forms = System.Windows.Forms;
 
+// The spelling stand-in draws its underlines when a TextControl has painted.
+[assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Keyoti.RapidSpell")]
+
 namespace TXTextControl
 {
     public class TextControl : RichTextBox
@@ -33,6 +36,7 @@ namespace TXTextControl
             mPageMargins = new PageMargins(this);
             mParagraphFormat = new ParagraphFormat();
             HideSelection = false;
+            DetectUrls = false;
             ApplyLayout();
         }
 
@@ -46,6 +50,17 @@ namespace TXTextControl
         {
             base.OnSelectionChanged(e);
             InputPositionChanged?.Invoke(this, e);
+        }
+
+        /// <summary>Raised after the control has painted itself, for marks drawn over the text.</summary>
+        internal event PaintEventHandler Painted;
+
+        protected override void WndProc(ref Message m)
+        {
+            base.WndProc(ref m);
+            const int WM_PAINT = 0x000F;
+            if (m.Msg == WM_PAINT && Painted != null)
+                using (Graphics g = CreateGraphics()) Painted(this, new PaintEventArgs(g, ClientRectangle));
         }
 
         protected override void OnResize(EventArgs e)
