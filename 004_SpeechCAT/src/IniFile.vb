@@ -47,7 +47,7 @@ Public Class IniFile
         Dim sValue As String
         Dim iEntry As Integer
 
-        If File.Exists(msName) Then
+        If IO.File.Exists(msName) Then
 
             sLines = Split(Utils.TextFileToString(msName), vbCrLf)
 

@@ -78,10 +78,10 @@ Public Class InstallerClass
             Dim sWordTemplatePath As String = "C:\Users\" & sUser & "\AppData\Roaming\"
 
             'Determine if AppCenter applications exist
-            Dim bGarrozoIniApp As Boolean = File.Exists("C:\ProgramData\BririZoBase\Garrozo LITE.lnk.save")
-            Dim bTranscriptionistIniApp As Boolean = File.Exists("C:\ProgramData\BririZoBase\Transcriptionist.lnk.save")
-            Dim bMediaControllerIniApp As Boolean = File.Exists("C:\ProgramData\BririZoBase\Media Controller.lnk.save")
-            Dim bRemoteScopistIniApp As Boolean = File.Exists("C:\ProgramData\BririZoBase\Remote Scopist.lnk.save")
+            Dim bGarrozoIniApp As Boolean = IO.File.Exists("C:\ProgramData\BririZoBase\Garrozo LITE.lnk.save")
+            Dim bTranscriptionistIniApp As Boolean = IO.File.Exists("C:\ProgramData\BririZoBase\Transcriptionist.lnk.save")
+            Dim bMediaControllerIniApp As Boolean = IO.File.Exists("C:\ProgramData\BririZoBase\Media Controller.lnk.save")
+            Dim bRemoteScopistIniApp As Boolean = IO.File.Exists("C:\ProgramData\BririZoBase\Remote Scopist.lnk.save")
 
             ' Copy Topic Files to topic file directory. (C:\Documents and Settings\<current login>\My Documents\Topic Files
 
@@ -99,8 +99,8 @@ Public Class InstallerClass
             End Try
 
             'Copy AS.dot to (C:\Documents and Settings\<username>\Application Data\Microsoft\Word\STARTUP)
-            If File.Exists("C:\ProgramData\BririZoBase\AS.dot") Then
-                If Not File.Exists(sWordTemplatePath & "Microsoft\Word\STARTUP\AS.dot") Then
+            If IO.File.Exists("C:\ProgramData\BririZoBase\AS.dot") Then
+                If Not IO.File.Exists(sWordTemplatePath & "Microsoft\Word\STARTUP\AS.dot") Then
                     My.Computer.FileSystem.CreateDirectory(sWordTemplatePath & "Microsoft\Word\STARTUP")
                     My.Computer.FileSystem.CopyFile("C:\ProgramData\BririZoBase\AS.dot", sWordTemplatePath & "Microsoft\Word\STARTUP\AS.dot")
                 End If
@@ -184,9 +184,9 @@ Public Class InstallerClass
                     logger.Write("Path: " & sPath)
                     Dim sFile As String = sPath & "AppData\Roaming\Microsoft\Word\STARTUP\AS.dot"
                     logger.Write("Checking: " & sFile)
-                    If File.Exists(sFile) Then
+                    If IO.File.Exists(sFile) Then
                         logger.Write("Deleting " & sFile)
-                        File.Delete(sFile)
+                        IO.File.Delete(sFile)
                     End If
                 End If
             Next
@@ -253,10 +253,10 @@ Public Class InstallerClass
 
         Dim iStart As Integer = sNewDataFolder.LastIndexOf("\")
         Dim sDataFolderRoot As String = sNewDataFolder.Substring(0, iStart)
-        If Not File.Exists(sDataFolderRoot & "\Stream.ini") Then
+        If Not IO.File.Exists(sDataFolderRoot & "\Stream.ini") Then
             My.Computer.FileSystem.MoveFile(sNewDataFolder & "\Stream.ini", sDataFolderRoot & "\Stream.ini")
         End If
-        If Not File.Exists(sDataFolderRoot & "\SpeechGate.ini") Then
+        If Not IO.File.Exists(sDataFolderRoot & "\SpeechGate.ini") Then
             My.Computer.FileSystem.MoveFile(sNewDataFolder & "\SpeechGate.ini", sDataFolderRoot & "\SpeechGate.ini")
         End If
         ReplaceOldPathsWithNewPaths(sNewDataFolder)

@@ -322,19 +322,18 @@ Module Main
     End Sub
 
     ''' <summary>
-    ''' A new case from the case editor, named sName; returns its file, or "" when cancelled.
+    ''' Makes a new case file titled sName in the case folder and returns the file. With fPrompt
+    ''' and no name given, the name is asked for first; "" when none is given.
     ''' </summary>
     Public Function CreateCase(ByVal fPrompt As Boolean, ByVal sName As String) As String
+        If fPrompt AndAlso String.IsNullOrEmpty(sName) Then
+            sName = InputBox("Name of the new " & gProduct.CaseIsCalled & ":", "New " & gProduct.CaseIsCalled)
+        End If
+        If String.IsNullOrEmpty(sName) Then Return ""
+        MakeDirs(gProduct.PathCase)
         Dim sFile As String = UniqueNewFileName(gProduct.PathCase, "case")
         Dim oCase As New ASCase(sFile)
-        oCase.Name = sName
-        If fPrompt Then
-            Dim frm As New OnlyCaseEditor(sFile)
-            If frm.ShowDialog() = DialogResult.Cancel Then
-                SafeDelete(sFile)
-                Return ""
-            End If
-        End If
+        oCase.Title = sName
         Return sFile
     End Function
 
