@@ -11,6 +11,7 @@ using System.IO;
 using System.Text;
 using System.Windows.Forms;
 using ATX45Lib;
+using RichTextStandIn;
 
 namespace AxATX45Lib
 {
@@ -34,16 +35,25 @@ namespace AxATX45Lib
         public enumDataType DataType { get; set; }
         public string FileName { get; set; } = "";
 
+        /// <summary>
+        /// Moving the start of a selection keeps its end, so stepping back widens it (as AllText's
+        /// EncloseWord expects); with nothing selected the caret moves.
+        /// </summary>
         public int SelStart
         {
             get => SelectionStart;
-            set => SelectionStart = Math.Max(0, Math.Min(value, TextLength));
+            set
+            {
+                int end = SelectionStart + SelLength;
+                if (SelLength > 0 && value <= end) this.Pick(value, end - Math.Max(0, value));
+                else this.Pick(value, 0);
+            }
         }
 
         public int SelLength
         {
-            get => SelectionLength;
-            set => SelectionLength = Math.Max(0, Math.Min(value, TextLength - SelectionStart));
+            get => this.PickedLength();
+            set => this.Pick(SelectionStart, value);
         }
 
         public string SelText
@@ -169,12 +179,12 @@ namespace AxATX45Lib
         private void Insert(string text)
         {
             int start = SelectionStart;
-            int rest = TextLength - SelectionLength;
+            int rest = TextLength - SelLength;
             if (text.TrimStart().StartsWith(@"{\rtf", StringComparison.Ordinal))
                 SelectedRtf = text;
             else
                 SelectedText = text.Replace("\r\n", "\n");
-            Select(start, TextLength - rest);
+            this.Pick(start, TextLength - rest);
         }
     }
 }

@@ -1,10 +1,12 @@
 // Stand-in for the Microsoft Rich Textbox ActiveX control (AxRichTextLib.AxRichTextBox), over the
 // framework's RichTextBox: the control's Sel* members map to the framework's Selection* members.
-// Like the control, the character format members return DBNull when the selection mixes formats.
+// Like the control, the character format members return DBNull when the selection mixes formats,
+// and SelStart and SelLength stay inside the text.
 using System;
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
+using RichTextStandIn;
 
 namespace AxRichTextLib
 {
@@ -16,16 +18,17 @@ namespace AxRichTextLib
         public void BeginInit() { }
         public void EndInit() { }
 
+        /// <summary>Setting it puts the caret there (kept inside the text), with nothing selected.</summary>
         public int SelStart
         {
             get => SelectionStart;
-            set => SelectionStart = value;
+            set => this.Pick(value, 0);
         }
 
         public int SelLength
         {
-            get => SelectionLength;
-            set => SelectionLength = value;
+            get => this.PickedLength();
+            set => this.Pick(SelectionStart, value);
         }
 
         public string SelText
