@@ -55,9 +55,10 @@ namespace Infragistics.Win.UltraWinToolbars
 
         public void Remove(ToolBase tool)
         {
+            UltraToolbarsManager manager = Manager;
             if (!items.Remove(tool)) return;
             tool.Owner = null;
-            Manager?.OnStructureChanged();
+            manager?.OnToolsRemoved(tool.Key, tool);
         }
 
         internal int IndexOf(ToolBase tool) => items.IndexOf(tool);
@@ -114,7 +115,7 @@ namespace Infragistics.Win.UltraWinToolbars
             foreach (ToolBase other in items)
                 if (other is PopupMenuTool popup) popup.Tools.RemoveKey(tool.Key);
             tool.RootManager = null;
-            manager.OnStructureChanged();
+            manager.OnToolsRemoved(tool.Key, null);
         }
 
         internal ToolBase Find(string key) => key != null && byKey.TryGetValue(key, out ToolBase tool) ? tool : null;

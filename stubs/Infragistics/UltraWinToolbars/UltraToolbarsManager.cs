@@ -142,6 +142,19 @@ namespace Infragistics.Win.UltraWinToolbars
                 area.SetStrips(area == top ? Toolbars.Select(BuildStrip).ToList() : new List<ToolStrip>());
         }
 
+        /// <summary>Tools were taken out: their items go, those of <paramref name="instance"/> only, or all of <paramref name="key"/>.</summary>
+        internal void OnToolsRemoved(string key, ToolBase instance)
+        {
+            if (initializing > 0 || disposed || !items.TryGetValue(key, out List<ToolItem> list)) return;
+            foreach (ToolItem item in list.Where(i => instance == null || i.Tool == instance).ToList())
+            {
+                item.Item.Owner?.Items.Remove(item.Item);
+                item.Separator?.Owner?.Items.Remove(item.Separator);
+                list.Remove(item);
+            }
+            foreach (UltraToolbarsDockArea area in DockAreas) area.LayoutStrips();
+        }
+
         /// <summary>A toolbar was shown, hidden, moved or renamed.</summary>
         internal void OnToolbarLayoutChanged()
         {
