@@ -15,7 +15,8 @@ namespace Infragistics.Win.UltraWinToolbars
     public class UltraToolbarsManager : Component, ISupportInitialize
     {
         private readonly Dictionary<string, List<ToolItem>> items = new Dictionary<string, List<ToolItem>>(StringComparer.OrdinalIgnoreCase);
-        private readonly ShortcutFilter shortcutFilter;
+        [ThreadStatic] private static List<UltraToolbarsManager> managers;
+        [ThreadStatic] private static ShortcutFilter shortcutFilter;
         private Control dockWithinContainer;
         private Appearance appearance;
         private int initializing;
@@ -27,7 +28,6 @@ namespace Infragistics.Win.UltraWinToolbars
             Toolbars = new UltraToolbarsCollection(this);
             ToolbarSettings = new ToolbarSettings();
             ToolbarSettings.Changed += (s, e) => OnStructureChanged();
-            shortcutFilter = new ShortcutFilter(this);
         }
 
         public UltraToolbarsManager(IContainer container) : this()
@@ -52,9 +52,16 @@ namespace Infragistics.Win.UltraWinToolbars
             get => dockWithinContainer;
             set
             {
-                if (dockWithinContainer == null && value != null) Application.AddMessageFilter(shortcutFilter);
-                else if (value == null) Application.RemoveMessageFilter(shortcutFilter);
                 dockWithinContainer = value;
+                if (value == null) { managers?.Remove(this); return; }
+                if (shortcutFilter == null)
+                {
+                    managers = new List<UltraToolbarsManager>();
+                    shortcutFilter = new ShortcutFilter();
+                    Application.AddMessageFilter(shortcutFilter);
+                }
+                if (!managers.Contains(this)) managers.Add(this);
+                value.Disposed += (s, e) => managers?.Remove(this);
             }
         }
 
@@ -100,7 +107,7 @@ namespace Infragistics.Win.UltraWinToolbars
             if (disposing && !disposed)
             {
                 disposed = true;
-                Application.RemoveMessageFilter(shortcutFilter);
+                managers?.Remove(this);
             }
             base.Dispose(disposing);
         }
@@ -119,12 +126,10 @@ namespace Infragistics.Win.UltraWinToolbars
             else RaiseToolClick(tool);
         }
 
-        /// <summary>Performs the enabled root tool whose shortcut is <paramref name="keys"/>, if focus is in the container.</summary>
-        private bool ProcessShortcut(Keys keys, Control target)
+        /// <summary>Performs the enabled root tool whose shortcut is <paramref name="keys"/>.</summary>
+        private bool ProcessShortcut(Keys keys)
         {
-            Control container = dockWithinContainer;
-            if (disposed || initializing > 0 || target == null || container == null || container.IsDisposed) return false;
-            if (target != container && !container.Contains(target)) return false;
+            if (disposed || initializing > 0) return false;
             ToolBase tool = Tools.FirstOrDefault(t => t.SharedProps.Shortcut != Shortcut.None
                 && (Keys)t.SharedProps.Shortcut == keys && t.SharedProps.Enabled && !(t is PopupMenuTool));
             if (tool == null) return false;
@@ -299,22 +304,22 @@ namespace Infragistics.Win.UltraWinToolbars
             public bool OnToolbar;
         }
 
-        /// <summary>Catches key presses before the focused control, for the tools' shortcuts.</summary>
+        /// <summary>
+        /// Catches key presses before the focused control, for the tools' shortcuts: the manager of
+        /// the innermost container that holds the focused control and has the shortcut performs it.
+        /// </summary>
         private sealed class ShortcutFilter : IMessageFilter
         {
             private const int WM_KEYDOWN = 0x100, WM_SYSKEYDOWN = 0x104;
-            private readonly UltraToolbarsManager manager;
-
-            public ShortcutFilter(UltraToolbarsManager manager)
-            {
-                this.manager = manager;
-            }
 
             public bool PreFilterMessage(ref Message m)
             {
-                if (m.Msg != WM_KEYDOWN && m.Msg != WM_SYSKEYDOWN) return false;
+                if (m.Msg != WM_KEYDOWN && m.Msg != WM_SYSKEYDOWN || managers == null) return false;
                 Keys keys = ((Keys)(int)(long)m.WParam & Keys.KeyCode) | Control.ModifierKeys;
-                return manager.ProcessShortcut(keys, Control.FromChildHandle(m.HWnd));
+                for (Control target = Control.FromChildHandle(m.HWnd); target != null; target = target.Parent)
+                    foreach (UltraToolbarsManager manager in managers.ToList())
+                        if (manager.dockWithinContainer == target && manager.ProcessShortcut(keys)) return true;
+                return false;
             }
         }
     }
