@@ -20,7 +20,7 @@ Module CMMain
             ' CMOptions comes first. Its field initializer reads gProduct.FileApplicationINI,
             ' which already exists.
             gOptions = New CMOptions()
-            gLogger = New Logger("C:\ClientMedia.log", True)
+            gLogger = New Logger(Utils.SystemPath("C:\ClientMedia.log"), True)
 
             gLogger.Write("ClientMedia Starts")
             ' Only the first argument is used. GetUpperBound(0) >= 0 means at least one argument
@@ -57,7 +57,7 @@ Module CMMain
 
 
     Sub CloseSplashScreen(ByVal fDummy As Boolean)
-        utils.StringToTextFile("Done", "c:\program files\bririzo\clientmedia\done.txt")
+        utils.StringToTextFile("Done", Utils.SystemPath("c:\program files\bririzo\clientmedia\done.txt"))
     End Sub
 
     ''' <summary>
@@ -147,11 +147,11 @@ Public Class CMProduct
 
 
     ''' <summary>
-    ''' Fixed path, the same whichever case folder is open.
+    ''' Fixed path, the same whichever case folder is open (off Windows, under the user's data folder).
     ''' </summary>
     Public ReadOnly Property FileApplicationINI() As String
         Get
-            Return "C:\BririZo\CM.ini"
+            Return Utils.SystemPath("C:\BririZo\CM.ini")
         End Get
     End Property
 

@@ -30,6 +30,13 @@ Public Class FormSizeSaver
         frm.BringToFront()
     End Sub
     
+    ''' <summary>
+    ''' The form's own bounds serve as the defaults.
+    ''' </summary>
+    Public Sub New(ByVal frm As Form, Optional ByVal iConfiguration As Integer = 1)
+        Me.New(frm, frm.Location, frm.Size, iConfiguration)
+    End Sub
+
     Private Sub Load()
     	Dim iValue As Integer
     	

@@ -197,7 +197,7 @@ Public Class IniFile
 End Class
 
 ''' <summary>
-''' Caches settings files by upper-cased path: reads go through the cache with a fallback default,
+''' Caches settings files by path: reads go through the cache with a fallback default,
 ''' and writes go both to disk and to the cached copy.
 ''' </summary>
 Public Class IniMemory
@@ -218,9 +218,9 @@ Public Class IniMemory
             Return msBlockedWritesFile
         End Get
         Set(ByVal sNew As String)
-            ' Upper-cased like File so that the comparison in SetStringValue matches paths
-            ' whatever case the caller used.
-            msBlockedWritesFile = sNew.ToUpper()
+            ' Kept as given like File, so that the comparison in SetStringValue matches the path
+            ' in the case the file system needs.
+            msBlockedWritesFile = sNew
         End Set
     End Property
 
@@ -238,7 +238,7 @@ Public Class IniMemory
             Return msFile
         End Get
         Set(ByVal sNew As String)
-            msFile = sNew.ToUpper
+            msFile = sNew
         End Set
     End Property
 

@@ -32,6 +32,10 @@ Public Class Logger
             ", " + ex.StackTrace)
     End Sub
 
+    Public Sub WriteException(ByVal ex As Exception)
+        WriteException(ex, "", "")
+    End Sub
+
     Public Sub WriteTicks(ByVal sDescription As String)
         With mioWriter
             ' TickCount is milliseconds since system start, so subtracting two logged values gives

@@ -1,4 +1,3 @@
-Imports Microsoft.VisualBasic.DateInterval
 Public Class MediaController
 
 #Region "Events"
@@ -154,6 +153,25 @@ Public Class MediaController
 
     Catch ex As Exception
       CMMain.gLogger.WriteException(ex, "MediaController", "SetChannelEndTimes")
+    End Try
+  End Sub
+
+  ''' <summary>
+  ''' Run when the viewer closes: keeps each channel's volume and the step in the options, under the
+  ''' channel index LocalReadyToGo reads them back from, and the speed in the job, then stops.
+  ''' </summary>
+  Public Sub Terminate()
+    Try
+      If mPlayback IsNot Nothing Then
+        For I As Integer = 0 To mPlayback.GetUpperBound(0)
+          CMMain.gOptions(I) = mPlayback(I).Volume
+        Next
+        StopAll()
+      End If
+      CMMain.gOptions.MediaStep = tbStep.Value
+      mJob.PlaybackSpeed = tbPlaybackSpeed.Value
+    Catch ex As Exception
+      CMMain.gLogger.WriteException(ex, "MediaController", "Terminate")
     End Try
   End Sub
 
@@ -571,7 +589,7 @@ Public Class MediaController
       Dim sRead As String = GarrozoTime
       ' Adds the seconds to midnight and formats the result. For example, 3725 seconds becomes
       ' 01:02:05.
-      Dim sTotal As String = Format(DateAdd(DateInterval.Second, dTotalSeconds, "00:00:00"), "HH:mm:ss")
+      Dim sTotal As String = Format(DateAdd(DateInterval.Second, dTotalSeconds, CDate("00:00:00")), "HH:mm:ss")
       lblTime.Text = sRead & " / " & sTotal
       If dTotalSeconds > 0 Then
         ' The position bar runs 0 to 100 in the designer. For example, 30 s of 120 s gives 25. The
@@ -760,7 +778,7 @@ Public Class MediaController
     Get
       Try
         If mfInitialized AndAlso mPlayback(miChannel).Position > 0 Then
-          Return Format(DateAdd(DateInterval.Second, mPlayback(miChannel).Position, "00:00:00"), "HH:mm:ss")
+          Return Format(DateAdd(DateInterval.Second, mPlayback(miChannel).Position, CDate("00:00:00")), "HH:mm:ss")
         Else
           Return "00:00:00"
         End If
@@ -775,7 +793,7 @@ Public Class MediaController
         If Not mfInitialized Then Exit Property
         ' Parses the string as seconds since midnight. For example, "00:01:30" gives 90. A value
         ' beyond the active channel's length is ignored.
-        Dim dNewPos As Double = DateDiff(DateInterval.Second, "00:00:00", Value)
+        Dim dNewPos As Double = DateDiff(DateInterval.Second, CDate("00:00:00"), CDate(Value))
         If dNewPos <= mPlayback(miChannel).TotalSeconds Then
           mPlayback(miChannel).Position = dNewPos
           UpdateTimes()

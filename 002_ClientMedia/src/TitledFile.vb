@@ -4,7 +4,7 @@
 ''' Ini.
 ''' </summary>
 Public Class TitledFile
-Inherits ClientMedia.a
+Inherits ClientMedia.File
 
    Protected mIni As Ini
 
