@@ -187,7 +187,9 @@ namespace Infragistics.Win.UltraWinGrid
         private void RefreshRow(UltraGridRow row)
         {
             DataGridViewRow shown = ViewRow(row);
-            if (shown != null && IsHandleCreated) InvalidateRow(shown.Index);
+            if (shown == null) return;
+            if (!(IsCurrentCellInEditMode && CurrentCell.RowIndex == shown.Index)) StoreChecks(shown);
+            if (IsHandleCreated) InvalidateRow(shown.Index);
         }
 
         private DataGridViewRow ViewRow(UltraGridRow row) =>
@@ -253,6 +255,7 @@ namespace Infragistics.Win.UltraWinGrid
                 {
                     base.Rows[i].Tag = rows[i];
                     if (rows[i].Height > 0) base.Rows[i].Height = rows[i].Height;
+                    StoreChecks(base.Rows[i]);
                 }
                 ClearSelection();
                 foreach (UltraGridRow row in selectedRows) { DataGridViewRow r = ViewRow(row); if (r != null) r.Selected = true; }
@@ -336,13 +339,40 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 object value = cell.Value;
                 if (Columns[e.ColumnIndex] is DataGridViewCheckBoxColumn)
-                    e.Value = value is bool b ? b : value != null && !(value is DBNull) && bool.TryParse(value.ToString(), out b) && b;
+                    e.Value = Checked(value);
                 else
                     e.Value = cell.Format(value);
                 e.FormattingApplied = true;
                 ApplyAppearance(cell, e.CellStyle);
             }
             base.OnCellFormatting(e);
+        }
+
+        private static bool Checked(object value) =>
+            value is bool b ? b : value != null && !(value is DBNull) && bool.TryParse(value.ToString(), out b) && b;
+
+        /// <summary>
+        /// Check box cells are painted from their stored value, not their formatted one, so they
+        /// hold the item's value; every other cell is painted from the model as it is formatted.
+        /// </summary>
+        private void StoreChecks(DataGridViewRow shown)
+        {
+            if (!(shown?.Tag is UltraGridRow row)) return;
+            bool was = syncing;
+            syncing = true;
+            try
+            {
+                foreach (DataGridViewColumn c in Columns)
+                    if (c is DataGridViewCheckBoxColumn && c.Tag is UltraGridColumn col) shown.Cells[c.Index].Value = Checked(row.Cells[col].Value);
+            }
+            finally { syncing = was; }
+        }
+
+        /// <summary>Reads the items again and paints them.</summary>
+        public override void Refresh()
+        {
+            if (!syncPending && !IsCurrentCellInEditMode) foreach (DataGridViewRow r in base.Rows) StoreChecks(r);
+            base.Refresh();
         }
 
         /// <summary>Row, alternate-row, column, cell and active-row colours, each over the one before.</summary>
@@ -379,9 +409,9 @@ namespace Infragistics.Win.UltraWinGrid
             UltraGridCell cell = CellAt(e.RowIndex, e.ColumnIndex);
             if (cell == null || syncing) { base.OnCellParsing(e); return; }
             object edited = e.Value;
-            e.Value = null;
             e.ParsingApplied = true;
             CommitUserValue(cell, edited);
+            e.Value = Columns[e.ColumnIndex] is DataGridViewCheckBoxColumn ? (object)Checked(cell.Value) : null;
         }
 
         /// <summary>Where the DataGridView stores an edit without raising CellParsing, the stored value is taken the same way.</summary>
@@ -392,6 +422,12 @@ namespace Infragistics.Win.UltraWinGrid
             if (cell == null || syncing) return;
             DataGridViewCell shown = base.Rows[e.RowIndex].Cells[e.ColumnIndex];
             object edited = shown.Value;
+            if (shown is DataGridViewCheckBoxCell)
+            {
+                CommitUserValue(cell, edited);
+                StoreChecks(shown.OwningRow);
+                return;
+            }
             if (edited == null) return;
             syncing = true;
             try { shown.Value = null; }
