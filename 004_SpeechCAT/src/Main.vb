@@ -142,11 +142,11 @@ Module Main
 
 #Region " Data folders "
     ''' <summary>
-    ''' The root of the program's data on the system drive (C:\ProgramData\AudioScribe\ on
-    ''' Windows), with a trailing slash.
+    ''' The root of the program's data on the system drive, where the installer puts it
+    ''' (C:\ProgramData\BririZo\ on Windows), with a trailing slash.
     ''' </summary>
     Public Function DataPathRoot() As String
-        Return AddTrailingSlash(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "AudioScribe"))
+        Return AddTrailingSlash(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "BririZo"))
     End Function
 
     Private Function BootLogFile() As String
@@ -190,6 +190,27 @@ Module Main
             SaveSetting(ksSettingsApp, ksSettingsSection, "DataShowAllDrives", Value.ToString)
         End Set
     End Property
+
+    ''' <summary>
+    ''' Moves the program's data from one data drive to another: the ProgramData\AudioScribe folder
+    ''' of the old drive (the standard data root when the old drive is blank) is copied to the new
+    ''' drive's, and with fDeleteSource removed from the old one. True when every file was copied.
+    ''' </summary>
+    Public Function MoveDirectoryTest(ByVal sOldDrive As String, ByVal sNewDrive As String, ByVal fDeleteSource As Boolean) As Boolean
+        Try
+            Dim sSource As String
+            If String.IsNullOrEmpty(sOldDrive) Then sSource = DataPathRoot() Else sSource = sOldDrive & ":\ProgramData\AudioScribe\"
+            Dim sDestination As String = sNewDrive & ":\ProgramData\AudioScribe\"
+            If Not Directory.Exists(sSource) Then Return False
+            gLogger.Write("Moving data from " & sSource & " to " & sDestination)
+            If Not copyDirectoryTransfer(sSource, sDestination, False) Then Return False
+            If fDeleteSource Then Directory.Delete(sSource, True)
+            Return True
+        Catch ex As Exception
+            gLogger.WriteException(ex, "Main", "MoveDirectoryTest")
+            Return False
+        End Try
+    End Function
 
     ''' <summary>
     ''' Empties the temp folder. fSlow deletes file by file, keeping what is still in use;
@@ -378,35 +399,68 @@ Module Main
     End Sub
 
     ''' <summary>
-    ''' Shows the client with that short name (a new one when it is empty) in the client editor.
+    ''' Shows the client with that short name (a new one when it is empty or unknown) in the client
+    ''' editor, then keeps the result in the client database: OK stores it, Delete removes it.
     ''' </summary>
     Public Sub ShowClientForShortName(ByVal sShortName As String, ByVal sCreated As String, ByVal frmOwner As Form)
         Dim oClient As Client
-        If sShortName <> "" AndAlso gClients.Find(sShortName, sCreated) Then
+        gClients.MatchComplete = True
+        Dim fExists As Boolean = sShortName <> "" AndAlso gClients.Find(sShortName, sCreated)
+        If fExists Then
             oClient = gClients.Client
         Else
             oClient = New Client
+            oClient.ShortName = sShortName
+            oClient.Created = Now.ToString
         End If
-        Dim frm As New ClientInformation(oClient, sShortName <> "")
-        frm.ShowDialog(frmOwner)
+        Using frm As New ClientInformation(oClient, fExists)
+            Select Case frm.ShowDialog(frmOwner)
+                Case DialogResult.OK
+                    If Not fExists Then gClients.Add(oClient, True)
+                    gClients.Dirty = True
+                    gClients.Save()
+                Case DialogResult.Abort
+                    If fExists Then
+                        gClients.RemoveSelected()
+                        gClients.Dirty = True
+                        gClients.Save()
+                    End If
+            End Select
+        End Using
     End Sub
 
     ''' <summary>
-    ''' Shows the speaker with that short name in the speaker editor (a new speaker when it isn't
-    ''' known) and returns the short name it ends with, or Nothing when the editor was cancelled.
+    ''' Shows the speaker with that short name in the speaker editor (a new speaker when it is
+    ''' empty or unknown) and keeps the result in the speaker database. Returns the short name it
+    ''' ends with, or Nothing when the editor was cancelled or the speaker deleted.
     ''' </summary>
     Public Function ShowSpeakerInfoForShortName(ByVal sShortName As String, ByVal iCount As Integer, ByVal sCreated As String, ByVal frmOwner As Form) As String
         Dim oSpeaker As SpeakerInformation
+        gSpeakerInfo.MatchComplete = True
         Dim fExists As Boolean = sShortName <> "" AndAlso gSpeakerInfo.Find(sShortName, sCreated)
         If fExists Then
             oSpeaker = gSpeakerInfo.Speaker
         Else
             oSpeaker = New SpeakerInformation
             oSpeaker.ShortName = sShortName
+            oSpeaker.Created = Now.ToString
         End If
-        Dim frm As New AdditionalSpeakerInformation(oSpeaker, fExists)
-        If frm.ShowDialog(frmOwner) = DialogResult.Cancel Then Return Nothing
-        Return oSpeaker.ShortName
+        Using frm As New AdditionalSpeakerInformation(oSpeaker, fExists)
+            Select Case frm.ShowDialog(frmOwner)
+                Case DialogResult.OK
+                    If Not fExists Then gSpeakerInfo.Add(oSpeaker, True)
+                    gSpeakerInfo.Dirty = True
+                    gSpeakerInfo.Save()
+                    Return oSpeaker.ShortName
+                Case DialogResult.Abort
+                    If fExists Then
+                        gSpeakerInfo.RemoveSelected()
+                        gSpeakerInfo.Dirty = True
+                        gSpeakerInfo.Save()
+                    End If
+            End Select
+        End Using
+        Return Nothing
     End Function
 #End Region
 

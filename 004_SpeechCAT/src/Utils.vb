@@ -199,6 +199,17 @@ Module Utils
         End Try
     End Function
 
+    ''' <summary>
+    ''' Makes a copied file writable again (files copied from a disc come read-only).
+    ''' </summary>
+    Public Sub SetAttribute(ByVal sFile As String)
+        Try
+            If Global.System.IO.File.Exists(sFile) Then Global.System.IO.File.SetAttributes(sFile, FileAttributes.Normal)
+        Catch ex As Exception
+            gLogger.WriteException(ex, "Utils", "SetAttribute")
+        End Try
+    End Sub
+
     Public Function FileSize(ByVal sFile As String) As Long
         Try
             If Not String.IsNullOrEmpty(sFile) AndAlso Global.System.IO.File.Exists(sFile) Then Return New FileInfo(sFile).Length
@@ -603,6 +614,21 @@ Module Utils
         Return BrowseOpen(frmOwner, sInitialDirectory, sTitle, sFile, "Zip Files (*.zip)|*.zip|All Files (*.*)|*.*", fMustExist)
     End Function
 
+    ''' <summary>
+    ''' A seating chart file to open, or with fSave one to save to; fOkClicked tells whether the
+    ''' dialog ended with OK.
+    ''' </summary>
+    Public Function BrowseForSeatingChart(ByVal frmOwner As Form, ByVal sInitialDirectory As String, ByVal sTitle As String, ByRef sFile As String, _
+            ByRef fOkClicked As Boolean, ByVal fSave As Boolean) As Boolean
+        Const ksFilter As String = "Seating Charts (*.seatingchart)|*.seatingchart|All Files (*.*)|*.*"
+        If fSave Then
+            fOkClicked = BrowseSave(frmOwner, sInitialDirectory, sTitle, sFile, ksFilter)
+        Else
+            fOkClicked = BrowseOpen(frmOwner, sInitialDirectory, sTitle, sFile, ksFilter, True)
+        End If
+        Return fOkClicked
+    End Function
+
     Public Function BrowseForImage(ByVal frmOwner As Form, ByVal sInitialDirectory As String, ByRef sFile As String) As Boolean
         Return BrowseOpen(frmOwner, sInitialDirectory, "Image", sFile, "Images (*.bmp;*.jpg;*.jpeg;*.gif;*.png)|*.bmp;*.jpg;*.jpeg;*.gif;*.png|All Files (*.*)|*.*", True)
     End Function
@@ -838,6 +864,50 @@ Module Utils
             gLogger.WriteException(ex, "Utils", "ImportRealtimeRules")
         End Try
     End Sub
+#End Region
+
+
+#Region " Network "
+    ''' <summary>
+    ''' The first IPv4 address of this machine that isn't the loopback; False when there is none.
+    ''' </summary>
+    Public Function LocalIpAddress(ByRef sAddress As String) As Boolean
+        Try
+            For Each ip As System.Net.IPAddress In System.Net.Dns.GetHostAddresses(System.Net.Dns.GetHostName)
+                If ip.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork AndAlso Not System.Net.IPAddress.IsLoopback(ip) Then
+                    sAddress = ip.ToString
+                    Return True
+                End If
+            Next
+        Catch ex As Exception
+            gLogger.WriteException(ex, "Utils", "LocalIpAddress")
+        End Try
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' The port on this machine, for a program of its own listening there.
+    ''' </summary>
+    Public Function LocalIpEndpoint(ByVal iPort As Integer) As System.Net.IPEndPoint
+        Return New System.Net.IPEndPoint(System.Net.IPAddress.Loopback, iPort)
+    End Function
+
+    ''' <summary>
+    ''' True when a connection to the host's port opens within three seconds.
+    ''' </summary>
+    Public Function checkport(ByVal sHost As String, ByVal iPort As Integer) As Boolean
+        Try
+            Using client As New System.Net.Sockets.TcpClient
+                Dim result As IAsyncResult = client.BeginConnect(sHost, iPort, Nothing, Nothing)
+                If Not result.AsyncWaitHandle.WaitOne(3000) Then Return False
+                client.EndConnect(result)
+                Return client.Connected
+            End Using
+        Catch ex As Exception
+            gLogger.WriteException(ex, "Utils", "checkport")
+            Return False
+        End Try
+    End Function
 #End Region
 
 End Module
