@@ -171,6 +171,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (shown == null) return;
             syncing = true;
             try { shown.Selected = selected; }
+            catch (InvalidOperationException) { }
             finally { syncing = false; }
         }
 
@@ -257,9 +258,9 @@ namespace Infragistics.Win.UltraWinGrid
                     if (rows[i].Height > 0) base.Rows[i].Height = rows[i].Height;
                     StoreChecks(base.Rows[i]);
                 }
+                ShowCurrentCore();
                 ClearSelection();
                 foreach (UltraGridRow row in selectedRows) { DataGridViewRow r = ViewRow(row); if (r != null) r.Selected = true; }
-                ShowCurrentCore();
             }
             finally { syncing = false; }
         }
@@ -292,11 +293,14 @@ namespace Infragistics.Win.UltraWinGrid
             return shown;
         }
 
+        /// <summary>Shows the active cell set by the program; where a click selects whole rows, the row shown as selected is selected.</summary>
         private void ShowCurrent()
         {
             syncing = true;
             try { ShowCurrentCore(); }
             finally { syncing = false; }
+            if (SelectionMode == DataGridViewSelectionMode.FullRowSelect && !syncPending)
+                selectedRows.Set(SelectedRows.Cast<DataGridViewRow>().Select(r => r.Tag).OfType<UltraGridRow>());
         }
 
         private void ShowCurrentCore()
@@ -343,7 +347,7 @@ namespace Infragistics.Win.UltraWinGrid
                 else
                     e.Value = cell.Format(value);
                 e.FormattingApplied = true;
-                ApplyAppearance(cell, e.CellStyle);
+                ApplyAppearance(cell, e.RowIndex, e.CellStyle);
             }
             base.OnCellFormatting(e);
         }
@@ -376,7 +380,7 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         /// <summary>Row, alternate-row, column, cell and active-row colours, each over the one before.</summary>
-        private void ApplyAppearance(UltraGridCell cell, DataGridViewCellStyle style)
+        private void ApplyAppearance(UltraGridCell cell, int shownIndex, DataGridViewCellStyle style)
         {
             UltraGridBand band = cell.Row.Band;
             void Apply(Appearance a)
@@ -389,7 +393,7 @@ namespace Infragistics.Win.UltraWinGrid
             Apply(band?.Override.CellAppearanceIfSet);
             Apply(DisplayLayout.Override.RowAppearanceIfSet);
             Apply(band?.Override.RowAppearanceIfSet);
-            if (cell.Row.Index % 2 == 1)
+            if (shownIndex % 2 == 1)
             {
                 Apply(DisplayLayout.Override.RowAlternateAppearanceIfSet);
                 Apply(band?.Override.RowAlternateAppearanceIfSet);
