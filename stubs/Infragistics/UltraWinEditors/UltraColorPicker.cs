@@ -11,11 +11,7 @@ namespace Infragistics.Win.UltraWinEditors
     public class UltraColorPicker : Button, ISupportInitialize
     {
         private Color color = Color.Empty;
-
-        public UltraColorPicker()
-        {
-            TextAlign = ContentAlignment.MiddleLeft;
-        }
+        private string text = "";
 
         public Color Color
         {
@@ -24,6 +20,16 @@ namespace Infragistics.Win.UltraWinEditors
             {
                 color = value;
                 Text = value.IsEmpty ? "" : value.IsNamedColor ? value.Name : $"{value.R}, {value.G}, {value.B}";
+            }
+        }
+
+        /// <summary>The colour's name, drawn beside the swatch (the button itself draws no text).</summary>
+        public override string Text
+        {
+            get => text;
+            set
+            {
+                text = value ?? "";
                 Invalidate();
             }
         }
@@ -38,12 +44,6 @@ namespace Infragistics.Win.UltraWinEditors
             base.OnClick(e);
         }
 
-        protected override void OnSizeChanged(EventArgs e)
-        {
-            Padding = new Padding(ClientSize.Height, 0, 0, 0);
-            base.OnSizeChanged(e);
-        }
-
         protected override void OnPaint(PaintEventArgs e)
         {
             base.OnPaint(e);
@@ -52,6 +52,8 @@ namespace Infragistics.Win.UltraWinEditors
             if (!color.IsEmpty)
                 using (var brush = new SolidBrush(color)) e.Graphics.FillRectangle(brush, swatch);
             e.Graphics.DrawRectangle(SystemPens.ControlDark, swatch);
+            TextRenderer.DrawText(e.Graphics, text, Font, new Rectangle(swatch.Right + 4, 0, Math.Max(0, ClientSize.Width - swatch.Right - 8), ClientSize.Height),
+                Enabled ? ForeColor : SystemColors.GrayText, TextFormatFlags.VerticalCenter | TextFormatFlags.Left | TextFormatFlags.EndEllipsis);
         }
 
         void ISupportInitialize.BeginInit() { }

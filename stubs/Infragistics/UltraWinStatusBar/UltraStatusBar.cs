@@ -1,6 +1,6 @@
 // Stand-in for Infragistics.Win.UltraWinStatusBar.UltraStatusBar (Infragistics' WinForms
 // controls, not served here): a framework StatusStrip showing one item for each panel; a click on
-// a StateButton or Command panel raises ButtonClick.
+// a StateButton or Command panel raises ButtonClick. The bar keeps the height it is given.
 using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinStatusBar
@@ -11,6 +11,7 @@ namespace Infragistics.Win.UltraWinStatusBar
 
         public UltraStatusBar()
         {
+            AutoSize = false;
             Panels = new UltraStatusPanelsCollection(this);
         }
 
