@@ -246,7 +246,6 @@ namespace Infragistics.Win.UltraWinGrid
         void ILayoutHost.SetSelected(UltraGridRow row, bool selected) { if (selected) SelectRow(row); else if (row == selectedRow) SelectRow(null); }
         object ILayoutHost.EditText(UltraGridCell cell) => null;
         UltraGridRow ILayoutHost.ActiveRow { get => selectedRow; set => SelectRow(value); }
-        UltraGridCell ILayoutHost.ActiveCell => null;
 
         void ISupportInitialize.BeginInit() { }
         void ISupportInitialize.EndInit() { }

@@ -22,7 +22,6 @@ namespace Infragistics.Win.UltraWinGrid
         void CellValueChanged(UltraGridCell cell);
 
         UltraGridRow ActiveRow { get; set; }
-        UltraGridCell ActiveCell { get; }
         bool IsSelected(UltraGridRow row);
         void SetSelected(UltraGridRow row, bool selected);
         object EditText(UltraGridCell cell);
@@ -125,9 +124,6 @@ namespace Infragistics.Win.UltraWinGrid
 
         /// <summary>The bound list's item at <paramref name="index"/>, read when asked for, as a bound control does.</summary>
         internal object ItemAt(int index) => list != null && index >= 0 && index < list.Count ? list[index] : null;
-
-        internal void Suspend() => suspend++;
-        internal void Resume() => suspend--;
 
         /// <summary>Rows are added, removed or reset when the bound list says so.</summary>
         internal event EventHandler RowsReset;
