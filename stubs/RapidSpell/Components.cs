@@ -64,17 +64,26 @@ namespace Keyoti.RapidSpell
 
         internal void Select(int start, int length)
         {
-            mBox.Select(start, length);
+            var control = mBox as TXTextControl.TextControl;
+            if (control != null) control.Select(start, length);
+            else mBox.Select(start, length);
             mBox.ScrollToCaret();
         }
 
         /// <summary>Puts text in place of a range; line breaks become the box's own.</summary>
         internal void Replace(int start, int length, string text)
         {
-            mBox.Select(start, length);
             var control = mBox as TXTextControl.TextControl;
-            if (control != null) control.Selection.Text = text;
-            else mBox.SelectedText = text;
+            if (control != null)
+            {
+                control.Select(start, length);
+                control.Selection.Text = text;
+            }
+            else
+            {
+                mBox.Select(start, length);
+                mBox.SelectedText = text;
+            }
         }
 
         /// <summary>Removes a repeated word and the space that follows it; tells whether there was one.</summary>

@@ -2,6 +2,7 @@
 // read from a TextControl acts on that control at once; one made with New holds its values until it
 // is assigned to TextControl.Selection, which applies what was set on it.
 using System;
+using System.Collections.Generic;
 using System.Drawing;
 using System.IO;
 using System.Text;
@@ -150,7 +151,7 @@ namespace TXTextControl
         public void Save(string path, StreamType type)
         {
             TextControl control = Control("Save");
-            File.WriteAllText(path, type == StreamType.RichTextFormat ? control.SelectedRtf : Text, Encoding.Default);
+            File.WriteAllText(path, type == StreamType.RichTextFormat ? control.SelectionRtf() : Text, Encoding.Default);
         }
 
         /// <summary>Applies what was set on a Selection made with New to a control.</summary>
@@ -208,7 +209,8 @@ namespace TXTextControl
 
     /// <summary>
     /// Paragraph layout in twips. One read from a Selection acts on the selected paragraphs of its
-    /// control (line spacing is kept for the whole control); one made with New only holds values.
+    /// control; one made with New only holds values. LeftIndent is the indent of every line and
+    /// HangingIndent moves the first line from it.
     /// </summary>
     public class ParagraphFormat
     {
@@ -231,59 +233,41 @@ namespace TXTextControl
 
         public HorizontalAlignment Alignment
         {
-            get
-            {
-                if (mControl == null) return mAlignment.GetValueOrDefault();
-                Forms.HorizontalAlignment alignment;
-                // Mono's rich text box can fail to find the paragraph of a freshly loaded text.
-                try { alignment = mControl.SelectionAlignment; }
-                catch (NullReferenceException) { alignment = Forms.HorizontalAlignment.Left; }
-                switch (alignment)
-                {
-                    case Forms.HorizontalAlignment.Center: return HorizontalAlignment.Center;
-                    case Forms.HorizontalAlignment.Right: return HorizontalAlignment.Right;
-                    default: return HorizontalAlignment.Left;
-                }
-            }
-            set
-            {
-                if (mControl == null) { mAlignment = value; return; }
-                mControl.SelectionAlignment = value == HorizontalAlignment.Center ? Forms.HorizontalAlignment.Center
-                    : value == HorizontalAlignment.Right ? Forms.HorizontalAlignment.Right : Forms.HorizontalAlignment.Left;
-            }
+            get { return mControl == null ? mAlignment.GetValueOrDefault() : Current.Alignment; }
+            set { if (mControl == null) mAlignment = value; else mControl.FormatParagraphs(f => f.Alignment = value); }
         }
 
         public int LeftIndent
         {
-            get { return mControl == null ? mLeftIndent.GetValueOrDefault() : mControl.ToTwips(mControl.SelectionIndent); }
-            set { if (mControl == null) mLeftIndent = value; else mControl.SelectionIndent = mControl.ToPixels(value); }
+            get { return mControl == null ? mLeftIndent.GetValueOrDefault() : Current.LeftIndent; }
+            set { if (mControl == null) mLeftIndent = value; else mControl.FormatParagraphs(f => f.LeftIndent = value); }
         }
 
         public int RightIndent
         {
-            get { return mControl == null ? mRightIndent.GetValueOrDefault() : mControl.ToTwips(mControl.SelectionRightIndent); }
-            set { if (mControl == null) mRightIndent = value; else mControl.SelectionRightIndent = mControl.ToPixels(value); }
+            get { return mControl == null ? mRightIndent.GetValueOrDefault() : Current.RightIndent; }
+            set { if (mControl == null) mRightIndent = value; else mControl.FormatParagraphs(f => f.RightIndent = value); }
         }
 
-        /// <summary>Indent of the lines after the first, relative to the first.</summary>
+        /// <summary>Indent of the first line from LeftIndent.</summary>
         public int HangingIndent
         {
-            get { return mControl == null ? mHangingIndent.GetValueOrDefault() : mControl.ToTwips(mControl.SelectionHangingIndent); }
-            set { if (mControl == null) mHangingIndent = value; else mControl.SelectionHangingIndent = mControl.ToPixels(value); }
+            get { return mControl == null ? mHangingIndent.GetValueOrDefault() : Current.HangingIndent; }
+            set { if (mControl == null) mHangingIndent = value; else mControl.FormatParagraphs(f => f.HangingIndent = value); }
         }
 
         /// <summary>Line spacing in percent of the font's line height.</summary>
         public int LineSpacing
         {
-            get { return mControl == null ? mLineSpacing.GetValueOrDefault(100) : mControl.ParagraphFormat.LineSpacing; }
-            set { if (mControl == null) mLineSpacing = value; else mControl.ParagraphFormat.LineSpacing = value; }
+            get { return mControl == null ? mLineSpacing.GetValueOrDefault(100) : Current.LineSpacing; }
+            set { if (mControl == null) mLineSpacing = value; else mControl.FormatParagraphs(f => f.LineSpacing = value); }
         }
 
         /// <summary>Line spacing in twips; 0 follows the font.</summary>
         public int AbsoluteLineSpacing
         {
-            get { return mControl == null ? mAbsoluteLineSpacing.GetValueOrDefault() : mControl.ParagraphFormat.AbsoluteLineSpacing; }
-            set { if (mControl == null) mAbsoluteLineSpacing = value; else mControl.ParagraphFormat.AbsoluteLineSpacing = value; }
+            get { return mControl == null ? mAbsoluteLineSpacing.GetValueOrDefault() : Current.AbsoluteLineSpacing; }
+            set { if (mControl == null) mAbsoluteLineSpacing = value; else mControl.FormatParagraphs(f => f.AbsoluteLineSpacing = value); }
         }
 
         /// <summary>Tab stops in twips; a new format has one every half inch.</summary>
@@ -291,27 +275,27 @@ namespace TXTextControl
         {
             get
             {
-                if (mControl == null) return (int[])(mTabPositions ?? DefaultTabs()).Clone();
-                int[] pixels = mControl.SelectionTabs;
-                if (pixels == null || pixels.Length == 0) return DefaultTabs();
-                var twips = new int[TabCount];
-                for (int i = 0; i < twips.Length; i++)
-                    twips[i] = i < pixels.Length ? mControl.ToTwips(pixels[i]) : 0;
-                return twips;
+                if (mControl != null) return Current.TabPositions;
+                var tabs = new int[TabCount];
+                for (int i = 0; i < tabs.Length; i++)
+                    tabs[i] = mTabPositions == null ? (i + 1) * 720 : i < mTabPositions.Length ? mTabPositions[i] : 0;
+                return tabs;
             }
             set
             {
-                int[] stops = value ?? new int[0];
-                if (mControl == null) { mTabPositions = (int[])stops.Clone(); return; }
-                var pixels = new System.Collections.Generic.List<int>();
-                foreach (int twips in stops)
-                {
-                    int px = mControl.ToPixels(twips);
-                    if (px > 0 && (pixels.Count == 0 || px > pixels[pixels.Count - 1]) && pixels.Count < TabCount) pixels.Add(px);
-                }
-                mControl.SelectionTabs = pixels.ToArray();
+                var stops = new List<int>();
+                foreach (int twips in value ?? new int[0])
+                    if (twips > 0 && (stops.Count == 0 || twips > stops[stops.Count - 1]) && stops.Count < TabCount) stops.Add(twips);
+                if (mControl == null) mTabPositions = stops.ToArray();
+                else mControl.FormatParagraphs(f => f.TabPositions = stops.ToArray());
             }
         }
+
+        /// <summary>The tab stops set on a format made with New, or Nothing.</summary>
+        internal int[] SetTabPositions => mTabPositions;
+
+        /// <summary>Format of the paragraph holding the selection's start.</summary>
+        private ParagraphFormat Current => mControl.ParagraphAt(mControl.SelectionStart);
 
         /// <summary>Takes every value of another format, or with onlySet those set on a new one.</summary>
         internal void CopyFrom(ParagraphFormat other, bool onlySet = false)
@@ -323,14 +307,15 @@ namespace TXTextControl
             if (all || other.mHangingIndent.HasValue) HangingIndent = other.HangingIndent;
             if (all || other.mLineSpacing.HasValue) LineSpacing = other.LineSpacing;
             if (all || other.mAbsoluteLineSpacing.HasValue) AbsoluteLineSpacing = other.AbsoluteLineSpacing;
-            if (all || other.mTabPositions != null) TabPositions = other.TabPositions;
+            if (other.mControl != null) TabPositions = other.TabPositions;
+            else if (!onlySet || other.mTabPositions != null) CopyTabs(other);
         }
 
-        private static int[] DefaultTabs()
+        private void CopyTabs(ParagraphFormat other)
         {
-            var tabs = new int[TabCount];
-            for (int i = 0; i < tabs.Length; i++) tabs[i] = (i + 1) * 720;
-            return tabs;
+            int[] tabs = other.mTabPositions == null ? null : (int[])other.mTabPositions.Clone();
+            if (mControl == null) mTabPositions = tabs;
+            else mControl.FormatParagraphs(f => f.mTabPositions = tabs);
         }
     }
 }

@@ -24,6 +24,8 @@ namespace TXTextControl
         private Size mPageSize = new Size(850, 1100);
         private readonly PageMargins mPageMargins;
         private readonly ParagraphFormat mParagraphFormat;
+        private readonly ParagraphList mParagraphs;
+        private string mLastText = "";
         private int mPrintLine;
 
         /// <summary>Raised whenever the text changes.</summary>
@@ -35,6 +37,7 @@ namespace TXTextControl
         {
             mPageMargins = new PageMargins(this);
             mParagraphFormat = new ParagraphFormat();
+            mParagraphs = new ParagraphList(mParagraphFormat);
             HideSelection = false;
             DetectUrls = false;
             ApplyLayout();
@@ -42,6 +45,12 @@ namespace TXTextControl
 
         protected override void OnTextChanged(EventArgs e)
         {
+            if (mParagraphs != null)
+            {
+                string text = Text;
+                mParagraphs.Update(mLastText, text);
+                mLastText = text;
+            }
             base.OnTextChanged(e);
             Changed?.Invoke(this, e);
         }
@@ -70,6 +79,21 @@ namespace TXTextControl
         }
 
         #region Properties
+
+        /// <summary>Characters selected, a paragraph break counting one.</summary>
+        public override int SelectionLength
+        {
+            // Mono's rich text box counts two for each break it selects; the selected text does not.
+            get { return Math.Min(base.SelectionLength, SelectedText.Length); }
+            set { base.SelectionLength = value; }
+        }
+
+        /// <summary>Selects a range; the caret goes to its start first, as Mono can fail to select otherwise.</summary>
+        public new void Select(int start, int length)
+        {
+            base.Select(start, 0);
+            if (length != 0) base.Select(start, length);
+        }
 
         public Selection Selection
         {
@@ -222,14 +246,18 @@ namespace TXTextControl
         {
             Clear();
             mParagraphFormat.CopyFrom(new ParagraphFormat());
+            mParagraphs.Reset(1);
         }
 
         public void Load(string path, StreamType type)
         {
             if (type == StreamType.RichTextFormat)
             {
-                Rtf = File.ReadAllText(path, Encoding.Default);
+                string rtf = File.ReadAllText(path, Encoding.Default);
+                Rtf = rtf;
                 if (AddsFinalBreak && TextLength > 0 && Text[TextLength - 1] == '\n') RemoveAt(TextLength - 1);
+                mParagraphs.Set(0, RtfParagraphs.Parse(rtf), mParagraphs.Count);
+                ShowParagraphs(0, mParagraphs.Count);
             }
             else
                 Text = ToControlText(File.ReadAllText(path, Encoding.Default));
@@ -238,7 +266,7 @@ namespace TXTextControl
 
         public void Save(string path, StreamType type)
         {
-            File.WriteAllText(path, type == StreamType.RichTextFormat ? Rtf : ToFileText(Text), Encoding.Default);
+            File.WriteAllText(path, type == StreamType.RichTextFormat ? RtfParagraphs.Write(Rtf, mParagraphs.Range(0, mParagraphs.Count)) : ToFileText(Text), Encoding.Default);
         }
 
         /// <summary>
@@ -259,23 +287,43 @@ namespace TXTextControl
         /// <summary>
         /// Puts rich text in place of the selection, without a break for its last paragraph. The
         /// text after the selection is taken off and put back after it, as some rich text boxes
-        /// insert rich text correctly only at the end.
+        /// insert rich text correctly only at the end. Inserted paragraphs take their own formats;
+        /// the last one joins the paragraph it was put into and keeps its format.
         /// </summary>
         internal void InsertRtf(string rtf)
         {
             int start = SelectionStart, end = start + SelectionLength;
+            int paragraph = ParagraphList.Breaks(Text, 0, start);
             string tail = null;
             if (end < TextLength)
             {
                 Select(end, TextLength - end);
-                tail = SelectedRtf;
+                tail = SelectionRtf();
             }
             Select(start, TextLength - start);
             SelectedText = "";
             AppendRtf(rtf);
             int caret = TextLength;
-            if (tail != null) AppendRtf(tail);
+            int breaks = ParagraphList.Breaks(Text, start, caret);
+            mParagraphs.Set(paragraph, RtfParagraphs.Parse(rtf), breaks);
+            if (tail != null)
+            {
+                AppendRtf(tail);
+                mParagraphs.Set(paragraph + breaks, RtfParagraphs.Parse(tail), ParagraphList.Breaks(Text, caret, TextLength) + 1);
+            }
+            ShowParagraphs(paragraph, mParagraphs.Count - paragraph);
             Select(caret, 0);
+        }
+
+        /// <summary>The text that rich text gives, as Load reads it.</summary>
+        private static string RtfText(string rtf)
+        {
+            using (var box = new RichTextBox())
+            {
+                box.Rtf = rtf;
+                string text = box.Text;
+                return AddsFinalBreak && text.EndsWith("\n", StringComparison.Ordinal) ? text.Substring(0, text.Length - 1) : text;
+            }
         }
 
         private void AppendRtf(string rtf)
@@ -337,6 +385,74 @@ namespace TXTextControl
                 }
             }
             finally { UnhookPrinting(document); }
+        }
+
+        #endregion
+
+        #region Paragraphs
+
+        /// <summary>Format of the paragraph holding a position.</summary>
+        internal ParagraphFormat ParagraphAt(int position)
+        {
+            return mParagraphs[ParagraphList.Breaks(Text, 0, Math.Min(position, TextLength))];
+        }
+
+        /// <summary>Changes the format of the paragraphs the selection touches.</summary>
+        internal void FormatParagraphs(Action<ParagraphFormat> change)
+        {
+            string text = Text;
+            int first = ParagraphList.Breaks(text, 0, SelectionStart);
+            int count = ParagraphList.Breaks(text, SelectionStart, SelectionStart + SelectionLength) + 1;
+            foreach (ParagraphFormat format in mParagraphs.Range(first, count)) change(format);
+            ShowParagraph(mParagraphs[first]);
+        }
+
+        /// <summary>Rich text of the selection, with the formats of its paragraphs.</summary>
+        internal string SelectionRtf()
+        {
+            string text = Text;
+            int first = ParagraphList.Breaks(text, 0, SelectionStart);
+            int count = ParagraphList.Breaks(text, SelectionStart, SelectionStart + SelectionLength) + 1;
+            string rtf = SelectedRtf;
+            // A selection that ends with a paragraph break needs a paragraph after it, which some
+            // rich text boxes leave out.
+            string selected = text.Substring(SelectionStart, SelectionLength);
+            if (selected.EndsWith("\n", StringComparison.Ordinal) && RtfText(rtf) != selected)
+                rtf = rtf.Insert(rtf.LastIndexOf('}'), "\\par ");
+            return RtfParagraphs.Write(rtf, mParagraphs.Range(first, count));
+        }
+
+        /// <summary>Lays out paragraphs in the rich text box as their formats say.</summary>
+        private void ShowParagraphs(int first, int count)
+        {
+            int start = SelectionStart, length = SelectionLength;
+            string text = Text;
+            int position = 0;
+            for (int i = 0; i < first + count && i < mParagraphs.Count; i++)
+            {
+                int end = text.IndexOf('\n', position);
+                if (end < 0) end = text.Length;
+                if (i >= first)
+                {
+                    Select(position, end - position);
+                    ShowParagraph(mParagraphs[i]);
+                }
+                position = end + 1;
+            }
+            Select(start, length);
+        }
+
+        /// <summary>Lays out the selected paragraphs in the rich text box as a format says.</summary>
+        private void ShowParagraph(ParagraphFormat format)
+        {
+            SelectionAlignment = format.Alignment == HorizontalAlignment.Center ? Forms.HorizontalAlignment.Center
+                : format.Alignment == HorizontalAlignment.Right ? Forms.HorizontalAlignment.Right : Forms.HorizontalAlignment.Left;
+            SelectionIndent = ToPixels(format.LeftIndent + format.HangingIndent);
+            SelectionHangingIndent = ToPixels(-format.HangingIndent);
+            SelectionRightIndent = ToPixels(format.RightIndent);
+            var tabs = new System.Collections.Generic.List<int>();
+            foreach (int twips in format.TabPositions) if (twips > 0) tabs.Add(ToPixels(twips));
+            SelectionTabs = tabs.ToArray();
         }
 
         #endregion
