@@ -28,7 +28,7 @@ namespace UtteranceStreamLib
     [ComSourceInterfacesAttribute("UtteranceStreamLib._IUtteranceStreamEvents\0\0")]
     [GuidAttribute("3AE8F614-254E-42C8-853C-265C14993D02")]
     [TypeLibTypeAttribute(TypeLibTypeFlags.FCanCreate)]
-    public class UtteranceStreamClass : IUtteranceStream, UtteranceStream, _IUtteranceStreamEvents_Event
+    public partial class UtteranceStreamClass : IUtteranceStream, UtteranceStream, _IUtteranceStreamEvents_Event
     {
         
         /// <summary>

@@ -44,7 +44,34 @@ namespace UtteranceStreamLib
         STATE_DICTATION = 1,
         STATE_CORRECTION = 2,
         STATE_KEYBOARD = 3,
-        STATE_APPLIED = 4
+        STATE_APPLIED = 4,
+        // The names the program's callers use for these states.
+        state_none = STATE_NONE,
+        state_ignored = STATE_NONE,
+        ST_VALID = STATE_NONE,
+        ST_DICTATION = STATE_DICTATION,
+        ST_UNCORRECTED_EXPANSION = STATE_DICTATION,
+        ST_CORR = STATE_CORRECTION,
+        ST_CORRECTED_TRANSLATION = STATE_CORRECTION,
+        INSERT_CORRECTION = STATE_CORRECTION,
+        STATE_INSERTIONC = STATE_CORRECTION,
+        ST_KEYBOARD = STATE_KEYBOARD,
+        ST_TYPED = STATE_KEYBOARD,
+        INSERT_TYPE = STATE_KEYBOARD,
+        /// <summary>Set on an utterance: its corrections become keyboard text, and it stays so.</summary>
+        ST_GOTO_KEYBOARD = STATE_KEYBOARD,
+        ST_APPLIED = STATE_APPLIED,
+        state_applied = STATE_APPLIED,
+        /// <summary>Set on an utterance: its corrections have been applied to the engine.</summary>
+        ST_GOTO_EDITING = STATE_APPLIED
+    }
+
+    /// <summary>
+    /// What an edit does; Modify takes it as the state of the text it inserts.
+    /// </summary>
+    public enum action_t
+    {
+        actionInsert = state_t.STATE_KEYBOARD
     }
 
     [StructLayout(LayoutKind.Sequential, Pack = 4), Guid("A4297BB4-052F-4F17-B74D-397F2C8566BC")]
@@ -74,6 +101,10 @@ namespace UtteranceStreamLib
     {
         tcSuccess = 0,
         tcNotACorrection = 1,
-        tcStaysKeyboard = 2
+        tcStaysKeyboard = 2,
+        // The names the program's callers use for these results.
+        toggle_correction_result_ok = tcSuccess,
+        toggle_correction_result_cannot = tcNotACorrection,
+        toggle_correction_result_locked = tcStaysKeyboard
     }
 }
