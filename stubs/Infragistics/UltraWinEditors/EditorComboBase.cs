@@ -14,6 +14,7 @@ namespace Infragistics.Win.UltraWinEditors
         private DropDownStyle dropDownStyle;
         private ValueListSortStyle sortStyle;
         private object lastValue;
+        private ValueListItem lastChosen;
 
         protected EditorComboBase()
         {
@@ -52,7 +53,7 @@ namespace Infragistics.Win.UltraWinEditors
             }
         }
 
-        /// <summary>True: text typed in that names no item is undone when the editor is left.</summary>
+        /// <summary>True: text typed in that names no item is undone when the editor is left (back to the last item chosen).</summary>
         public bool LimitToList { get; set; }
 
         /// <summary>False: the editor is not left empty while it has items.</summary>
@@ -76,6 +77,7 @@ namespace Infragistics.Win.UltraWinEditors
             get
             {
                 ValueListItem item = SelectedItem;
+                if (item == null || item.DisplayText != Text) item = FindByText(Text);
                 if (item != null) return item.DataValue;
                 return Text.Length == 0 ? null : Text;
             }
@@ -110,14 +112,15 @@ namespace Infragistics.Win.UltraWinEditors
 
         protected override void OnValidating(CancelEventArgs e)
         {
-            if (base.DropDownStyle == ComboBoxStyle.DropDown && SelectedIndex < 0)
+            if (base.DropDownStyle == ComboBoxStyle.DropDown && SelectedItem?.DisplayText != Text)
             {
                 ValueListItem match = FindByText(Text);
                 if (match != null) SelectedItem = match;
-                else if ((LimitToList && Text.Length > 0) || (!Nullable && Text.Length == 0 && Items.Count > 0))
+                else if ((LimitToList && Text.Length > 0) || (!Nullable && Text.Length == 0))
                 {
-                    if (Items.Count > 0) SelectedIndex = 0;
-                    else Text = "";
+                    ValueListItem back = lastChosen != null && Items.Contains(lastChosen) ? lastChosen : Nullable ? null : Items.FirstOrDefault();
+                    if (back != null) SelectedItem = back;
+                    Text = back?.DisplayText ?? "";
                 }
             }
             base.OnValidating(e);
@@ -126,6 +129,7 @@ namespace Infragistics.Win.UltraWinEditors
         protected override void OnSelectedIndexChanged(EventArgs e)
         {
             base.OnSelectedIndexChanged(e);
+            if (SelectedItem != null) lastChosen = SelectedItem;
             RaiseIfValueChanged();
         }
 

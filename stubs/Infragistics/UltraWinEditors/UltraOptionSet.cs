@@ -95,7 +95,7 @@ namespace Infragistics.Win.UltraWinEditors
             }
         }
 
-        public ValueListItem CheckedItem => checkedIndex >= 0 && checkedIndex < Items.Count ? Items[checkedIndex] : null;
+        private ValueListItem CheckedItem => checkedIndex >= 0 && checkedIndex < Items.Count ? Items[checkedIndex] : null;
 
         /// <summary>The checked item's DataValue; setting it checks the item that holds it.</summary>
         public object Value
@@ -118,6 +118,10 @@ namespace Infragistics.Win.UltraWinEditors
 
         private void ShowItems()
         {
+            // The checked item stays checked when others are added or removed; an index set before
+            // any item was shown is kept for the items to come.
+            if (checkedIndex >= 0 && checkedIndex < buttons.Count)
+                checkedIndex = Items.IndexOf((ValueListItem)buttons[checkedIndex].Tag);
             showing = true;
             SuspendLayout();
             foreach (RadioButton b in buttons)
@@ -131,6 +135,7 @@ namespace Infragistics.Win.UltraWinEditors
                 var button = new RadioButton
                 {
                     Text = Items[i].DisplayText,
+                    Tag = Items[i],
                     AutoSize = true,
                     Checked = i == checkedIndex,
                     FlatStyle = useFlatMode == DefaultableBoolean.True ? FlatStyle.Flat : FlatStyle.Standard,
