@@ -387,7 +387,7 @@ Public Class Options
             ' makes a one-element array, and it works when mEngineChoice is still Nothing.
             ReDim Preserve mEngineChoice(miEngineCount)
             ' Each entry pairs the engine's enum value with the text shown for it.
-            mEngineChoice(miEngineCount) = New MemoryCountedText(eEngineType.eEngineType_DragonNaturallySpeaking, "Dragon Naturally Speaking")
+            mEngineChoice(miEngineCount) = New MemoryCountedText(eEngineType.EngineType_DragonNaturallySpeaking, "Dragon Naturally Speaking")
             ' Incremented after the slot is filled, so miEngineCount always equals the number
             ' of filled slots.
             miEngineCount += 1
@@ -396,11 +396,11 @@ Public Class Options
         If miEngineCount = 0 Then
             ' Assigning through the property writes to the settings file, so construction
             ' always performs this write.
-            EngineDefault = eEngineType.eEngineType_None
+            EngineDefault = eEngineType.EngineType_NoneAvailable
         Else
             ' With one engine available, it becomes the stored default whatever was saved
             ' before.
-            EngineDefault = eEngineType.eEngineType_DragonNaturallySpeaking
+            EngineDefault = eEngineType.EngineType_DragonNaturallySpeaking
         End If
     End Sub
 
