@@ -80,6 +80,24 @@ namespace TXTextControl
 
         #region Properties
 
+        /// <summary>The text, one "\n" for each paragraph break, whatever breaks it is given.</summary>
+        public override string Text
+        {
+            get { return base.Text; }
+            set
+            {
+                // Mono's rich text box can fail when the old selection outlives the old text.
+                if (IsHandleCreated) base.Select(0, 0);
+                base.Text = ToControlText(value);
+            }
+        }
+
+        public override string SelectedText
+        {
+            get { return base.SelectedText; }
+            set { base.SelectedText = ToControlText(value); }
+        }
+
         /// <summary>Characters selected, a paragraph break counting one.</summary>
         public override int SelectionLength
         {
@@ -338,6 +356,14 @@ namespace TXTextControl
         {
             Select(position, 1);
             SelectedText = "";
+        }
+
+        /// <summary>Puts the clipboard's rich or plain text in place of the selection.</summary>
+        public new void Paste()
+        {
+            if (ReadOnly) return;
+            if (Clipboard.ContainsText(TextDataFormat.Rtf)) InsertRtf(Clipboard.GetText(TextDataFormat.Rtf));
+            else if (Clipboard.ContainsText()) SelectedText = Clipboard.GetText();
         }
 
         /// <summary>Finds and selects text from a position; returns its start, or -1.</summary>
