@@ -94,7 +94,7 @@ namespace Infragistics.Win.UltraWinStatusBar
             }
         }
 
-        /// <summary>True: text longer than the panel breaks into lines rather than being cut.</summary>
+        /// <summary>Kept only: a status label shows its text on one line.</summary>
         public DefaultableBoolean WrapText { get; set; }
 
         public KeyStateInfo KeyStateInfo { get; }

@@ -44,7 +44,7 @@ namespace Infragistics.Win.UltraWinTabControl
             set { enabled = value; Owner?.ShowTabs(); }
         }
 
-        /// <summary>The tab's width in pixels, 0 for a width that fits its text.</summary>
+        /// <summary>The tab's width in pixels; kept only, as the framework's tabs take the width of their text.</summary>
         public int FixedWidth { get; set; }
 
         public UltraTabPageControl TabPage

@@ -17,8 +17,10 @@ namespace Infragistics.Win.UltraWinTabControl
         /// <summary>The controls that show under every tab: those on the shared controls page.</summary>
         public SharedControlsCollection SharedControls { get; }
 
+        /// <summary>The look of the tabs; kept only, as the framework draws its own tabs.</summary>
         public UltraTabControlStyle Style { get; set; }
 
+        /// <summary>Kept only, as the framework draws its own tabs.</summary>
         public DefaultableBoolean UseOsThemes { get; set; }
 
         public class SharedControlsCollection : List<Control>
