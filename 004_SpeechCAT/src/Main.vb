@@ -62,7 +62,8 @@ Module Main
                 Exit Sub
             End If
 
-            StartProgram(args)
+            StartProgram(gRegistration.SpeechCATPro, gRegistration.RemoteScopist, gRegistration.Transcriptionist, _
+                         gRegistration.GarrozoPro, gRegistration.MediaController, gRegistration.GarrozoLite, args)
             gLogger.Write("SpeechCAT exited normally.")
         Catch ex As Exception
             If Not gLogger Is Nothing Then
@@ -88,13 +89,15 @@ Module Main
     End Function
 
     ''' <summary>
-    ''' What follows the licence gate: the edition's Product, the options and the other globals,
-    ''' the housekeeping the options ask for, and the main window, which runs until it closes.
+    ''' What follows the licence gate, for the edition it found: the edition's Product, the
+    ''' options and the other globals, and the main window, which runs until it closes.
     ''' </summary>
-    Friend Sub StartProgram(ByVal args As CmdLineArgs)
-        CreateGlobals()
+    Friend Sub StartProgram(ByVal fSpeechCAT As Boolean, ByVal fRemoteScopist As Boolean, ByVal fTranscriptionist As Boolean, _
+            ByVal fGarrozoPro As Boolean, ByVal fMediaController As Boolean, ByVal fGarrozoLite As Boolean, ByVal args As CmdLineArgs)
+        CreateGlobals(fSpeechCAT, fRemoteScopist, fTranscriptionist, fGarrozoPro, fMediaController, fGarrozoLite)
 
-        If args.ForceSixChannelSetup Then gOptions.ForceSixChannelSoundSetup = True
+        ' SIX on the command line, or the option, sets up six sound channels.
+        If args.ForceSixChannelSetup OrElse gOptions.ForceSixChannelSoundSetup Then gOptions.SixChannelSoundSetup = True
 
         Dim frm As JobMgr = CreateMainWindow()
         Application.Run(frm)
@@ -102,12 +105,12 @@ Module Main
     End Sub
 
     ''' <summary>
-    ''' Builds the globals in the order they need each other: Product (with the registered
-    ''' edition), the log in its data folder, the options, then what reads them.
+    ''' Builds the globals in the order they need each other: Product (with the edition), the log
+    ''' in its data folder, the options, then what reads them.
     ''' </summary>
-    Friend Sub CreateGlobals()
-        gProduct = New Product(gRegistration.SpeechCATPro, gRegistration.RemoteScopist, gRegistration.Transcriptionist, _
-                               gRegistration.GarrozoPro, gRegistration.MediaController, gRegistration.GarrozoLite)
+    Friend Sub CreateGlobals(ByVal fSpeechCAT As Boolean, ByVal fRemoteScopist As Boolean, ByVal fTranscriptionist As Boolean, _
+            ByVal fGarrozoPro As Boolean, ByVal fMediaController As Boolean, ByVal fGarrozoLite As Boolean)
+        gProduct = New Product(fSpeechCAT, fRemoteScopist, fTranscriptionist, fGarrozoPro, fMediaController, fGarrozoLite)
         MakeDirs(Path.GetDirectoryName(gProduct.FileLog))
         gLogger = New LoggerWithDependencies(gProduct.FileLog, True)
 
