@@ -242,6 +242,7 @@ namespace TXTextControl
             set
             {
                 if (TextLength == 0) return;
+                if (ScrollMono(ToPixels(value.X), ToPixels(value.Y))) return;
                 int line = LineAtDocumentY(value.Y);
                 int target = GetFirstCharIndexFromLine(line);
                 int start = SelectionStart, length = SelectionLength;
@@ -253,6 +254,21 @@ namespace TXTextControl
                 ScrollToCaret();
                 Select(start, length);
             }
+        }
+
+        /// <summary>
+        /// Scrolls through the scroll bars of Mono's text box, which leaves the selection as it is;
+        /// false where there are none.
+        /// </summary>
+        private bool ScrollMono(int x, int y)
+        {
+            const System.Reflection.BindingFlags Hidden = System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance;
+            var vertical = typeof(TextBoxBase).GetField("vscroll", Hidden)?.GetValue(this) as ScrollBar;
+            var horizontal = typeof(TextBoxBase).GetField("hscroll", Hidden)?.GetValue(this) as ScrollBar;
+            if (vertical == null || horizontal == null) return false;
+            vertical.Value = Math.Max(vertical.Minimum, Math.Min(y, vertical.Maximum));
+            if (horizontal.Enabled) horizontal.Value = Math.Max(horizontal.Minimum, Math.Min(x, horizontal.Maximum));
+            return true;
         }
 
         #endregion
