@@ -135,7 +135,12 @@ Namespace Global.Sharp
             _isStereo = isStereo
             _useLeft = useLeft
             _stream = New FileStream(waveFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            _reader = New WaveFileReader(_stream)
+            Try
+                _reader = New WaveFileReader(_stream)
+            Catch
+                Close()
+                Throw
+            End Try
             Position = startSeconds
 
             Dim samples As ISampleProvider = _reader.ToSampleProvider()
