@@ -57,7 +57,7 @@ Public Class Analysis2
 				Job = New Job(msFile)
 				' Because of AndAlso, the word list is read only when no counts were passed in.
 				' The rest of Load relies on mWPM being filled on success.
-				If mWPM Is Nothing AndAlso gSpchGate.HistogramFromFile(Job.ASWordListFile, mWPM) <> SpchGateLib.asrc.asOK Then
+				If mWPM Is Nothing AndAlso gSpchGate.HistogramFromFile(Job.ASWordListFile, mWPM) <> SpchGateLib.asrc.asrc_SUCCESS Then
 					MsgBox("There was a problem creating that analysis.", MsgBoxStyle.Information, "Problem Creating The Analysis")
 					Me.Close()
 					Exit Sub

@@ -101,7 +101,7 @@ Public Class BatchedCorrections
             'Play the Segment
       Dim iAccessNumber As Int32 = 0
             ' Plays only the segment between the row's two time stamps.
-            gSpchGate.Play(iAccessNumber, SpchGateLib.ePlayCommand.PLAY_SEL, iTimeStampStart, iTimeStampEnd)
+            gSpchGate.Play(iAccessNumber, SpchGateLib.ePlayCommand.PlayCommand_Play, iTimeStampStart, iTimeStampEnd)
     Catch ex As Exception
       gLogger.WriteException(ex, "BatchedCorrections", "Play")
             MsgBox("There was a problem playing that audio.", MsgBoxStyle.Critical, "Problem Playing Audio")
@@ -112,7 +112,7 @@ Public Class BatchedCorrections
     Try
             Dim iAccessNumber As Int32 = 0
             ' STOP ignores position, so both time stamps are passed as zero.
-            gSpchGate.Play(iAccessNumber, SpchGateLib.ePlayCommand.STOP, 0, 0)
+            gSpchGate.Play(iAccessNumber, SpchGateLib.ePlayCommand.PlayCommand_Stop, 0, 0)
     Catch ex As Exception
       gLogger.WriteException(ex, "BatchedCorrections", "PlayStop")
     End Try

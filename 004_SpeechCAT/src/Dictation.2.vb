@@ -268,11 +268,11 @@ Partial Public Class Dictation
       End If
 
       With mSpchGate
-        If .Play(0, ePlayCommand.Pause, 0, 0) = SpchGateLib.asrc.noErr Then
-          If .EngineType = eEngineType.DragonSpeak Then
+        If .Play(0, ePlayCommand.PlayCommand_Pause, 0, 0) = SpchGateLib.asrc.asrc_SUCCESS Then
+          If .EngineType = eEngineType.EngineType_DragonNaturallySpeaking Then
             mStatus.WarningMsg("You are on the Voice Track.  Resume does not work with Dragon Naturally Speaking.")
           Else
-            .Play(0, ePlayCommand.Resume, 0, 0)
+            .Play(0, ePlayCommand.PlayCommand_Resume, 0, 0)
           End If
         End If
       End With
@@ -294,7 +294,7 @@ Partial Public Class Dictation
 
 		  Dim asrc As SpchGateLib.asrc = mSpchGate.Play(0, ePlayCommand.Attach, 0, 0)
 
-		  If asrc <> SpchGateLib.asrc.noErr Then
+		  If asrc <> SpchGateLib.asrc.asrc_SUCCESS Then
 			  ' Tells apart a job whose recorded voice file path is missing on disk from a job
 			  ' with no voice file at all.
 			  If asrc = SpchGateLib.asrc.asrcECouldNotAttachToAudioDevice Then
@@ -303,7 +303,7 @@ Partial Public Class Dictation
 				  Else
 					  mStatus.WarningMsg("This Job has no Voice Data associated with it.  This job has no SRE playback.")
 				  End If
-			  ElseIf asrc = SpchGateLib.asrc.asrcEError Then
+			  ElseIf asrc = SpchGateLib.asrc.asrc_ERROR Then
 				  mStatus.WarningMsg("There was an error playing the Voice Track.")
 			  Else
 				  ' Any other non-zero attach code is reported as playback stopped, not as an
@@ -325,7 +325,7 @@ Partial Public Class Dictation
 					  iStart = mStream.PositionToTime(.SelectionStart)
 				  End If
 				  If iStart > 0 Then
-					  asrc = mSpchGate.Play(0, ePlayCommand.Play, iStart, 0)
+					  asrc = mSpchGate.Play(0, ePlayCommand.PlayCommand_Play, iStart, 0)
 				  Else
 					  mStatus.WarningMsg("Please select some text to play or put the caret on a word that has speech audio.")
 					  Exit Sub
@@ -340,10 +340,10 @@ Partial Public Class Dictation
 					  mStatus.WarningMsg("There was nothing in that selection to play.")
 					  Exit Sub
 				  End If
-				  asrc = mSpchGate.Play(0, ePlayCommand.Play, iStart, iStop)
+				  asrc = mSpchGate.Play(0, ePlayCommand.PlayCommand_Play, iStart, iStop)
 			  End If
 			  ' asrcNone is accepted like noErr. Only other codes are logged and reported.
-			  If asrc <> SpchGateLib.asrc.noErr AndAlso asrc <> SpchGateLib.asrc.asrcNone Then
+			  If asrc <> SpchGateLib.asrc.asrc_SUCCESS AndAlso asrc <> SpchGateLib.asrc.asrcNone Then
 				  gLogger.Write("Error playing voice track: " & asrc.ToString & ".")
 				  mStatus.ErrorMsg("There was a problem playing the voice track")
 			  End If

@@ -620,7 +620,7 @@ Partial Class Dictation
                             ' corrections applied before it keep their count and state.
                             Dim iError As ASRC = mSpchGate.CorrectAsync(CorrectionModeCode.CorrectUsingPhrases, .TimeStampStart, .TimeStampEnd, .Corrected)
                             If iError = ASRC.ASRC_INPROGRESS Then
-                                iError = ASRC.ASRC_OK
+                                iError = ASRC.asrc_SUCCESS
                                 mfCorrectionDone = True
                             End If
                             If iError = 0 Then

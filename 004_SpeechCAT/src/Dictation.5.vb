@@ -94,7 +94,7 @@ Partial Public Class Dictation
             Else
                 With mSpchGate
                     ' must always stop playback first--even speechgate can't handle this!
-                    mSpchGate.Play(0, SpchGateLib.ePlayCommand.ePlayCommandStop, 0, 0)
+                    mSpchGate.Play(0, SpchGateLib.ePlayCommand.PlayCommand_Stop, 0, 0)
                     If fChecked Then
                         ' Keyboard correction mode and the mic are not kept on together: turning
                         ' the mic on clears the flag and unchecks the matching toolbar state
@@ -108,7 +108,7 @@ Partial Public Class Dictation
                         gLogger.Write("Setting Recognition Mode...")
                         ' Normal recognition mode is set before Start so dictation is recognized
                         ' in the usual way.
-                        .DragonRecognitionMode = SpchGateLib.eRecognitionMode.eRecognitionModeNormal
+                        .DragonRecognitionMode = SpchGateLib.eRecognitionMode.as_Recog_Normal
 
                         ' turn on the recorder
                         gLogger.Write("Turning SRE Mic On...")
@@ -318,10 +318,10 @@ Partial Public Class Dictation
                                 ' commands.
                                 BeforeCorrectionPlayback()
                                 ' stop any playback that might be in progress
-                                mSpchGate.Play(0, SpchGateLib.ePlayCommand.ePlayCommandStop)
+                                mSpchGate.Play(0, SpchGateLib.ePlayCommand.PlayCommand_Stop)
 
                                 ' play the utterance (removed scan since we aren't implementing that here right now)
-                                mSpchGate.Play(0, SpchGateLib.ePlayCommand.ePlayCommandPlay, iEndTime, 0)
+                                mSpchGate.Play(0, SpchGateLib.ePlayCommand.PlayCommand_Play, iEndTime, 0)
                             End If
                         End If
                     End If
@@ -604,9 +604,9 @@ Partial Public Class Dictation
         ' other engine types open nothing.
         If Not MicIsOn() Then
             Select Case mSpchGate.EngineType
-                Case SpchGateLib.eEngineType.eSgDN4, SpchGateLib.eEngineType.eSgInsight
+                Case SpchGateLib.eEngineType.EngineType_DragonNaturallySpeaking, SpchGateLib.eEngineType.eSgInsight
                     Main.ShowWithHelp(True, 4, Nothing, Nothing)
-                Case SpchGateLib.eEngineType.eSgWindows
+                Case SpchGateLib.eEngineType.EngineType_SAPI
                     Main.ShowWithHelp(True, 2, Nothing, Nothing)
 
             End Select
@@ -616,7 +616,7 @@ Partial Public Class Dictation
 
     Private Sub ShowAudioSetupWizard()
         'going straight to SpeechGate Audio Setup 
-        mSpchGate.ShowSetup(0, SpchGateLib.eSetupCommand.eSetupCommandAudio)
+        mSpchGate.ShowSetup(0, SpchGateLib.eSetupCommand.SetupCommand_Audio)
 
     End Sub
 

@@ -182,7 +182,7 @@ Partial Public Class Dictation
       Try
 
         Dim iCode As SpchGateLib.asrc
-        iCode = mSpchGate.ShowTopics(0, SpchGateLib.eTopicCommand.SetTopic)
+        iCode = mSpchGate.ShowTopics(0, SpchGateLib.eTopicCommand.TopicCommand_Open)
         If iCode <> 0 Then
           mStatus.ErrorMsg("There was a problem showing topics")
         End If
@@ -197,7 +197,7 @@ Partial Public Class Dictation
       ' running.
       If iChannel <> 0 Then
         If mSpchGate.IsPlaying Then
-          mSpchGate.Play(0, SpchGateLib.ePlayCommand.StopPlay, 0, 0)
+          mSpchGate.Play(0, SpchGateLib.ePlayCommand.PlayCommand_Stop, 0, 0)
         End If
       End If
     End Sub

@@ -53,7 +53,7 @@ Partial Public Class Dictation
     ''' </summary>
     Private Sub SessionCheck()
         Try
-            If mSpchGate.EngineType = eEngineType.enumET_DRAGON Then
+            If mSpchGate.EngineType = eEngineType.EngineType_DragonNaturallySpeaking Then
                 Dim sDRALog As String = DataPathRoot() & "lastdra.txt"
                 Dim sListLog As String = DataPathRoot() & "lastlist.txt"
                 ' Both logs are deleted first so a file left by an earlier check cannot pass for
@@ -114,11 +114,11 @@ Partial Public Class Dictation
     ''' </summary>
     Private Sub AddWordsFromDocuments()
         Try
-            If mSpchGate.EngineType <> eEngineType.enumET_DRAGON Then
+            If mSpchGate.EngineType <> eEngineType.EngineType_DragonNaturallySpeaking Then
                 mStatus.ErrorMsg("To uses this option, the engine must be Dragon Naturally Speaking.")
                 Exit Sub
             End If
-            mSpchGate.ShowTopics(eTopic.enumT_NONE, eTopicCommand.enumTC_ADD_TOPIC)
+            mSpchGate.ShowTopics(eTopic.enumT_NONE, eTopicCommand.TopicCommand_DocsAddWords)
         Catch ex As Exception
             gLogger.WriteException(ex, "Dictation", "AddWordsFromDocuments")
         End Try
@@ -130,11 +130,11 @@ Partial Public Class Dictation
     ''' </summary>
     Private Sub AddWordsFromList()
         Try
-            If mSpchGate.EngineType <> eEngineType.enumET_DRAGON Then
+            If mSpchGate.EngineType <> eEngineType.EngineType_DragonNaturallySpeaking Then
                 mStatus.ErrorMsg("To uses this option, the engine must be Dragon Naturally Speaking.")
                 Exit Sub
             End If
-            mSpchGate.ShowTopics(eTopic.enumT_NONE, eTopicCommand.enumTC_ADD_WORDS)
+            mSpchGate.ShowTopics(eTopic.enumT_NONE, eTopicCommand.TopicCommand_ListAddWords)
         Catch ex As Exception
             gLogger.WriteException(ex, "Dictation", "AddWordsFromList")
         End Try
@@ -302,7 +302,7 @@ Partial Public Class Dictation
             ' Goes through the shared gSpchGate rather than mSpchGate. Only a license-failure
             ' return is reported, as a Dragon version requirement, and other return codes pass
             ' silently.
-            If CType(gSpchGate, SpchGateLib.ISpchGate).ShowTopics(eTopic.enumT_NONE, eTopicCommand.enumTC_FORMATTING_OPTIONS) = asrc.asrcLicenseFailure Then
+            If CType(gSpchGate, SpchGateLib.ISpchGate).ShowTopics(eTopic.enumT_NONE, eTopicCommand.TopicCommand_Formatting) = asrc.asrcLicenseFailure Then
                 mStatus.WarningMsg("You must have Dragon Naturally Speaking 10 or greater to access Formatting Options.")
             End If
         Catch ex As Exception
@@ -564,7 +564,7 @@ Partial Public Class Dictation
         Try
             Dim rc As SpchGateLib.asrc
             ' asrcOK gives a success message. Any other asrc value is shown by name in a warning.
-            If rc = SpchGateLib.asrc.asrcOK Then
+            If rc = SpchGateLib.asrc.asrc_SUCCESS Then
                 mStatus.GoodMsg("Results Box Position Was Set!", "Msg")
             Else
                 mStatus.WarningMsg("Results Box Postion returned " & rc.ToString)
@@ -662,7 +662,7 @@ Partial Public Class Dictation
                 mStatus.GoodMsg("You are already in Dictation Mode.", "Msg")
                 Exit Sub
             End If
-            CType(gSpchGate, SpchGateLib.ISpchGate).DragonRecognitionMode() = SpchGateLib.eRecognitionMode.enumRM_DICTATION
+            CType(gSpchGate, SpchGateLib.ISpchGate).DragonRecognitionMode() = SpchGateLib.eRecognitionMode.as_Recog_Dictation
             If CType(gSpchGate, SpchGateLib.ISpchGate).DragonRecognitionModeRW <> 1 Then
                 gLogger.Write("Mode Switch did not work.")
                 mStatus.ErrorMsg("The mode is NOT dictation.")

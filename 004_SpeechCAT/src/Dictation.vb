@@ -438,7 +438,7 @@ Partial Public Class Dictation
 
             ' Reads the engine type from the gate, so InitializeSpchGate must have run first.
             ' Dragon disables the vocabulary-text-file tool, and every other engine enables it.
-            If mSpchGate.EngineType = SpchGateLib.eEngineType.DragonEngine Then
+            If mSpchGate.EngineType = SpchGateLib.eEngineType.EngineType_DragonNaturallySpeaking Then
                 UltraToolbarsManager.Tools("Add Vocabulary Text File To Vocabulary").SharedProps.Enabled = False
             Else
                 UltraToolbarsManager.Tools("Add Vocabulary Text File To Vocabulary").SharedProps.Enabled = True
@@ -560,7 +560,7 @@ Partial Public Class Dictation
     ''' </summary>
     Public Overridable Sub CorrectionModeSaveCheck()
         Try
-            If (mSpchGate.IsSessionModified <> 0) AndAlso (mSpchGate.EngineType <> SpchGateLib.eEngineType.NoEngine) Then
+            If (mSpchGate.IsSessionModified <> 0) AndAlso (mSpchGate.EngineType <> SpchGateLib.eEngineType.EngineType_NoneAvailable) Then
                 Dim msg As String = "Although you can continue in correction mode, the Voice Data has been modified and should be saved!  To save Voice Data, make sure the SRE Mic is off first, and then select Save (Ctrl + S)."
 
                 mStatus.WarningMsg(msg)

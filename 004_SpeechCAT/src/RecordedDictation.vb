@@ -744,7 +744,7 @@ Public Class RecordedDictation
             'Stop playback
             If iChannel <> 0 Then
                 ' Stops the gate's playback with a stop command.
-                mSpchGate.Play(0, SpchGateLib.ePlayCommand.ePlayCommand_Stop, 0, 0) ' SpchGate will realize there's no audio playing
+                mSpchGate.Play(0, SpchGateLib.ePlayCommand.PlayCommand_Stop, 0, 0) ' SpchGate will realize there's no audio playing
                 ' Starts Garrozo playback on the new channel.
                 GarrozoUI.Play()
             End If

@@ -351,7 +351,7 @@ Public Class RecordedDictation2
       miChannel = iChannel
       If mSpchGate.IsPlaying AndAlso iChannel <> 0 Then
         ' Make sure that the PlayStop button is on the correct state.
-        mSpchGate.Play(0, SpchGateLib.ePlayCommand.ePlayCmdPause, 0, 0)
+        mSpchGate.Play(0, SpchGateLib.ePlayCommand.PlayCommand_Pause, 0, 0)
         Win32API.PostMessage(mhWndGarrozo, WM_PLAY, 0, 0)
       End If
       If iChannel = 0 Then

@@ -320,7 +320,7 @@ Public Class RecordedDictationCaptioning
             miChannel = iChannel
             'PlayVoiceTrack
             If mSpchGate.IsPlaying AndAlso iChannel <> 0 Then
-                mSpchGate.Play(0, SpchGateLib.ePlayCommand.plCommandPlay, 0, 0)
+                mSpchGate.Play(0, SpchGateLib.ePlayCommand.PlayCommand_Play, 0, 0)
                 Win32API.PostMessage(CType(mhWndGarrozo, IntPtr), WM_PLAY, CType(0, IntPtr), CType(0, IntPtr))
             End If
             If iChannel = 0 Then

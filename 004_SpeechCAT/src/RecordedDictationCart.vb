@@ -312,7 +312,7 @@ Public Class RecordedDictationCart
                         Dim lTime As Integer = DateDiff(DateInterval.Second, CDate("00:00:00"), CDate(sTime)) * 1000
                         ' A result other than asrcOK is only logged. The readback is logged only
                         ' when gfLogState is set.
-                        If mSpchGate.ResetTimeStamp(0, lTime) <> asrc.asrcOK Then
+                        If mSpchGate.ResetTimeStamp(0, lTime) <> asrc.asrc_SUCCESS Then
                             gLogger.Write("ERROR: ResetTimeStamp was not successful.")
                         ElseIf gfLogState Then
                             gLogger.Write("Timestamp set to: " & lTime.ToString)

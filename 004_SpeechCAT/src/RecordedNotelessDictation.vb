@@ -401,7 +401,7 @@ Public Class RecordedNotelessDictation
             If iChannel <> 0 Then
                 ' The speech engine playback is stopped with PCM_STOP before Garrozo starts
                 ' on the new channel.
-                mSpchGate.Play(0, SpchGateLib.ePlayCommand.PCM_STOP, 0, 0)
+                mSpchGate.Play(0, SpchGateLib.ePlayCommand.PlayCommand_Stop, 0, 0)
                 Me.GarrozoUI.Play()
             End If
         End If

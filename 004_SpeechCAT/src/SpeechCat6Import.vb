@@ -109,7 +109,7 @@ Public Class SpeechCat6Import
             ' ViaVoice.
             Dim s As String = GetSetting("SpeechCAT PRO", "Settings", "EngineUsed", "Dragon")
             If s = "Dragon" Then
-                gOptions.EngineDefault = SpchGateLib.eEngineType.EngineType_NaturallySpeaking
+                gOptions.EngineDefault = SpchGateLib.eEngineType.EngineType_DragonNaturallySpeaking
             Else
                 gOptions.EngineDefault = SpchGateLib.eEngineType.EngineType_IBMViaVoice
             End If
