@@ -22,7 +22,8 @@ namespace Keyoti.RapidSpell
         private Button mChange, mUndoButton;
         private TextTarget mTarget;
         private BadWord mBad;
-        private bool mDuplicate, mFinished;
+        private bool mDuplicate, mFinished, mSelectionPass;
+        private int mEnd;
 
         public event WordChangedEventHandler WordChanged;
 
@@ -74,7 +75,10 @@ namespace Keyoti.RapidSpell
             mChangeAll.Clear();
             mUndo.Clear();
             mFinished = false;
-            if (!Next(0) && !AlwaysShowDialog)
+            // A selection is checked first; the rest of the text follows if the user wants.
+            mSelectionPass = mTarget.SelectionLength > 0;
+            mEnd = mSelectionPass ? mTarget.SelectionStart + mTarget.SelectionLength : int.MaxValue;
+            if (!NextOrRest(mSelectionPass ? mTarget.SelectionStart : 0) && !AlwaysShowDialog)
             {
                 Finish();
                 return;
@@ -93,11 +97,28 @@ namespace Keyoti.RapidSpell
         }
 
         /// <summary>Finds the next wrong word from a position, replacing those marked Change All.</summary>
+        private bool NextOrRest(int from)
+        {
+            if (Next(from)) return true;
+            if (!mSelectionPass) return false;
+            mSelectionPass = false;
+            mEnd = int.MaxValue;
+            return MessageBox.Show(ModalOwner, Texts.FinishedCheckingSelectionPopUpText, Texts.FinishedCheckingSelectionPopUpTitle,
+                MessageBoxButtons.YesNo) == DialogResult.Yes && Next(0);
+        }
+
         private bool Next(int from)
         {
             while (true)
             {
-                mBad = FindError(mTarget.Text, from, out mDuplicate);
+                string text = mTarget.Text;
+                mBad = null;
+                foreach (var error in Errors(text, from, Math.Min(mEnd, text.Length)))
+                {
+                    mBad = error.Key;
+                    mDuplicate = error.Value;
+                    break;
+                }
                 if (mBad == null) return false;
                 string replacement;
                 if (mDuplicate || !mChangeAll.TryGetValue(mBad.Word, out replacement)) break;
@@ -129,10 +150,18 @@ namespace Keyoti.RapidSpell
         private void ChangeWord(string replacement)
         {
             string original = mBad.Word;
+            int length = mTarget.Text.Length;
             if (mDuplicate && mTarget.RemoveWord(mBad)) original += " ";
             else if (!mDuplicate) mTarget.Replace(mBad.StartPosition, mBad.Word.Length, replacement);
+            Moved(length);
             mUndo.Push(new Change(mBad.StartPosition, mDuplicate ? "" : replacement, original));
             WordChanged?.Invoke(this, new WordChangedEventArgs(mBad, replacement));
+        }
+
+        /// <summary>Keeps the end of the checked selection in place after a change of the text.</summary>
+        private void Moved(int lengthBefore)
+        {
+            if (mEnd != int.MaxValue) mEnd += mTarget.Text.Length - lengthBefore;
         }
 
         /// <summary>The position after the word just changed.</summary>
@@ -156,7 +185,7 @@ namespace Keyoti.RapidSpell
 
         private void Advance(int from)
         {
-            if (Next(from)) Show(mBad);
+            if (NextOrRest(from)) Show(mBad);
             else Finish();
         }
 
@@ -269,7 +298,9 @@ namespace Keyoti.RapidSpell
         {
             if (mUndo.Count == 0) return;
             Change last = mUndo.Pop();
+            int length = mTarget.Text.Length;
             mTarget.Replace(last.Start, last.Now.Length, last.Original);
+            Moved(length);
             WordChanged?.Invoke(this, new WordChangedEventArgs(new BadWord(last.Now, last.Start), last.Original));
             mFinished = false;
             Advance(last.Start);
