@@ -45,9 +45,15 @@ Module Utils
         Return False
     End Function
 
+    ''' <summary>
+    ''' Ends the path with a slash: the one the path already uses ("/" for a path of this
+    ''' machine's system that holds no "\"), else "\". Also sets the path passed.
+    ''' </summary>
     Public Function AddTrailingSlash(ByRef sPath As String) As String
         If sPath Is Nothing Then sPath = ""
-        If sPath.Length > 0 AndAlso Not sPath.EndsWith("\") AndAlso Not sPath.EndsWith("/") Then sPath &= "\"
+        If sPath.Length > 0 AndAlso Not sPath.EndsWith("\") AndAlso Not sPath.EndsWith("/") Then
+            If sPath.Contains("/") AndAlso Not sPath.Contains("\") Then sPath &= "/" Else sPath &= "\"
+        End If
         Return sPath
     End Function
 

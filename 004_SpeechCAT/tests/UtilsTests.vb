@@ -1,0 +1,121 @@
+Imports System.Text
+
+''' <summary>
+''' The rules of Utils, Win32API and Sharp that the jobs rest on: unique file names, safe copy and
+''' delete, the path helpers, file lists and the profile (INI) files the options live in.
+''' </summary>
+Public Class UtilsTests
+
+    Public Sub New()
+        Support.EnsureLogger()
+    End Sub
+
+    <Fact>
+    Public Sub UniqueNewFileNameAvoidsExistingAndListedNames()
+        Dim sFolder As String = Support.NewFolder()
+        Dim sFirst As String = Utils.UniqueNewFileName(sFolder)
+        IO.File.WriteAllText(sFirst, "")
+        Dim sListed As String = Utils.UniqueNewFileName(sFolder, "wav")
+        Dim sThird As String = Utils.UniqueNewFileName(sFolder, "wav", New String() {sListed})
+
+        Assert.EndsWith(".job", sFirst)
+        ' The stem is the date and time and a counter, as "Reassign Dates From Job File Name" reads it.
+        Assert.Matches("^\d{4}_\d{2}_\d{2}_\d{6}\d{4}$", Path.GetFileNameWithoutExtension(sFirst))
+        Assert.Equal(sFolder, Path.GetDirectoryName(sFirst))
+        Assert.NotEqual(sFirst, Path.ChangeExtension(sListed, "job"))
+        Assert.NotEqual(sListed, sThird)
+        Assert.False(IO.File.Exists(sThird))
+    End Sub
+
+    <Fact>
+    Public Sub SafeCopyFileKeepsTheDestinationUnlessTold()
+        Dim sFolder As String = Support.NewFolder()
+        Dim sSource As String = Path.Combine(sFolder, "a.txt")
+        Dim sDestination As String = Path.Combine(sFolder, "sub", "b.txt")
+        IO.File.WriteAllText(sSource, "new")
+
+        Assert.True(Utils.SafeCopyFile(sSource, sDestination, False))
+        IO.File.WriteAllText(sDestination, "old")
+        Assert.False(Utils.SafeCopyFile(sSource, sDestination, False))
+        Assert.Equal("old", IO.File.ReadAllText(sDestination))
+        IO.File.SetAttributes(sDestination, FileAttributes.ReadOnly)
+        Assert.True(Utils.SafeCopyFile(sSource, sDestination, True))
+        Assert.Equal("new", IO.File.ReadAllText(sDestination))
+        Assert.False(Utils.SafeCopyFile(Path.Combine(sFolder, "missing.txt"), sDestination, True))
+    End Sub
+
+    <Fact>
+    Public Sub SafeDeleteRemovesReadOnlyFilesAndPassesMissingOnes()
+        Dim sFile As String = Path.Combine(Support.NewFolder(), "a.txt")
+        IO.File.WriteAllText(sFile, "x")
+        IO.File.SetAttributes(sFile, FileAttributes.ReadOnly)
+
+        Assert.True(Utils.SafeDelete(sFile))
+        Assert.False(IO.File.Exists(sFile))
+        Assert.True(Utils.SafeDelete(sFile))
+    End Sub
+
+    <Fact>
+    Public Sub PathHelpers()
+        Assert.Equal("C:\Data\", Utils.AddTrailingSlash("C:\Data"))
+        Assert.Equal("C:\Data\", Utils.AddTrailingSlash("C:\Data\"))
+        Assert.Equal("/tmp/Data/", Utils.AddTrailingSlash("/tmp/Data"))
+        Assert.Equal("", Utils.AddTrailingSlash(""))
+        Assert.Equal("C:\Data", Utils.RemoveLastSlash("C:\Data\\"))
+        Assert.Equal("Job", Utils.GetLastFolder("C:\Data\Job\a.job"))
+        Assert.Equal("Job", Utils.GetLastFolder("C:\Data\Job\"))
+        Assert.Equal("JOB", Utils.GetFirstFolder("JOB\a.job"))
+        Assert.Equal("a.job", Utils.GetFirstFolder("a.job"))
+    End Sub
+
+    <Fact>
+    Public Sub PageAndLineOfAnAbsoluteLine()
+        Dim iLine, iPage As Integer
+        Utils.PageAndLineCalculation(51, 50, iLine, iPage)
+        Assert.Equal(2, iPage)
+        Assert.Equal(1, iLine)
+        Utils.PageAndLineCalculation(50, 50, iLine, iPage)
+        Assert.Equal(1, iPage)
+        Assert.Equal(50, iLine)
+    End Sub
+
+    <Fact>
+    Public Sub FileListIsNewestFirstAndLimited()
+        Dim sFolder As String = Support.NewFolder()
+        For i As Integer = 1 To 3
+            Dim sFile As String = Path.Combine(sFolder, i.ToString & ".JOB")
+            IO.File.WriteAllText(sFile, "")
+            IO.File.SetLastWriteTime(sFile, Now.AddMinutes(i))
+        Next
+        IO.File.WriteAllText(Path.Combine(sFolder, "x.case"), "")
+        Dim asFiles() As String = Nothing
+
+        Assert.True(Sharp.FileUtils.GetFileList(sFolder, "job", asFiles, 2))
+        Assert.Equal(New String() {"3.JOB", "2.JOB"}, asFiles.Select(Function(s) Path.GetFileName(s)).ToArray)
+        Assert.False(Sharp.FileUtils.GetFileList(sFolder, "style", asFiles, 0))
+    End Sub
+
+    ''' <summary>
+    ''' The options and every INI of the program are read and written through these two calls.
+    ''' </summary>
+    <Fact>
+    Public Sub ProfileStringsRoundTrip()
+        Dim sFile As String = Path.Combine(Support.NewFolder(), "Application.ini")
+        Dim sb As New StringBuilder(1024)
+
+        Assert.True(Win32API.WritePrivateProfileString("General", "LogState", "True", sFile))
+        Assert.True(Win32API.WritePrivateProfileString("Other", "LogState", "False", sFile))
+        Assert.True(Win32API.WritePrivateProfileString("general", "logstate", "False", sFile))
+        Win32API.GetPrivateProfileString("General", "LogState", "x", sb, sb.Capacity, sFile)
+        Assert.Equal("False", sb.ToString)
+        Win32API.GetPrivateProfileString("General", "Missing", "default", sb, sb.Capacity, sFile)
+        Assert.Equal("default", sb.ToString)
+
+        Win32API.WritePrivateProfileString("Other", "LogState", Nothing, sFile)
+        Win32API.GetPrivateProfileString("Other", "LogState", "gone", sb, sb.Capacity, sFile)
+        Assert.Equal("gone", sb.ToString)
+        Win32API.GetPrivateProfileString("General", "LogState", "x", sb, 3, sFile)
+        Assert.Equal("Fa", sb.ToString)
+    End Sub
+
+End Class
