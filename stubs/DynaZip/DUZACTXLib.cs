@@ -60,17 +60,8 @@ namespace DUZACTXLib
     }
 
     [Guid("dd91e884-5ca9-49a4-b1ec-4a4ffb8adf3f")]
-    public class duzactxctrl : Iduzactxctrl, IConnectionPointContainer, IStatusSink
+    public class duzactxctrl : ControlBase<_duzactxEvents>, Iduzactxctrl, IStatusSink
     {
-        private readonly EventSinks<_duzactxEvents> mSinks;
-        private bool mfRunning;
-
-        public duzactxctrl() { mSinks = new EventSinks<_duzactxEvents>(this); }
-
-        public bool AutoSize { get; set; }
-        public bool Enabled { get; set; } = true;
-        public int Window => 0;
-        public bool Valid { get; set; } = true;
         public string ZIPFile { get; set; } = "";
         public string ItemList { get; set; } = "";
         public string Destination { get; set; } = "";
@@ -78,35 +69,15 @@ namespace DUZACTXLib
         public bool NoDirectoryNamesFlag { get; set; }
         public bool DecryptFlag { get; set; }
         public string DecryptCode { get; set; } = "";
-        public short ErrorCode { get; set; }
-        public bool MajorStatusFlag { get; set; }
-        public bool MinorStatusFlag { get; set; }
-        public bool MessageCallbackFlag { get; set; }
-        public bool RenameCallbackFlag { get; set; }
-        public bool QuietFlag { get; set; }
-        public bool AllQuiet { get; set; }
 
-        private short mAction;
-        public short ActionDZ
+        internal override Response Run(short iAction)
         {
-            get => mAction;
-            set
+            if (iAction != (short)UNZIPACTION.UNZIP_EXTRACT) return Response.BadParam;
+            return ZipWork.Extract(new WorkSettings
             {
-                if (mfRunning) { ErrorCode = (short)Response.Busy; return; }
-                mAction = value;
-                if (value == (short)UNZIPACTION.UNZIP_NUL) return;
-                mfRunning = true;
-                try
-                {
-                    var s = new WorkSettings
-                    {
-                        ZipFile = ZIPFile, ItemList = ItemList, Destination = Destination, Overwrite = OverWriteFlag,
-                        NoDirectoryNames = NoDirectoryNamesFlag, Password = DecryptFlag ? DecryptCode : "",
-                    };
-                    ErrorCode = (short)(value == (short)UNZIPACTION.UNZIP_EXTRACT ? ZipWork.Extract(s, this) : Response.BadParam);
-                }
-                finally { mfRunning = false; }
-            }
+                ZipFile = ZIPFile, ItemList = ItemList, Destination = Destination, Overwrite = OverWriteFlag,
+                NoDirectoryNames = NoDirectoryNamesFlag, Password = DecryptFlag ? DecryptCode : "",
+            }, this);
         }
 
         public void About()
@@ -114,34 +85,30 @@ namespace DUZACTXLib
             MessageBox.Show("Unzip control (stand-in over DotNetZip)", "About");
         }
 
-        public void FindConnectionPoint(ref Guid riid, out IConnectionPoint ppCP) { ppCP = mSinks.Find(riid); }
-
-        public void EnumConnectionPoints(out IEnumConnectionPoints ppEnum) { throw new NotImplementedException(); }
-
         bool IStatusSink.Major(string sItem, int iPercent)
         {
             int iCancel = 0;
-            if (MajorStatusFlag) foreach (var sink in mSinks.All) sink.UnZipMajorStatus(ref sItem, ref iPercent, ref iCancel);
+            if (MajorStatusFlag) foreach (var sink in Sinks.All) sink.UnZipMajorStatus(ref sItem, ref iPercent, ref iCancel);
             return iCancel != 0;
         }
 
         bool IStatusSink.Minor(string sItem, int iPercent)
         {
             int iCancel = 0;
-            if (MinorStatusFlag) foreach (var sink in mSinks.All) sink.UnZipMinorStatus(ref sItem, ref iPercent, ref iCancel);
+            if (MinorStatusFlag) foreach (var sink in Sinks.All) sink.UnZipMinorStatus(ref sItem, ref iPercent, ref iCancel);
             return iCancel != 0;
         }
 
         void IStatusSink.Message(Response code, string sText, string sItem)
         {
             int iId = (int)code, iType = 0, p1 = 0, p2 = 0, rc = 0;
-            if (MessageCallbackFlag) foreach (var sink in mSinks.All) sink.UnZipMessageCallback(ref iId, ref iType, ref p1, ref p2, ref sText, ref sItem, ref rc);
+            if (MessageCallbackFlag) foreach (var sink in Sinks.All) sink.UnZipMessageCallback(ref iId, ref iType, ref p1, ref p2, ref sText, ref sItem, ref rc);
         }
 
         string IStatusSink.Rename(string sItem, string sOriginal, DateTime dt, FileAttributes attributes)
         {
-            int iDate = DZACTXLib.dzactxctrl.DosDate(dt), iTime = DZACTXLib.dzactxctrl.DosTime(dt), iAttrib = (int)attributes, rc = 0;
-            if (RenameCallbackFlag) foreach (var sink in mSinks.All) sink.UnZipRenameCallback(ref sItem, ref iDate, ref iTime, ref iAttrib, ref sOriginal, ref rc);
+            int iDate = DosDate(dt), iTime = DosTime(dt), iAttrib = (int)attributes, rc = 0;
+            if (RenameCallbackFlag) foreach (var sink in Sinks.All) sink.UnZipRenameCallback(ref sItem, ref iDate, ref iTime, ref iAttrib, ref sOriginal, ref rc);
             return sItem;
         }
     }

@@ -89,17 +89,8 @@ namespace DZACTXLib
     /// archive (ZIPFile) and the items (ItemList), then set ActionDZ to CDZipNET.DZACTION.DZA_ADD.
     /// </summary>
     [Guid("0e9d0e4f-7ab8-11d1-9400-00a0248f2ef0")]
-    public class dzactxctrl : Idzactxctrl, IConnectionPointContainer, IStatusSink
+    public class dzactxctrl : ControlBase<_dzactxEvents>, Idzactxctrl, IStatusSink
     {
-        private readonly EventSinks<_dzactxEvents> mSinks;
-        private bool mfRunning;
-
-        public dzactxctrl() { mSinks = new EventSinks<_dzactxEvents>(this); }
-
-        public bool AutoSize { get; set; }
-        public bool Enabled { get; set; } = true;
-        public int Window => 0;
-        public bool Valid { get; set; } = true;
         public bool AddCommentFlag { get; set; }
         public bool AfterDateFlag { get; set; }
         public bool BackgroundProcessFlag { get; set; }
@@ -113,7 +104,6 @@ namespace DZACTXLib
         public bool DosifyFlag { get; set; }
         public string EncryptCode { get; set; } = "";
         public bool EncryptFlag { get; set; }
-        public short ErrorCode { get; set; }
         public string ExcludeFollowing { get; set; } = "";
         public bool ExcludeFollowingFlag { get; set; }
         public string ExtProgTitle { get; set; } = "";
@@ -125,17 +115,12 @@ namespace DZACTXLib
         public bool IncludeSysandHiddenFlag { get; set; }
         public bool IncludeVolumeFlag { get; set; }
         public string ItemList { get; set; } = "";
-        public bool MajorStatusFlag { get; set; }
-        public bool MessageCallbackFlag { get; set; }
-        public bool MinorStatusFlag { get; set; }
         public int MultiVolumeControl { get; set; }
         public bool NoDirectoryEntriesFlag { get; set; }
         public bool NoDirectoryNamesFlag { get; set; }
         public bool OldAsLatestFlag { get; set; }
         public bool PathForTempFlag { get; set; }
-        public bool QuietFlag { get; set; }
         public bool RecurseFlag { get; set; }
-        public bool RenameCallbackFlag { get; set; }
         public string StoreSuffixes { get; set; } = "";
         public string TempPath { get; set; } = "";
         public string ZIPFile { get; set; } = "";
@@ -144,25 +129,11 @@ namespace DZACTXLib
         public int MemoryBlockSize { get; set; }
         public object MemoryBlock { get; set; }
         public int WaitSeconds { get; set; }
-        public bool AllQuiet { get; set; }
         public bool UseEncodedBinary { get; set; }
 
-        private short mAction;
-        public short ActionDZ
+        internal override Response Run(short iAction)
         {
-            get => mAction;
-            set
-            {
-                if (mfRunning) { ErrorCode = (short)Response.Busy; return; }
-                mAction = value;
-                if (value == (short)CDZipNET.DZACTION.DZA_NUL) return;
-                mfRunning = true;
-                try
-                {
-                    ErrorCode = (short)(value == (short)CDZipNET.DZACTION.DZA_ADD ? ZipWork.Add(Settings(), this) : Response.BadParam);
-                }
-                finally { mfRunning = false; }
-            }
+            return iAction == (short)CDZipNET.DZACTION.DZA_ADD ? ZipWork.Add(Settings(), this) : Response.BadParam;
         }
 
         private WorkSettings Settings()
@@ -185,39 +156,32 @@ namespace DZACTXLib
             MessageBox.Show("Zip control (stand-in over DotNetZip)", "About");
         }
 
-        public void FindConnectionPoint(ref Guid riid, out IConnectionPoint ppCP) { ppCP = mSinks.Find(riid); }
-
-        public void EnumConnectionPoints(out IEnumConnectionPoints ppEnum) { throw new NotImplementedException(); }
-
         bool IStatusSink.Major(string sItem, int iPercent)
         {
             int iCancel = 0;
-            if (MajorStatusFlag) foreach (var sink in mSinks.All) sink.ZipMajorStatus(ref sItem, ref iPercent, ref iCancel);
+            if (MajorStatusFlag) foreach (var sink in Sinks.All) sink.ZipMajorStatus(ref sItem, ref iPercent, ref iCancel);
             return iCancel != 0;
         }
 
         bool IStatusSink.Minor(string sItem, int iPercent)
         {
             int iCancel = 0;
-            if (MinorStatusFlag) foreach (var sink in mSinks.All) sink.ZipMinorStatus(ref sItem, ref iPercent, ref iCancel);
+            if (MinorStatusFlag) foreach (var sink in Sinks.All) sink.ZipMinorStatus(ref sItem, ref iPercent, ref iCancel);
             return iCancel != 0;
         }
 
         void IStatusSink.Message(Response code, string sText, string sItem)
         {
             int iId = (int)code, iType = 0, p1 = 0, p2 = 0, rc = 0;
-            if (MessageCallbackFlag) foreach (var sink in mSinks.All) sink.ZipMessageCallback(ref iId, ref iType, ref p1, ref p2, ref sText, ref sItem, ref rc);
+            if (MessageCallbackFlag) foreach (var sink in Sinks.All) sink.ZipMessageCallback(ref iId, ref iType, ref p1, ref p2, ref sText, ref sItem, ref rc);
         }
 
         string IStatusSink.Rename(string sItem, string sOriginal, DateTime dt, FileAttributes attributes)
         {
             int iDate = DosDate(dt), iTime = DosTime(dt), iAttrib = (int)attributes, rc = 0;
-            if (RenameCallbackFlag) foreach (var sink in mSinks.All) sink.ZipRenameCallback(ref sItem, ref iDate, ref iTime, ref iAttrib, ref sOriginal, ref rc);
+            if (RenameCallbackFlag) foreach (var sink in Sinks.All) sink.ZipRenameCallback(ref sItem, ref iDate, ref iTime, ref iAttrib, ref sOriginal, ref rc);
             return sItem;
         }
 
-        internal static int DosDate(DateTime dt) => ((dt.Year - 1980) << 9) | (dt.Month << 5) | dt.Day;
-
-        internal static int DosTime(DateTime dt) => (dt.Hour << 11) | (dt.Minute << 5) | (dt.Second / 2);
     }
 }
