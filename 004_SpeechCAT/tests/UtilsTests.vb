@@ -118,4 +118,31 @@ Public Class UtilsTests
         Assert.Equal("Fa", sb.ToString)
     End Sub
 
+    ''' <summary>
+    ''' The rich text boxes' messages (Rtf, MsRTF) go through the control's own members.
+    ''' </summary>
+    <Fact>
+    Public Sub TextBoxMessagesWorkThroughTheControl()
+        Using frm As New Form, rtb As New RichTextBox With {.Text = "one" & vbLf & "two words" & vbLf & "three"}
+            frm.Controls.Add(rtb)
+            Dim h As Integer = rtb.Handle.ToInt32
+            Assert.Equal(3, Win32API.SendMessageByVal(h, Win32API.EM_GETLINECOUNT, 0, 0))
+            Assert.Equal(14, Win32API.SendMessageByVal(h, Win32API.EM_LINEINDEX, 2, 0))
+            Assert.Equal(1, Win32API.SendMessageByVal(h, Win32API.EM_EXLINEFROMCHAR, 0, 5))
+
+            Dim ft As Win32API.STRUCT_FINDTEXTEX
+            ft.chrg.cpMin = 0
+            ft.chrg.cpMax = rtb.TextLength - 1
+            ft.lpstrText = "WORDS"
+            Win32API.SendMessageFindTextEx(h, Win32API.EM_FINDTEXTEX, Win32API.FR_DOWN, ft)
+            Assert.Equal(8, ft.chrgText.cpMin)
+            Assert.Equal(13, ft.chrgText.cpMax)
+            Win32API.SendMessageFindTextEx(h, Win32API.EM_FINDTEXTEX, Win32API.FR_DOWN Or Win32API.FR_MATCHCASE, ft)
+            Assert.Equal(-1, ft.chrgText.cpMin)
+
+            Win32API.SendMessageByVal(h, Win32API.EM_SETOPTIONS, Win32API.ECOOP_OR, Win32API.ECO_READONLY)
+            Assert.True(rtb.ReadOnly)
+        End Using
+    End Sub
+
 End Class
