@@ -42,7 +42,7 @@ namespace SpchGateLib
         void ShowDragonDialog(int DialogId);
 
         eEngineType EngineType { get; set; }
-        int EngineState { get; }
+        EngineStateCode EngineState { get; }
         eRecognitionMode DragonRecognitionMode { get; set; }
         eRecognitionMode DragonRecognitionModeRW { get; }
         int hWnd { get; set; }
@@ -54,6 +54,37 @@ namespace SpchGateLib
         string Speaker { get; }
         int TimeStamp { get; }
         int VuLevel { get; }
+    }
+
+    /// <summary>Whether the engine is open; what EngineState reports.</summary>
+    public enum EngineStateCode
+    {
+        Closed = 0,
+        Opened = 1,
+    }
+
+    /// <summary>How CorrectAsync corrects: the flag that the single correction passes as 1.</summary>
+    public enum CorrectionModeCode
+    {
+        CorrectUsingPhrases = 1,
+    }
+
+    /// <summary>The topic flags that ShowTopics takes first; none is 0.</summary>
+    public enum eTopic
+    {
+        enumT_NONE = 0,
+    }
+
+    /// <summary>
+    /// The engine's own dialogs that ShowDragonDialog opens. The engine's numbers are not known;
+    /// these are distinct and serve the stand-in, which opens no dialog.
+    /// </summary>
+    public enum eDragonDlgFlags
+    {
+        enumDD_BackupUser = 1,
+        enumDD_UserOptions_RestoreUsers = 2,
+        enumDD_ImproveRecognition = 4,
+        enumDD_TopicDialog = 8,
     }
 
     [ComImport]
@@ -71,7 +102,7 @@ namespace SpchGateLib
     public partial class SpchGateClass
     {
         public virtual extern eEngineType EngineType { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
-        public virtual extern int EngineState { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        public virtual extern EngineStateCode EngineState { [MethodImpl(MethodImplOptions.InternalCall)] get; }
         public virtual extern eRecognitionMode DragonRecognitionMode { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
         public virtual extern eRecognitionMode DragonRecognitionModeRW { [MethodImpl(MethodImplOptions.InternalCall)] get; }
         public virtual extern int hWnd { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }

@@ -84,7 +84,7 @@ namespace SpchGateLib
         public event _ISpchGateEvents_OpenDialogEventHandler OpenDialog;
 
         public eEngineType EngineType { get; set; }
-        public int EngineState { get { return mOpen ? 1 : 0; } }
+        public EngineStateCode EngineState { get { return mOpen ? EngineStateCode.Opened : EngineStateCode.Closed; } }
         public eRecognitionMode DragonRecognitionMode { get; set; }
         public eRecognitionMode DragonRecognitionModeRW { get { return DragonRecognitionMode; } }
         public int hWnd { get; set; }
