@@ -196,7 +196,7 @@ namespace Keyoti.RapidSpell
             mHooked = null;
         }
 
-        /// <summary>Underlines the wrong words in view.</summary>
+        /// <summary>Underlines the wrong words in view; without a dictionary there is nothing to underline.</summary>
         private void Control_Painted(object sender, PaintEventArgs e)
         {
             var box = (TextBoxBase)sender;
@@ -204,22 +204,31 @@ namespace Keyoti.RapidSpell
             if (text.Length == 0) return;
             int first = box.GetFirstCharIndexFromLine(box.GetLineFromCharIndex(box.GetCharIndexFromPosition(Point.Empty)));
             int last = box.GetCharIndexFromPosition(new Point(box.ClientSize.Width, box.ClientSize.Height)) + 1;
+            // Only the text in view, with a margin for words and repeats across its edges, is read.
+            int from = Math.Max(0, first - 100), to = Math.Min(text.Length, last + 100);
+            string window = text.Substring(from, to - from);
             int lineHeight = box.Font.Height;
-            using (var pen = new Pen(UnderlineColor))
+            try
             {
-                foreach (var error in Errors(text, Math.Max(0, first), Math.Min(text.Length, last)))
+                using (var pen = new Pen(UnderlineColor))
                 {
-                    BadWord bad = error.Key;
-                    Point start = box.GetPositionFromCharIndex(bad.StartPosition);
-                    Point end = box.GetPositionFromCharIndex(bad.EndPosition - 1);
-                    int right = end.Y == start.Y ? end.X + Math.Max(2, lineHeight / 2) : box.ClientSize.Width;
-                    if (bad.EndPosition < text.Length)
+                    foreach (var error in Errors(window, Math.Max(0, first - from), Math.Min(window.Length, last - from)))
                     {
-                        Point next = box.GetPositionFromCharIndex(bad.EndPosition);
-                        if (next.Y == start.Y) right = next.X;
+                        int start = from + error.Key.StartPosition, end = start + error.Key.Word.Length;
+                        Point left = box.GetPositionFromCharIndex(start);
+                        Point right = box.GetPositionFromCharIndex(end - 1);
+                        int x = right.Y == left.Y ? right.X + Math.Max(2, lineHeight / 2) : box.ClientSize.Width;
+                        if (end < text.Length)
+                        {
+                            Point next = box.GetPositionFromCharIndex(end);
+                            if (next.Y == left.Y) x = next.X;
+                        }
+                        Wave(e.Graphics, pen, left.X, x, left.Y + lineHeight - 2);
                     }
-                    Wave(e.Graphics, pen, start.X, right, start.Y + lineHeight - 2);
                 }
+            }
+            catch (System.IO.FileNotFoundException)
+            {
             }
         }
 
@@ -240,7 +249,9 @@ namespace Keyoti.RapidSpell
             string word = target.WordAt(box.GetCharIndexFromPosition(e.Location), out start);
             if (word == null) return;
             bool duplicate;
-            BadWord bad = FindError(target.Text.Substring(0, start + word.Length), start, out duplicate);
+            BadWord bad;
+            try { bad = FindError(target.Text.Substring(0, start + word.Length), start, out duplicate); }
+            catch (System.IO.FileNotFoundException) { return; }
             if (bad == null || bad.StartPosition != start) return;
             Menu(target, bad, duplicate).Show(target.Control, e.Location);
         }
