@@ -823,8 +823,9 @@ namespace UtteranceStreamLib
             {
                 int at = SpanOf(u).Start - 1;
                 if (at < 0 || mText[at] != '\r' || mTokens[at].Stamp) continue;
-                Token word = mTokens.Skip(at + 1).First(t => t.Utterance == u);
-                TimeSpan time = fTimeOfDay ? TimeOfDay(word.Timed ? word : mTokens.Skip(at).First(t => t.Timed)) : TimeSpan.FromMilliseconds(u.TimeStart - first);
+                Token word = mTokens.Skip(at + 1).FirstOrDefault(t => t.Utterance == u && t.Timed);
+                TimeSpan time = !fTimeOfDay ? TimeSpan.FromMilliseconds(u.TimeStart - first)
+                    : word != null ? TimeOfDay(word) : new TimeSpan(u.TimeOfDay / 100, u.TimeOfDay % 100, 0);
                 string stamp = fTimeOfDay && !f24Hour ? new DateTime(time.Ticks % TimeSpan.TicksPerDay).ToString("hh:mm:ss tt", CultureInfo.InvariantCulture) : time.ToString(@"hh\:mm\:ss");
                 string text = "\r" + stamp + "\t";
                 Delete(at, 1, false);
