@@ -76,10 +76,10 @@ namespace TXTextControl
             get { return number >= 1 && number <= Count ? new Line(mControl, number) : null; }
         }
 
-        /// <summary>The line at a point of the document, in twips from its top left.</summary>
+        /// <summary>The line at a point of the control, in pixels from its top left.</summary>
         public Line GetItem(Point location)
         {
-            return new Line(mControl, mControl.LineAtDocumentY(location.Y) + 1);
+            return new Line(mControl, mControl.GetLineFromCharIndex(mControl.GetCharIndexFromPosition(location)) + 1);
         }
 
         /// <summary>The line holding the caret.</summary>

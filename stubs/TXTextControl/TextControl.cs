@@ -236,6 +236,9 @@ namespace TXTextControl
             get
             {
                 if (TextLength == 0) return Point.Empty;
+                ScrollBar vertical, horizontal;
+                if (MonoScrollBars(out vertical, out horizontal))
+                    return new Point(ToTwips(horizontal.Value), ToTwips(vertical.Value));
                 Point first = GetPositionFromCharIndex(0);
                 return new Point(Math.Max(0, ToTwips(-first.X)), Math.Max(0, ToTwips(-first.Y)));
             }
@@ -262,13 +265,20 @@ namespace TXTextControl
         /// </summary>
         private bool ScrollMono(int x, int y)
         {
-            const System.Reflection.BindingFlags Hidden = System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance;
-            var vertical = typeof(TextBoxBase).GetField("vscroll", Hidden)?.GetValue(this) as ScrollBar;
-            var horizontal = typeof(TextBoxBase).GetField("hscroll", Hidden)?.GetValue(this) as ScrollBar;
-            if (vertical == null || horizontal == null) return false;
+            ScrollBar vertical, horizontal;
+            if (!MonoScrollBars(out vertical, out horizontal)) return false;
             vertical.Value = Math.Max(vertical.Minimum, Math.Min(y, vertical.Maximum));
             if (horizontal.Enabled) horizontal.Value = Math.Max(horizontal.Minimum, Math.Min(x, horizontal.Maximum));
             return true;
+        }
+
+        /// <summary>The scroll bars inside Mono's text box, whose values are the scroll offset in pixels.</summary>
+        private bool MonoScrollBars(out ScrollBar vertical, out ScrollBar horizontal)
+        {
+            const System.Reflection.BindingFlags Hidden = System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance;
+            vertical = typeof(TextBoxBase).GetField("vscroll", Hidden)?.GetValue(this) as ScrollBar;
+            horizontal = typeof(TextBoxBase).GetField("hscroll", Hidden)?.GetValue(this) as ScrollBar;
+            return vertical != null && horizontal != null;
         }
 
         #endregion
