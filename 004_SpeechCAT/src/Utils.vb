@@ -160,7 +160,7 @@ Module Utils
     ''' Copies the file, creating the destination folder. With fOverwrite False an existing
     ''' destination is kept and False returned. A source that equals the destination is left alone.
     ''' </summary>
-    Public Function SafeCopyFile(ByVal sSource As String, ByVal sDestination As String, ByVal fOverwrite As Boolean) As Boolean
+    Public Function SafeCopyFile(ByVal sSource As String, ByVal sDestination As String, Optional ByVal fOverwrite As Boolean = False) As Boolean
         Try
             If Not Global.System.IO.File.Exists(sSource) Then Return False
             If String.Compare(Path.GetFullPath(sSource), Path.GetFullPath(sDestination), True) = 0 Then Return True
@@ -584,7 +584,7 @@ Module Utils
     ''' sInitialDirectory.
     ''' </summary>
     Public Function BrowseForFile(ByVal frmOwner As Form, ByVal sInitialDirectory As String, ByVal sTitle As String, ByRef sFile As String, _
-            ByVal fRichText As Boolean, ByVal fRelative As Boolean, ByVal fSave As Boolean, ByVal sFilter As String) As Boolean
+            ByVal fRichText As Boolean, ByVal fRelative As Boolean, ByVal fSave As Boolean, Optional ByVal sFilter As String = "") As Boolean
         If String.IsNullOrEmpty(sFilter) Then
             If fRichText Then sFilter = "Rich Text Files (*.rtf)|*.rtf|All Files (*.*)|*.*" Else sFilter = "All Files (*.*)|*.*"
         End If
