@@ -248,10 +248,10 @@ Module Main
 
     ''' <summary>
     ''' Tells the splash launcher the program is up (or, with False, that a prompt follows) by
-    ''' writing its done file.
+    ''' writing the done file it watches in the program's folder, as ClientMedia does.
     ''' </summary>
     Sub CloseSplashScreen(ByVal fDummy As Boolean)
-        StringToTextFile("Done", DataPathRoot() & "done.txt")
+        StringToTextFile("Done", Path.Combine(Application.StartupPath, "done.txt"))
     End Sub
 
 #Region " Speech engine "
