@@ -728,9 +728,10 @@ Module Utils
                     Next
                 End Using
             ElseIf Directory.Exists("/dev/disk/by-uuid") Then
-                For Each sLink As String In Directory.GetFileSystemEntries("/dev/disk/by-uuid")
-                    Return Path.GetFileName(sLink).Replace("-", "").ToUpper
-                Next
+                ' The first in name order, so the same machine always gives the same serial.
+                Dim asLinks() As String = Directory.GetFileSystemEntries("/dev/disk/by-uuid")
+                Array.Sort(asLinks, StringComparer.Ordinal)
+                If asLinks.Length > 0 Then Return Path.GetFileName(asLinks(0)).Replace("-", "").ToUpper
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "Utils", "GetHDSerial")
