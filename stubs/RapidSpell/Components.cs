@@ -178,6 +178,7 @@ namespace Keyoti.RapidSpell
             TextTarget target = TextTarget.From(mTextComponent);
             if (mCheckAsYouType && target != null)
             {
+                LoadUserOptions();
                 mHooked = target.Control;
                 mHooked.MouseUp += Control_MouseUp;
                 var control = mHooked as TXTextControl.TextControl;

@@ -74,6 +74,7 @@ namespace Keyoti.RapidSpell
             if (mTarget == null) throw new InvalidOperationException("The spelling dialog has no text to check.");
             mChangeAll.Clear();
             mUndo.Clear();
+            LoadUserOptions();
             mFinished = false;
             // A selection is checked first; the rest of the text follows if the user wants.
             mSelectionPass = mTarget.SelectionLength > 0;
@@ -344,6 +345,7 @@ namespace Keyoti.RapidSpell
                 IgnoreWordsWithDigits = digits.Checked;
                 IgnoreURLsAndEmailAddresses = addresses.Checked;
                 AllowMixedCase = improperCase.Checked;
+                SaveUserOptions();
             }
         }
 

@@ -4,8 +4,10 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.IO.IsolatedStorage;
 using System.Linq;
 using System.Text.RegularExpressions;
+using System.Xml.Linq;
 using WeCantSpell.Hunspell;
 using Keyoti.RapidSpell.Event;
 
@@ -57,6 +59,63 @@ namespace Keyoti.RapidSpell
         {
             get { return mUserDictionaryFile; }
             set { mUserDictionaryFile = value; mUserWords = null; }
+        }
+
+        /// <summary>The option choices the user can make, by name.</summary>
+        private Dictionary<string, Func<bool>> ChoiceGetters => new Dictionary<string, Func<bool>>
+        {
+            { nameof(IgnoreCapitalizedWords), () => IgnoreCapitalizedWords },
+            { nameof(IgnoreWordsWithDigits), () => IgnoreWordsWithDigits },
+            { nameof(IgnoreURLsAndEmailAddresses), () => IgnoreURLsAndEmailAddresses },
+            { nameof(AllowMixedCase), () => AllowMixedCase }
+        };
+
+        private void SetChoice(string name, bool value)
+        {
+            switch (name)
+            {
+                case nameof(IgnoreCapitalizedWords): IgnoreCapitalizedWords = value; break;
+                case nameof(IgnoreWordsWithDigits): IgnoreWordsWithDigits = value; break;
+                case nameof(IgnoreURLsAndEmailAddresses): IgnoreURLsAndEmailAddresses = value; break;
+                case nameof(AllowMixedCase): AllowMixedCase = value; break;
+            }
+        }
+
+        /// <summary>Takes the user's saved option choices, when options are enabled and a file is named.</summary>
+        internal void LoadUserOptions()
+        {
+            if (!OptionsEnabled || string.IsNullOrEmpty(OptionsFileName)) return;
+            try
+            {
+                using (IsolatedStorageFile store = IsolatedStorageFile.GetUserStoreForAssembly())
+                {
+                    if (!store.FileExists(OptionsFileName)) return;
+                    using (var stream = new IsolatedStorageFileStream(OptionsFileName, FileMode.Open, store))
+                        foreach (XElement choice in XElement.Load(stream).Elements())
+                            SetChoice(choice.Name.LocalName, (bool)choice);
+                }
+            }
+            catch (IsolatedStorageException)
+            {
+                // Without a store for this user the designer's choices stand.
+            }
+        }
+
+        /// <summary>Keeps the user's option choices for the next time.</summary>
+        internal void SaveUserOptions()
+        {
+            if (!OptionsEnabled || string.IsNullOrEmpty(OptionsFileName)) return;
+            var options = new XElement("Options", ChoiceGetters.Select(c => new XElement(c.Key, c.Value())));
+            try
+            {
+                using (IsolatedStorageFile store = IsolatedStorageFile.GetUserStoreForAssembly())
+                using (var stream = new IsolatedStorageFileStream(OptionsFileName, FileMode.Create, store))
+                    options.Save(stream);
+            }
+            catch (IsolatedStorageException)
+            {
+                // Without a store for this user the choices last until the program ends.
+            }
         }
 
         /// <summary>The first wrong word at or after a position, or Nothing.</summary>
