@@ -1,6 +1,6 @@
 Public Class ClientFile
 
-    Inherits a
+    Inherits File
 
     ''' <summary>
     ''' Use is not set by the constructor, so a new instance starts as False until a caller assigns

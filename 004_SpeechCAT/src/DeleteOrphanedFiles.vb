@@ -18,10 +18,10 @@ Public Class DeleteOrphanedFiles
 
     Protected mStatus As StatusWrapper
     ''' <summary>
-    ''' Bound to the grid, one OrphanedItem per row; it stays Nothing when neither search finds a
+    ''' Bound to the grid, one File per row; it stays Nothing when neither search finds a
     ''' file.
     ''' </summary>
-    Private mFiles() As OrphanedItem
+    Private mFiles() As File
 
     Public Sub New()
         MyBase.New()
@@ -46,7 +46,7 @@ Public Class DeleteOrphanedFiles
             If mNumFiles > 0 Then
                 ReDim mFiles(mNumFiles - 1)
                 For i = 0 To mFiles.GetUpperBound(0)
-                    mFiles(i) = New OrphanedItem(mFileManagement.OrphanedAudioFile(i))
+                    mFiles(i) = New File(mFileManagement.OrphanedAudioFile(i))
                 Next
             End If
 
@@ -65,7 +65,7 @@ Public Class DeleteOrphanedFiles
                         ' the slot the next line fills.
                         ReDim Preserve mFiles(mFiles.GetLength(0))
                     End If
-                    mFiles(mFiles.GetUpperBound(0)) = New OrphanedItem(mFileManagement.OrphanedVoiceDataFile(i))
+                    mFiles(mFiles.GetUpperBound(0)) = New File(mFileManagement.OrphanedVoiceDataFile(i))
                 End If
             Next
 
@@ -81,7 +81,7 @@ Public Class DeleteOrphanedFiles
     End Sub
 
     ''' <summary>
-    ''' Runs when data binds; the column keys used here and in ResizeGrid are OrphanedItem's
+    ''' Runs when data binds; the column keys used here and in ResizeGrid are File's
     ''' property names, so renaming a property breaks these lookups.
     ''' </summary>
     Private Sub grd_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles grd.InitializeLayout
@@ -217,7 +217,7 @@ Handles UltraToolbarsManager.ToolClick
         Try
             Dim i As Integer
             For i = 0 To grd.Selected.Rows.Count - 1
-                ' ListObject is the bound OrphanedItem; File is resolved late-bound at run time,
+                ' ListObject is the bound File; File is resolved late-bound at run time,
                 ' so a wrong member name fails only when this runs.
                 mName = grd.Selected.Rows(i).ListObject.File
                 mExtension = Path.GetExtension(mName).ToUpper

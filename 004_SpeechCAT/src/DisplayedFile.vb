@@ -219,7 +219,7 @@ End Class
 ''' on its extension.
 ''' </summary>
 Public Class DisplayedFile
-	Inherits FileInfoWithPDF
+	Inherits File
 	''' <summary>
 	''' Both values stay "Unknown" when the extension is not listed below or when reading the file
 	''' throws.

@@ -23,7 +23,7 @@ Public Class ExportRoughDraft
         mJob = New Job(sFile)
         ' The single element of mFile wraps the job's rich text file, and it is the only row
         ' that Gather later binds to the grid.
-        mFile(0) = New a(mJob.RichTextFile)
+        mFile(0) = New File(mJob.RichTextFile)
         ' AllText does its text work through the text box on the hidden mfrmTemp form, so that
         ' form must exist before this line runs.
         mAllText = New AllText(mfrmTemp.txtAllText)
@@ -58,7 +58,7 @@ Public Class ExportRoughDraft
 
 #Region " Data "
     Private mJob As Job
-    Private mFile(0) As a
+    Private mFile(0) As File
     Private mfrmTemp As New Temp()
     Private mAllText As AllText
     Private msRoughDraftFile As String
