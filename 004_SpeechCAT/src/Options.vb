@@ -1639,6 +1639,130 @@ Public Class Options
         End Set
     End Property
 
+    ' The options the CART options dialog, the recorders and the steno pane keep, stored like the
+    ' rest under their own names.
+    Public Property UseUniversalKeys() As Boolean
+        Get
+            mIni.Key = "UseUniversalKeys"
+            mIni.GetValue(UseUniversalKeys, False)
+        End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "UseUniversalKeys"
+            mIni.SetValue(Value)
+        End Set
+    End Property
+    Public Property UseAdditionalPlaybackDevice() As Boolean
+        Get
+            mIni.Key = "UseAdditionalPlaybackDevice"
+            mIni.GetValue(UseAdditionalPlaybackDevice, False)
+        End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "UseAdditionalPlaybackDevice"
+            mIni.SetValue(Value)
+        End Set
+    End Property
+    Public Property UseSRETimesForDictatedMarkers() As Boolean
+        Get
+            mIni.Key = "UseSRETimesForDictatedMarkers"
+            mIni.GetValue(UseSRETimesForDictatedMarkers, False)
+        End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "UseSRETimesForDictatedMarkers"
+            mIni.SetValue(Value)
+        End Set
+    End Property
+    Public Property StreamBackup() As Boolean
+        Get
+            mIni.Key = "StreamBackup"
+            mIni.GetValue(StreamBackup, False)
+        End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "StreamBackup"
+            mIni.SetValue(Value)
+        End Set
+    End Property
+    Public Property EncoderBackup() As Boolean
+        Get
+            mIni.Key = "EncoderBackup"
+            mIni.GetValue(EncoderBackup, False)
+        End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "EncoderBackup"
+            mIni.SetValue(Value)
+        End Set
+    End Property
+    Public Property SeparateSettings() As Boolean
+        Get
+            mIni.Key = "SeparateSettings"
+            mIni.GetValue(SeparateSettings, False)
+        End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "SeparateSettings"
+            mIni.SetValue(Value)
+        End Set
+    End Property
+    Public Property CopySpeakersFromCase() As Boolean
+        Get
+            mIni.Key = "CopySpeakersFromCase"
+            mIni.GetValue(CopySpeakersFromCase, False)
+        End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "CopySpeakersFromCase"
+            mIni.SetValue(Value)
+        End Set
+    End Property
+    Public Property CopyUntranslatesFromCase() As Boolean
+        Get
+            mIni.Key = "CopyUntranslatesFromCase"
+            mIni.GetValue(CopyUntranslatesFromCase, False)
+        End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "CopyUntranslatesFromCase"
+            mIni.SetValue(Value)
+        End Set
+    End Property
+    Public Property StenoShowsUnmatchedWords() As Boolean
+        Get
+            mIni.Key = "StenoShowsUnmatchedWords"
+            mIni.GetValue(StenoShowsUnmatchedWords, False)
+        End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "StenoShowsUnmatchedWords"
+            mIni.SetValue(Value)
+        End Set
+    End Property
+    Public Property UseStenoExtendedMatchRules() As Boolean
+        Get
+            mIni.Key = "UseStenoExtendedMatchRules"
+            mIni.GetValue(UseStenoExtendedMatchRules, False)
+        End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "UseStenoExtendedMatchRules"
+            mIni.SetValue(Value)
+        End Set
+    End Property
+    Public Property StenoPaneStaysOnTop() As Boolean
+        Get
+            mIni.Key = "StenoPaneStaysOnTop"
+            mIni.GetValue(StenoPaneStaysOnTop, False)
+        End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "StenoPaneStaysOnTop"
+            mIni.SetValue(Value)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The playback device the recorder's options name (OptionsRecorder), read here by the
+    ''' editors that switch to it.
+    ''' </summary>
+    Public ReadOnly Property AdditionalPlaybackDevice() As String
+        Get
+            If gOptionsRecorder Is Nothing Then Return ""
+            Return gOptionsRecorder.AdditionalPlaybackDevice
+        End Get
+    End Property
+
     Public Property SixChannelSoundSetup() As Boolean
         Get
             mIni.Key = "SixChannelSoundSetup"

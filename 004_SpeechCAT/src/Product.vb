@@ -772,6 +772,16 @@ Public Class Product
     End Get
   End Property
 
+  ''' <summary>
+  ''' Registration can register a Legal Pro edition, but hands Product none of its flags, so no
+  ''' product of this program is Legal Pro.
+  ''' </summary>
+  Public ReadOnly Property LegalPro() As Boolean
+    Get
+      Return False
+    End Get
+  End Property
+
   Public ReadOnly Property GarrozoLite() As Boolean
     Get
       Return mfGarrozoLite
