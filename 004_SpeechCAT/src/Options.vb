@@ -2457,6 +2457,7 @@ Public Class Options
         CourtReporting
         CART
         Captioning
+        Garrozo
     End Enum
     ''' <summary>
     ''' The kind of the speech engine command waiting in giCmd; None when there is no topic
