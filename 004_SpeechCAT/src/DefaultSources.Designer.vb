@@ -41,7 +41,7 @@ Partial Class DefaultSources
         'btnOK
         '
         Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
-        Me.btnOK.Location = New System.Drawing.Point(70, 84)
+        Me.btnOK.Location = New System.Drawing.Point(70, 124)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(75, 23)
         Me.btnOK.TabIndex = 3
@@ -50,7 +50,7 @@ Partial Class DefaultSources
         'btnCancel
         '
         Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.btnCancel.Location = New System.Drawing.Point(146, 84)
+        Me.btnCancel.Location = New System.Drawing.Point(146, 124)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(75, 23)
         Me.btnCancel.TabIndex = 4
@@ -72,7 +72,7 @@ Partial Class DefaultSources
         Appearance2.TextHAlignAsString = "Right"
         Appearance2.TextVAlignAsString = "Middle"
         Me.lblUntrans.Appearance = Appearance2
-        Me.lblUntrans.Location = New System.Drawing.Point(8, 46)
+        Me.lblUntrans.Location = New System.Drawing.Point(8, 66)
         Me.lblUntrans.Name = "lblUntrans"
         Me.lblUntrans.Size = New System.Drawing.Size(110, 22)
         Me.lblUntrans.TabIndex = 6
@@ -89,10 +89,10 @@ Partial Class DefaultSources
         ValueListItem2.DataValue = "Style"
         ValueListItem2.DisplayText = "Style"
         Me.optSpeakers.Items.AddRange(New Infragistics.Win.ValueListItem() {ValueListItem1, ValueListItem2})
-        Me.optSpeakers.ItemSpacingHorizontal = 10
-        Me.optSpeakers.Location = New System.Drawing.Point(124, 14)
+        Me.optSpeakers.ItemSpacingVertical = 4
+        Me.optSpeakers.Location = New System.Drawing.Point(124, 16)
         Me.optSpeakers.Name = "optSpeakers"
-        Me.optSpeakers.Size = New System.Drawing.Size(160, 22)
+        Me.optSpeakers.Size = New System.Drawing.Size(160, 46)
         Me.optSpeakers.TabIndex = 1
         Me.optSpeakers.Text = "Style"
         Me.optSpeakers.UseFlatMode = Infragistics.Win.DefaultableBoolean.[True]
@@ -108,10 +108,10 @@ Partial Class DefaultSources
         ValueListItem4.DataValue = "Style"
         ValueListItem4.DisplayText = "Style"
         Me.optUntrans.Items.AddRange(New Infragistics.Win.ValueListItem() {ValueListItem3, ValueListItem4})
-        Me.optUntrans.ItemSpacingHorizontal = 10
-        Me.optUntrans.Location = New System.Drawing.Point(124, 46)
+        Me.optUntrans.ItemSpacingVertical = 4
+        Me.optUntrans.Location = New System.Drawing.Point(124, 68)
         Me.optUntrans.Name = "optUntrans"
-        Me.optUntrans.Size = New System.Drawing.Size(160, 22)
+        Me.optUntrans.Size = New System.Drawing.Size(160, 46)
         Me.optUntrans.TabIndex = 2
         Me.optUntrans.Text = "Style"
         Me.optUntrans.UseFlatMode = Infragistics.Win.DefaultableBoolean.[True]
@@ -122,7 +122,7 @@ Partial Class DefaultSources
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnCancel
-        Me.ClientSize = New System.Drawing.Size(292, 120)
+        Me.ClientSize = New System.Drawing.Size(292, 160)
         Me.Controls.Add(Me.optUntrans)
         Me.Controls.Add(Me.optSpeakers)
         Me.Controls.Add(Me.lblUntrans)
