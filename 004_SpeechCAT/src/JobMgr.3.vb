@@ -8,14 +8,6 @@ Imports Infragistics.Win.UltraWinToolbars
 Partial Public Class JobMgr
     Inherits FileMgr
 
-    Friend WithEvents grdFiles As Infragistics.Win.UltraWinGrid.UltraGrid
-    ''' <summary>
-    ''' Enabled only by OpenForScope and disabled on its first tick, so each enable produces
-    ''' exactly one deferred Present.
-    ''' </summary>
-    Friend WithEvents timerOneShot As System.Windows.Forms.Timer
-    Friend WithEvents UltraTabStripControl As Infragistics.Win.UltraWinTabControl.UltraTabStripControl
-
 
     ' ======================================================================
     ' Method: NewFile
