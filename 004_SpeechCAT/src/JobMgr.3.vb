@@ -453,7 +453,7 @@ Partial Public Class JobMgr
                 If oJob.UseStream AndAlso oJob.AllowSRE Then
                     'has a trascript been created... if so it is known that the engine compatible with the audio must have been loaded before or is compatible
                     If gProduct.Transcriptionist OrElse gProduct.SpeechCATPro OrElse gProduct.GarrozoPro Then
-                        If Not oJob.QuikCorrected AndAlso gOptions.Item(oJob.EngineType) Then
+                        If Not oJob.QuikCorrected AndAlso gOptions.IsEngineInstalled(oJob.EngineType) Then
                             ' The engine form is built only if a transcript exists, engine
                             ' loading is not disabled, or the caller forced it with
                             ' fIsDictate. Any one of these is enough.

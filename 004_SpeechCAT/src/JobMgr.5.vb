@@ -240,82 +240,82 @@ Partial Public Class JobMgr
 
         Try
             Me.ToolbarItemEnabled("Move To Current") = False
-            Me.Item("Move To Current") = False
-            Me.Item("CART") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CART, True))
-            Me.Item("Captioning") = (Main.gProduct.SpeechCATPro AndAlso (Main.gOptions.ViewIs(Options.View.Captioning, True) OrElse Main.gOptions.ViewIs(Options.View.CART, True)))
+            Me.ToolbarItemVisibility("Move To Current") = False
+            Me.ToolbarItemVisibility("CART") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CART, True))
+            Me.ToolbarItemVisibility("Captioning") = (Main.gProduct.SpeechCATPro AndAlso (Main.gOptions.ViewIs(Options.View.Captioning, True) OrElse Main.gOptions.ViewIs(Options.View.CART, True)))
             ' Example: a GarrozoPro edition without SpeechCATPro gets True here from the OrElse
             ' terms, whatever the view. SpeechCATPro gets True only in the court-reporting view.
-            Me.Item(_tg, "Transcribe") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True) OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.Transcriptionist)
-            Me.Item("Realtime") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True))
+            Me.ToolbarItemVisibility(_tg, "Transcribe") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True) OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.Transcriptionist)
+            Me.ToolbarItemVisibility("Realtime") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True))
             Me.ToolbarItemEnabled(_tg, "Scope") = Not Main.gProduct.GarrozoLite
             ' Visibility copies the enabled state just set, so Scope is both hidden and disabled
             ' only for GarrozoLite.
-            Me.Item("Scope") = Me.ToolbarItemEnabled(_tg, "Scope")
-            Me.Item("Record") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True) OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.GarrozoLite)
+            Me.ToolbarItemVisibility("Scope") = Me.ToolbarItemEnabled(_tg, "Scope")
+            Me.ToolbarItemVisibility("Record") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True) OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.GarrozoLite)
             ' For SpeechCATPro, Move To History is available in every view except Garrozo. The
             ' other listed editions always get it.
             Me.ToolbarItemEnabled("Move To History") = (Main.gProduct.SpeechCATPro AndAlso (Main.gOptions.ViewNumber <> Options.View.Garrozo) OrElse Main.gProduct.Transcriptionist OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.GarrozoLite)
-            Me.Item("Move To History") = Me.ToolbarItemEnabled("Move To History")
+            Me.ToolbarItemVisibility("Move To History") = Me.ToolbarItemEnabled("Move To History")
             Me.ToolbarItemEnabled("Audio Archive") = (Main.gProduct.SpeechCATPro AndAlso (Main.gOptions.ViewNumber <> Options.View.Garrozo) OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.GarrozoLite)
-            Me.Item("Audio Archive") = Me.ToolbarItemEnabled("Audio Archive")
-            Me.Item("Receive (Scope) Realtime Feed") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True) OrElse Main.gProduct.RemoteScopist)
+            Me.ToolbarItemVisibility("Audio Archive") = Me.ToolbarItemEnabled("Audio Archive")
+            Me.ToolbarItemVisibility("Receive (Scope) Realtime Feed") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True) OrElse Main.gProduct.RemoteScopist)
             Me.ToolbarItemEnabled("Job Archive") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewNumber <> Options.View.Garrozo OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.GarrozoLite)
-            Me.Item("Job Archive") = Me.ToolbarItemEnabled("Job Archive")
+            Me.ToolbarItemVisibility("Job Archive") = Me.ToolbarItemEnabled("Job Archive")
             Me.ToolbarItemEnabled(_tg, "Open In Scratch Pad") = Main.gProduct.SpeechCATPro
-            Me.Item("Open In Scratch Pad") = Main.gProduct.SpeechCATPro
+            Me.ToolbarItemVisibility("Open In Scratch Pad") = Main.gProduct.SpeechCATPro
             Me.ToolbarItemEnabled(_tg, "Homework") = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True) OrElse Main.gProduct.Transcriptionist)
-            Me.Item(_tg, "Homework", True) = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True) OrElse Main.gProduct.Transcriptionist)
+            Me.ToolbarItemVisibility(_tg, "Homework", True) = (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True) OrElse Main.gProduct.Transcriptionist)
             Me.ToolbarItemEnabled("Dictate") = Main.gProduct.Transcriptionist
             Me.ToolbarItemEnabled("Merge Transcripts") = True
             ' Copy Job is available for every edition except SpeechCATPro. For SpeechCATPro it is
             ' available only in the court-reporting view.
             Me.ToolbarItemEnabled("Copy Job") = (Not Main.gProduct.SpeechCATPro) OrElse Main.gOptions.ViewIs(Options.View.CourtReporting, True)
             Me.ToolbarItemEnabled("Bust Out") = False
-            Me.Item("Bust Out") = False
+            Me.ToolbarItemVisibility("Bust Out") = False
             Me.ToolbarItemEnabled(_tg, "Scratch Pad") = (Main.gProduct.SpeechCATPro OrElse Main.gProduct.Transcriptionist OrElse Main.gProduct.GarrozoPro)
-            Me.Item(_tg, "Scratch Pad") = (Main.gProduct.SpeechCATPro OrElse Main.gProduct.Transcriptionist OrElse Main.gProduct.GarrozoPro)
-            Me.Item(_tg, "Bust Out", True) = False
-            Me.Item("Move To Courtroom") = Main.gProduct.SpeechCATPro
+            Me.ToolbarItemVisibility(_tg, "Scratch Pad") = (Main.gProduct.SpeechCATPro OrElse Main.gProduct.Transcriptionist OrElse Main.gProduct.GarrozoPro)
+            Me.ToolbarItemVisibility(_tg, "Bust Out", True) = False
+            Me.ToolbarItemVisibility("Move To Courtroom") = Main.gProduct.SpeechCATPro
             Me.ToolbarItemEnabled("Move To Courtroom") = Main.gProduct.SpeechCATPro
             ' Reopen is hidden in the current list because it belongs to the history list, where
             ' SwitchToHistory shows it.
             If Main.gProduct.SpeechCATPro OrElse Main.gProduct.Transcriptionist OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.GarrozoLite Then
-                Me.Item(_tg, "New", True) = True
+                Me.ToolbarItemVisibility(_tg, "New", True) = True
                 Me.ToolbarItemEnabled(_tg, "New") = True
                 ' Sound Setup is hidden only when the edition is SpeechCATPro and the view is
                 ' captioning.
-                Me.Item("Sound Setup") = (Not Main.gProduct.SpeechCATPro OrElse Not Main.gOptions.ViewIs(Options.View.Captioning, False))
-                Me.Item(_tg, "Reopen", True) = False
-                Me.Item(_tg, "Move To History", True) = True      'reinstating 3.4.06
+                Me.ToolbarItemVisibility("Sound Setup") = (Not Main.gProduct.SpeechCATPro OrElse Not Main.gOptions.ViewIs(Options.View.Captioning, False))
+                Me.ToolbarItemVisibility(_tg, "Reopen", True) = False
+                Me.ToolbarItemVisibility(_tg, "Move To History", True) = True      'reinstating 3.4.06
             End If
 
             ' The realtime commands are shown only for SpeechCATPro in the court-reporting view.
             ' The else branch hides them, except that RemoteScopist keeps Receive (Scope) Realtime
             ' Feed.
             If Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True) Then
-                Me.Item(_tg, "Realtime", True) = True
+                Me.ToolbarItemVisibility(_tg, "Realtime", True) = True
                 Me.ToolbarItemEnabled(_tg, "Realtime") = True
-                Me.Item(_tg, "Receive (Scope) Realtime Feed", True) = True
+                Me.ToolbarItemVisibility(_tg, "Receive (Scope) Realtime Feed", True) = True
                 Me.ToolbarItemEnabled(_tg, "Receive (Scope) Realtime Feed") = True
-                Me.Item(_tg, "100% Realtime", True) = True
+                Me.ToolbarItemVisibility(_tg, "100% Realtime", True) = True
                 Me.ToolbarItemEnabled(_tg, "100% Realtime") = True
             Else
-                Me.Item(_tg, "Realtime", True) = False
+                Me.ToolbarItemVisibility(_tg, "Realtime", True) = False
                 Me.ToolbarItemEnabled(_tg, "Realtime") = False
                 If Not Main.gProduct.RemoteScopist Then
-                    Me.Item(_tg, "Receive (Scope) Realtime Feed", True) = False
+                    Me.ToolbarItemVisibility(_tg, "Receive (Scope) Realtime Feed", True) = False
                     Me.ToolbarItemEnabled(_tg, "Receive (Scope) Realtime Feed") = False
                 End If
-                Me.Item("100% Realtime") = False
+                Me.ToolbarItemVisibility("100% Realtime") = False
                 Me.ToolbarItemEnabled(_tg, "100% Realtime") = False
 
             End If
-            Me.Item(_tg, "Dictate", False) = Main.gProduct.Transcriptionist
+            Me.ToolbarItemVisibility(_tg, "Dictate", False) = Main.gProduct.Transcriptionist
             If (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True)) OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.GarrozoLite Then
-                Me.Item(_tg, "Record", True) = True
+                Me.ToolbarItemVisibility(_tg, "Record", True) = True
                 Me.ToolbarItemEnabled(_tg, "Record") = True
             Else
-                Me.Item(_tg, "Record", True) = False
+                Me.ToolbarItemVisibility(_tg, "Record", True) = False
                 Me.ToolbarItemEnabled(_tg, "Record") = False
             End If
 
@@ -324,37 +324,37 @@ Partial Public Class JobMgr
             ' GarrozoPro and Transcriptionist in every view, and for SpeechCATPro only in court
             ' reporting.
             If Main.gProduct.SpeechCATPro OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.Transcriptionist Then
-                Me.Item(_tg, "Scratch Pad", True) = True
+                Me.ToolbarItemVisibility(_tg, "Scratch Pad", True) = True
                 Dim bTranscribe As Boolean = (Not Main.gProduct.SpeechCATPro OrElse Main.gOptions.ViewIs(Options.View.CourtReporting, True))
-                Me.Item(_tg, "Transcribe", True) = bTranscribe
+                Me.ToolbarItemVisibility(_tg, "Transcribe", True) = bTranscribe
                 Me.ToolbarItemEnabled(_tg, "Transcribe") = bTranscribe
-                Me.Item(_tg, "Audio Archive", True) = True
-                Me.Item(_tg, "Job Archive", True) = False
+                Me.ToolbarItemVisibility(_tg, "Audio Archive", True) = True
+                Me.ToolbarItemVisibility(_tg, "Job Archive", True) = False
             End If
             ' GarrozoLite is not covered by the block above, so its archive visibility is set
             ' here the same way.
             If Main.gProduct.GarrozoLite Then
-                Me.Item(_tg, "Audio Archive", True) = True
-                Me.Item(_tg, "Job Archive", True) = False
+                Me.ToolbarItemVisibility(_tg, "Audio Archive", True) = True
+                Me.ToolbarItemVisibility(_tg, "Job Archive", True) = False
             End If
-            Me.Item(_tg, "Defaults", True) = True
-            Me.Item(_tg, "Import", True) = True
-            Me.Item(_tg, "Export", True) = True
-            Me.Item(_tg, "Scope2", True) = Main.gProduct.Transcriptionist
-            Me.Item(_tg, "Scope", True) = Not Main.gProduct.GarrozoLite
+            Me.ToolbarItemVisibility(_tg, "Defaults", True) = True
+            Me.ToolbarItemVisibility(_tg, "Import", True) = True
+            Me.ToolbarItemVisibility(_tg, "Export", True) = True
+            Me.ToolbarItemVisibility(_tg, "Scope2", True) = Main.gProduct.Transcriptionist
+            Me.ToolbarItemVisibility(_tg, "Scope", True) = Not Main.gProduct.GarrozoLite
             ' For SpeechCATPro, Present is hidden in the CART view unless CART uses Present, and
             ' in the captioning view unless captioning uses Present. Every other edition and view
             ' shows it.
             If Main.gProduct.SpeechCATPro Then
                 If (Main.gOptions.ViewIs(Options.View.CART, False) AndAlso Not Main.gOptions.CARTUsesPresent) OrElse (Main.gOptions.ViewIs(Options.View.Captioning, False) AndAlso Not Main.gOptions.CaptioningUsesPresent) Then
-                    Me.Item(_tg, "Present", True) = False
+                    Me.ToolbarItemVisibility(_tg, "Present", True) = False
                 Else
-                    Me.Item(_tg, "Present", True) = True
+                    Me.ToolbarItemVisibility(_tg, "Present", True) = True
                 End If
             Else
-                Me.Item(_tg, "Present", True) = True
+                Me.ToolbarItemVisibility(_tg, "Present", True) = True
             End If
-            Me.Item("Copy Job") = (Not Main.gProduct.SpeechCATPro) OrElse Main.gOptions.ViewIs(Options.View.CourtReporting, True)
+            Me.ToolbarItemVisibility("Copy Job") = (Not Main.gProduct.SpeechCATPro) OrElse Main.gOptions.ViewIs(Options.View.CourtReporting, True)
             Me.ToolbarSetDockedRow(_tg, 1)
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "JobMgr", "SwitchToCurrent")
@@ -384,9 +384,9 @@ Partial Public Class JobMgr
         Dim _tg As String = "Main"
         Try
             Me.ToolbarItemEnabled("Move To Current") = False
-            Me.Item("Move To Current") = False
-            Me.Item("CART") = False
-            Me.Item("Captioning") = False
+            Me.ToolbarItemVisibility("Move To Current") = False
+            Me.ToolbarItemVisibility("CART") = False
+            Me.ToolbarItemVisibility("Captioning") = False
             Me.ToolbarItemEnabled("New") = False
             ' Realtime and Receive (Scope) Realtime Feed stay enabled for every edition except
             ' SpeechCATPro.
@@ -404,37 +404,37 @@ Partial Public Class JobMgr
             ' Homework stays enabled for every non-Pro edition, and for SpeechCATPro only in the
             ' court-reporting view.
             Me.ToolbarItemEnabled("Homework") = (Not Main.gProduct.SpeechCATPro OrElse Main.gOptions.ViewIs(Options.View.CourtReporting, True))
-            Me.Item("Open In Scratch Pad") = False
+            Me.ToolbarItemVisibility("Open In Scratch Pad") = False
             Me.ToolbarItemEnabled(_tg, "Open In Scratch Pad") = False
             Me.ToolbarItemEnabled(_tg, "Scratch Pad") = False
             Me.ToolbarItemEnabled("Merge Transcripts") = False
             Me.ToolbarItemEnabled("Copy Job") = False
             If Main.gProduct.SpeechCATPro OrElse Main.gProduct.Transcriptionist Then Me.ToolbarItemEnabled("Bust Out") = False
-            If Main.gProduct.SpeechCATPro OrElse Main.gProduct.Transcriptionist Then Me.Item(_tg, "Bust Out", True) = False
-            Me.Item(_tg, "New", True) = False
-            If Main.gProduct.SpeechCATPro Then Me.Item(_tg, "Realtime", True) = False
-            If Main.gProduct.SpeechCATPro OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.GarrozoLite Then Me.Item(_tg, "Record", True) = False
+            If Main.gProduct.SpeechCATPro OrElse Main.gProduct.Transcriptionist Then Me.ToolbarItemVisibility(_tg, "Bust Out", True) = False
+            Me.ToolbarItemVisibility(_tg, "New", True) = False
+            If Main.gProduct.SpeechCATPro Then Me.ToolbarItemVisibility(_tg, "Realtime", True) = False
+            If Main.gProduct.SpeechCATPro OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.GarrozoLite Then Me.ToolbarItemVisibility(_tg, "Record", True) = False
 
-            Me.Item("Move To Courtroom") = False
+            Me.ToolbarItemVisibility("Move To Courtroom") = False
             Me.ToolbarItemEnabled("Move To Courtroom") = False
 
-            If Main.gProduct.SpeechCATPro OrElse Main.gProduct.GarrozoPro Then Me.Item(_tg, "Transcribe", True) = False
-            Me.Item(_tg, "Dictate", True) = False
-            Me.Item(_tg, "Defaults", True) = False
-            Me.Item(_tg, "Move To History", True) = False
-            Me.Item(_tg, "Reopen", True) = True
-            Me.Item(_tg, "Audio Archive", True) = False
-            Me.Item(_tg, "Job Archive", True) = True
-            Me.Item(_tg, "Import", True) = False
-            Me.Item(_tg, "Export", True) = False
-            Me.Item(_tg, "Scope", True) = False
-            Me.Item(_tg, "Scope2", True) = False
-            Me.Item(_tg, "Scratch Pad", True) = False
-            If Main.gProduct.SpeechCATPro Then Me.Item(_tg, "Receive (Scope) Realtime Feed", True) = False
-            Me.Item(_tg, "Present", True) = True
-            Me.Item(_tg, "Copy Job", True) = False
-            Me.Item(_tg, "Homework", True) = (Not Main.gProduct.SpeechCATPro OrElse Main.gOptions.ViewIs(Options.View.CourtReporting, True))
-            Me.Item(_tg, "100% Realtime", True) = False
+            If Main.gProduct.SpeechCATPro OrElse Main.gProduct.GarrozoPro Then Me.ToolbarItemVisibility(_tg, "Transcribe", True) = False
+            Me.ToolbarItemVisibility(_tg, "Dictate", True) = False
+            Me.ToolbarItemVisibility(_tg, "Defaults", True) = False
+            Me.ToolbarItemVisibility(_tg, "Move To History", True) = False
+            Me.ToolbarItemVisibility(_tg, "Reopen", True) = True
+            Me.ToolbarItemVisibility(_tg, "Audio Archive", True) = False
+            Me.ToolbarItemVisibility(_tg, "Job Archive", True) = True
+            Me.ToolbarItemVisibility(_tg, "Import", True) = False
+            Me.ToolbarItemVisibility(_tg, "Export", True) = False
+            Me.ToolbarItemVisibility(_tg, "Scope", True) = False
+            Me.ToolbarItemVisibility(_tg, "Scope2", True) = False
+            Me.ToolbarItemVisibility(_tg, "Scratch Pad", True) = False
+            If Main.gProduct.SpeechCATPro Then Me.ToolbarItemVisibility(_tg, "Receive (Scope) Realtime Feed", True) = False
+            Me.ToolbarItemVisibility(_tg, "Present", True) = True
+            Me.ToolbarItemVisibility(_tg, "Copy Job", True) = False
+            Me.ToolbarItemVisibility(_tg, "Homework", True) = (Not Main.gProduct.SpeechCATPro OrElse Main.gOptions.ViewIs(Options.View.CourtReporting, True))
+            Me.ToolbarItemVisibility(_tg, "100% Realtime", True) = False
             Me.ToolbarItemEnabled(_tg, "100% Realtime") = False
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "JobMgr", "SwitchToHistory")

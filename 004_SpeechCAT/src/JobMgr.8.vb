@@ -571,10 +571,10 @@ Partial Public Class JobMgr
         Try
 
             ToolbarItemEnabled("Move To Current") = False
-            ToolbarItemVisible("Move To Current") = False
-            ToolbarItemVisible("CART") = False
-            ToolbarItemVisible("Captioning") = False
-            ToolbarItemVisible("Bust Out") = True
+            ToolbarItemVisibility("Move To Current") = False
+            ToolbarItemVisibility("CART") = False
+            ToolbarItemVisibility("Captioning") = False
+            ToolbarItemVisibility("Bust Out") = True
             ToolbarItemEnabled("Bust Out") = True
             ToolbarItemEnabled("New") = True
             ToolbarItemEnabled("Realtime") = True
@@ -591,28 +591,28 @@ Partial Public Class JobMgr
             ToolbarItemEnabled("Copy Job") = Not gProduct.SpeechCATPro OrElse gOptions.ViewIs(Options.View.CourtReporting, True)
             ToolbarItemEnabled("Merge Transcripts") = False
 
-            ToolbarItemVisible(sTabKey, "Bust Out", True) = True
-            ToolbarItemVisible(sTabKey, "New", True) = True
-            ToolbarItemVisible(sTabKey, "Realtime", True) = True
-            ToolbarItemVisible(sTabKey, "Record", True) = True
-            ToolbarItemVisible(sTabKey, "Transcribe", True) = True
-            ToolbarItemVisible(sTabKey, "Sound Setup", True) = True
-            ToolbarItemVisible(sTabKey, "Reopen", True) = False
-            ToolbarItemVisible(sTabKey, "Move To History", True) = False
-            ToolbarItemVisible(sTabKey, "Defaults", True) = True
-            ToolbarItemVisible(sTabKey, "Import", True) = True
-            ToolbarItemVisible(sTabKey, "Export", True) = True
-            ToolbarItemVisible(sTabKey, "Audio Archive", True) = False
-            ToolbarItemVisible(sTabKey, "Job Archive", True) = False
-            ToolbarItemVisible(sTabKey, "Scope", True) = False
+            ToolbarItemVisibility(sTabKey, "Bust Out", True) = True
+            ToolbarItemVisibility(sTabKey, "New", True) = True
+            ToolbarItemVisibility(sTabKey, "Realtime", True) = True
+            ToolbarItemVisibility(sTabKey, "Record", True) = True
+            ToolbarItemVisibility(sTabKey, "Transcribe", True) = True
+            ToolbarItemVisibility(sTabKey, "Sound Setup", True) = True
+            ToolbarItemVisibility(sTabKey, "Reopen", True) = False
+            ToolbarItemVisibility(sTabKey, "Move To History", True) = False
+            ToolbarItemVisibility(sTabKey, "Defaults", True) = True
+            ToolbarItemVisibility(sTabKey, "Import", True) = True
+            ToolbarItemVisibility(sTabKey, "Export", True) = True
+            ToolbarItemVisibility(sTabKey, "Audio Archive", True) = False
+            ToolbarItemVisibility(sTabKey, "Job Archive", True) = False
+            ToolbarItemVisibility(sTabKey, "Scope", True) = False
             ToolbarItemEnabled("Scratch Pad") = True
-            ToolbarItemVisible(sTabKey, "Scratch Pad", True) = True
-            ToolbarItemVisible(sTabKey, "Receive (Scope) Realtime Feed", True) = False
-            ToolbarItemVisible(sTabKey, "Present", True) = False
-            ToolbarItemVisible(sTabKey, "Homework", True) = True
-            ToolbarItemVisible("Move To Courtroom") = False
+            ToolbarItemVisibility(sTabKey, "Scratch Pad", True) = True
+            ToolbarItemVisibility(sTabKey, "Receive (Scope) Realtime Feed", True) = False
+            ToolbarItemVisibility(sTabKey, "Present", True) = False
+            ToolbarItemVisibility(sTabKey, "Homework", True) = True
+            ToolbarItemVisibility("Move To Courtroom") = False
             ToolbarItemEnabled("Move To Courtroom") = False
-            ToolbarItemVisible(sTabKey, "Copy Job", True) = Not gProduct.SpeechCATPro OrElse gOptions.ViewIs(Options.View.CourtReporting, True)
+            ToolbarItemVisibility(sTabKey, "Copy Job", True) = Not gProduct.SpeechCATPro OrElse gOptions.ViewIs(Options.View.CourtReporting, True)
 
             ToolbarSetDockedRow(sTabKey, 1) 'keep on first row
 

@@ -127,78 +127,78 @@ Partial Public Class JobMgr
             ' These tools start disabled for every edition. Analysis and SpeechGATE Options are
             ' set again further down for Transcriptionist and SpeechCATPro, and that later value
             ' is the one that stays.
-            Me.ToolbarEnabled("Analysis") = False
-            Me.ToolbarEnabled("SpeechGATE Options") = False
-            Me.ToolbarEnabled("SpeechCAT 6 Conversion Utility") = False
-            Me.ToolbarEnabled("Reassign Dates From Job File Name") = False
+            Me.ToolbarItemEnabled("Analysis") = False
+            Me.ToolbarItemEnabled("SpeechGATE Options") = False
+            Me.ToolbarItemEnabled("SpeechCAT 6 Conversion Utility") = False
+            Me.ToolbarItemEnabled("Reassign Dates From Job File Name") = False
 
             ' Both the toolbar state and the item state of Login follow UseLogin, so the two never
             ' disagree.
             If gOptions.UseLogin Then
-                Me.ToolbarEnabled("Login") = True
+                Me.ToolbarItemEnabled("Login") = True
                 Me.ToolbarItemEnabled("Login") = True
             Else
-                Me.ToolbarEnabled("Login") = False
+                Me.ToolbarItemEnabled("Login") = False
                 Me.ToolbarItemEnabled("Login") = False
             End If
 
-            Me.ToolbarEnabled("Client Maintenance") = False
+            Me.ToolbarItemEnabled("Client Maintenance") = False
 
             ' The MediaController edition turns off the export, transcription and editing tools
             ' that the other editions keep.
             If gProduct.MediaController Then
-                Me.ToolbarEnabled("Export") = False
-                Me.ToolbarEnabled("Transcribe") = False
-                Me.ToolbarEnabled("Generate Ascii File") = False
-                Me.ToolbarEnabled("Job Information") = False
-                Me.ToolbarEnabled("Copy Job") = False
-                Me.ToolbarEnabled("Export") = False
-                Me.ToolbarEnabled("Edit Cases") = False
-                Me.ToolbarEnabled("Edit Styles") = False
-                Me.ToolbarEnabled("Edit Display Sets") = False
-                Me.ToolbarEnabled("Edit Print Sets") = False
-                Me.ToolbarEnabled("Speaker Information Maintenance") = False
+                Me.ToolbarItemEnabled("Export") = False
+                Me.ToolbarItemEnabled("Transcribe") = False
+                Me.ToolbarItemEnabled("Generate Ascii File") = False
+                Me.ToolbarItemEnabled("Job Information") = False
+                Me.ToolbarItemEnabled("Copy Job") = False
+                Me.ToolbarItemEnabled("Export") = False
+                Me.ToolbarItemEnabled("Edit Cases") = False
+                Me.ToolbarItemEnabled("Edit Styles") = False
+                Me.ToolbarItemEnabled("Edit Display Sets") = False
+                Me.ToolbarItemEnabled("Edit Print Sets") = False
+                Me.ToolbarItemEnabled("Speaker Information Maintenance") = False
             End If
 
             If gProduct.GarrozoLite Then
-                Me.ToolbarEnabled("Copy Job") = False
+                Me.ToolbarItemEnabled("Copy Job") = False
             End If
 
             If Not gProduct.SpeechCATPro AndAlso Not gProduct.GarrozoPro AndAlso Not gProduct.GarrozoLite Then
-                ToolbarEnabled("Sound Setup") = False
+                ToolbarItemEnabled("Sound Setup") = False
             End If
 
             ' Assigning the flag directly enables the tool for SpeechCATPro and disables it for
             ' every other edition in a single statement.
-            Me.ToolbarEnabled("Indexing / Condensing") = gProduct.SpeechCATPro
+            Me.ToolbarItemEnabled("Indexing / Condensing") = gProduct.SpeechCATPro
 
             If Not gProduct.SpeechCATPro Then
-                Me.ToolbarEnabled("Indexing") = False
-                Me.ToolbarEnabled("Condensing") = False
-                Me.ToolbarEnabled("Set Program View") = False
+                Me.ToolbarItemEnabled("Indexing") = False
+                Me.ToolbarItemEnabled("Condensing") = False
+                Me.ToolbarItemEnabled("Set Program View") = False
             End If
 
-            Me.ToolbarEnabled("Realtime Rules") = False
+            Me.ToolbarItemEnabled("Realtime Rules") = False
 
-            If Not gProduct.SpeechCATPro AndAlso Not gProduct.GarrozoPro AndAlso Not gProduct.Transcriptionist Then Me.ToolbarEnabled("Custom Rule Folders") = False
+            If Not gProduct.SpeechCATPro AndAlso Not gProduct.GarrozoPro AndAlso Not gProduct.Transcriptionist Then Me.ToolbarItemEnabled("Custom Rule Folders") = False
 
             ' Open is disabled for every edition.
-            Me.ToolbarEnabled("Open") = False
-            Me.ToolbarEnabled("Realtime") = gProduct.SpeechCATPro
-            Me.ToolbarEnabled("Scope2") = gProduct.RemoteScopist
-            Me.ToolbarEnabled("Merge Transcripts") = (gProduct.Transcriptionist OrElse gProduct.GarrozoPro OrElse gProduct.RemoteScopist OrElse gProduct.SpeechCATPro)
-            Me.ToolbarEnabled("Scope") = (gProduct.Transcriptionist OrElse gProduct.SpeechCATPro OrElse gProduct.GarrozoPro)
-            Me.ToolbarEnabled("Present") = True
+            Me.ToolbarItemEnabled("Open") = False
+            Me.ToolbarItemEnabled("Realtime") = gProduct.SpeechCATPro
+            Me.ToolbarItemEnabled("Scope2") = gProduct.RemoteScopist
+            Me.ToolbarItemEnabled("Merge Transcripts") = (gProduct.Transcriptionist OrElse gProduct.GarrozoPro OrElse gProduct.RemoteScopist OrElse gProduct.SpeechCATPro)
+            Me.ToolbarItemEnabled("Scope") = (gProduct.Transcriptionist OrElse gProduct.SpeechCATPro OrElse gProduct.GarrozoPro)
+            Me.ToolbarItemEnabled("Present") = True
 
             ' When the product is both MediaController and GarrozoLite, the GarrozoLite caption
             ' set further down replaces this one.
             If gProduct.MediaController Then Me.ToolbarItemCaption("Present") = "Media Controller"
 
-            Me.ToolbarEnabled("Include Directory Setup") = (gProduct.SpeechCATPro OrElse gProduct.Transcriptionist OrElse gProduct.RemoteScopist OrElse gProduct.GarrozoPro)
-            Me.ToolbarEnabled("Convert Data Files") = False
+            Me.ToolbarItemEnabled("Include Directory Setup") = (gProduct.SpeechCATPro OrElse gProduct.Transcriptionist OrElse gProduct.RemoteScopist OrElse gProduct.GarrozoPro)
+            Me.ToolbarItemEnabled("Convert Data Files") = False
 
             If gProduct.Transcriptionist Then
-                Me.ToolbarEnabled("Dictate") = True
+                Me.ToolbarItemEnabled("Dictate") = True
                 ' The Scope tool is captioned Edit for Transcriptionist, and for SpeechCATPro in
                 ' the captioning view.
                 Me.ToolbarItemCaption("Scope") = "Edit"
@@ -207,14 +207,14 @@ Partial Public Class JobMgr
                 Me.ToolbarItemCaption("Scope") = "Edit"
             End If
 
-            Me.ToolbarEnabled("SpeechGATE Options") = (gProduct.Transcriptionist OrElse gProduct.SpeechCATPro)
-            Me.ToolbarEnabled("Delete Voice Data") = False
+            Me.ToolbarItemEnabled("SpeechGATE Options") = (gProduct.Transcriptionist OrElse gProduct.SpeechCATPro)
+            Me.ToolbarItemEnabled("Delete Voice Data") = False
             Me.ToolbarItemCaption("Delete") = "Delete Job"
             Me.ToolbarVisibility("Menu") = True
-            Me.ToolbarEnabled("Create SRE User") = (gProduct.Transcriptionist OrElse gProduct.SpeechCATPro)
-            Me.ToolbarEnabled("Tools (SpeechGATE)") = False
-            Me.ToolbarEnabled("Analysis") = (gProduct.Transcriptionist OrElse gProduct.SpeechCATPro)
-            Me.ToolbarEnabled("Homework") = gProduct.SpeechCATPro
+            Me.ToolbarItemEnabled("Create SRE User") = (gProduct.Transcriptionist OrElse gProduct.SpeechCATPro)
+            Me.ToolbarItemEnabled("Tools (SpeechGATE)") = False
+            Me.ToolbarItemEnabled("Analysis") = (gProduct.Transcriptionist OrElse gProduct.SpeechCATPro)
+            Me.ToolbarItemEnabled("Homework") = gProduct.SpeechCATPro
 
             ' Everything from here on fills the Main toolbar, docked on row 1. Each edition check
             ' decides which tools this toolbar receives.
@@ -234,7 +234,7 @@ Partial Public Class JobMgr
                 End If
             Else
                 ToolbarItemEnabled("Transcribe") = False
-                ToolbarEnabled("Transcribe") = False
+                ToolbarItemEnabled("Transcribe") = False
             End If
             If gProduct.SpeechCATPro OrElse gProduct.Transcriptionist Then
                 ToolAdd(sTb, "Bust Out")
@@ -245,7 +245,7 @@ Partial Public Class JobMgr
                 ToolAdd(sTb, "Homework")
                 ToolAdd(sTb, "Open In Scratch Pad")
                 ' SpeechCATPro gets Open In Scratch Pad on the toolbar, but it starts disabled.
-                Me.ToolbarEnabled("Open In Scratch Pad") = False
+                Me.ToolbarItemEnabled("Open In Scratch Pad") = False
             End If
             If gProduct.SpeechCATPro OrElse gProduct.RemoteScopist Then ToolAdd(sTb, "Receive (Scope) Realtime Feed")
             If gProduct.Transcriptionist OrElse gProduct.SpeechCATPro OrElse gProduct.GarrozoPro _
@@ -279,20 +279,20 @@ Partial Public Class JobMgr
             ' GarrozoLite restrictions are applied after the toolbar is built, so they override
             ' the states set above, including re-disabling Reopen after it was added.
             If gProduct.GarrozoLite Then
-                Me.ToolbarEnabled("Scratch Pad") = False
-                Me.ToolbarEnabled("Generate ASCII File") = False
-                Me.ToolbarEnabled("Create Homework Files") = False
-                Me.ToolbarEnabled("Edit Cases") = False
-                Me.ToolbarEnabled("Edit Styles") = False
-                Me.ToolbarEnabled("Edit Display Sets") = False
-                Me.ToolbarEnabled("Edit Print Sets") = False
-                Me.ToolbarEnabled("Speaker Information Maintenance") = False
-                Me.ToolbarEnabled("Reassign Dates From Job File Name") = False
-                Me.ToolbarEnabled("Reopen") = False
+                Me.ToolbarItemEnabled("Scratch Pad") = False
+                Me.ToolbarItemEnabled("Generate ASCII File") = False
+                Me.ToolbarItemEnabled("Create Homework Files") = False
+                Me.ToolbarItemEnabled("Edit Cases") = False
+                Me.ToolbarItemEnabled("Edit Styles") = False
+                Me.ToolbarItemEnabled("Edit Display Sets") = False
+                Me.ToolbarItemEnabled("Edit Print Sets") = False
+                Me.ToolbarItemEnabled("Speaker Information Maintenance") = False
+                Me.ToolbarItemEnabled("Reassign Dates From Job File Name") = False
+                Me.ToolbarItemEnabled("Reopen") = False
                 Me.ToolbarItemCaption("Present") = "Go To Word Processor"
             End If
             If gProduct.RemoteScopist Then
-                Me.ToolbarEnabled("Create Homework Files") = False
+                Me.ToolbarItemEnabled("Create Homework Files") = False
                 ' RemoteScopist gets its realtime feed item explicitly enabled, and Create
                 ' Homework Files disabled.
                 Me.ToolbarItemEnabled("Receive (Scope) Realtime Feed") = True
