@@ -311,7 +311,7 @@ Partial Class FileMgr
         Dim ButtonTool5_3 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("Open Case Folder")
         Dim ButtonTool6_2 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("Open Style Folder")
         Dim ButtonTool7_4 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("Open Print Set Folder")
-        Dim ButtonTool8_4 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("Open Display Set Editor")
+        Dim ButtonTool8_4 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("Open Display Set Folder")
         Me.Status = New Infragistics.Win.UltraWinStatusBar.UltraStatusBar()
         Me.UltraTabStripControl = New Infragistics.Win.UltraWinTabControl.UltraTabStripControl()
         Me.UltraTabSharedControlsPage = New Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage()

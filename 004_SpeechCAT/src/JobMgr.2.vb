@@ -239,7 +239,7 @@ Partial Public Class JobMgr
             ' "OnToolbarClick Delete", which is the only record of which task failed since the
             ' user message is generic.
             gLogger.WriteException(ex, "JobMgr", "OnToolbarClick " & toolName)
-            ErrorMsg("There was a problem performing that task.")
+            mStatus.ErrorMsg("There was a problem performing that task.")
         End Try
     End Sub
 
@@ -329,7 +329,7 @@ Partial Public Class JobMgr
             ' A failure part way through leaves any colours and hidden columns already set in
             ' place; the user sees only a general formatting message.
             gLogger.WriteException(ex, "JobMgr", "InitGrid")
-            ErrorMsg("There was a problem formatting the display.")
+            mStatus.ErrorMsg("There was a problem formatting the display.")
         End Try
     End Sub
 #End Region

@@ -227,6 +227,26 @@ Partial Public Class JobMgr
     End Sub
 
     ''' <summary>
+    ''' The View menu's Open ... Folder commands show that data folder in the shell's file browser,
+    ''' as Show Files opens the data folder. A failure is logged by OnToolbarClick.
+    ''' </summary>
+    Private Sub OpenJobFolder()
+        Process.Start(gProduct.SetJobPath())
+    End Sub
+    Private Sub OpenCaseFolder()
+        Process.Start(gProduct.PathCase)
+    End Sub
+    Private Sub OpenStyleFolder()
+        Process.Start(gProduct.PathStyle)
+    End Sub
+    Private Sub OpenDisplaySetFolder()
+        Process.Start(gProduct.PathDisplaySet)
+    End Sub
+    Private Sub OpenPrintSetFolder()
+        Process.Start(gProduct.PathPrintSet)
+    End Sub
+
+    ''' <summary>
     ''' Checks whether the job has compressed files.  A job with compressed
     ''' files can only be opened in Scope or Present.
     ''' </summary>
