@@ -561,7 +561,7 @@ Partial Public Class JobMgr
         Try
             If giCmd >= 0 Then
                 gSpchGate.hWnd = Me.Handle.ToInt32()
-                gSpchGate.EngineType = SpchGateLib.eEngineType.eet_DtName
+                gSpchGate.EngineType = SpchGateLib.eEngineType.EngineType_DragonNaturallySpeaking
                 ShowWithHelp((Not (giCmdType = Options.CmdType.None)), giCmd, Nothing, Nothing)
                 giCmd = -1
                 giCmdType = -1

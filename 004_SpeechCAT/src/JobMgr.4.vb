@@ -804,9 +804,9 @@ Partial Public Class JobMgr
                     AndAlso Not fText _
                     AndAlso Not fPresent _
                     AndAlso Not fTag _
-                    AndAlso oJob.SoundFile(0).Length > 0 Then
-                If GetSetName(oJob.SoundFile(0), gProduct.PathAudio, sSetDir, sSetName) Then
-                    fSnd = Not File.Exists(oJob.SoundFile(0))
+                    AndAlso oJob.WaveFile(0).Length > 0 Then
+                If GetSetName(oJob.WaveFile(0), gProduct.PathAudio, sSetDir, sSetName) Then
+                    fSnd = Not File.Exists(oJob.WaveFile(0))
                 End If
             End If
 
@@ -841,7 +841,7 @@ Partial Public Class JobMgr
                 ElseIf fTag Then
                     oForm.TestFile = oJob.TagFile
                 Else
-                    oForm.TestFile = oJob.SoundFile(0)
+                    oForm.TestFile = oJob.WaveFile(0)
                 End If
 
                 ' Cancel sets fCancel but leaves fResult False, so the function returns False in

@@ -119,7 +119,7 @@ Partial Public Class JobMgr
             If File.Exists(sNewFileSpec) Then
                ' A name clash gets a generated name instead of an overwrite. Right of the
                ' extension keeps its last three characters, so ".wav" passes "wav".
-               sNewFileSpec = UniqueNewFileName(sNewPathNoFileName, Right(IO.Path.GetExtension(sNewFileSpec), 3), Nothing, "", "", "")
+               sNewFileSpec = UniqueNewFileName(sNewPathNoFileName, Strings.Right(IO.Path.GetExtension(sNewFileSpec), 3), Nothing, "", "", "")
             End If
 
             SafeCopyFile(sFilePath, sNewFileSpec, False)
@@ -136,6 +136,16 @@ Partial Public Class JobMgr
          Return False
       End Try
       Return False
+   End Function
+   ''' <summary>
+   ''' The sColumn values of the grid's selected rows, in selection order.
+   ''' </summary>
+   Private Function getSelectedGridValues(ByVal grd As UltraGrid, ByVal sColumn As String) As List(Of String)
+      Dim lValues As New List(Of String)
+      For i As Integer = 0 To grd.Selected.Rows.Count - 1
+         lValues.Add(grd.Selected.Rows(i).Cells(sColumn).Text)
+      Next
+      Return lValues
    End Function
 #End Region
 #Region "Export/Import"

@@ -369,7 +369,7 @@ Partial Public Class JobMgr
             ' Example: a CaseFile of C:\CASE\Smith.cas gives sDir "C:\CASE" and sDriveLetter
             ' "C". The text after the first character, ":\CASE", passes the check, while a
             ' case file in a subfolder or at the drive root leaves here.
-            sDir = Path.GetDirectoryName(j.CaseFile) : sDriveLetter = sDir.Substring(0, 1)
+            sDir = IO.Path.GetDirectoryName(j.CaseFile) : sDriveLetter = sDir.Substring(0, 1)
             If sDir.Substring(1).ToUpper <> ":\CASE" Then Exit Sub
             ' The path is built by joining SecureCaseDrive to CaseFile without its first
             ' letter. With SecureCaseDrive "S" the example becomes S:\CASE\Smith.cas. The
