@@ -283,7 +283,7 @@ Partial Public Class JobMgr
     Try
       Const fileName As String = "C:\src\SpeechCAT\SpeechCAT\ASReferences\WIN11 USB Power Mgt.pdf"
 
-      If File.Exists(fileName) Then
+      If IO.File.Exists(fileName) Then
         Process.Start(Chr(34) + fileName + Chr(34))
       Else
         Process.Start(Chr(34) + "C:\ProgramData\AudioScribeBase\WIN11 USB Power Mgt.pdf" + Chr(34))

@@ -376,7 +376,7 @@ Partial Public Class JobMgr
             If ScopeArchiveCheck(True, oJob, fAudioOnly, True, False, False) Then
                 If fAudioOnly Then
                     'If a .tca (recorded acquired audio file exists, then use that file, otherwise, try the voice track.
-                    If (oJob.AcquiredFileCount > 0 AndAlso File.Exists(oJob.AcquiredFile(0))) Then
+                    If (oJob.AcquiredFileCount > 0 AndAlso IO.File.Exists(oJob.AcquiredFile(0))) Then
                         fAudioOnly = False
                     Else
                         mStatus.WarningMsg("This Job will be opened without audio.")
@@ -403,7 +403,7 @@ Partial Public Class JobMgr
 
             Try
                 'DEV NOTE: msTranscribeFile can be updated in two places.  If the qdfTextfile argument is present in the Dictation constructor, then the file name may be null.
-                If (Not File.Exists(msTranscribeFile)) AndAlso gOptions.PromptToOpenSpeechEngineWhenScoping Then
+                If (Not IO.File.Exists(msTranscribeFile)) AndAlso gOptions.PromptToOpenSpeechEngineWhenScoping Then
                     If gProduct.SpeechCATPro OrElse gProduct.GarrozoPro OrElse gProduct.Transcriptionist Then
                         If oJob.UseStream AndAlso oJob.AllowSRE Then
                             Me.Cursor = Cursors.WaitCursor
@@ -427,7 +427,7 @@ Partial Public Class JobMgr
                 If oJob.WaveFileCount > 0 AndAlso oJob.ASWordListFile.Length = 0 AndAlso oJob.RichTextFile.Length = 0 Then
                     ' Only the first test matters, since File.Exists is already False for
                     ' Nothing or an empty name. It amounts to "no transcript file on disk".
-                    If (Not File.Exists(msTranscribeFile)) OrElse (msTranscribeFile Is Nothing) OrElse (msTranscribeFile.Length = 0) Then
+                    If (Not IO.File.Exists(msTranscribeFile)) OrElse (msTranscribeFile Is Nothing) OrElse (msTranscribeFile.Length = 0) Then
                         If oJob.RecordedVoiceTrack Then
                             'whether or not to print out the promp here depends on a new flag in options.  That tells if the SRE is to be launch on Scope.  Do not prompt to delete the voice track
                             'if we are not going to launch the SRE.
@@ -457,7 +457,7 @@ Partial Public Class JobMgr
                             ' The engine form is built only if a transcript exists, engine
                             ' loading is not disabled, or the caller forced it with
                             ' fIsDictate. Any one of these is enough.
-                            If File.Exists(msTranscribeFile) OrElse Not gOptions.NeverLoadSpeechEngineWhenScoping OrElse fIsDictate Then
+                            If IO.File.Exists(msTranscribeFile) OrElse Not gOptions.NeverLoadSpeechEngineWhenScoping OrElse fIsDictate Then
                                 'If true then there is no existing voice track.  If fAudioonly is true then a .tca file is loaded and no SRE is loaded
                                 If (oJob.WaveFileCount = 0 AndAlso oJob.AcquiredFileCount = 0) OrElse fAudioOnly Then
                                     If gfLogState Then gLogger.Write("New dictation opening")

@@ -135,12 +135,12 @@ Partial Public Class JobMgr
                 ' the tag file. It opens the present file only if that file exists on disk.
                 If gProduct.GarrozoLite Then
                     If oJobTemp.PresentFile.Length = 0 Then
-                        If File.Exists(oJobTemp.TagFile) Then
+                        If IO.File.Exists(oJobTemp.TagFile) Then
                             ' Try to create the 
                             oJobTemp.PresentFile = Main.CreatePresentFromTag(oJobTemp.TagFile)
                         End If
                     End If
-                    If File.Exists(oJobTemp.PresentFile) Then
+                    If IO.File.Exists(oJobTemp.PresentFile) Then
                         Dim fStarted As Boolean = False
                         Try
                             ' OpenNotesWith chooses the launcher. Notepad and WordPad use fixed
@@ -280,7 +280,7 @@ Partial Public Class JobMgr
             If oJob.TagFile.Length = 0 Then
                 mStatus.WarningMsg("The job didn't have a notes file.")
             Else
-                If File.Exists(oJob.TagFile) Then
+                If IO.File.Exists(oJob.TagFile) Then
 
                     ' Open the file in note pad.
                     Utils.ShowInNotepad(oJob.TagFile, mStatus)
@@ -445,7 +445,7 @@ Partial Public Class JobMgr
             ElseIf CompressedFilesCheck(oJob) Then
                 mStatus.ErrorMsg("This job has compressed files.  It can only be opened in Scope or Present.")
                 Exit Sub
-            ElseIf File.Exists(oJob.RichTextFile) Then
+            ElseIf IO.File.Exists(oJob.RichTextFile) Then
                 mStatus.ErrorMsg("This job cannot be opened with Record because it has a dictation file.")
                 Exit Sub
             End If
@@ -584,7 +584,7 @@ Partial Public Class JobMgr
                     If PresentArchiveCheck(oJob, Me, mStatus) Then
                         Return True
                     End If
-                    If File.Exists(oJob.PresentFile) Then
+                    If IO.File.Exists(oJob.PresentFile) Then
                         Process.Start(oJob.PresentFile)
                     Else
                         mStatus.ErrorMsg("The present file: '" & oJob.PresentFile & "' was not found!")
@@ -626,7 +626,7 @@ Partial Public Class JobMgr
                 Dim fAudio As Boolean = False
                 If oJob.VoiceDataFile.Length > 0 Then
                     If GetSetName(oJob.VoiceDataFile, gProduct.PathAudio, sSetDir, sSetName) Then
-                        fAudio = Not File.Exists(oJob.VoiceDataFile)
+                        fAudio = Not IO.File.Exists(oJob.VoiceDataFile)
                     End If
                 End If
 
@@ -634,7 +634,7 @@ Partial Public Class JobMgr
                 If Not fAudio Then
                     If oJob.ASWordListFile.Length > 0 Then
                         If GetSetName(oJob.ASWordListFile, gProduct.PathAudio, sSetDir, sSetName) Then
-                            fWordList = Not File.Exists(oJob.ASWordListFile)
+                            fWordList = Not IO.File.Exists(oJob.ASWordListFile)
                         End If
                     End If
                 End If
@@ -717,7 +717,7 @@ Partial Public Class JobMgr
                 Dim fText As Boolean = False
                 If oJob.RichTextFile.Length > 0 Then
                     If GetSetName(oJob.RichTextFile, gProduct.PathAudio, sSetDir, sSetName) Then
-                        fText = Not File.Exists(oJob.RichTextFile)
+                        fText = Not IO.File.Exists(oJob.RichTextFile)
                     End If
                 End If
 
@@ -725,7 +725,7 @@ Partial Public Class JobMgr
                 If Not fText Then
                     If oJob.StreamFile.Length > 0 Then
                         If GetSetName(oJob.StreamFile, gProduct.PathAudio, sSetDir, sSetName) Then
-                            fStream = Not File.Exists(oJob.StreamFile)
+                            fStream = Not IO.File.Exists(oJob.StreamFile)
                         End If
                     End If
                 End If
@@ -778,7 +778,7 @@ Partial Public Class JobMgr
             If oJob.Presented _
                     AndAlso oJob.PresentFile.Length > 0 Then
                 If GetSetName(oJob.PresentFile, gProduct.PathAudio, sSetDir, sSetName) Then
-                    fPresent = Not File.Exists(oJob.PresentFile)
+                    fPresent = Not IO.File.Exists(oJob.PresentFile)
                 End If
             End If
 
@@ -786,7 +786,7 @@ Partial Public Class JobMgr
             If Not fPresent _
                     AndAlso oJob.RichTextFile.Length > 0 Then
                 If GetSetName(oJob.RichTextFile, gProduct.PathAudio, sSetDir, sSetName) Then
-                    fText = Not File.Exists(oJob.RichTextFile)
+                    fText = Not IO.File.Exists(oJob.RichTextFile)
                 End If
             End If
 
@@ -795,7 +795,7 @@ Partial Public Class JobMgr
                     AndAlso Not fPresent _
                     AndAlso oJob.TagFile.Length > 0 Then
                 If GetSetName(oJob.TagFile, gProduct.PathAudio, sSetDir, sSetName) Then
-                    fTag = Not File.Exists(oJob.TagFile)
+                    fTag = Not IO.File.Exists(oJob.TagFile)
                 End If
             End If
 
@@ -806,7 +806,7 @@ Partial Public Class JobMgr
                     AndAlso Not fTag _
                     AndAlso oJob.WaveFile(0).Length > 0 Then
                 If GetSetName(oJob.WaveFile(0), gProduct.PathAudio, sSetDir, sSetName) Then
-                    fSnd = Not File.Exists(oJob.WaveFile(0))
+                    fSnd = Not IO.File.Exists(oJob.WaveFile(0))
                 End If
             End If
 

@@ -36,12 +36,12 @@ Partial Public Class JobMgr
 
             ' Both source files are checked before the temp job is built, so a missing file never
             ' leaves half-copied files in the temp folder.
-            If Not File.Exists(oJobToOpen.ASWordListFile) Then
+            If Not IO.File.Exists(oJobToOpen.ASWordListFile) Then
                 mStatus.ErrorMsg("The Voice Data Word List File was not found.")
                 Exit Sub
             End If
 
-            If Not File.Exists(oJobToOpen.VoiceDataFile) Then
+            If Not IO.File.Exists(oJobToOpen.VoiceDataFile) Then
                 mStatus.ErrorMsg("The Voice Data File was not found.")
                 Exit Sub
             End If
@@ -71,8 +71,8 @@ Partial Public Class JobMgr
             oNewJob.ASWordListFile = Utils.UniqueNewFileName(Main.gProduct.PathTemp, "awl", Nothing, "", "", "")
             ' Overwrite is true, so a leftover temp file with the same name is replaced and not
             ' reported as an error.
-            File.Copy(oJobToOpen.ASWordListFile, oNewJob.ASWordListFile, True)
-            File.Copy(oJobToOpen.VoiceDataFile, oNewJob.VoiceDataFile, True)
+            IO.File.Copy(oJobToOpen.ASWordListFile, oNewJob.ASWordListFile, True)
+            IO.File.Copy(oJobToOpen.VoiceDataFile, oNewJob.VoiceDataFile, True)
             ' Builds the correction data from the copied word list. The second argument is the
             ' ViaVoice flag and the third is the Dragon flag. Its RTF and stream outputs become
             ' the new job's rich text and stream files.
@@ -493,10 +493,10 @@ Partial Public Class JobMgr
                     ' A name clash in the destination folder is avoided by using a new unique name
                     ' there. So an existing history job is never overwritten, but the moved job
                     ' may get a different file name.
-                    If File.Exists(sDestination) Then sDestination = Utils.UniqueNewFileName(Main.gProduct.PathHistory, "job", Nothing, "", "", "")
+                    If IO.File.Exists(sDestination) Then sDestination = Utils.UniqueNewFileName(Main.gProduct.PathHistory, "job", Nothing, "", "", "")
                     ' If a move throws partway through, the jobs already moved stay moved, Gather
                     ' is skipped, and the outer Catch logs the error.
-                    File.Move(oMoving(j).File, sDestination)
+                    IO.File.Move(oMoving(j).File, sDestination)
                 Next j
                 Me.Gather()
             End If
@@ -542,8 +542,8 @@ Partial Public Class JobMgr
                     ' The destination keeps the job's own file name. A unique name in the job
                     ' folder is used only when that name is already taken.
                     Dim sDestination As String = Main.gProduct.PathJob + System.IO.Path.GetFileName(oMoving(j).File)
-                    If File.Exists(sDestination) Then sDestination = Utils.UniqueNewFileName(Main.gProduct.PathJob, "job", Nothing, "", "", "")
-                    File.Move(oMoving(j).File, sDestination)
+                    If IO.File.Exists(sDestination) Then sDestination = Utils.UniqueNewFileName(Main.gProduct.PathJob, "job", Nothing, "", "", "")
+                    IO.File.Move(oMoving(j).File, sDestination)
                 Next j
                 Me.Gather()
             End If
@@ -588,8 +588,8 @@ Partial Public Class JobMgr
                     ' The destination keeps the job's own file name. A unique name in the
                     ' courtroom folder is used only when that name is already taken.
                     Dim sDestination As String = Main.gProduct.PathCourtroom + System.IO.Path.GetFileName(oMoving(j).File)
-                    If File.Exists(sDestination) Then sDestination = Utils.UniqueNewFileName(Main.gProduct.PathCourtroom, "job", Nothing, "", "", "")
-                    File.Move(oMoving(j).File, sDestination)
+                    If IO.File.Exists(sDestination) Then sDestination = Utils.UniqueNewFileName(Main.gProduct.PathCourtroom, "job", Nothing, "", "", "")
+                    IO.File.Move(oMoving(j).File, sDestination)
                 Next j
                 ' Gather runs once, after all files have moved, and only when the user confirmed.
                 Me.Gather()

@@ -90,7 +90,7 @@ Partial Public Class JobMgr
                   ' Gather is not called, and any later selected jobs are never asked about.
                   If fCancel Then Exit Sub
                   'NOW, MOVE THE JOB FILE FROM ARCHIVE TO CURRENT CASELOAD.  (well, if they're not already there.
-                  File.Move(tJob.File, gProduct.PathJob & IO.Path.GetFileName(tJob.File))
+                  IO.File.Move(tJob.File, gProduct.PathJob & IO.Path.GetFileName(tJob.File))
                   Gather()
                End If
             End With
@@ -112,11 +112,11 @@ Partial Public Class JobMgr
          ' the source file must exist. With And rather than AndAlso, File.Exists is evaluated even
          ' when GetSetName fails.
          If GetSetName(sFilePath, gProduct.PathAudio, sWorkFileName, sWorkSetName) _
-            And File.Exists(sFilePath) Then
+            And IO.File.Exists(sFilePath) Then
             ' The target keeps the source file's name under the new folder, so the folder argument
             ' must end with a separator.
             Dim sNewFileSpec As String = sNewPathNoFileName & IO.Path.GetFileName(sFilePath)
-            If File.Exists(sNewFileSpec) Then
+            If IO.File.Exists(sNewFileSpec) Then
                ' A name clash gets a generated name instead of an overwrite. Right of the
                ' extension keeps its last three characters, so ".wav" passes "wav".
                sNewFileSpec = UniqueNewFileName(sNewPathNoFileName, Strings.Right(IO.Path.GetExtension(sNewFileSpec), 3), Nothing, "", "", "")
@@ -126,7 +126,7 @@ Partial Public Class JobMgr
 
             ' Success is judged only by the target now existing. A copy that silently fails
             ' returns False and leaves sFilePath unchanged.
-            If File.Exists(sNewFileSpec) Then
+            If IO.File.Exists(sNewFileSpec) Then
                sFilePath = sNewFileSpec
                Return True
             End If

@@ -82,7 +82,7 @@ Partial Public Class JobMgr
 
             ' If the job already has rich text, the user must confirm with OK. DefaultButton2
             ' makes Cancel the default, so pressing Enter keeps the text.
-            If File.Exists(oJob.RichTextFile) Then
+            If IO.File.Exists(oJob.RichTextFile) Then
                 'A choice had been made previously.
                 mStatus.WarningMsg("This job has a rich text file.  If you transcribe, that file will be erased!")
 
@@ -358,7 +358,7 @@ Partial Public Class JobMgr
 
                     'If the original job was redacted in the complete sense, then don't carry over 
                     ''the style file from the current case.
-                    If File.Exists(oJob.StyleFileOriginal) AndAlso oJob.CaseTitle.ToUpper = "NONE" Then
+                    If IO.File.Exists(oJob.StyleFileOriginal) AndAlso oJob.CaseTitle.ToUpper = "NONE" Then
                         ' The ASCase is opened from the case file the job names, and its StyleFile
                         ' is set to the job's StyleFileOriginal.
                         Dim oCase As ASCase = New ASCase(oJob.CaseFile)
@@ -452,10 +452,10 @@ Partial Public Class JobMgr
             ' CorrespondingVoiceData derives from the word list path and the engine type, the rich
             ' text file and the stream file. If they do, nothing is created. When fStatus is
             ' False, most status messages are not shown.
-            If File.Exists(oJob.Homework2AWLFile) AndAlso _
-                File.Exists(CorrespondingVoiceData(oJob.Homework2AWLFile, oJob.EngineType)) AndAlso _
-                File.Exists(oJob.Homework2RichTextFile) AndAlso _
-                File.Exists(oJob.Homework2StreamFile) Then
+            If IO.File.Exists(oJob.Homework2AWLFile) AndAlso _
+                IO.File.Exists(CorrespondingVoiceData(oJob.Homework2AWLFile, oJob.EngineType)) AndAlso _
+                IO.File.Exists(oJob.Homework2RichTextFile) AndAlso _
+                IO.File.Exists(oJob.Homework2StreamFile) Then
                 If fStatus Then mStatus.GoodMsg("Homework Files exist.")
                 Return True
             Else
@@ -479,7 +479,7 @@ Partial Public Class JobMgr
                         If fStatus Then mStatus.ErrorMsg("Not all Homework files are present, Voice Data")
                         Cursor = Cursors.Default
                         Return False
-                    ElseIf Not File.Exists(oJob.ASWordListFile) Then
+                    ElseIf Not IO.File.Exists(oJob.ASWordListFile) Then
                         If fStatus Then mStatus.ErrorMsg("Not all Homework files are present.")
                         Cursor = Cursors.Default
                         Return False
@@ -530,8 +530,8 @@ Partial Public Class JobMgr
                 Cursor = Cursors.Default
 
                 'Did each file get created?
-                If (File.Exists(oJob.Homework2AWLFile) AndAlso File.Exists(CorrespondingVoiceData(oJob.Homework2AWLFile, oJob.EngineType)) AndAlso _
-                   File.Exists(oJob.Homework2RichTextFile) AndAlso File.Exists(oJob.Homework2StreamFile)) Then
+                If (IO.File.Exists(oJob.Homework2AWLFile) AndAlso IO.File.Exists(CorrespondingVoiceData(oJob.Homework2AWLFile, oJob.EngineType)) AndAlso _
+                   IO.File.Exists(oJob.Homework2RichTextFile) AndAlso IO.File.Exists(oJob.Homework2StreamFile)) Then
                     ' This repeats the opening test on the paths just filled in. A copy that
                     ' failed quietly shows up here as a missing file.
                     If fStatus Then mStatus.GoodMsg("Homework Files exist.")

@@ -103,12 +103,12 @@ Partial Public Class JobMgr
     Private Sub LocalDeleteVoiceData(ByVal oJob As Job)
 
         Try
-            If File.Exists(oJob.VoiceDataFile) Then
+            If IO.File.Exists(oJob.VoiceDataFile) Then
                 Utils.SafeDelete(oJob.VoiceDataFile)
             End If
 
             'quick correct file (word list)
-            If File.Exists(oJob.ASWordListFile) Then
+            If IO.File.Exists(oJob.ASWordListFile) Then
                 Utils.SafeDelete(oJob.ASWordListFile)
                 Main.gLogger.WriteForJob(oJob, "Deleted Voice Data: " & oJob.ASWordListFile, False)
                 oJob.ASWordListFile = ""
@@ -680,7 +680,7 @@ Partial Public Class JobMgr
             Dim jobStyleProxy As Style
             ' The job's own style file is used only when UseJobStyleFile is set and that file
             ' exists. Otherwise the style named by the case is used.
-            If job.UseJobStyleFile AndAlso File.Exists(job.JobStyleFile) Then
+            If job.UseJobStyleFile AndAlso IO.File.Exists(job.JobStyleFile) Then
                 jobStyleProxy = New Style(job.JobStyleFile)
             Else
                 jobStyleProxy = New Style(asCase.StyleFile)
@@ -701,7 +701,7 @@ Partial Public Class JobMgr
                 ' leaves both untouched. A target whose file does not exist is skipped.
                 Select Case job.SpeakerSource
                     Case "Case"
-                        If Not File.Exists(asCase.File) Then
+                        If Not IO.File.Exists(asCase.File) Then
                             Exit Select
                         End If
                         ' All 250 slots are copied, empty ones included. Once any job slot has
@@ -712,7 +712,7 @@ Partial Public Class JobMgr
                             asCase.Config(n) = job.Config(n)
                         Next
                     Case "Style"
-                        If Not File.Exists(jobStyleProxy.File) Then
+                        If Not IO.File.Exists(jobStyleProxy.File) Then
                             Exit Select
                         End If
                         For n As Integer = 0 To 249
@@ -736,7 +736,7 @@ Partial Public Class JobMgr
             If untransOverwrite Then
                 Select Case job.UntransSource
                     Case "Case"
-                        If Not File.Exists(asCase.File) Then
+                        If Not IO.File.Exists(asCase.File) Then
                             Exit Select
                         End If
 
@@ -747,7 +747,7 @@ Partial Public Class JobMgr
                         Next
 
                     Case "Style"
-                        If Not File.Exists(jobStyleProxy.File) Then
+                        If Not IO.File.Exists(jobStyleProxy.File) Then
                             Exit Select
                         End If
                         For n As Integer = 0 To 249

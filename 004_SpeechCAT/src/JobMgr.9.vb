@@ -300,7 +300,7 @@ Partial Public Class JobMgr
         Try
             Dim dp As New Process()
             Dim dpsi As ProcessStartInfo
-            If File.Exists("C:\src\SpeechCAT\trunk\DropboxPermissions\DropboxPermissions\bin\Release\DropboxPermissions.exe") Then
+            If IO.File.Exists("C:\src\SpeechCAT\trunk\DropboxPermissions\DropboxPermissions\bin\Release\DropboxPermissions.exe") Then
                 dpsi = New System.Diagnostics.ProcessStartInfo("C:\src\SpeechCAT\trunk\DropboxPermissions\DropboxPermissions\bin\Release\DropboxPermissions.exe")
             Else
                 dpsi = New System.Diagnostics.ProcessStartInfo(gProduct.PathBinary + "\Dropbox\DropboxPermissions.exe")
@@ -365,7 +365,7 @@ Partial Public Class JobMgr
             If Not gOptions.UseSecureCase Then Exit Sub
             Dim j As New Job(sFile) : Dim sDir, sDriveLetter As String, s As String
             ' A case file that still exists locally leaves the job untouched.
-            If File.Exists(j.CaseFile) Then Exit Sub
+            If IO.File.Exists(j.CaseFile) Then Exit Sub
             ' Example: a CaseFile of C:\CASE\Smith.cas gives sDir "C:\CASE" and sDriveLetter
             ' "C". The text after the first character, ":\CASE", passes the check, while a
             ' case file in a subfolder or at the drive root leaves here.
@@ -374,7 +374,7 @@ Partial Public Class JobMgr
             ' The path is built by joining SecureCaseDrive to CaseFile without its first
             ' letter. With SecureCaseDrive "S" the example becomes S:\CASE\Smith.cas. The
             ' rewriting happens only when that file exists there.
-            If File.Exists(gOptions.SecureCaseDrive & j.CaseFile.Substring(1)) Then
+            If IO.File.Exists(gOptions.SecureCaseDrive & j.CaseFile.Substring(1)) Then
                 s = Utils.TextFileToString(sFile) : Dim i As Integer
                 Dim aSubs() As String = {"Acquire", "Audio", "Case", "History", "Include", "Layout", "Notes", "Present", "Style", _
                     "Temp", "Text", "Voice", "Video", "Mirror", "Rules", "SeatingChart", "Topic Files"}
@@ -554,7 +554,7 @@ Partial Public Class JobMgr
         Catch
             sEXE = ""
         End Try
-        If sEXE.Length = 0 OrElse Not File.Exists(sEXE) Then
+        If sEXE.Length = 0 OrElse Not IO.File.Exists(sEXE) Then
             mStatus.ErrorMsg("The GS Cubed EVDARIA application was not found.  This application is required for Condensing or Indexing.") : Return False
         End If
 
