@@ -7,6 +7,8 @@ Imports System.IO
 Public Class DatabaseClient
     Inherits Database
 
+    Private mClients() As Client
+
     Public Sub New()
         'Change member variables as appropriate.
         Try
@@ -174,17 +176,17 @@ Public Class DatabaseClient
                 .LegalNameSpouse = sFields(16)
                 .DateBirthSpouse = sFields(17)
                 .SSNSpouse = sFields(18)
-                ' Fields 19 to 28 fill the ten ChildName slots 0 to 9 in order.
-                .ChildName(0) = sFields(19)
-                .ChildName(1) = sFields(20)
-                .ChildName(2) = sFields(21)
-                .ChildName(3) = sFields(22)
-                .ChildName(4) = sFields(23)
-                .ChildName(5) = sFields(24)
-                .ChildName(6) = sFields(25)
-                .ChildName(7) = sFields(26)
-                .ChildName(8) = sFields(27)
-                .ChildName(9) = sFields(28)
+                ' Fields 19 to 28 fill the ten dependant slots 0 to 9 in order.
+                .DependantLegalName(0) = sFields(19)
+                .DependantLegalName(1) = sFields(20)
+                .DependantLegalName(2) = sFields(21)
+                .DependantLegalName(3) = sFields(22)
+                .DependantLegalName(4) = sFields(23)
+                .DependantLegalName(5) = sFields(24)
+                .DependantLegalName(6) = sFields(25)
+                .DependantLegalName(7) = sFields(26)
+                .DependantLegalName(8) = sFields(27)
+                .DependantLegalName(9) = sFields(28)
                 .LegalNeeds = sFields(29).Replace("<CR>", vbCrLf)
                 .LegalNeedsAdditional = sFields(30).Replace("<CR>", vbCrLf)
             End With
@@ -297,11 +299,11 @@ Public Class DatabaseClient
                     c.City & "|" & c.State & "|" & c.Parish & "|" & c.MaritalStatus & "|" & _
                     c.DateMarriage & "|" & c.MarriagePlace & "|" & _
                     c.LegalNameSpouse & "|" & c.DateBirthSpouse & "|" & c.SSNSpouse & "|" & _
-                    c.ChildName(0) & "|" & c.ChildName(1) & "|" & _
-                    c.ChildName(2) & "|" & c.ChildName(3) & "|" & _
-                    c.ChildName(4) & "|" & c.ChildName(5) & "|" & _
-                    c.ChildName(6) & "|" & c.ChildName(7) & "|" & _
-                    c.ChildName(8) & "|" & c.ChildName(9) & "|" & _
+                    c.DependantLegalName(0) & "|" & c.DependantLegalName(1) & "|" & _
+                    c.DependantLegalName(2) & "|" & c.DependantLegalName(3) & "|" & _
+                    c.DependantLegalName(4) & "|" & c.DependantLegalName(5) & "|" & _
+                    c.DependantLegalName(6) & "|" & c.DependantLegalName(7) & "|" & _
+                    c.DependantLegalName(8) & "|" & c.DependantLegalName(9) & "|" & _
                     Replace(c.LegalNeeds, vbCrLf, "<CR>") & "|" & Replace(c.LegalNeedsAdditional, vbCrLf, "<CR>")
 
                 c = Nothing

@@ -6,6 +6,8 @@ Imports System.IO
 Public Class DatabaseSpeakerInformation
     Inherits Database
 
+    Private mSpeakers() As SpeakerInformation
+
     Public Sub New()
         '----------------------------------------------------------
         ' [CD.05.00.01.3501]

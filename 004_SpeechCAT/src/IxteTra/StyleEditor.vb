@@ -9,7 +9,6 @@ Imports Sharp.FileUtils
 Imports System.Text.RegularExpressions
 
 
-Namespace Global.IxteTra
 Partial Public Class StyleEditor
     Inherits System.Windows.Forms.Form
 
@@ -670,5 +669,3 @@ Partial Public Class StyleEditor
     End Sub
 
 End Class
-
-End Namespace
