@@ -105,16 +105,18 @@ Module Main
     End Sub
 
     ''' <summary>
-    ''' Builds the globals in the order they need each other: Product (with the edition), the log
-    ''' in its data folder, the options, then what reads them.
+    ''' Builds the globals in the order they need each other: Product (with the edition), the
+    ''' options, the log in the data folder, then what reads them.
     ''' </summary>
     Friend Sub CreateGlobals(ByVal fSpeechCAT As Boolean, ByVal fRemoteScopist As Boolean, ByVal fTranscriptionist As Boolean, _
             ByVal fGarrozoPro As Boolean, ByVal fMediaController As Boolean, ByVal fGarrozoLite As Boolean)
         gProduct = New Product(fSpeechCAT, fRemoteScopist, fTranscriptionist, fGarrozoPro, fMediaController, fGarrozoLite)
-        MakeDirs(Path.GetDirectoryName(gProduct.FileLog))
-        gLogger = New LoggerWithDependencies(gProduct.FileLog, True)
-
         gOptions = New Options()
+        ' The program's log starts afresh each run unless the options say to let it grow (an
+        ' exception logged sets that, so its record is kept).
+        MakeDirs(Path.GetDirectoryName(gProduct.FileLog))
+        gLogger = New LoggerWithDependencies(gProduct.FileLog, gOptions.GrowLog)
+
         gfLogState = gOptions.LogState
         gOptionsSpeechGate = New OptionsSpeechGate
         gOptionsRecorder = New OptionsRecorder
