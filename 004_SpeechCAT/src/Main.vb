@@ -90,7 +90,8 @@ Module Main
 
     ''' <summary>
     ''' What follows the licence gate, for the edition it found: the edition's Product, the
-    ''' options and the other globals, and the main window, which runs until it closes.
+    ''' options and the other globals, and the main window (the Job Manager, or the Media
+    ''' Controller's start screen), which runs until it closes.
     ''' </summary>
     Friend Sub StartProgram(ByVal fSpeechCAT As Boolean, ByVal fRemoteScopist As Boolean, ByVal fTranscriptionist As Boolean, _
             ByVal fGarrozoPro As Boolean, ByVal fMediaController As Boolean, ByVal fGarrozoLite As Boolean, ByVal args As CmdLineArgs)
@@ -99,9 +100,26 @@ Module Main
         ' SIX on the command line, or the option, sets up six sound channels.
         If args.ForceSixChannelSetup OrElse gOptions.ForceSixChannelSoundSetup Then gOptions.SixChannelSoundSetup = True
 
-        Dim frm As JobMgr = CreateMainWindow()
-        Application.Run(frm)
-        gLogger.Write("Job Manager closed.")
+        ' The Media Controller edition starts where its options say: the Job Manager, or its audio
+        ' browser, first running the file or archive browse when that is the choice. The window
+        ' runs until it closes.
+        If gProduct.MediaController AndAlso gOptions.MediaControllerStartScreen <> Options.MediaControllerStarts.FromJobMgr Then
+            Using frmBrowse As New LinksMCAudio
+                CloseSplashScreen(True)
+                Select Case gOptions.MediaControllerStartScreen
+                    Case Options.MediaControllerStarts.FromBrowseFiles
+                        frmBrowse.UseAudioFromFile()
+                    Case Options.MediaControllerStarts.FromBrowseArchives
+                        frmBrowse.UseAudioFromArchive()
+                End Select
+                Application.Run(frmBrowse)
+            End Using
+            gLogger.Write("Media Controller browser closed.")
+        Else
+            Dim frm As JobMgr = CreateMainWindow()
+            Application.Run(frm)
+            gLogger.Write("Job Manager closed.")
+        End If
     End Sub
 
     ''' <summary>
