@@ -78,8 +78,9 @@ Public Class StartTests
                         If .Toolbars("Main").Tools.Exists("Receive (Scope) Realtime Feed") <> fReceiveFeed Then asMissing.Add("Receive shown: " & (Not fReceiveFeed).ToString)
                     End With
                 End If
+                ' Once seen (or after a minute), every window is closed on each tick, a prompt the
+                ' start may show included, until the program's Application.Run returns.
                 If frmSeen IsNot Nothing OrElse watch.Elapsed.TotalSeconds > 60 Then
-                    timer.Stop()
                     For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
                         f.Close()
                     Next
