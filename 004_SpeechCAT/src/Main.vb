@@ -4,7 +4,8 @@ Imports System.IO
 ''' The program's shared state and its start. Sub Main opens the boot log, reads the command line
 ''' and runs the licence check (Registration); only a registered edition goes on to StartProgram,
 ''' which builds Product with that edition, the options and the other globals, and runs the Job
-''' Manager (MCJobMgr for the Media Controller edition) as the main window.
+''' Manager (for the Media Controller edition MCJobMgr, or the start screen its options name) as
+''' the main window.
 ''' Inside this module the globals are written without "Main.", which would name Sub Main here.
 ''' </summary>
 Module Main
