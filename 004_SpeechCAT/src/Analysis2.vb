@@ -65,8 +65,8 @@ Public Class Analysis2
 				' Corrected counts are sought only if none were passed in, the caller asked for
 				' them, and the job's stream file exists.
 				If mCorrectedWPM Is Nothing AndAlso mfDrawAccuracyGraph AndAlso Job.UseStream AndAlso IO.File.Exists(Job.StreamFile) Then
-					Dim Stream As UtteranceStreamLib.UtteranceStreamClass
-					Stream = New UtteranceStreamLib.UtteranceStreamClass()
+					Dim Stream As UtteranceStreamLib.UtteranceStream
+					Stream = New UtteranceStreamLib.UtteranceStream()
 					Stream.Load(Job.StreamFile, Nothing)
 
 					' Asks for as many minutes as mWPM holds. On a False result the array is

@@ -58,7 +58,7 @@ Public Class AsPrinter
             'Create and load the stream, if necessary
             If Not mJob Is Nothing Then
                 If System.IO.File.Exists(mJob.StreamFile) Then
-                    mStream = New UtteranceStreamLib.UtteranceStreamClass()
+                    mStream = New UtteranceStreamLib.UtteranceStream()
                     mStream.Load(mJob.StreamFile, Nothing)
                 End If
             End If
@@ -259,7 +259,7 @@ Public Class AsPrinter
                     'Figure out what the number and timestamp should be.  If we are double spacing 
                     'line numbers then every other line is skipped
                     sNumber = ""
-                    If fsLineNumbering(i).LineNumberContent = PrintSet.LineNumberContent.LineNumber OrElse fsLineNumbering(i).LineNumberContent = PrintSet.LineNumberContent.Both Then
+                    If fsLineNumbering(i).LineNumberContent = PrintSet.LineNumberContent.LineNumbers OrElse fsLineNumbering(i).LineNumberContent = PrintSet.LineNumberContent.Both Then
                         sNumber = iNumber.ToString
                         ' A single digit gets a leading space, so " 9" lines up with "10" in the
                         ' same column.

@@ -919,6 +919,58 @@ Public Class AsciiGeneratorScope
     End Function
 
     ''' <summary>
+    ''' Wraps a caption line at word boundaries into rows of at most iMaxLength characters, at most
+    ''' four rows, joined by new lines; words that don't fit in four rows are left out, as in
+    ''' SCCLineGeneration. A single word longer than a row is cut at the row length.
+    ''' </summary>
+    Private Function AutoBreakLineMax4Lines(ByVal sLine As String, ByVal iMaxLength As Integer) As String
+        Dim asRows As New List(Of String)
+        Dim sRow As String = ""
+        For Each sWord As String In sLine.Split(" "c)
+            If sWord.Length = 0 Then Continue For
+            If sWord.Length > iMaxLength Then sWord = sWord.Substring(0, iMaxLength)
+            If sRow.Length = 0 Then
+                sRow = sWord
+            ElseIf sRow.Length + 1 + sWord.Length <= iMaxLength Then
+                sRow &= " " & sWord
+            Else
+                asRows.Add(sRow)
+                If asRows.Count = 4 Then Exit For
+                sRow = sWord
+            End If
+        Next
+        If asRows.Count < 4 AndAlso sRow.Length > 0 Then asRows.Add(sRow)
+        Return String.Join(Environment.NewLine, asRows)
+    End Function
+
+    ''' <summary>
+    ''' A caption's text as SCC codes from lookupTable, two characters a group, the groups
+    ''' separated by spaces; an odd last character is completed with 20, as in SCCLineGeneration.
+    ''' A character missing from the table is written as sUnknown (dropped when that is "").
+    ''' </summary>
+    Private Function ToSccText(ByVal sText As String, ByVal sUnknown As String) As String
+        Dim sChars As String = ""
+        For Each c As Char In sText
+            If lookupTable.FirstOrDefault(Function(l) l IsNot Nothing AndAlso l.originalCharacter = c) Is Nothing Then
+                sChars &= sUnknown
+            Else
+                sChars &= c
+            End If
+        Next
+        Dim asGroups As New List(Of String)
+        For i As Integer = 0 To sChars.Length - 1 Step 2
+            Dim sGroup As String = lookupTable.First(Function(l) l IsNot Nothing AndAlso l.originalCharacter = sChars(i)).replacedCode
+            If i + 1 < sChars.Length Then
+                sGroup &= lookupTable.First(Function(l) l IsNot Nothing AndAlso l.originalCharacter = sChars(i + 1)).replacedCode
+            Else
+                sGroup &= "20"
+            End If
+            asGroups.Add(sGroup)
+        Next
+        Return String.Join(" ", asGroups)
+    End Function
+
+    ''' <summary>
     ''' One lookupTable entry: a character and the code string written for it in SCC output.
     ''' </summary>
     Public Class SCClookup

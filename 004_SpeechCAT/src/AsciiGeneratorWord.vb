@@ -646,7 +646,7 @@ Partial Public Class AsciiGeneratorWord
             ReDim msLineTimes(miLineCount)
 
             Dim oUtteranceStream As UtteranceStreamLib.UtteranceStream
-            oUtteranceStream = New UtteranceStreamLib.UtteranceStreamClass
+            oUtteranceStream = New UtteranceStreamLib.UtteranceStream
             ' The stream loaded from the job's stream file supplies a time for each position. Line
             ' i takes the time at position i - 1.
             oUtteranceStream.Load(mJob.StreamFile, Nothing)

@@ -202,11 +202,11 @@ Public Class ClientMediaCreator
                 ' between them.
                 If (mJob.IsStereo(i)) Then
                     'convert to mono
-                    AddAudioElement(New ClientFile(mJob.Item(i), MultiTrackRecorder.FirstChannel(mJob.TrackName(i)), True, False, mJob.WaveFormat(i)))
-                    AddAudioElement(New ClientFile(mJob.Item(i), MultiTrackRecorder.SecondChannel(mJob.TrackName(i)), False, True, mJob.WaveFormat(i)))
+                    AddAudioElement(New ClientFile(mJob.WaveFile(i), MultiTrackRecorder.FirstChannel(mJob.TrackName(i), False), True, False, mJob.WaveFormat(i)))
+                    AddAudioElement(New ClientFile(mJob.WaveFile(i), MultiTrackRecorder.SecondChannel(mJob.TrackName(i), False), False, True, mJob.WaveFormat(i)))
                 Else
                     ' A mono track becomes a single entry under its track name.
-                    AddAudioElement(New ClientFile(mJob.Item(i), mJob.TrackName(i), True, False, mJob.WaveFormat(i)))
+                    AddAudioElement(New ClientFile(mJob.WaveFile(i), mJob.TrackName(i), True, False, mJob.WaveFormat(i)))
                 End If
             Next
 

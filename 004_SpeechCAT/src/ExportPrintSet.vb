@@ -60,7 +60,7 @@ Public Class ExportPrintSet
         ' While an archive with the proposed name exists at the destination, the name becomes
         ' sBase, a dash and iMinNameLen plus one, e.g. "PS-3" and then "PS-4".
         txtName.Text = gOptions.GetNextSetName(sBase, iMinNameLen)
-        While File.Exists(GetDestinationFile())
+        While IO.File.Exists(GetDestinationFile())
             iMinNameLen += 1
             txtName.Text = sBase & "-" & iMinNameLen.ToString
         End While
@@ -123,7 +123,7 @@ Public Class ExportPrintSet
             Exit Sub
         End If
 
-        If File.Exists(GetDestinationFile) Then 'check if a print set archive with same name already exists
+        If IO.File.Exists(GetDestinationFile) Then 'check if a print set archive with same name already exists
             txtName.Select()
             mStatus.ErrorMsg("Exported print sets already exist using that Export Name and Destination.")
             Exit Sub

@@ -1,7 +1,7 @@
 Imports Word = Microsoft.Office.Interop.Word
 Imports WordApp = Microsoft.Office.Interop.Word.ApplicationClass
 
-Public Class PresentWord : Inherits Present
+Public Class PresentWord : Inherits PresentWordEarlyBinding
 
 	Public Sub New(ByVal sFile As String)
 		MyBase.New(sFile)
