@@ -145,4 +145,31 @@ Public Class UtilsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A message posted to a window of this program reaches its WndProc once the loop runs, as
+    ''' the editors' speaker and untranslate inserts rely on; one to an unknown window fails.
+    ''' </summary>
+    <Fact>
+    Public Sub PostedMessagesReachTheProgramsWindows()
+        Using frm As New MessageCatcher
+            frm.Show()
+            Assert.True(Win32API.PostMessage(frm.Handle, &H8001, New IntPtr(7), New IntPtr(9)))
+            Dim watch As Stopwatch = Stopwatch.StartNew()
+            Do While frm.Received Is Nothing AndAlso watch.ElapsedMilliseconds < 5000
+                Application.DoEvents()
+            Loop
+            Assert.Equal("32769,7,9", frm.Received)
+        End Using
+        Assert.False(Win32API.PostMessage(New IntPtr(&H7FFFFF0), &H8001, 0, 0))
+    End Sub
+
+    Private Class MessageCatcher
+        Inherits Form
+        Public Received As String
+        Protected Overrides Sub WndProc(ByRef m As Global.System.Windows.Forms.Message)
+            If m.Msg = &H8001 Then Received = m.Msg & "," & m.WParam.ToInt32 & "," & m.LParam.ToInt32
+            MyBase.WndProc(m)
+        End Sub
+    End Class
+
 End Class
