@@ -41,7 +41,7 @@ Public Class ComPortOld
                 .RThreshold = 1
                 .CommPort = CShort(iCommPort)
 
-                Dim o As COptions = gOptions
+                Dim o As Options = gOptions
                 ' For example, 9600, "None", 8 and 1 give "9600,N,8,1", because only the first
                 ' letter of the parity is used. An empty parity string throws here, and Open then
                 ' returns False.

@@ -2,7 +2,8 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' Drives one AudioScribeRecorder.Recorder per configured track and one PlaybackSharp player.
+''' Drives one AudioScribeRecorder.Recorder per configured track and one PlaybackSharp (or, given
+''' a VLC control, PlaybackVLC) player.
 ''' Tracks are indexed 0 to TrackCount - 1, while channels number the audio sides across all tracks,
 ''' with a stereo track taking two consecutive channel numbers. Load must run before recording,
 ''' level or playback calls do anything useful, and waveFileName must hold a path for each track
@@ -20,7 +21,7 @@ Public Class MultiTrackRecorder
     ''' The single player shared by all channels; it is created in the constructor and never
     ''' replaced.
     ''' </summary>
-    Dim _playback As PlaybackSharp
+    Dim _playback As Playback
     ''' <summary>
     ''' Resolves configured device names to device numbers in Load.
     ''' </summary>
@@ -36,6 +37,7 @@ Public Class MultiTrackRecorder
     Dim _channelCount As Integer
     Dim _lblRecordTime As Label
     Dim _lblRecording As Label
+    Dim _lblDiskTime As Label
 
     ''' <summary>
     ''' Set once a device error message has been shown, so later recorder errors are only logged.
@@ -97,6 +99,7 @@ Public Class MultiTrackRecorder
             ' While recording, StartRecord has switched the playback timer off, so this tick is
             ' what refreshes the play time.
             _playback.SetPlayTime()
+            ShowDiskTime()
 
             RaiseEvent RecordTimeChanged()
 
@@ -125,6 +128,35 @@ Public Class MultiTrackRecorder
     End Sub
 
     ''' <summary>
+    ''' Plays through the VLC control, and shows on lblDiskTime how long the drive can still record.
+    ''' </summary>
+    Sub New(ByVal VLC As AxAXVLC.AxVLCPlugin2, ByVal timerPlayback As Timer, ByVal lblPlayTime As Label, ByVal lblRecordTime As Label, ByVal lblPlaying As Label, ByVal lblRecording As Label, ByVal lblDiskTime As Label)
+        Me.New(timerPlayback, lblPlayTime, lblRecordTime, lblPlaying, lblRecording)
+        _playback = New PlaybackVLC(VLC, timerPlayback, lblPlayTime, lblPlaying)
+        _lblDiskTime = lblDiskTime
+    End Sub
+
+    ''' <summary>
+    ''' The recording time left on the drive of the first wave file, for all channels at 16 bits.
+    ''' </summary>
+    Private Sub ShowDiskTime()
+        If _lblDiskTime Is Nothing OrElse _waveFileName Is Nothing OrElse _waveFileName.Length = 0 Then Return
+        Dim lFree As Long = New IO.DriveInfo(IO.Path.GetPathRoot(IO.Path.GetFullPath(_waveFileName(0)))).AvailableFreeSpace
+        Dim lSeconds As Long = lFree \ (AudioScribeRecorder.Recorder.SampleRate * 2 * Math.Max(_channelCount, 1))
+        _lblDiskTime.Text = Strings.Format(lSeconds \ 3600, "00") & Strings.Format(DateAdd(DateInterval.Second, lSeconds Mod 3600, CDate("00:00:00")), ":mm:ss")
+    End Sub
+
+    ''' <summary>
+    ''' Records each track into the file name kept for it in the settings (FileName).
+    ''' </summary>
+    Public Sub UsePersistedFileNames()
+        ReDim _waveFileName(Math.Max(TrackCount - 1, 0))
+        For i As Integer = 0 To TrackCount - 1
+            _waveFileName(i) = FileName(i)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' VolumeChanged and GainChanged are raised only from Load, once per channel, so a listener
     ''' learns the starting settings.
     ''' </summary>
@@ -132,24 +164,34 @@ Public Class MultiTrackRecorder
     Public Event GainChanged(ByVal channel As Integer, ByVal gain As Integer)
     Public Event RecordingLevelChanged(ByVal channel As Integer, ByVal level As Integer)
     Public Event RecordTimeChanged()
+    ''' <summary>
+    ''' Raised by StartRecord for each wave file that already holds sound, which the new recording
+    ''' is appended to, then DoneAppending once all tracks have started.
+    ''' </summary>
+    Public Event AppendingFile(ByVal fileName As String, ByVal percent As Integer)
+    Public Event DoneAppending(ByVal appendError As Boolean)
 
     ''' <summary>
     ''' Returns False if Load has not built the recorders or if starting any track throws. In the
     ''' second case, the tracks before the failing one are already recording.
     ''' </summary>
     Public Function StartRecord() As Boolean
+        Dim fAppending As Boolean
         Try
             If _recorder Is Nothing Then Return False
 
             ' Hands play-time updates to the record tick while recording runs.
             _playback.UsePlaybackTimer = False
             For i As Integer = 0 To _recorder.GetUpperBound(0)
+                If IO.File.Exists(_waveFileName(i)) AndAlso FileLen(_waveFileName(i)) > 44 Then fAppending = True : RaiseEvent AppendingFile(_waveFileName(i), 100 * i \ (_recorder.GetUpperBound(0) + 1))
                 _recorder(i).BeginRecording()
             Next
 
+            If fAppending Then RaiseEvent DoneAppending(False)
             Return True
         Catch ex As Exception
             gLogger.WriteException(ex, "MultiTrackRecorder", "StartRecord")
+            If fAppending Then RaiseEvent DoneAppending(True)
         End Try
     End Function
 
@@ -442,13 +484,16 @@ Public Class MultiTrackRecorder
     ''' when a device cannot be found, and also returns False on any exception. Tracks already built
     ''' stay in place.
     ''' </summary>
-    Public Function Load() As Boolean
+    Public Function Load(Optional ByVal fVoiceTrackIsSRE As Boolean = False) As Boolean
         Try
             _playback.Reset()
 
+            ' A voice track that goes to the speech engine (track 0) is not recorded here: the
+            ' recorders, channels and wave files then start at track 1.
+            Dim first As Integer = If(fVoiceTrackIsSRE, 1, 0)
             ' With no tracks, the recorder array and the channel count keep their previous
             ' contents.
-            If TrackCount - 1 < 0 Then
+            If TrackCount - 1 - first < 0 Then
                 Return True
             End If
 
@@ -456,9 +501,10 @@ Public Class MultiTrackRecorder
             ' channel count.
             Dim iChannel As Integer = 0
             ' A fresh array of Nothing slots, which discards any earlier recorders.
-            ReDim _recorder(TrackCount - 1)
+            ReDim _recorder(TrackCount - 1 - first)
 
-            For track As Integer = 0 To _recorder.GetUpperBound(0)
+            For r As Integer = 0 To _recorder.GetUpperBound(0)
+                Dim track As Integer = r + first
 
                 Dim _isStereo As Boolean = InStr(Format(track).ToUpper(), "STEREO") > 0
 
@@ -480,30 +526,30 @@ Public Class MultiTrackRecorder
                 End If
 
                 ' A stereo track records its two channels into its single wave file.
-                _recorder(track) = New AudioScribeRecorder.Recorder(WaveIn(track), trackNbr, waveFileName(track), iTwoChannels, gOptionsRecorder.LogState)
+                _recorder(r) = New AudioScribeRecorder.Recorder(WaveIn(track), trackNbr, waveFileName(r), iTwoChannels, gOptionsRecorder.LogState)
 
                 ' Only track 0 drives the record clock and the stopped indicator, while every
                 ' track reports its own errors.
-                If track = 0 Then
-                    AddHandler _recorder(track).RecordTimeChangedEvent, AddressOf recorder_RecordTimeChangedEvent
-                    AddHandler _recorder(track).Stopped, AddressOf RecordingStopped
+                If r = 0 Then
+                    AddHandler _recorder(r).RecordTimeChangedEvent, AddressOf recorder_RecordTimeChangedEvent
+                    AddHandler _recorder(r).Stopped, AddressOf RecordingStopped
                 End If
-                AddHandler _recorder(track).ExceptionHappenedEvent, AddressOf recorder_ExceptionHappenedEvent
+                AddHandler _recorder(r).ExceptionHappenedEvent, AddressOf recorder_ExceptionHappenedEvent
 
                 ' Peak handlers are attached before monitoring starts, so the first level events
                 ' already have a listener.
-                SetUpLevelHandlers(track, iChannel, _isStereo)
+                SetUpLevelHandlers(r, iChannel, _isStereo)
 
-                _recorder(track).Load()     '* New.
+                _recorder(r).Load()     '* New.
 
-                _recorder(track).MicrophoneLevel = LeftVolume(track)
+                _recorder(r).MicrophoneLevel = LeftVolume(track)
 
-                _recorder(track).Gain = _
-                    Gain(track)
+                _recorder(r).Gain = _
+                    LeftGain(track)
 
 
                 RaiseEvent VolumeChanged(iChannel, LeftVolume(track))
-                RaiseEvent GainChanged(iChannel, Gain(track))
+                RaiseEvent GainChanged(iChannel, LeftGain(track))
 
                 ' A stereo track's right side takes the next channel number and gets its own
                 ' volume report and Gain2.
@@ -511,12 +557,12 @@ Public Class MultiTrackRecorder
                     iChannel = iChannel + 1
 
                     RaiseEvent VolumeChanged(iChannel, RightVolume(track))
-                    _recorder(track).Gain2 = RightGain(track)
+                    _recorder(r).Gain2 = RightGain(track)
                     RaiseEvent GainChanged(iChannel, RightGain(track))
 
                 End If
 
-                _recorder(track).BeginMonitoring() '* New.
+                _recorder(r).BeginMonitoring() '* New.
 
                 ' Moves past the last side of this track. For example, a mono track at channel 0
                 ' followed by a stereo track gives channels 1 and 2 to the stereo track and leaves
@@ -525,6 +571,7 @@ Public Class MultiTrackRecorder
             Next
 
             _channelCount = iChannel
+            ShowDiskTime()
             Return True
 
         Catch ex As Exception

@@ -9,6 +9,13 @@ Partial Public Class OnlyMediaController
     Private mfActivated As Boolean
 
     ''' <summary>
+    ''' The form's own IDs for the size sections it keeps apart from its name's.
+    ''' </summary>
+    Private Enum FormIDsType
+        OnlyMediaControllerNoNotes = 1
+    End Enum
+
+    ''' <summary>
     ''' sFile is the job's media path and goes to the player, the notes and the Job. BrowseMode is
     ''' set before MediaController.Initialize so that Initialize sees the requested mode.
     ''' </summary>

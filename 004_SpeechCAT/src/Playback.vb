@@ -73,6 +73,11 @@ Public MustInherit Class Playback
             End If
         End Set
     End Property
+    Public ReadOnly Property HasPlayed() As Boolean
+        Get
+            Return _playedOnce
+        End Get
+    End Property
     Public ReadOnly Property PlayTime() As String
         Get
             Return _lblPlayTime.Text

@@ -148,6 +148,18 @@ Public Class PlaybackVLC
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Stops play and empties the playlist, so the control lets go of the file.
+    ''' </summary>
+    Public Overrides Sub Close()
+        Try
+            StopPlayback()
+            _VLC.playlist.items.clear()
+        Catch ex As Exception
+            gLogger.WriteException(ex, "PlaybackVLC", "Close")
+        End Try
+    End Sub
+
     Public Overrides ReadOnly Property Playing() As Boolean
         Get
             ' Before any Play the control is not asked at all and False is returned; a caught

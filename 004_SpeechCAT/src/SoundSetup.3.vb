@@ -585,7 +585,7 @@ Partial Public Class SoundSetup
                             Dim j As Integer
                             For i As Integer = iIndex To .ConfigurationCount - 1
                                 .ChannelCount(i - 1) = .ChannelCount(i)
-                                .Configuration(i - 1) = .Configuration(i)
+                                .ConfigurationName(i - 1) = .ConfigurationName(i)
                                 ' Only the moved entry's own channel count of channels is copied.
                                 For j = 0 To .ChannelCount(i) - 1
                                     .Name(i - 1, j) = .Name(i, j)

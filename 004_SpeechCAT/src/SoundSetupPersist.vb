@@ -386,7 +386,7 @@ Public Class SoundSetupPersist
                         GarrozoObject.WaveIn(lTrackCount) = SetupPersist.WaveIn(count, lSoundSetupIndex)
                         GarrozoObject.Channel(lTrackCount) = SetupPersist.Type(count, lSoundSetupIndex)
                         GarrozoObject.Format(lTrackCount) = SetupPersist.Format(count, lSoundSetupIndex)
-                        GarrozoObject.Gain(lTrackCount) = SetupPersist.Gain(count, lSoundSetupIndex)
+                        GarrozoObject.LeftGain(lTrackCount) = SetupPersist.Gain(count, lSoundSetupIndex)
                         GarrozoObject.LeftVolume(lTrackCount) = SetupPersist.Volume(count, lSoundSetupIndex)
 
                         If bIsStereo Then
