@@ -16,7 +16,7 @@ Public Class RealTimeFeedSenderInternetLine21Telnet
     End Sub
 
     Private Const LOGIN_TIMEOUT As Integer = 1500
-    Private mClient As Client
+    Private mClient As PrimS.Telnet.Client
     Public Overrides Function Connect() As Boolean
 
         Try
@@ -30,7 +30,7 @@ Public Class RealTimeFeedSenderInternetLine21Telnet
 
             ' Only index 0 of the receiver address and port lists is used. A port that CInt cannot
             ' convert throws, and the catch returns False.
-            mClient = New Client(mStyle.ReceiversIPAddress(0), CInt(mStyle.ReceiversIPPort(0)), Nothing)
+            mClient = New PrimS.Telnet.Client(mStyle.ReceiversIPAddress(0), CInt(mStyle.ReceiversIPPort(0)), Nothing)
             If mStyle.RealtimeHasUserPass Then
                 Dim whoCares As New List(Of String)()
                 ' The login result becomes the connected flag. It waits up to LOGIN_TIMEOUT

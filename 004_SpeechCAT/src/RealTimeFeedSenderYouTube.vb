@@ -31,7 +31,7 @@ Public Class RealTimeFeedSenderYouTube : Inherits RealTimeFeedSender
         ' asynchronously, and the same timestamped text goes to the base sender.
         sText = System.DateTime.UtcNow.ToString() + vbCrLf + sText
 
-        Using Client As New Net.WebClient
+        Using Client As New System.Net.WebClient
 
             Client.UploadStringAsync(mUri, "POST", sText)
 

@@ -21,13 +21,13 @@ Public Class RealtimeFeedReceiverInternet
     ''' <summary>
     ''' The listener is bound in Connect and stopped and released in Cancel.
     ''' </summary>
-    Private mTcpListener As Net.Sockets.TcpListener
+    Private mTcpListener As System.Net.Sockets.TcpListener
     ''' <summary>
     ''' This is the stream of the single accepted client. While it is Nothing, each tick looks for a
     ''' client. Once it is set, ticks only read, so no second client is accepted until Cancel clears
     ''' it.
     ''' </summary>
-    Private mStream As Net.Sockets.NetworkStream
+    Private mStream As System.Net.Sockets.NetworkStream
     ''' <summary>
     ''' The Tick event runs on the UI thread, so accepting clients and reading data are done by
     ''' polling here instead of blocking calls.
@@ -60,7 +60,7 @@ Public Class RealtimeFeedReceiverInternet
             ' The listener accepts connections only on that one local address and on the first
             ' configured port, ReceiversIPPort(0).
             mTcpListener = New System.Net.Sockets.TcpListener( _
-                New System.Net.IPEndPoint(Net.IPAddress.Parse(sLocalIP), mStyle.ReceiversIPPort(0)))
+                New System.Net.IPEndPoint(System.Net.IPAddress.Parse(sLocalIP), mStyle.ReceiversIPPort(0)))
 
             mTcpListener.Start()
             mtimer.Enabled = True

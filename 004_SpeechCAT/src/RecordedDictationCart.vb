@@ -362,7 +362,7 @@ Public Class RecordedDictationCart
 
             ' Don't play the voice if it should not be playing
             If mSpchGate.IsPlaying AndAlso iChannel <> 0 Then
-                mSpchGate.Play(0, ePlayCommand.PLAY_TOGGLE, 0, 0)
+                mSpchGate.Play(0, ePlayCommand.PlayCommand_Play, 0, 0)
                 Win32API.PostMessage(mhWndGarrozo, WM_PLAY, 0, 0)
             End If
 

@@ -133,7 +133,7 @@ Public Class StenoProducer
 		Dim iProgressObjects As Integer
 		Dim iProgressObjectsThisChunk As Integer
 
-		If (File.Exists(Main.gProduct.StenoFile) = False) Then
+		If (IO.File.Exists(Main.gProduct.StenoFile) = False) Then
 			Return (False)
 		End If
 
@@ -158,7 +158,7 @@ Public Class StenoProducer
 
 			mData = Nothing
 
-			If (File.Exists(Main.gProduct.StenoFile) = False) Then
+			If (IO.File.Exists(Main.gProduct.StenoFile) = False) Then
 				Return (False)
 			End If
 
@@ -604,12 +604,12 @@ Public Class StenoProducer
 			Dim iLine As Integer
 
 			' The current file becomes the backup before writing, replacing any older backup.
-			If (File.Exists(Main.gProduct.StenoFile)) Then
+			If (IO.File.Exists(Main.gProduct.StenoFile)) Then
 
-				If (File.Exists(Main.gProduct.StenoBackupFile)) Then
+				If (IO.File.Exists(Main.gProduct.StenoBackupFile)) Then
 					Utils.SafeDelete(Main.gProduct.StenoBackupFile)
 				End If
-				File.Move(Main.gProduct.StenoFile, Main.gProduct.StenoBackupFile)
+				IO.File.Move(Main.gProduct.StenoFile, Main.gProduct.StenoBackupFile)
 			End If
 
 			' With no entries, the old file has already been moved to the backup and no new file
