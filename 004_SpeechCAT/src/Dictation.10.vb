@@ -114,7 +114,7 @@ Partial Public Class Dictation
 		End Try
 	End Sub
 	
-	Private Sub mSpchGate_TextArrayNew(ByRef TextArray As System.Array)
+	Private Sub mSpchGate_TextArrayNew(ByRef TextArray As System.Array) Handles mSpchGate.TextArrayNew
 		' The start and end trace lines are written only while Main.gfLogState is set.
 		If Main.gfLogState Then	 Main.gLogger.Write("TextArrayNew Starts")
 

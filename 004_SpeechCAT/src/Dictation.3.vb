@@ -80,7 +80,7 @@ Partial Class Dictation
     ''' Engine-side mic-on notification. The UI work is queued with BeginInvoke, which returns
     ''' without waiting, so this handler never blocks on the form's message loop.
     ''' </summary>
-    Private Sub mSpchGate_MicOn()
+    Private Sub mSpchGate_MicOn() Handles mSpchGate.MicOn
         Try
 
             Dim d As New NoArgsDelegate(AddressOf SpchGateMicOn)
@@ -145,7 +145,7 @@ Partial Class Dictation
     ''' is queued. There is no Try here, so an exception from muting reaches the caller and the UI
     ''' update is never queued.
     ''' </summary>
-    Private Sub mSpchGate_MicOff()
+    Private Sub mSpchGate_MicOff() Handles mSpchGate.MicOff
         Utils.MuteUnmuteSREMic(True)
 
         Dim d As New NoArgsDelegate(AddressOf SpchGateMicOff)

@@ -373,7 +373,7 @@ Partial Public Class Dictation
         End Try
     End Sub
 
-    Private Sub mSpchGate_LoadSessionSuccess()
+    Private Sub mSpchGate_LoadSessionSuccess() Handles mSpchGate.LoadSessionSuccess
         Try
             ' Engine events do not arrive on the form's thread, so each handler only posts its
             ' worker to the message loop with BeginInvoke and returns at once. The worker runs
@@ -407,7 +407,7 @@ Partial Public Class Dictation
         End Try
     End Sub
 
-    Private Sub mSpchGate_OpenFail()
+    Private Sub mSpchGate_OpenFail() Handles mSpchGate.OpenFail
         Try
             Dim dlgt As New NoArgsDelegate(AddressOf OpenFail)
             Me.BeginInvoke(dlgt)
@@ -451,7 +451,7 @@ Partial Public Class Dictation
         End Try
     End Sub
 
-    Private Sub mSpchGate_OpenSuccess()
+    Private Sub mSpchGate_OpenSuccess() Handles mSpchGate.OpenSuccess
         Try
             Dim dlgt As New NoArgsDelegate(AddressOf SpchGateOpenSuccess)
             Me.BeginInvoke(dlgt)
@@ -491,7 +491,7 @@ Partial Public Class Dictation
         mfCorrectionDone = True
     End Sub
 
-    Private Sub mSpchGate_CorrectionEnd()
+    Private Sub mSpchGate_CorrectionEnd() Handles mSpchGate.CorrectionEnd
         Try
             Dim dlgt As New NoArgsDelegate(AddressOf SetCorrectionEnd)
             Me.BeginInvoke(dlgt)
@@ -551,7 +551,7 @@ Partial Public Class Dictation
         Me.Cursor = Cursors.WaitCursor
     End Sub
 
-    Private Sub mSpchGate_TranscriptionStart()
+    Private Sub mSpchGate_TranscriptionStart() Handles mSpchGate.TranscriptionStart
         Try
             Dim dlgt As New NoArgsDelegate(AddressOf WaitCursor)
             Me.BeginInvoke(dlgt)
@@ -582,7 +582,7 @@ Partial Public Class Dictation
         End Try
     End Sub
 
-    Private Sub mSpchGate_TranscriptionEnd()
+    Private Sub mSpchGate_TranscriptionEnd() Handles mSpchGate.TranscriptionEnd
         Try
             Dim dlgt As New NoArgsDelegate(AddressOf TranscriptionEnd)
             Me.BeginInvoke(dlgt)
@@ -777,7 +777,7 @@ Partial Public Class Dictation
         End Try
     End Sub
 
-    Private Sub mSpchGate_SpeakerChanged(sNewSpeaker As String)
+    Private Sub mSpchGate_SpeakerChanged(sNewSpeaker As String) Handles mSpchGate.SpeakerChanged
 
         Try
             Dim dlgt As New OneStringArgDelegate(AddressOf SpchGateSpeakerChanged)
@@ -826,7 +826,7 @@ Partial Public Class Dictation
 
     End Sub
 
-    Private Sub mSpchGate_TopicChanged(ByVal sNewTopic As String)
+    Private Sub mSpchGate_TopicChanged(ByVal sNewTopic As String) Handles mSpchGate.TopicChanged
         Try
 
             Dim dlgt As New OneStringArgDelegate(AddressOf SpchGateTopicChanged)

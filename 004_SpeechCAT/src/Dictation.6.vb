@@ -117,7 +117,7 @@ Partial Public Class Dictation
     ''' Copies the array reference into a BeginInvoke call, so the transcript edit runs later on the
     ''' form's thread and this handler returns at once.
     ''' </summary>
-    Private Sub mSpchGate_TextArrayDeletion(ByRef TextArray As Array)
+    Private Sub mSpchGate_TextArrayDeletion(ByRef TextArray As Array) Handles mSpchGate.TextArrayDeletion
       'This routine will go through the words in the array provided
       ' by Speech Gate to see if any need to be removed because they
       ' match the words the SRE system is telling us to remove.
@@ -136,7 +136,7 @@ Partial Public Class Dictation
     ''' event. The corrected words then reach DrawWordArray through CallDrawWordArray with
     ''' fIsCorrection set to True.
     ''' </summary>
-    Private Sub mSpchGate_TextArrayCorrection(ByRef TextArray As Array)
+    Private Sub mSpchGate_TextArrayCorrection(ByRef TextArray As Array) Handles mSpchGate.TextArrayCorrection
       'This routine passes the corrected words in the array provided
       ' by Speech Gate on to be drawn in the transcript.
 
@@ -398,7 +398,7 @@ Partial Public Class Dictation
     ''' lResult is not examined, so every completion, whether or not the word was accepted, lets the
     ''' vocabulary loop move on to the next line.
     ''' </summary>
-    Private Sub mSpchGate_AddWordAsyncDone(ByVal lResult As Integer)
+    Private Sub mSpchGate_AddWordAsyncDone(ByVal lResult As Integer) Handles mSpchGate.AddWordAsyncDone
       Try
 
         'If a new word was added to the system, set mfAddWord to
@@ -421,7 +421,7 @@ Partial Public Class Dictation
     ''' written on the form's thread.
     ''' </summary>
     Private Sub mSpchGate_PlaybackNoSpeech( _
-       ByVal lNextTimeStamp As Integer)
+       ByVal lNextTimeStamp As Integer) Handles mSpchGate.PlaybackNoSpeech
       ' Tells the user there is no more recorded audio at this point.
       Dim delg As New NoArgsDelegate(AddressOf SpchGatePlaybackNoSpeech)
       Me.BeginInvoke(delg)

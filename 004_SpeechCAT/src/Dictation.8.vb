@@ -260,7 +260,7 @@ Partial Public Class Dictation
 #Region " Captioning Event Handlers "
 
 	'Begin SpchGate Event Handlers
-	Private Sub mSpchGate_OpenCancel()
+	Private Sub mSpchGate_OpenCancel() Handles mSpchGate.OpenCancel
 		' Cancel button has been pressed.
 
 		Dim delegateHandleCancelButton As New BooleanDelegate(AddressOf HandleCancelButton)

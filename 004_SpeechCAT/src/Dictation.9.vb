@@ -11,7 +11,7 @@ Partial Public Class Dictation
     ''' from GetUtterance counts as failure and yields an empty string rather than whatever
     ''' GetUtterance may have left in sText.
     ''' </summary>
-    Private Sub mStream_OriginalTextRequest(ByVal iTimeStart As Integer, ByVal iTimeEnd As Integer, ByRef sText As String)
+    Private Sub mStream_OriginalTextRequest(ByVal iTimeStart As Integer, ByVal iTimeEnd As Integer, ByRef sText As String) Handles mStream.OriginalTextRequest
         Try
             If mSpchGate.GetUtterance(iTimeStart, sText) <> 0 Then
                 sText = ""

@@ -285,7 +285,7 @@ Partial Public Class JobEditor
     ''' characters and leaves a line break in their place. Only the insert path saves and restores
     ''' the user's selection.
     ''' </summary>
-    Private Sub mStream_TimeStamp(ByVal iPosition As Integer, ByVal iLength As Integer, ByVal fRemove As Boolean, ByVal sText As String)
+    Private Sub mStream_TimeStamp(ByVal iPosition As Integer, ByVal iLength As Integer, ByVal fRemove As Boolean, ByVal sText As String) Handles mStream.TimeStamp
         Try
             If Not fRemove Then
                 mTranscript.SaveSelection(-1)
@@ -723,7 +723,7 @@ Partial Public Class JobEditor
     ''' characters starting at iPosition + 1 are replaced. Text with no tab, or with an early tab,
     ''' is skipped, and the count does not advance.
     ''' </summary>
-    Private Sub mStream_Q(ByVal iPosition As Integer, ByVal iLength As Integer)
+    Private Sub mStream_Q(ByVal iPosition As Integer, ByVal iLength As Integer) Handles mStream.Q
         mTranscript.BeginUpdate()
 
         Dim n As Integer

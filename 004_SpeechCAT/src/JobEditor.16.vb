@@ -525,7 +525,7 @@ Partial Public Class JobEditor
     ''' Replaces the given span of the transcript with the page number as text. For example,
     ''' position 200, length 2 and page 7 replaces those two characters with "7".
     ''' </summary>
-    Private Sub mStream_UpdatePageNumber(iPosition As Integer, iLength As Integer, iPage As Integer)
+    Private Sub mStream_UpdatePageNumber(iPosition As Integer, iLength As Integer, iPage As Integer) Handles mStream.UpdatePageNumber
         Try
             mTranscript.SelectText(iPosition, iLength)
             mTranscript.SelectedText = iPage.ToString

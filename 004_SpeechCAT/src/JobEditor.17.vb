@@ -214,7 +214,7 @@ Partial Public Class JobEditor
 
             ' A separate stream object is loaded here; mStream, which supplies timestamps, is not
             ' touched.
-            Dim oStream As New UtteranceStreamLib.UtteranceStreamClass
+            Dim oStream As New UtteranceStreamLib.UtteranceStream
             oStream.Load(sPath, Nothing)
 
             Dim sText As String = ""

@@ -97,7 +97,7 @@ Partial Public Class JobEditor
     ''' Answers the stream's request for the page that holds a character position. It moves the
     ''' caret there, reads or computes the page, then puts the user's selection back.
     ''' </summary>
-    Private Sub mStream_PageNumberRequest(ByVal iPosition As Integer, ByRef piPage As Integer)
+    Private Sub mStream_PageNumberRequest(ByVal iPosition As Integer, ByRef piPage As Integer) Handles mStream.PageNumberRequest
         Dim iLine As Integer
         Try
             mTranscript.SaveSelection()
@@ -125,7 +125,7 @@ Partial Public Class JobEditor
     ''' EndUpdate always follows BeginUpdate even when the replace fails, so screen updates are not
     ''' left suspended.
     ''' </summary>
-    Private Sub mStream_ResolveConflict(ByVal iPosition As Integer, ByVal iLength As Integer, ByVal sText As String)
+    Private Sub mStream_ResolveConflict(ByVal iPosition As Integer, ByVal iLength As Integer, ByVal sText As String) Handles mStream.ResolveConflict_Event
         Try
             If gfLogState Then gLogger.Write("Resolve Conflict Event: " & iPosition.ToString & ", Length: " & iLength.ToString)
             mTranscript.BeginUpdate()
@@ -154,7 +154,7 @@ Partial Public Class JobEditor
     ''' Paints every range in the array with the correction colour. An empty array changes nothing,
     ''' and every element must be a range_t or the cast throws.
     ''' </summary>
-    Private Sub mStream_ToCorrectionColor(ByRef CorrectionRangeArray As Array)
+    Private Sub mStream_ToCorrectionColor(ByRef CorrectionRangeArray As Array) Handles mStream.ToCorrectionColor
         Dim objRange As UtteranceStreamLib.range_t
 
         Dim icounter As Integer
@@ -166,7 +166,7 @@ Partial Public Class JobEditor
     ''' <summary>
     ''' Paints the given span with the keyboard colour from the current display set.
     ''' </summary>
-    Private Sub mStream_ToKeyboardColor(ByVal iStart As Integer, ByVal iLength As Integer)
+    Private Sub mStream_ToKeyboardColor(ByVal iStart As Integer, ByVal iLength As Integer) Handles mStream.ToKeyboardColor
         mTranscript.TextColorChange(True, mDisplaySet.ColorKeyboard, iStart, iLength)
     End Sub
 

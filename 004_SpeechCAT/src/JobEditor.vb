@@ -311,7 +311,7 @@ Partial Public Class JobEditor
     ' Kepad Setup
     Private WithEvents mfrmKeyPadSetup As KeyPadSetup
 
-    Private WithEvents mfrmRealtimeSettings As RealtimeSettings
+    Protected WithEvents mfrmRealtimeSettings As RealtimeSettings
 
     ''' <summary>
     ''' This field is not WithEvents, so the test sender's events cannot reach Handles clauses on
@@ -321,13 +321,13 @@ Partial Public Class JobEditor
 
     Private WithEvents mfrmFindReplace As FindReplace
 
-    Private WithEvents mfrmCaptionCurrentPosition As CaptionCurrentPosition
+    Protected WithEvents mfrmCaptionCurrentPosition As CaptionCurrentPosition
 
-    Private WithEvents mfrmCaptionPreviewWindow As CaptionPreviewWindow
+    Protected WithEvents mfrmCaptionPreviewWindow As CaptionPreviewWindow
 
-    Private WithEvents mfrmCaptionStatusWindow As CaptionStatusWindow
+    Protected WithEvents mfrmCaptionStatusWindow As CaptionStatusWindow
 
-    Private WithEvents mfrmPhoneBook As PhoneBook
+    Protected WithEvents mfrmPhoneBook As PhoneBook
     ''' <summary>
     ''' msLastPhoneNumber and msLastDescription keep the most recent phone book values between uses
     ''' of the phone book window.
@@ -363,7 +363,7 @@ Partial Public Class JobEditor
     ''' <summary>
     ''' mFeedGovernor goes with timerFeedGovernor and mfUseFeedGovernor.
     ''' </summary>
-    Private WithEvents mFeedGovernor As FeedGovernor
+    Protected WithEvents mFeedGovernor As FeedGovernor
     ' Large Deletion Control
     Protected miLargeDeletionAmount As Integer
     Protected mfWarnOnLargeDeletions As Boolean
@@ -454,6 +454,7 @@ Partial Public Class JobEditor
     Friend WithEvents pnlNotes As Panel
     Friend WithEvents splitGarrozoAndNotes As Splitter
     Friend WithEvents pnlGarrozo As Panel
+    Friend WithEvents GarrozoUI As GarrozoUI
     Friend WithEvents splitMain As Splitter
     ''' <summary>
     ''' There is one UltraToolbarsDockArea for each edge, and all four belong with

@@ -30,16 +30,6 @@ Public Class RecordedDictation
     ''' </summary>
     Private mfRecordError As Boolean
 
-    ''' <summary>
-    ''' Passes the base gate straight through, so every SpchGate call in this class reaches the
-    ''' object that Dictation holds.
-    ''' </summary>
-    Protected Overrides ReadOnly Property mSpchGate() As SpchGateLib.SpchGate
-        Get
-            Return MyBase.mSpchGate
-        End Get
-    End Property
-
     '***************START HERE, CONSTRUCTOR FOR THE DICTATION
 
     Public Sub New(ByVal sFile As String, ByVal sTranscribeFile As String)
@@ -196,14 +186,14 @@ Public Class RecordedDictation
     ByRef fIsMarkerOrSpeaker As Boolean, ByRef MacroType As JobEditor.MacroType, ByRef iSpeakerNumber As Integer, _
     ByRef sSpeakerText As String, ByRef sNewPunct As String, ByRef sPreviousWord As String, ByRef iSelStart As Integer, _
     ByVal fCheckAddPunct As Boolean, ByVal iTime As Integer, ByRef sExtraText As String, ByRef fIsPeriod As Boolean, _
-    ByVal attributes As WordAttibutes)
+    ByVal attributes As WordAttibutes, ByRef PreNL As Boolean)
         ' The base class places the text first; it fills MacroType, sSpeakerText and
         ' iSpeakerNumber, which decide which marker is added here.
         Try
             ' All ByRef arguments are passed on, so values the base class changes are returned to
             ' the caller.
             MyBase.CheckReplaceText(sWord, sFile, fIsMacro, fIsMarkerOrSpeaker, MacroType, iSpeakerNumber, sSpeakerText, _
-                sNewPunct, sPreviousWord, iSelStart, fCheckAddPunct, iTime, sExtraText, fIsPeriod, attributes)
+                sNewPunct, sPreviousWord, iSelStart, fCheckAddPunct, iTime, sExtraText, fIsPeriod, attributes, PreNL)
 
             'Store time from SRE utterance in seconds.  Measure from the time of the utterance because dictation lag time will be off.
             'If UseSRETimesForDictatedMarkers is checked, pass this value to add.  Else, the value is set to -1 and the playback time is used.
@@ -696,7 +686,7 @@ Public Class RecordedDictation
     End Sub
 
     ' Handle the turning on of MIC_ON from SpchGate
-    Private Sub mSpchGate_MicOn()
+    Private Sub mSpchGate_MicOn() Handles mSpchGate.MicOn
         ' Builds a delegate to SpchGateMicOn.
         Dim dTellSRGateMicWentOn As NoArgsDelegate = New NoArgsDelegate(AddressOf SpchGateMicOn)
         ' BeginInvoke queues the work on the form's UI thread and returns at once, so the gate
@@ -705,7 +695,7 @@ Public Class RecordedDictation
     End Sub
 
     ' Handle a mic off from SpchGate
-    Private Sub mScphGate_MicOff()
+    Private Sub mScphGate_MicOff() Handles mSpchGate.MicOff
         ' Builds a delegate to SpchGateMicOff.
         Dim dTellSRGateMicWentOff As NoArgsDelegate = New NoArgsDelegate(AddressOf SpchGateMicOff)
         ' Queues SpchGateMicOff on the UI thread in the same way as mic-on.
@@ -777,7 +767,7 @@ Public Class RecordedDictation
     End Sub
 
     'Stop recording before attempting to save the Job
-    Public Overrides Function SaveJob(ByVal fRtfFileOnly As Boolean, ByVal fClosing As Boolean, ByVal fClearLastUtterance As Boolean, ByVal fAutoSave As Boolean) As Boolean
+    Public Overrides Function SaveJob(ByVal fRtfFileOnly As Boolean, ByVal fClosing As Boolean, ByVal fClearLastUtterance As Boolean, ByVal fAutoSave As Boolean, ByVal fFromUtteranceSummary As Boolean, ByVal fDoNotSaveSpeechFiles As Boolean) As Boolean
         ' Errors are logged and reported in the status bar.
         Try
             ' The recorder is stopped only when saving on close with a working Garrozo; autosaves
@@ -792,7 +782,7 @@ Public Class RecordedDictation
                 End If 'fclosing
             End If 'mfGarrozoOk
             ' The base save runs in every case.
-            MyBase.SaveJob(fRtfFileOnly, fClosing, fClearLastUtterance, fAutoSave)
+            MyBase.SaveJob(fRtfFileOnly, fClosing, fClearLastUtterance, fAutoSave, fFromUtteranceSummary, fDoNotSaveSpeechFiles)
         Catch ex As Exception
             ' Logs the failure.
             gLogger.WriteException(ex, "RecordedDictation", "SaveJob")
@@ -1013,7 +1003,7 @@ Public Class RecordedDictation
     ''' <summary>
     ''' Queues SetReadySRE on the UI thread when the gate loads a session.
     ''' </summary>
-    Private Sub mSpchGate_LoadSessionSuccess()
+    Private Sub mSpchGate_LoadSessionSuccess() Handles mSpchGate.LoadSessionSuccess
         ' Builds a delegate to SetReadySRE.
         Dim dTellSRGateLoadSessionSuccess As NoArgsDelegate = New NoArgsDelegate(AddressOf SetReadySRE)
         ' Queues it on the form's UI thread.
@@ -1021,7 +1011,7 @@ Public Class RecordedDictation
     End Sub
 
     'Handle a change to the vocabulary
-    Private Sub mSpchGate_TopicChanged(ByVal sNewTopic As String)
+    Private Sub mSpchGate_TopicChanged(ByVal sNewTopic As String) Handles mSpchGate.TopicChanged
         ' A topic change marks speech ready again by the same UI-thread route as a session load.
         Dim dTellSREmain As NoArgsDelegate = New NoArgsDelegate(AddressOf SetReadySRE)
         ' Queues it on the form's UI thread.

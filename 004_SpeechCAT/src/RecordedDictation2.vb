@@ -90,12 +90,6 @@ Public Class RecordedDictation2
   ''' </summary>
   Private miSecondsReadbackDelay As Integer
 
-  Protected Overrides ReadOnly Property mSpchGate() As SpchGateLib.SpchGate
-    Get
-      Return MyBase.mSpchGate
-    End Get
-  End Property
-
   Public Sub New(ByVal sFile As String, ByVal sTranscribeFile As String)
     MyBase.New(sFile, sTranscribeFile, True)
 
@@ -553,14 +547,14 @@ Public Class RecordedDictation2
     End Try
   End Sub
 
-  Private Sub mSpchGate_LoadSessionSuccess()
+  Private Sub mSpchGate_LoadSessionSuccess() Handles mSpchGate.LoadSessionSuccess
     ' BeginInvoke runs SetReadySRE on the form's thread, where toolbar changes belong, and returns
     ' without waiting. Both a loaded session and a topic change lead to the same ready signal.
     Dim DlgtleaseSRE As New NoArgsDelegate(AddressOf SetReadySRE)
     BeginInvoke(DlgtleaseSRE)
   End Sub
 
-  Private Sub mSpchGate_TopicChanged(ByVal sNewTopic As String)
+  Private Sub mSpchGate_TopicChanged(ByVal sNewTopic As String) Handles mSpchGate.TopicChanged
     Dim DlgtleaseSRE As New NoArgsDelegate(AddressOf SetReadySRE)
     BeginInvoke(DlgtleaseSRE)
   End Sub

@@ -546,7 +546,7 @@ Public Class RecordedDictationCart
         End Try
     End Sub
 
-    Private Sub mSpchGate_LoadSessionSuccess()
+    Private Sub mSpchGate_LoadSessionSuccess() Handles mSpchGate.LoadSessionSuccess
         ' BeginInvoke queues SetReadySRE on the form's thread, where the toolbar can be updated,
         ' without blocking the caller.
         Dim DoneLoadTopic As New NoArgsDelegate(AddressOf SetReadySRE)
@@ -554,21 +554,9 @@ Public Class RecordedDictationCart
 
     End Sub
 
-    Private Sub mSpchGate_TopicChanged(ByVal sNewTopic As String)
+    Private Sub mSpchGate_TopicChanged(ByVal sNewTopic As String) Handles mSpchGate.TopicChanged
         Dim DoneLoadTopic As New NoArgsDelegate(AddressOf SetReadySRE)
         Me.BeginInvoke(DoneLoadTopic)
     End Sub
-
-#Region " protected ReadOnly Property SpchGate"
-
-    Protected Overrides ReadOnly Property mSpchGate() As SpchGateLib.SpchGate
-        Get
-            ' The check runs only in debug builds; release builds return whatever the base holds.
-            Debug.Assert(Not MyBase.mSpchGate Is Nothing)
-            Return MyBase.mSpchGate
-        End Get
-    End Property
-
-#End Region
 
 End Class

@@ -378,13 +378,13 @@ Public Class RecordedNotelessDictation
     ''' Speech engine events are not assumed to arrive on the UI thread, so the work is queued
     ''' with BeginInvoke and runs later without blocking the sender.
     ''' </summary>
-    Private Sub mSpchGate_MicOn()
+    Private Sub mSpchGate_MicOn() Handles mSpchGate.MicOn
         Dim d As New NoArgsDelegate(AddressOf SpchGateMicOn)
 
         Me.BeginInvoke(d)
     End Sub
 
-    Private Sub mSpchGate_MicOff()
+    Private Sub mSpchGate_MicOff() Handles mSpchGate.MicOff
         Dim d As New NoArgsDelegate(AddressOf SpchGateMicOff)
 
         Me.BeginInvoke(d)
@@ -433,14 +433,14 @@ Public Class RecordedNotelessDictation
     ''' job. It is skipped when Garrozo failed to initialize, and for saves that are not
     ''' closing.
     ''' </summary>
-    Public Overrides Function SaveJob(ByVal fRtfFileOnly As Boolean, ByVal fClosing As Boolean, ByVal fClearLastUtterance As Boolean, ByVal fAutoSave As Boolean) As Boolean
+    Public Overrides Function SaveJob(ByVal fRtfFileOnly As Boolean, ByVal fClosing As Boolean, ByVal fClearLastUtterance As Boolean, ByVal fAutoSave As Boolean, ByVal fFromUtteranceSummary As Boolean, ByVal fDoNotSaveSpeechFiles As Boolean) As Boolean
         Try
             If mfGarrozoOk Then
                 'If we are closing, it is possible that we are stopped or paused and the options changed.
                 If fClosing AndAlso Me.GarrozoUI.Recording Then Me.GarrozoUI.RecordStop()
             End If
 
-            MyBase.SaveJob(fRtfFileOnly, fClosing, fClearLastUtterance, fAutoSave)
+            MyBase.SaveJob(fRtfFileOnly, fClosing, fClearLastUtterance, fAutoSave, fFromUtteranceSummary, fDoNotSaveSpeechFiles)
         Catch ex As Exception
             gLogger.WriteException(ex, "RecordedDictation", "SaveJob")
             mStatus.ErrorMsg("There was a problem stopping recording to save the job.")
@@ -517,13 +517,13 @@ Public Class RecordedNotelessDictation
     ''' <summary>
     ''' Both a successful session load and a topic change queue SetReadySRE in the same way.
     ''' </summary>
-    Private Sub mSpchGate_LoadSessionSuccess()
+    Private Sub mSpchGate_LoadSessionSuccess() Handles mSpchGate.LoadSessionSuccess
         Dim d As New NoArgsDelegate(AddressOf SetReadySRE)
 
         Me.BeginInvoke(d)
     End Sub
 
-    Private Sub mSpchGate_TopicChanged(ByVal sNewTopic As System.String)
+    Private Sub mSpchGate_TopicChanged(ByVal sNewTopic As System.String) Handles mSpchGate.TopicChanged
         Dim d As New NoArgsDelegate(AddressOf SetReadySRE)
 
         Me.BeginInvoke(d)
