@@ -49,7 +49,7 @@ Public Class FSTextBlocksEditor
                 ts = CType(.Items.Add("Replacement Fields"), ToolStripMenuItem)
 
                 For i As Int32 = 0 To mStyle.ReplacementFieldCount - 1
-                    ts.DropDownItems.Add(mStyle.ReplacementFieldName(i), Nothing, AddressOf Me.itemclick)
+                    ts.DropDownItems.Add(mStyle(i), Nothing, AddressOf Me.itemclick)
                 Next
 
 

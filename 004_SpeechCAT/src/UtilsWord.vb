@@ -37,4 +37,40 @@ Module UtilsWord
         End Try
     End Function  'KillExtraDocuments
 
+    ''' <summary>
+    ''' Stands in for Visual Basic's CreateObject, whose COM activation the Mono run-time lacks: it
+    ''' makes the class whose ProgId attribute or full name is sProgId, from the program's loaded
+    ''' assemblies or the dlls beside the program (where the Word and WordPerfect stand-ins sit).
+    ''' When none has it, Visual Basic's own CreateObject is asked.
+    ''' </summary>
+    Function CreateObject(ByVal sProgId As String) As Object
+        Dim lAssemblies As New List(Of Reflection.Assembly)(AppDomain.CurrentDomain.GetAssemblies())
+        For Each sDll As String In IO.Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.dll")
+            Try
+                lAssemblies.Add(Reflection.Assembly.LoadFrom(sDll))
+            Catch ex As Exception
+                ' not an assembly this program can load
+            End Try
+        Next
+        For Each oAssembly As Reflection.Assembly In lAssemblies
+            Dim aTypes() As Type
+            Try
+                aTypes = oAssembly.GetTypes()
+            Catch ex As Reflection.ReflectionTypeLoadException
+                aTypes = ex.Types
+            Catch ex As Exception
+                Continue For
+            End Try
+            For Each oType As Type In aTypes
+                If oType Is Nothing OrElse oType.IsAbstract Then Continue For
+                Dim aProgIds() As Object = oType.GetCustomAttributes(GetType(Runtime.InteropServices.ProgIdAttribute), False)
+                If String.Equals(oType.FullName, sProgId, StringComparison.OrdinalIgnoreCase) OrElse _
+                        (aProgIds.Length > 0 AndAlso String.Equals(CType(aProgIds(0), Runtime.InteropServices.ProgIdAttribute).Value, sProgId, StringComparison.OrdinalIgnoreCase)) Then
+                    Return Activator.CreateInstance(oType)
+                End If
+            Next
+        Next
+        Return Interaction.CreateObject(sProgId)
+    End Function
+
 End Module
