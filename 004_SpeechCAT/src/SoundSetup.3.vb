@@ -70,7 +70,7 @@ Partial Public Class SoundSetup
                     mcboWaveIns(iControl).SelectedIndex = WaveInIndex(mcboWaveIns(iControl), .WaveIn(iChannel), fDeviceNotFound)
                     mlblDeviceNotFound(iControl).Visible = fDeviceNotFound
                     mtbVolume(iControl).Value = .LeftVolume(iChannel)
-                    mtbGain(iControl).Value = .Gain(iChannel)
+                    mtbGain(iControl).Value = .LeftGain(iChannel)
                     ' A track counts as stereo when its format text contains "STEREO" in any case.
                     ' SaveDevices uses the same test when it writes the track.
                     If InStr(.Format(iChannel).ToUpper, "STEREO") > 0 Then
@@ -319,7 +319,7 @@ Partial Public Class SoundSetup
                     .WaveIn(iRecorderTrack) = mcboWaveIns.Item(iGuiTrack).Text
                     .Format(iRecorderTrack) = mcboFormats.Item(iGuiTrack).Text
                     .LeftVolume(iRecorderTrack) = mtbVolume.Item(iGuiTrack).Value
-                    .Gain(iRecorderTrack) = mtbGain.Item(iGuiTrack).Value
+                    .LeftGain(iRecorderTrack) = mtbGain.Item(iGuiTrack).Value
                     ' The right volume and gain come from the partner channel. The loop counter is
                     ' bumped so that the partner is not written again as a track of its own.
                     If fStereo Then

@@ -380,6 +380,8 @@ Public Class SoundSetupPersist
                             ' Stereo tracks are named "left / right" from this channel and the
                             ' next.
                             GarrozoObject.Name(lTrackCount) = SetupPersist.Name(count, lSoundSetupIndex) & " / " & SetupPersist.Name(count, lSoundSetupIndex + 1)
+                        Else
+                            GarrozoObject.Name(lTrackCount) = SetupPersist.Name(count, lSoundSetupIndex)
                         End If
                         ' Wave-in, type, format, gain and volume come from the current channel,
                         ' which is the left half for a stereo pair.
