@@ -247,9 +247,9 @@ Public Class AddRealtimeRules
                 If PhraseArray IsNot Nothing Then
                     'Check u&r Phrase Replacements
                     For n = 0 To PhraseArray.GetUpperBound(0)
-                        If PhraseArray(n).hx.StartsWith(txtLHS.Text) AndAlso txtLHS.Text <> "" AndAlso txtLHS.Text <> PhraseArray(n).hx Then
-                            mStatus.WarningMsg(txtLHS.Text & " overlaps " & PhraseArray(n).hx & " and may conflict during translation, please include " & txtLHS.Text & " in the Unless Clause of the " & PhraseArray(n).hx & " rule")
-                        ElseIf txtLHS.Text = PhraseArray(n).hx Then
+                        If PhraseArray(n).PhraseText.StartsWith(txtLHS.Text) AndAlso txtLHS.Text <> "" AndAlso txtLHS.Text <> PhraseArray(n).PhraseText Then
+                            mStatus.WarningMsg(txtLHS.Text & " overlaps " & PhraseArray(n).PhraseText & " and may conflict during translation, please include " & txtLHS.Text & " in the Unless Clause of the " & PhraseArray(n).PhraseText & " rule")
+                        ElseIf txtLHS.Text = PhraseArray(n).PhraseText Then
                             mStatus.ErrorMsg("A phrase replacement rule already exists for " & txtLHS.Text)
                         End If
                     Next n

@@ -342,7 +342,7 @@ Partial Public Class ApplicationOptions
 
         If e.NewCheckState = CheckState.Checked Then
 
-            If GetPassword() = False Then
+            If ApplicationOptionsDTLite.GetPassword() = False Then
 
                 e.NewCheckState = CheckState.Unchecked
 

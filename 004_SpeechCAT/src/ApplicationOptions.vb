@@ -30,4 +30,60 @@ Partial Public Class ApplicationOptions
         MyBase.Dispose(disposing)
     End Sub
 
+    ''' <summary>
+    ''' The data the installer leaves in its base folder (C:\ProgramData\BririZoBase\ on Windows):
+    ''' Save holds the data folder as shipped, and each "name.lnk.save" is a program shortcut.
+    ''' </summary>
+    Private Shared Function InstallBase() As String
+        Return AddTrailingSlash(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "BririZoBase"))
+    End Function
+
+    ''' <summary>
+    ''' Puts the shipped copy of a case or style back over the one in its data folder.
+    ''' </summary>
+    Private Sub ReloadShipped(ByVal sFolder As String, ByVal sFile As String, ByVal sDestinationPath As String, ByVal sWhat As String)
+        Try
+            Dim sSource As String = FindFile(InstallBase() & "Save" & IO.Path.DirectorySeparatorChar & sFolder, sFile)
+            If sSource = "" Then
+                mStatus.ErrorMsg("The installed " & sWhat & " wasn't found.")
+            ElseIf SafeCopyFile(sSource, sDestinationPath & sFile, True) Then
+                mStatus.GoodMsg("The " & sWhat & " was reloaded.")
+            Else
+                mStatus.ErrorMsg("The " & sWhat & " couldn't be reloaded.")
+            End If
+        Catch ex As Exception
+            gLogger.WriteException(ex, "ApplicationOptions", "ReloadShipped")
+        End Try
+    End Sub
+
+    Private Sub ReloadNoneCase()
+        ReloadShipped("Case", "None.case", gProduct.PathCase, "None " & gOptions.CaseIsCalled)
+    End Sub
+
+    Private Sub ReloadBasicStyle()
+        ReloadShipped("Style", "Basic.style", gProduct.PathStyle, "Basic " & gOptions.StyleIsCalled)
+    End Sub
+
+    ''' <summary>
+    ''' Puts the program shortcuts the installer keeps on the desktop again.
+    ''' </summary>
+    Private Sub CreateDesktopShortcuts()
+        Try
+            Dim sDesktop As String = AddTrailingSlash(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
+            Dim iCount As Integer
+            If IO.Directory.Exists(InstallBase()) Then
+                For Each sSaved As String In IO.Directory.GetFiles(InstallBase(), "*.lnk.save")
+                    If SafeCopyFile(sSaved, sDesktop & IO.Path.GetFileNameWithoutExtension(sSaved), True) Then iCount += 1
+                Next
+            End If
+            If iCount = 0 Then
+                mStatus.ErrorMsg("No shortcuts were created.")
+            Else
+                mStatus.GoodMsg(iCount & " shortcut(s) created on the desktop.")
+            End If
+        Catch ex As Exception
+            gLogger.WriteException(ex, "ApplicationOptions", "CreateDesktopShortcuts")
+        End Try
+    End Sub
+
 End Class

@@ -364,7 +364,7 @@ Partial Public Class ApplicationOptionsCART
     Private Sub chk_ValidateCheckState(ByVal sender As Object, ByVal e As Infragistics.Win.ValidateCheckStateEventArgs) Handles chkGrowProgramLog.ValidateCheckState
 
         If e.NewCheckState = CheckState.Checked Then
-            If GetPassword() = False Then e.NewCheckState = CheckState.Unchecked
+            If ApplicationOptionsDTLite.GetPassword() = False Then e.NewCheckState = CheckState.Unchecked
         End If
 
     End Sub

@@ -185,7 +185,8 @@ chkGrowRecorderLog.ValidateCheckState
 
     'Gets password from user and compares it with the running password.
     '  If there is a match return True, else return False
-    Private Function GetPassword() As Boolean
+    ' The other editions' options dialogs ask for the same support password through it.
+    Friend Shared Function GetPassword() As Boolean
         Try
             Dim pg As New PasswordGenerator()
             ' The support password is typed into a PromptText dialog and read back from

@@ -3,6 +3,14 @@ Imports Infragistics.Win.UltraWinGrid
 Partial Public Class CaseMgr
     Inherits FileMgr
 
+    ''' <summary>
+    ''' Where a tool goes: eRight is the Main toolbar (index 0), where the other managers add
+    ''' their Delete and Copy tools.
+    ''' </summary>
+    Private Enum ToolLocation
+        eRight = 0
+    End Enum
+
     Private mCases() As ASCase
     Private miCount As Integer
     Private msStyle As String       'style of first case

@@ -44,9 +44,9 @@ Public MustInherit Class Database
 
         Try
             ' which file to load, initial or backup
-            If File.Exists(msFile) Then
+            If IO.File.Exists(msFile) Then
                 lsFile = msFile
-            ElseIf File.Exists(msFileBackup) Then
+            ElseIf IO.File.Exists(msFileBackup) Then
                 lsFile = msFileBackup
             Else
                 gLogger.Write("Database not created")
@@ -112,11 +112,11 @@ Public MustInherit Class Database
             ' only save if dirty
             If Not mfDirty Then Exit Sub
 
-            If File.Exists(msFile) Then
+            If IO.File.Exists(msFile) Then
                 ' The previous backup is dropped and the current file becomes the backup before
                 ' the new one is written, so at most one older copy is kept.
-                If File.Exists(msFileBackup) Then SafeDelete(msFileBackup)
-                File.Move(msFile, msFileBackup)
+                If IO.File.Exists(msFileBackup) Then SafeDelete(msFileBackup)
+                IO.File.Move(msFile, msFileBackup)
             End If
 
             WriteData(msFile)

@@ -45,7 +45,7 @@ Public Class PromptConfig
             ReDim msConfigurations(.ConfigurationCount - 1)
             Dim x As Integer
             For x = 0 To .ConfigurationCount - 1
-                msConfigurations(x) = .Item(x)
+                msConfigurations(x) = .ConfigurationName(x)
             Next
         End With
         lstConfiguration.DataSource = msConfigurations

@@ -109,7 +109,7 @@ Public Class PromptSetName
     Public ReadOnly Property Success() As Boolean
         Get
             Try
-                Success = File.Exists(msTestFile)
+                Success = IO.File.Exists(msTestFile)
             Catch ex As Exception
                 gLogger.WriteException(ex, "PromptSetName", "Success")
             End Try
@@ -150,7 +150,7 @@ Public Class PromptSetName
         ' Refresh paints the wait message before the existence check runs, so the user sees it
         ' while the drive is read.
         mStatus.Refresh()
-        If Not File.Exists(msTestFile) Then
+        If Not IO.File.Exists(msTestFile) Then
             Me.Cursor = Cursors.Default
             mStatus.AttentionMsg("Please put in the disk containing the Set Name: " & lblSetName.Text & " into Drive " & cboDrive.Text & ".  If the disk is already in the drive, please wait a moment for the drive to access and try again.")
         Else
@@ -172,42 +172,42 @@ Public Class PromptSetName
         ' up to their counts, and every other index is treated as holding a single file.
         For iFile = 0 To 21
             Select Case iFile
-                Case Job.SCATFileType.SCATFileTypeWave
+                Case Job.SCATFileType.Wave
                     For iIndex = 0 To mJob.WaveFileCount - 1
                         ' UpdatePath takes its argument ByRef, so where FileByType is a writable
                         ' property Visual Basic assigns the changed path back through it;
                         ' otherwise the job keeps the old path.
                         UpdatePath(mJob.FileByType(iFile, iIndex))
                     Next
-                Case Job.SCATFileType.SCATFileTypeAcquired
+                Case Job.SCATFileType.Acquired
                     For iIndex = 0 To mJob.AcquiredFileCount - 1
                         UpdatePath(mJob.FileByType(iFile, iIndex))
                     Next
-                Case Job.SCATFileType.SCATFileTypeOther
+                Case Job.SCATFileType.OtherAcquired
                     For iIndex = 0 To mJob.OtherFileCount - 1
                         UpdatePath(mJob.FileByType(iFile, iIndex))
                     Next
-                Case Job.SCATFileType.SCATFileTypeDocument
+                Case Job.SCATFileType.HiddenRichText
                     For iIndex = 0 To mJob.HiddenRichTextFileCount - 1
                         UpdatePath(mJob.FileByType(iFile, iIndex))
                     Next
-                Case Job.SCATFileType.SCATFileTypeHidden
+                Case Job.SCATFileType.HiddenWave
                     For iIndex = 0 To mJob.HiddenSoundFileCount - 1
                         UpdatePath(mJob.FileByType(iFile, iIndex))
                     Next
-                Case Job.SCATFileType.SCATFileTypeHiddenLog
+                Case Job.SCATFileType.HiddenStream
                     For iIndex = 0 To mJob.HiddenRichTextFileCount - 1
                         UpdatePath(mJob.FileByType(iFile, iIndex))
                     Next
-                Case Job.SCATFileType.SCATFileTypeSaveDocText
+                Case Job.SCATFileType.HiddenAWL
                     For iIndex = 0 To mJob.HiddenRichTextFileCount - 1
                         UpdatePath(mJob.FileByType(iFile, iIndex))
                     Next
-                Case Job.SCATFileType.SCATFileTypeSaveLogText
+                Case Job.SCATFileType.HiddenVoice
                     For iIndex = 0 To mJob.HiddenRichTextFileCount - 1
                         UpdatePath(mJob.FileByType(iFile, iIndex))
                     Next
-                Case Job.SCATFileType.SCATFileTypeHiddenPresent
+                Case Job.SCATFileType.HiddenPresent
                     For iIndex = 0 To mJob.HiddenPresentFileCount - 1
                         UpdatePath(mJob.FileByType(iFile, iIndex))
                     Next
@@ -260,8 +260,8 @@ Public Class PromptSetName
             ' sPath is ByVal, so the caller's folder is unchanged; only msTestFile takes the
             ' combined path when the file is found, which keeps Success true afterwards.
             sPath = AddTrailingSlash(sPath) & msTestFile.Substring(iIndex + 1)
-            If File.Exists(sPath) Then msTestFile = sPath
-            Return File.Exists(sPath)
+            If IO.File.Exists(sPath) Then msTestFile = sPath
+            Return IO.File.Exists(sPath)
         End If
     End Function
 
@@ -275,39 +275,39 @@ Public Class PromptSetName
                 Dim iFile As Integer
                 For iFile = 0 To 21
                     Select Case iFile
-                        Case Job.SCATFileType.SCATFileTypeWave
+                        Case Job.SCATFileType.Wave
                             For iIndex = 0 To mJob.WaveFileCount - 1
                                 UpdatePath2(mJob.FileByType(iFile, iIndex), sPath)
                             Next
-                        Case Job.SCATFileType.SCATFileTypeAcquired
+                        Case Job.SCATFileType.Acquired
                             For iIndex = 0 To mJob.AcquiredFileCount - 1
                                 UpdatePath2(mJob.FileByType(iFile, iIndex), sPath)
                             Next
-                        Case Job.SCATFileType.SCATFileTypeOther
+                        Case Job.SCATFileType.OtherAcquired
                             For iIndex = 0 To mJob.OtherFileCount - 1
                                 UpdatePath2(mJob.FileByType(iFile, iIndex), sPath)
                             Next
-                        Case Job.SCATFileType.SCATFileTypeDocument
+                        Case Job.SCATFileType.HiddenRichText
                             For iIndex = 0 To mJob.HiddenRichTextFileCount - 1
                                 UpdatePath2(mJob.FileByType(iFile, iIndex), sPath)
                             Next
-                        Case Job.SCATFileType.SCATFileTypeHidden
+                        Case Job.SCATFileType.HiddenWave
                             For iIndex = 0 To mJob.HiddenSoundFileCount - 1
                                 UpdatePath2(mJob.FileByType(iFile, iIndex), sPath)
                             Next
-                        Case Job.SCATFileType.SCATFileTypeHiddenLog
+                        Case Job.SCATFileType.HiddenStream
                             For iIndex = 0 To mJob.HiddenRichTextFileCount - 1
                                 UpdatePath2(mJob.FileByType(iFile, iIndex), sPath)
                             Next
-                        Case Job.SCATFileType.SCATFileTypeSaveDocText
+                        Case Job.SCATFileType.HiddenAWL
                             For iIndex = 0 To mJob.HiddenRichTextFileCount - 1
                                 UpdatePath2(mJob.FileByType(iFile, iIndex), sPath)
                             Next
-                        Case Job.SCATFileType.SCATFileTypeSaveLogText
+                        Case Job.SCATFileType.HiddenVoice
                             For iIndex = 0 To mJob.HiddenRichTextFileCount - 1
                                 UpdatePath2(mJob.FileByType(iFile, iIndex), sPath)
                             Next
-                        Case Job.SCATFileType.SCATFileTypeHiddenPresent
+                        Case Job.SCATFileType.HiddenPresent
                             For iIndex = 0 To mJob.HiddenPresentFileCount - 1
                                 UpdatePath2(mJob.FileByType(iFile, iIndex), sPath)
                             Next

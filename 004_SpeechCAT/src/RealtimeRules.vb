@@ -48,7 +48,7 @@ Public Class RealtimeRules
             If Not (fileName Is Nothing) Then
                 ' A missing file is first created holding a single line break, so there is always
                 ' an existing file to open.
-                If Not File.Exists(fileName) Then Utils.StringToTextFile(vbCrLf, fileName)
+                If Not IO.File.Exists(fileName) Then Utils.StringToTextFile(vbCrLf, fileName)
                 Utils.ShowInNotepad(fileName, mStatus)
             End If
         Catch ex As Exception
@@ -74,7 +74,7 @@ Public Class RealtimeRules
                     fileName = RealtimeRulesPanel.GenerateFileName(RealtimeRulesPanel.RuleLocation.ViewCART, Nothing, True, Nothing)
             End Select
             If Not (fileName Is Nothing) Then
-                If Not File.Exists(fileName) Then Utils.StringToTextFile(vbCrLf, fileName)
+                If Not IO.File.Exists(fileName) Then Utils.StringToTextFile(vbCrLf, fileName)
                 Utils.ShowInNotepad(fileName, mStatus)
             End If
         Catch ex As Exception

@@ -447,7 +447,7 @@ Public Class RealtimeRulesPanel
             Dim fields() As String = Nothing
             Dim rules() As Rule = Nothing
 
-            If File.Exists(sPhrases) = True Then
+            If IO.File.Exists(sPhrases) = True Then
                 ' Lines are split on CR and a leading LF is stripped, so both CRLF and bare CR
                 ' endings parse. Only lines with at least two "|" fields become rules.
                 rgs = Utils.TextFileToString(sPhrases).Split(ControlChars.Cr)
@@ -466,7 +466,7 @@ Public Class RealtimeRulesPanel
                 Next
             End If
 
-            If File.Exists(sWords) = True Then
+            If IO.File.Exists(sWords) = True Then
                 rgs = Utils.TextFileToString(sWords).Split(ControlChars.Cr)
                 If rules Is Nothing Then
                     ReDim rules(rgs.GetUpperBound(0))
@@ -613,7 +613,7 @@ Public Class RealtimeRulesPanel
     Public Shared Sub DeleteRule(ByVal sRule As String, ByVal sFile As String)
         Try
 
-            If File.Exists(sFile) = False Then Exit Sub
+            If IO.File.Exists(sFile) = False Then Exit Sub
             Dim s As String = Utils.TextFileToString(sFile)
             Dim rgs() As String = Nothing
             Dim fields() As String = Nothing
@@ -683,7 +683,7 @@ Public Class RealtimeRulesPanel
                 Exit Sub
             End If
             Dim sFile As String = IIf(rrpNew.IsPhraseReplacement, sPhrases, sWords)
-            If File.Exists(sFile) = False Then Exit Sub
+            If IO.File.Exists(sFile) = False Then Exit Sub
             Dim s As String = Utils.TextFileToString(sFile)
             Dim rgs() As String = Nothing
             Dim fields() As String = Nothing

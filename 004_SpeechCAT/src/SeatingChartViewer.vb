@@ -47,12 +47,12 @@ Private Sub pnlMain_MouseClick(ByVal sender As System.Object, ByVal e As System.
 		If s Is Nothing = False Then
 			If s.Type = Seat.SeatType.Speaker Then
 				Dim index As Integer = s.Number - 1
-				Dim sName As String = mJob.get_Speakers(index)
+				Dim sName As String = mJob.Speakers(index)
 
 				RaiseEvent SpeakerClick(index, sName)
 			ElseIf s.Type = Seat.SeatType.Untranslate Then
 				Dim index As Integer = s.Number - 1
-				Dim sUntrans As SpeakerUntrans = mJob.get_Untranslates(index)
+				Dim sUntrans As String = mJob.Untranslates(index)
 
 				RaiseEvent UntranslateClick(index, s.Text)
 			End If

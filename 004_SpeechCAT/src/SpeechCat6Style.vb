@@ -35,7 +35,7 @@ Public Class SpeechCat6Style
 
         ' fileList is filled by this call, and both arrays below are sized from it, so index i
         ' refers to the same file in all three.
-        GetFileList(gProduct.PathStyle, "style", fileList, True)
+        Sharp.FileUtils.GetFileList(gProduct.PathStyle, "style", fileList, True)
         ReDim styleList(fileList.Length - 1)
         ReDim mScatStyles(fileList.Length - 1)
         For i = 0 To fileList.Length - 1

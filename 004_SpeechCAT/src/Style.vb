@@ -721,7 +721,7 @@ Public Class Style
     ''' naming the property. Any other Default property added to the class would conflict with
     ''' it.
     ''' </summary>
-    Default Public Property ReplacementFieldName(ByVal iIndex As Integer) As String
+    Default Public Property ReplacementField(ByVal iIndex As Integer) As String
         Get
             Dim sVal As String = ""
             Me.mIni.Section = "Replacement Field"
@@ -740,7 +740,7 @@ Public Class Style
 
     ''' <summary>
     ''' The flag for field iIndex is stored as UseReplacementField followed by the number, so
-    ''' index 0 gives UseReplacementField0. It refers to the same field as ReplacementFieldName
+    ''' index 0 gives UseReplacementField0. It refers to the same field as ReplacementField
     ''' only when both are called with the same index.
     ''' </summary>
     Public Property UseReplacementField(ByVal iIndex As Integer) As Boolean

@@ -350,9 +350,9 @@ Partial Public Class StyleEditor
                 ' first file found is written back into the style. If neither exists, the path
                 ' stays empty.
                 If (.OtherWordProcessor = "") Then
-                    If File.Exists("C:\Program Files\Corel\WordPerfect Office 2000\programs\wpwin9.exe") Then
+                    If IO.File.Exists("C:\Program Files\Corel\WordPerfect Office 2000\programs\wpwin9.exe") Then
                         .OtherWordProcessor = "C:\Program Files\Corel\WordPerfect Office 2000\programs\wpwin9.exe"
-                    ElseIf File.Exists("C:\Program Files\Corel\WordPerfect Office 2000\programs\wpwin8.exe") Then
+                    ElseIf IO.File.Exists("C:\Program Files\Corel\WordPerfect Office 2000\programs\wpwin8.exe") Then
                         .OtherWordProcessor = "C:\Program Files\Corel\WordPerfect Office 2000\programs\wpwin8.exe"
                     End If
                 End If

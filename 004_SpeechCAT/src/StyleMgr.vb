@@ -209,7 +209,7 @@ Public Class StyleMgr
                     '
                     ' Ask if you want to do it...
                     '
-                    If MsgBox("The Style Titled: " & oStyle.Title & " will be deleted.  Are you sure?", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Delete This Style?") = MsgBoxResult.Cancel Then Exit Sub
+                    If MsgBox("The Style Titled: " & oStyle.Title & " will be deleted.  Are you sure?", MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "Delete This Style?") = MsgBoxResult.Cancel Then Exit Sub
 
                     '
                     ' Check for cases referencing this style...
@@ -245,7 +245,7 @@ Public Class StyleMgr
                         ' Check results...
                         '
                         If sUsedBy.Length > 0 Then
-                            If MsgBox("This " & gOptions.StyleIsCalled & " is referenced.  Would you like to delete it anyway?  It is used by the following " & gOptions.CaseIsCalled & "(s):" & sUsedBy, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, gOptions.CaseIsCalled & "(s) Are Using This " & gOptions.StyleIsCalled) = MsgBoxResult.No Then Exit Sub
+                            If MsgBox("This " & gOptions.StyleIsCalled & " is referenced.  Would you like to delete it anyway?  It is used by the following " & gOptions.CaseIsCalled & "(s):" & sUsedBy, MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, gOptions.CaseIsCalled & "(s) Are Using This " & gOptions.StyleIsCalled) = MsgBoxResult.No Then Exit Sub
                         End If
 
                     End If
@@ -284,7 +284,7 @@ Public Class StyleMgr
 
                     Dim sOtherStyles As String = Nothing
 
-                    If bIncludesToDelete AndAlso MsgBox("The Style: " & oStyle.Title & " uses the following files:" & ControlChars.NewLine & ControlChars.NewLine & sIncludesToDelete & sIncludesInUse & sIncludesWordList & "Would you like to delete these files as well?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
+                    If bIncludesToDelete AndAlso MsgBox("The Style: " & oStyle.Title & " uses the following files:" & ControlChars.NewLine & ControlChars.NewLine & sIncludesToDelete & sIncludesInUse & sIncludesWordList & "Would you like to delete these files as well?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
 
                         bDeleteIncludes = True
 

@@ -80,7 +80,7 @@ Public Class StyleSet
     ReadOnly Property Created() As String
         Get
             Try
-                Created = Format(File.GetCreationTime(mUnzip.File), gsFormatString)
+                Created = Format(IO.File.GetCreationTime(mUnzip.File), gsFormatString)
             Catch ex As Exception
                 Created = ""
             End Try
