@@ -131,8 +131,11 @@ Public Class MultiTrackRecorder
     ''' Plays through the VLC control, and shows on lblDiskTime how long the drive can still record.
     ''' </summary>
     Sub New(ByVal VLC As AxAXVLC.AxVLCPlugin2, ByVal timerPlayback As Timer, ByVal lblPlayTime As Label, ByVal lblRecordTime As Label, ByVal lblPlaying As Label, ByVal lblRecording As Label, ByVal lblDiskTime As Label)
-        Me.New(timerPlayback, lblPlayTime, lblRecordTime, lblPlaying, lblRecording)
+        MyBase.New()
+        ' Only one player may hold the timer, since each one handles its ticks.
         _playback = New PlaybackVLC(VLC, timerPlayback, lblPlayTime, lblPlaying)
+        _lblRecordTime = lblRecordTime
+        _lblRecording = lblRecording
         _lblDiskTime = lblDiskTime
     End Sub
 
