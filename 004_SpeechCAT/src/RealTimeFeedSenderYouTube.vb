@@ -13,12 +13,19 @@ Public Class RealTimeFeedSenderYouTube : Inherits RealTimeFeedSender
     End Sub
 
 
+    ''' <summary>
+    ''' A post needs no open link: the sender counts as connected once it has its address, so the
+    ''' job's caption text reaches Send, and SetOptions marks it a captioning feed for the preview.
+    ''' </summary>
     Public Overrides Function Connect() As Boolean
-        Return False
+        mfConnected = True
+        SetOptions()
+        Return True
     End Function
 
 
     Public Overrides Sub Disconnect()
+        mfConnected = False
     End Sub
 
 
