@@ -968,10 +968,11 @@ Public Class MediaController
   End Sub
 
   ''' <summary>
-  ''' Sets one channel's volume from the dialog. If it is the active channel, the bar is moved too,
-  ''' and its ValueChanged handler writes the same value again.
+  ''' Sets one channel's volume from the dialog, which numbers the channels from 1. If it is the
+  ''' active channel, the bar is moved too, and its ValueChanged handler writes the same value again.
   ''' </summary>
   Private Sub VolumeChanged(ByVal iChannel As Integer, ByVal iValue As Integer)
+    iChannel -= 1
     mPlayback(iChannel).Volume = iValue
     If iChannel = Me.miChannel Then
       tbVolume.Value = iValue

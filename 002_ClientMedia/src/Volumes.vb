@@ -16,7 +16,7 @@ Partial Public Class Volumes
         'Set initial values and tooltips
         For i As Integer = 0 To sChannelNames.GetUpperBound(0)
             ' Only named channels get enabled; the rest stay disabled. Allows at most nine names,
-            ' and iVolumes needs as many entries, each within -10000 to 0.
+            ' and iVolumes needs as many entries, each within 0 to 100.
             ToolTip.SetToolTip(mtbVolume(i), sChannelNames(i))
             With mtbVolume(i)
                 .Enabled = True

@@ -1,0 +1,147 @@
+Imports ClientMedia
+Imports AxWMPLib
+
+''' <summary>
+''' Each test starts the program on a copy of the sample case (two tracks of 3 and 4 seconds and a
+''' short transcript) and does what its user does in the windows that open.
+''' </summary>
+Public Class ViewerTests
+
+    <Fact>
+    Public Sub StartOnCaseFolderShowsItsTranscriptReadOnlyWithTheAudioTools()
+        Run(SampleFolder(),
+            OnViewer(Sub(v)
+                         Assert.Equal("Sample Hearing", v.Text)
+                         Assert.Contains("A.  Jane Sample.", v.txtWords.Lines)
+                         Assert.True(v.txtWords.ReadOnly)
+                         Assert.Equal({"Switch Channel", "Stop", "Rewind", "Pause", "Play", "Fast Forward", "Volume Up",
+                                       "Volume Down", "Minimize Volume", "Find", "About"}, ToolCaptions(v))
+                         v.Close()
+                     End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub StartWithoutCaseFolderSaysTheDataWasNotFoundAndEnds()
+        Dim sFolder As String = NewRoot()
+        Directory.CreateDirectory(Path.Combine(sFolder, "Sample"))
+        Dim sCaption As String = Nothing
+        Run(sFolder,
+            OnForm(Of Form)(Sub(frm)
+                                sCaption = frm.Text
+                                frm.Close()
+                            End Sub))
+        Assert.Equal("Client Media Data Not Found", sCaption)
+        Assert.Contains("ClientMedia exited normally.", DataText("ClientMedia.log"))
+    End Sub
+
+    <Fact>
+    Public Sub ControllerPlaysPausesStepsAndSwitchesBetweenTheTracks()
+        Run(SampleFolder(),
+            OnViewer(Sub(v)
+                         Dim mc As MediaController = v.MediaController
+                         Assert.Equal(2, mc.ChannelCount)
+                         Assert.Equal("Judge", mc.lblChannel.Text)
+                         mc.StepValue = 1
+                         ClickTool(v, "Play")
+                         Threading.Thread.Sleep(300)
+                         Assert.True(mc.Playing)
+                         ClickTool(v, "Pause")
+                         Assert.False(mc.Playing)
+                         Dim dPaused As Double = mc.Position
+                         Assert.InRange(dPaused, 0.2, 1.0)
+                         ClickTool(v, "Fast Forward")
+                         Assert.Equal(dPaused + 1, mc.Position, 3)
+                         mc.Position = 2.5
+                         ClickTool(v, "Fast Forward")
+                         Assert.Equal("00:00:03 / 00:00:03", mc.lblTime.Text)
+                         ClickTool(v, "Switch Channel")
+                         Assert.Equal(1, mc.Channel)
+                         Assert.Equal("Witness", mc.lblChannel.Text)
+                     End Sub),
+            Function() Shown(Of MediaViewer).MediaController.lblTime.Text = "00:00:03 / 00:00:04",
+            OnViewer(Sub(v)
+                         ClickTool(v, "Stop")
+                         Assert.Equal("00:00:00 / 00:00:04", v.MediaController.lblTime.Text)
+                         v.Close()
+                     End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub ClosingKeepsVolumesStepAndSpeedForTheNextStart()
+        Dim sFolder As String = SampleFolder()
+        Run(sFolder,
+            OnViewer(Sub(v)
+                         Dim mc As MediaController = v.MediaController
+                         Assert.Equal(0, mc.tbVolume.Value)
+                         ClickTool(v, "Volume Up")
+                         Assert.Equal(100, mc.wmp1.settings.volume)
+                         mc.StepValue = 7
+                         mc.tbPlaybackSpeed.Value = 150
+                         Assert.Equal(1.5, mc.wmp2.settings.rate)
+                         v.Close()
+                     End Sub))
+        Run(sFolder,
+            OnViewer(Sub(v)
+                         Dim mc As MediaController = v.MediaController
+                         Assert.Equal(100, mc.tbVolume.Value)
+                         Assert.Equal(0, mc.wmp2.settings.volume)
+                         Assert.Equal(7, mc.StepValue)
+                         Assert.Equal(150, mc.tbPlaybackSpeed.Value)
+                         v.Close()
+                     End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub VolumesSetsTheVolumeOfTheChannelItsSliderNames()
+        Run(SampleFolder(),
+            OnViewer(Sub(v) Later(v, Sub() Raise(v.MediaController.linkVolumes, "OnLinkClicked",
+                                  New LinkLabelLinkClickedEventArgs(v.MediaController.linkVolumes.Links(0))))),
+            OnForm(Of Volumes)(Sub(vl)
+                                   Assert.Equal("Witness", vl.ToolTip.GetToolTip(vl.tbVolume2))
+                                   Assert.False(vl.tbVolume3.Enabled)
+                                   vl.tbVolume2.Value = 80
+                                   Raise(vl.tbVolume2, "OnScroll", EventArgs.Empty)
+                                   vl.Close()
+                               End Sub),
+            OnViewer(Sub(v)
+                         Assert.Equal(80, v.MediaController.wmp2.settings.volume)
+                         Assert.Equal(0, v.MediaController.wmp1.settings.volume)
+                         v.Close()
+                     End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub FindSelectsTheTextAndKeepsItInItsHistory()
+        Dim sSelected As String = Nothing
+        Run(SampleFolder(),
+            OnViewer(Sub(v) ClickTool(v, "Find")),
+            OnForm(Of FindNet)(Sub(f)
+                                   f.cboFind.Text = "courthouse"
+                                   f.btnFindNext.PerformClick()
+                                   sSelected = Shown(Of MediaViewer).txtWords.SelectedText
+                                   f.Close()
+                               End Sub),
+            OnViewer(Sub(v) ClickTool(v, "Find")),
+            OnForm(Of FindNet)(Sub(f)
+                                   Assert.Equal("courthouse", f.cboFind.Items(0).ToString)
+                                   f.Close()
+                                   Shown(Of MediaViewer).Close()
+                               End Sub))
+        Assert.Equal("courthouse", sSelected)
+        Assert.Contains("QCFindChoice0=courthouse", DataText(Path.Combine("BririZo", "CM.ini")))
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheProgramsVersion()
+        Dim sVersion As String = Nothing
+        Run(SampleFolder(),
+            OnViewer(Sub(v) Later(v, Sub() ClickTool(v, "About"))),
+            OnForm(Of AboutCM)(Sub(a)
+                                   sVersion = a.lblVersion.Text
+                                   a.Close()
+                               End Sub),
+            OnViewer(Sub(v) v.Close()))
+        Assert.Equal("Version: " & GetType(AboutCM).Assembly.GetName.Version.ToString(3), sVersion)
+    End Sub
+
+End Class
