@@ -35,8 +35,8 @@ Public Class EVDARIAValues
 
     Public Sub New()
         Try
-            ' read log
-            msText = TextFileToString("C:\Users\" & Environment.UserName & "\AppData\Roaming\CYRIDEX\TranscriptCI\LogFile.txt")
+            ' read log, in the user's roaming application data (C:\Users\USERNAME\AppData\Roaming on Windows)
+            msText = TextFileToString(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "CYRIDEX", "TranscriptCI", "LogFile.txt"))
 
             ' parse the file for the relevant values
 
