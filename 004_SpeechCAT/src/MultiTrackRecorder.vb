@@ -143,10 +143,14 @@ Public Class MultiTrackRecorder
     ''' The recording time left on the drive of the first wave file, for all channels at 16 bits.
     ''' </summary>
     Private Sub ShowDiskTime()
-        If _lblDiskTime Is Nothing OrElse _waveFileName Is Nothing OrElse _waveFileName.Length = 0 Then Return
-        Dim lFree As Long = New IO.DriveInfo(IO.Path.GetPathRoot(IO.Path.GetFullPath(_waveFileName(0)))).AvailableFreeSpace
-        Dim lSeconds As Long = lFree \ (AudioScribeRecorder.Recorder.SampleRate * 2 * Math.Max(_channelCount, 1))
-        _lblDiskTime.Text = Strings.Format(lSeconds \ 3600, "00") & Strings.Format(DateAdd(DateInterval.Second, lSeconds Mod 3600, CDate("00:00:00")), ":mm:ss")
+        Try
+            If _lblDiskTime Is Nothing OrElse _waveFileName Is Nothing OrElse String.IsNullOrEmpty(_waveFileName(0)) Then Return
+            Dim lFree As Long = New IO.DriveInfo(IO.Path.GetPathRoot(IO.Path.GetFullPath(_waveFileName(0)))).AvailableFreeSpace
+            Dim lSeconds As Long = lFree \ (AudioScribeRecorder.Recorder.SampleRate * 2 * Math.Max(_channelCount, 1))
+            _lblDiskTime.Text = Strings.Format(lSeconds \ 3600, "00") & Strings.Format(DateAdd(DateInterval.Second, lSeconds Mod 3600, CDate("00:00:00")), ":mm:ss")
+        Catch ex As Exception
+            gLogger.WriteException(ex, "MultiTrackRecorder", "ShowDiskTime")
+        End Try
     End Sub
 
     ''' <summary>
