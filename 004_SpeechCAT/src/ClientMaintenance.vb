@@ -182,6 +182,7 @@ Partial Public Class ClientMaintenance
         Main.gClients.MatchComplete = True
         If Main.gClients.Find(CStr(Me.grd.ActiveRow.Cells("ShortName").Value), "") Then
           Main.gClients.RemoveSelected()
+          Main.gClients.Dirty = True
           ' Binding the list again makes the grid drop the removed client's row.
           grd.DataSource = Main.gClients.Clients
         End If

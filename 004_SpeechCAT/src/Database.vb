@@ -94,8 +94,8 @@ Public MustInherit Class Database
 
             ' make sure we are sorted
             Me.Sort()
-            ' Save writes only when mfDirty is set, so ProcessLine, AddObject or Sort must mark
-            ' the data dirty for appended records to reach disk.
+            ' Save writes only when mfDirty is set, so the appended records mark it.
+            mfDirty = True
             Me.Save()
 
         Catch ex As Exception

@@ -42,8 +42,9 @@ Public Class SpeakerInformationMaintenance
         Cursor = Cursors.WaitCursor
         Try
             With gSpeakerInfo
-                ' Sorting and saving happen only when a cell edit set Dirty, so closing without
-                ' edits writes nothing; a failure is logged and the close still goes ahead.
+                ' Sorting and saving happen only when an edit or a delete set Dirty, so closing
+                ' without changes writes nothing; a failure is logged and the close still goes
+                ' ahead.
                 If .Dirty Then
                     .Sort()
                     .Save()
@@ -211,6 +212,7 @@ Public Class SpeakerInformationMaintenance
                     ' Removes the entry Find located, and the grid is rebound so the deleted row
                     ' disappears; nothing is removed when Find returns False.
                     gSpeakerInfo.RemoveSelected()
+                    gSpeakerInfo.Dirty = True
                     grd.DataSource = gSpeakerInfo.Speakers
                 End If
             Else
