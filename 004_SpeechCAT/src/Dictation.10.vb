@@ -148,4 +148,23 @@ Partial Public Class Dictation
 
 #End Region
 #End Region
+
+    ''' <summary>The recorder's play time kept with the last bookmark.</summary>
+    Private msBookmarkPlayTime As String
+
+    ''' <summary>Puts the recorder on the voice track, channel 0, for a typed correction.</summary>
+    Protected Sub SetToVoiceTrackGarrozo()
+        If GarrozoUI.Channel <> 0 Then GarrozoUI.SwitchChannel(0)
+    End Sub
+
+    ''' <summary>Keeps the recorder's play time with the bookmark just set.</summary>
+    Protected Sub SetPlayTimeRealTime()
+        msBookmarkPlayTime = GarrozoUI.PlayTime
+    End Sub
+
+    ''' <summary>Moves the recorder back to the play time kept with the bookmark.</summary>
+    Protected Sub JumpToPlayTimeRealTime()
+        If msBookmarkPlayTime IsNot Nothing Then GarrozoUI.PlayTime = msBookmarkPlayTime
+    End Sub
+
 End Class

@@ -298,7 +298,7 @@ Partial Public Class Dictation
 			  ' Tells apart a job whose recorded voice file path is missing on disk from a job
 			  ' with no voice file at all.
 			  If asrc = SpchGateLib.asrc.asrcECouldNotAttachToAudioDevice Then
-				  If mJob.VoiceDataFile.Length > 0 AndAlso Not File.Exists(mJob.VoiceDataFile) Then
+				  If mJob.VoiceDataFile.Length > 0 AndAlso Not IO.File.Exists(mJob.VoiceDataFile) Then
 					  mStatus.WarningMsg("This Job has a Voice Data File, but it is not present.  If the job was imported, it may have been imported without Voice Data.  This job has no SRE playback.")
 				  Else
 					  mStatus.WarningMsg("This Job has no Voice Data associated with it.  This job has no SRE playback.")

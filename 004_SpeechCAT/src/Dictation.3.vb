@@ -395,18 +395,18 @@ Partial Class Dictation
 
             ' A missing session or voice-data file is only logged. The check below then falls back
             ' to opening the engine fresh.
-            If (Me.mJob.ASWordListFile.Length > 0) AndAlso Not File.Exists(Me.mJob.ASWordListFile) Then
+            If (Me.mJob.ASWordListFile.Length > 0) AndAlso Not IO.File.Exists(Me.mJob.ASWordListFile) Then
                 gLogger.WriteForJob(mJob, "AWL set but does not exist: " & Me.mJob.ASWordListFile, False)
             End If
-            If (Me.mJob.VoiceDataFile.Length > 0) AndAlso Not File.Exists(Me.mJob.VoiceDataFile) Then
+            If (Me.mJob.VoiceDataFile.Length > 0) AndAlso Not IO.File.Exists(Me.mJob.VoiceDataFile) Then
                 gLogger.WriteForJob(mJob, "Voice Data set but does not exist: " & Me.mJob.VoiceDataFile, False)
             End If
 
             mfIgnoreReset = True
             ' A saved session is loaded asynchronously only when both files exist. A nonzero
             ' return is turned into an exception so that the catch below logs it.
-            If File.Exists(Me.mJob.ASWordListFile) AndAlso
-                    File.Exists(Me.mJob.VoiceDataFile) Then
+            If IO.File.Exists(Me.mJob.ASWordListFile) AndAlso
+                    IO.File.Exists(Me.mJob.VoiceDataFile) Then
 
                 ' The explicit Refresh calls repaint the status bar and panels before the async
                 ' call starts, so the message is visible while the engine works.

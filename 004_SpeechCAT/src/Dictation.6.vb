@@ -296,7 +296,7 @@ Partial Public Class Dictation
       Try
 
         'Run GetWords.exe in the PathBinary folder.
-        If File.Exists(Main.gProduct.PathBinary + sGetPut & "Words.exe") Then
+        If IO.File.Exists(Main.gProduct.PathBinary + sGetPut & "Words.exe") Then
           Process.Start(Main.gProduct.PathBinary + sGetPut & "Words.exe")
         Else
           mStatus.WarningMsg("The " & sGetPut & " Words Utility was not found!")
@@ -325,7 +325,7 @@ Partial Public Class Dictation
         sVocabFile = Nothing
 
         'Ask the user if they'd like to read in PathVocabulary file as the vocabulary.
-        If File.Exists(gProduct.PathVocabulary) Then
+        If IO.File.Exists(gProduct.PathVocabulary) Then
           If MsgBox("Add the words in " & Main.gProduct.PathVocabulary & " to your vocabulary?", _
               MsgBoxStyle.Question + _
               MsgBoxStyle.YesNo, "Use " & Main.gProduct.PathVocabulary & "?") = MsgBoxResult.Yes Then
@@ -833,14 +833,14 @@ Partial Public Class Dictation
       Try
         If mJob.ASWordListFile.Length = 0 Then
           gLogger.WriteForJob(mJob, "Testing for AWL but file name was not set", True)
-        ElseIf Not File.Exists(mJob.ASWordListFile) Then
+        ElseIf Not IO.File.Exists(mJob.ASWordListFile) Then
           gLogger.WriteForJob(mJob, mJob.ASWordListFile & " does not exist", True)
-        ElseIf Not File.Exists(mJob.VoiceDataFile) Then
+        ElseIf Not IO.File.Exists(mJob.VoiceDataFile) Then
           gLogger.WriteForJob(mJob, mJob.VoiceDataFile & " does not exist", True)
         Else
           'voice data file exists, but was it updated?
           'Get last access date of the file. 
-          dateVoiceDataAccessed = File.GetLastAccessTime(mJob.VoiceDataFile)
+          dateVoiceDataAccessed = IO.File.GetLastAccessTime(mJob.VoiceDataFile)
           Return True
         End If
       Catch ex As Exception
@@ -854,11 +854,11 @@ Partial Public Class Dictation
     ''' </summary>
     Private Sub TestForVoiceDataUpdated(ByVal dateVoiceDataPreviousAccess As DateTime)
       Try
-        If Not File.Exists(mJob.ASWordListFile) Then
+        If Not IO.File.Exists(mJob.ASWordListFile) Then
           gLogger.WriteForJob(mJob, mJob.ASWordListFile & " does not exist", True)
-        ElseIf Not File.Exists(mJob.VoiceDataFile) Then
+        ElseIf Not IO.File.Exists(mJob.VoiceDataFile) Then
           gLogger.WriteForJob(mJob, mJob.VoiceDataFile & " does not exist", True)
-        ElseIf File.GetLastAccessTime(mJob.VoiceDataFile) <= dateVoiceDataPreviousAccess Then
+        ElseIf IO.File.GetLastAccessTime(mJob.VoiceDataFile) <= dateVoiceDataPreviousAccess Then
           gLogger.WriteForJob(mJob, mJob.VoiceDataFile & " does not exist", True)
         Else
           gLogger.WriteForJob(mJob, mJob.VoiceDataFile & " exists and was updated", False)

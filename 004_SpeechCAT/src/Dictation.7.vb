@@ -250,7 +250,7 @@ Partial Public Class Dictation
                 End If
             End If
 
-            If File.Exists(mJob.ScriptFile) Then
+            If IO.File.Exists(mJob.ScriptFile) Then
                 ' Only the last three characters are compared, case-insensitively, so both
                 ' "notes.txt" and "NOTES.TXT" load as plain text. Every other path goes through
                 ' LoadFile.

@@ -416,7 +416,7 @@ Partial Public Class Editor
             RapidSpellAsYouType.UserDictionaryFile = Main.gOptions.SpellCheckDictionary
             ' Creates the printer over txtWords. If any step here throws, the error is logged and
             ' the form still opens.
-            mPrinter = New AsPrinter(txtWords)
+            mPrinter = New AsPrinter(txtWords, mStyle, Nothing, Nothing)
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "Editor", "Load")
         End Try

@@ -94,7 +94,7 @@ Public Class FindReplace
     ''' showing the form. During Replace All the per-match report is skipped. Exceptions are logged
     ''' and not rethrown.
     ''' </summary>
-    Public Sub FindNext(ByVal fReplace As Boolean, ByVal fReplaceAll As Boolean)
+    Public Sub FindNext(ByVal fReplace As Boolean, Optional ByVal fReplaceAll As Boolean = False)
         Try
             ' This event is fired by app in response to user action
             ' fireing event would cause form to show up in modal state

@@ -700,7 +700,7 @@ Partial Public Class JobEditor
                     ' Both files must exist or neither is inserted. The certificate position is
                     ' read after the cover has been inserted, so it lands after the whole
                     ' transcript.
-                    If File.Exists(fin.Cert) AndAlso File.Exists(fin.Cover) Then
+                    If IO.File.Exists(fin.Cert) AndAlso IO.File.Exists(fin.Cover) Then
                         Dim rt As String = Nothing
                         InsertRichTextFile(fin.Cover, 0, 0, False, False, rt, "Cover")
                         InsertRichTextFile(fin.Cert, mTranscript.TextLength, 0, False, False, rt, "Cert")

@@ -269,7 +269,7 @@ Partial Public Class JobEditor
             Try
                 ' An empty or missing dictionary path is replaced by a new unique file name in the
                 ' hard-coded data folder. Both spell checkers then share that user dictionary.
-                If gOptions.SpellCheckDictionary.Length = 0 OrElse File.Exists(gOptions.SpellCheckDictionary) = False Then
+                If gOptions.SpellCheckDictionary.Length = 0 OrElse IO.File.Exists(gOptions.SpellCheckDictionary) = False Then
                     gOptions.SpellCheckDictionary = Utils.UniqueNewFileName(gProduct.PathHardCodedData, "dictionary", Nothing, "", "", "")
                 End If
                 RapidSpellDialog.UserDictionaryFile = gOptions.SpellCheckDictionary

@@ -633,8 +633,8 @@ Partial Public Class JobEditor
                 For i = 0 To .WaveFileCount - 1
                     If .TrackName(i) = "Voice Track" Then
                         Main.AcquireFromArray( _
-                            New String() {.WaveFilePath(i)}, mJob, "")
-                        HideUnhideSound(False, .WaveFilePath(i), .TrackName(i), .WaveFormat(i), mJob)
+                            New String() {.WaveFile(i)}, mJob, "")
+                        HideUnhideSound(False, .WaveFile(i), .TrackName(i), .WaveFormat(i), mJob)
                         Exit For
                     End If
                 Next

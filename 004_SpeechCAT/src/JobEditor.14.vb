@@ -471,16 +471,16 @@ Partial Public Class JobEditor
 
             ' Draft view reports the page directly. Other views derive the page from the caret's
             ' line and the lines per page.
-            Select Case mTranscript.ViewMode
-                Case Transcript.VIEW_DRAFT
+            Select Case txtWords.ViewMode
+                Case TXTextControl.ViewMode.Draft
                     iPage = mTranscript.PageNumber
                 Case Else
                     Dim iPageNumber As Integer
-                    Dim iLine As Integer = mTranscript.Line
+                    Dim iLine As Integer = mTranscript.Line(miLinesPerPage)
                     Utils.PageAndLineCalculation(iLine, miLinesPerPage, iPageNumber, iPage)
             End Select
 
-            mJob.IndexLine(iListNumber, mJob.IndexCount(iListNumber)) = mTranscript.Line
+            mJob.IndexLine(iListNumber, mJob.IndexCount(iListNumber)) = mTranscript.Line(miLinesPerPage)
             mJob.IndexPage(iListNumber, mJob.IndexCount(iListNumber)) = iPage
             ' The ID counter belongs to the job and is shared by all lists, so IDs are unique
             ' across lists. It is increased before being stored.
@@ -573,7 +573,7 @@ Partial Public Class JobEditor
             ' chosen.
             If Utils.BrowseForTextFile(Me, "C:\", "Text File", sFile, False, True) Then
                 ' An existing file is overwritten only if the user does not answer No.
-                If File.Exists(sFile) AndAlso _
+                If IO.File.Exists(sFile) AndAlso _
                         MsgBox("This file exists already, would you like to replace it?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Replace Existing File?") = MsgBoxResult.No Then
                     Exit Sub
                 End If

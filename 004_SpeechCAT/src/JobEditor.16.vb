@@ -387,12 +387,12 @@ Partial Public Class JobEditor
     ''' </summary>
     Private Sub CopyAWLToDesktop()
         Try
-            If Not File.Exists(mJob.ASWordListFile) Then
+            If Not IO.File.Exists(mJob.ASWordListFile) Then
                 mStatus.WarningMsg("File Not Found: " & mJob.ASWordListFile)
                 Return
             End If
             Dim sNewFile As String = Utils.UniqueNewFileName(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "AWL", Nothing, "", "", "Word List ")
-            File.Copy(mJob.ASWordListFile, sNewFile, True)
+            IO.File.Copy(mJob.ASWordListFile, sNewFile, True)
             mStatus.AttentionMsg("Copied To Desktop: " & Path.GetFileName(sNewFile))
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "JobEditor", "CopyAWLToDesktop")

@@ -128,7 +128,7 @@ Partial Public Class JobEditor
     ''' </summary>
     Private Sub WordSwapsList()
         Dim sPath As String = ListsFileName("wordswaps", mJob.File)
-        If Not File.Exists(sPath) Then
+        If Not IO.File.Exists(sPath) Then
             Utils.StringToTextFile(vbCrLf, sPath)
         End If
         ShowInNotepad(sPath, mStatus)
@@ -140,7 +140,7 @@ Partial Public Class JobEditor
     ''' </summary>
     Private Sub VocEditorList()
         Dim sPath As String = ListsFileName("voceditor", mJob.File)
-        If Not File.Exists(sPath) Then
+        If Not IO.File.Exists(sPath) Then
             Utils.StringToTextFile(vbCrLf, sPath)
         End If
         ShowInNotepad(sPath, mStatus)
@@ -153,7 +153,7 @@ Partial Public Class JobEditor
     Private Sub BriefFormsList()
         Try
             Dim sPath As String = ListsFileName("briefforms", mJob.File)
-            If Not File.Exists(sPath) Then
+            If Not IO.File.Exists(sPath) Then
                 Utils.StringToTextFile(vbCrLf, sPath)
             End If
             ShowInNotepad(sPath, mStatus)
@@ -168,7 +168,7 @@ Partial Public Class JobEditor
     Private Sub RealtimeRulesList()
         Try
             Dim sPath As String = ListsFileName("realtimerules", mJob.File)
-            If Not File.Exists(sPath) Then
+            If Not IO.File.Exists(sPath) Then
                 Utils.StringToTextFile(vbCrLf, sPath)
             End If
             ShowInNotepad(sPath, mStatus)

@@ -51,8 +51,8 @@ Partial Public Class JobEditor
 
                 ' The previous write time is recorded only for an existing file; for a new file it
                 ' keeps its default and only the file's existence is checked afterwards.
-                If File.Exists(.RichTextFile) Then
-                    lTimeBeforeFirstSave = File.GetLastWriteTime(.RichTextFile)
+                If IO.File.Exists(.RichTextFile) Then
+                    lTimeBeforeFirstSave = IO.File.GetLastWriteTime(.RichTextFile)
                     fFileExistsAlready = True
                 End If
 
@@ -64,11 +64,11 @@ Partial Public Class JobEditor
                 ' new file still does not exist. Only the timestamps are compared; no delay is
                 ' involved.
                 If fFileExistsAlready Then
-                    If File.GetLastWriteTime(.RichTextFile) = lTimeBeforeFirstSave Then
+                    If IO.File.GetLastWriteTime(.RichTextFile) = lTimeBeforeFirstSave Then
                         fNoNewSaveHappenedIn5Seconds = True
                     End If
                 Else
-                    If Not File.Exists(.RichTextFile) Then
+                    If Not IO.File.Exists(.RichTextFile) Then
                         fNoNewSaveHappenedIn5Seconds = True
                     End If
                 End If
@@ -201,7 +201,7 @@ Partial Public Class JobEditor
             ' Cleared first, so a job whose RTF file is missing opens as an empty document.
             mTranscript.ClearAll()
 
-            If File.Exists(mJob.RichTextFile) Then
+            If IO.File.Exists(mJob.RichTextFile) Then
                 gLogger.Write("Loading file: " & mJob.RichTextFile)
                 mTranscript.LoadFile(mJob.RichTextFile)
 
@@ -224,7 +224,7 @@ Partial Public Class JobEditor
 
                 ' Scope jobs can force stream logging on through their own option; otherwise the
                 ' general stream option decides.
-                If mfUseStream AndAlso File.Exists(mJob.StreamFile) Then
+                If mfUseStream AndAlso IO.File.Exists(mJob.StreamFile) Then
                     If mfIsScope AndAlso gOptions.ScopeLogsForStream Then
                         mStream.LogState = True
                     Else
@@ -238,9 +238,9 @@ Partial Public Class JobEditor
                     ' text characters against a 100-position stream differ by 2. If the character
                     ' at index Count is a carriage return and the stream lacks a final newline,
                     ' vbCrLf is inserted at position 100 with zero length and overwrite off.
-                    If Not mTranscript.TextChars Is Nothing AndAlso mTranscript.TextChars.Count > 0 AndAlso mJob.WaveFileCount = 0 Then
-                        If mTranscript.TextChars.Count - mStream.Length = 2 Then
-                            If mTranscript.TextChars.Item(mTranscript.TextChars.Count).Char.ToString() = vbCr Then
+                    If Not txtWords.TextChars Is Nothing AndAlso txtWords.TextChars.Count > 0 AndAlso mJob.WaveFileCount = 0 Then
+                        If txtWords.TextChars.Count - mStream.Length = 2 Then
+                            If txtWords.TextChars.Item(txtWords.TextChars.Count).Char.ToString() = vbCr Then
                                 gLogger.Write("WARNING - Lenght of Utterance stream is 2 less than length of transcript excluding the extra carriage return.")
 
                                 'Do not make this exclusion condition mTranscript Char Count - mStream.Length = 2 to 1 because this is evidence of a whole bigger issue 
@@ -452,7 +452,7 @@ Partial Public Class JobEditor
             'Append text
             InsertText(sNewCase, iStart, True, False, False, Color, False, _
                        False, "", 0, _
-                       MacroType.Normal, "", _
+                       MacroType.None, "", _
                        False, iLength, False, False, _
                        False, False, Nothing)
 

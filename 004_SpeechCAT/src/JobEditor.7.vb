@@ -360,7 +360,7 @@ Partial Public Class JobEditor
             'Added view mode retriction
             'Don't set mfWordMovement to true if the the selected view for the document is
             '  Page View.
-            If txtWords.ViewMode = ViewMode.PageView AndAlso Not mfWordMovement Then
+            If txtWords.ViewMode = TXTextControl.ViewMode.PageView AndAlso Not mfWordMovement Then
                 ' Only turning word movement on is blocked in Page View; turning it off is always
                 ' allowed.
                 mStatus.WarningMsg("Move by word is not supported in Page View.")

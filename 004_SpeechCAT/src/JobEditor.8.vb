@@ -716,7 +716,7 @@ Partial Public Class JobEditor
                         color_Renamed = mDisplaySet.ColorKeyboard
                     End If
                 End If
-                Me.InsertText(sNewText, start, True, False, False, color_Renamed, False, False, "", 0, MacroType.NotMacro, "", False, stop_Renamed, False, False, False, False, False)
+                Me.InsertText(sNewText, start, True, False, False, color_Renamed, False, False, "", 0, MacroType.None, "", False, stop_Renamed, False, False, False, False, False)
                 If mfUseStream Then
                     Dim ustream_state As UtteranceStreamLib.state_t
                     ' The stream is given a different state value for correction typing than for

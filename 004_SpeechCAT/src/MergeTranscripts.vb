@@ -74,7 +74,7 @@ Public Class MergeTranscripts
             If Sharp.FileUtils.GetFileList(gProduct.PathJob, "job", asDirectories, iLimit) = True Then
                 For i = 0 To UBound(asDirectories)
                     jobAdd = New Job(asDirectories(i))
-                    If File.Exists(jobAdd.RichTextFile) Then
+                    If IO.File.Exists(jobAdd.RichTextFile) Then
                         If DisplayedJob.IsEqual(jobAdd, mJobDestination) = False Then
                             ReDim Preserve mJobs(miCount)
                             mJobs(miCount) = New Job(asDirectories(i))
@@ -247,7 +247,7 @@ Public Class MergeTranscripts
 
             ' Streams are merged only when the destination itself uses one and its Version does
             ' not begin with "7".
-            If mJobDestination.UseStream AndAlso Left(mJobDestination.Version, 1) <> "7" Then
+            If mJobDestination.UseStream AndAlso Strings.Left(mJobDestination.Version, 1) <> "7" Then
                 bUseStream = True
             End If
 
@@ -269,7 +269,7 @@ Public Class MergeTranscripts
                     If grdSelections.Rows(i).Hidden = False Then
                         jJob = New Job(grdSelections.Rows(i).ListObject.File.ToString())
 
-                        If Left(jJob.Version, 1) = "7" Then
+                        If Strings.Left(jJob.Version, 1) = "7" Then
                             bUseStream = False
                             ' Message that there's a SpeechCAT 7 Job
                             MsgBox("Because at least one of the jobs to merge was taken with SpeechCAT 7, Right Click and other functions involving Word Time Stamps will not be available in the newly merged Job.", MsgBoxStyle.Information, "Merging SpeechCAT 7 Job(s)")
@@ -284,7 +284,7 @@ Public Class MergeTranscripts
 
             ' Existing destination text comes first and already counts as content. A destination
             ' with no file name gets a new unique .rtf name, which SaveFile writes at the end.
-            If File.Exists(mJobDestination.RichTextFile) Then
+            If IO.File.Exists(mJobDestination.RichTextFile) Then
                 rtb.LoadFile(mJobDestination.RichTextFile)
                 fContent = True
             ElseIf mJobDestination.RichTextFile.Length = 0 Then
@@ -295,7 +295,7 @@ Public Class MergeTranscripts
                 gLogger.Write("Merge, preparing Destination Stream.")
                 ' Appends to the destination's existing stream if it has one. Otherwise a new
                 ' stream file name is reserved and sOut starts empty.
-                If mJobDestination.StreamFile.Length > 0 AndAlso File.Exists(mJobDestination.StreamFile) = True Then
+                If mJobDestination.StreamFile.Length > 0 AndAlso IO.File.Exists(mJobDestination.StreamFile) = True Then
                     sOut.Load(mJobDestination.StreamFile, Nothing)
                 Else
                     mJobDestination.StreamFile = UniqueNewFileName(gProduct.PathText, "stream", Nothing, "", "", "")

@@ -144,7 +144,7 @@ Public Class MsRTF
     ''' </summary>
     Public Function LoadFile(ByVal sRichTextFile As String) As Boolean
         Try
-            If sRichTextFile Is Nothing OrElse sRichTextFile.Length = 0 OrElse Not File.Exists(sRichTextFile) Then
+            If sRichTextFile Is Nothing OrElse sRichTextFile.Length = 0 OrElse Not IO.File.Exists(sRichTextFile) Then
                 ' Only the Nothing case logs without the name, since there is no name to show.
                 If sRichTextFile Is Nothing Then
                     Main.gLogger.Write("ERROR: Load File called with bad file name.")

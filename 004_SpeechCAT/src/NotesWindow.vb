@@ -16,6 +16,12 @@ Public Class NotesWindow
     Private mJob As Job = Nothing
     Private miSelStart() As Integer
     Private msGarrozoTime As String = "00:00:00" 'Must have a parseable Garrozo Time so never is.
+    ''' <summary>The recorder's time, which a SetTime handler gives for the note being added.</summary>
+    Public WriteOnly Property GarrozoTime() As String
+        Set(ByVal value As String)
+            msGarrozoTime = value
+        End Set
+    End Property
     Private mfHideQA As Boolean
     Private mfReadOnly As Boolean
     Private mBriefForms As BriefForms
@@ -159,7 +165,7 @@ Public Class NotesWindow
             With mJob
                 ' A read-only viewer never creates a tag file; it hides the whole control, and
                 ' ShowingNotes then reports False.
-                If mfReadOnly AndAlso (.TagFile.Length = 0 OrElse Not File.Exists(.TagFile)) Then
+                If mfReadOnly AndAlso (.TagFile.Length = 0 OrElse Not IO.File.Exists(.TagFile)) Then
                     mfShowingNotes = False
                     Me.Visible = False
                     Exit Sub
@@ -174,7 +180,7 @@ Public Class NotesWindow
                     End If
                     ' File.Create returns an open FileStream; closing it at once releases the
                     ' handle so the reader below and the later append stream can open the file.
-                    File.Create(.TagFile).Close()
+                    IO.File.Create(.TagFile).Close()
                     ' Only the mirror path is set here. The mirror file itself comes into being
                     ' when Initialize opens it with FileMode.Append.
                     If gOptions.MirrorWaveFiles Then
@@ -187,8 +193,8 @@ Public Class NotesWindow
                     ' Cleared so the special name applies to one newly created tag file only.
                     msSpecialFileName = ""
 
-                ElseIf Not File.Exists(.TagFile) Then
-                    File.Create(.TagFile).Close()
+                ElseIf Not IO.File.Exists(.TagFile) Then
+                    IO.File.Create(.TagFile).Close()
                 End If
 
                 r = New StreamReader(.TagFile)

@@ -363,7 +363,7 @@ Public Class Transcript
       ' it and No offers to save a numbered copy instead.
       Try
          ' Check if file Exists & prompt User
-         If File.Exists(sTextFileName) Then
+         If IO.File.Exists(sTextFileName) Then
             Dim sName As String = Path.GetFileNameWithoutExtension(sTextFileName)
             Dim userChoice As MsgBoxResult = MsgBox("A file with the name: " & sName & " already exists, would you like to overwrite the existing file?" & vbCrLf _
                  & "Choosing No gives more options, Cancel exits the save process.", Microsoft.VisualBasic.MsgBoxStyle.YesNoCancel, "Save File")
@@ -865,7 +865,7 @@ Public Class Transcript
     Try
       '' if we are loading it, then it must exist
       If sRichTextFile Is Nothing OrElse sRichTextFile.Length = 0 OrElse
-         Not File.Exists(sRichTextFile) Then
+         Not IO.File.Exists(sRichTextFile) Then
         If sRichTextFile Is Nothing Then
             gLogger.Write("ERROR: Load File called with bad file name.")
         Else
@@ -963,7 +963,7 @@ Public Class Transcript
   End Sub
 
   '           beginning of word                    finish with 0 length selection
-  Public Sub SelectWord(fAllowMinus As Boolean, fAllowPunctuation As Boolean)
+  Public Sub SelectWord(Optional fAllowMinus As Boolean = False, Optional fAllowPunctuation As Boolean = False)
     ' In page view the whole job goes to OldSelectWord, which scans the text one character at a
     ' time instead of line by line.
     If mtxt.ViewMode = TXTextControl.ViewMode.PageView Then
@@ -1255,7 +1255,7 @@ Public Class Transcript
   ''' text, or "" if nothing could be selected or an error occurred. The word stays selected
   ''' afterwards.
   ''' </summary>
-  Public Function GetSelection(fAllowMinus As Boolean, fAllowPunctuation As Boolean) As String
+  Public Function GetSelection(Optional fAllowMinus As Boolean = False, Optional fAllowPunctuation As Boolean = False) As String
     '' get the selected text
     '' if a selection already exists, just return that (?)
     '' otherwise select a word at the position and get that (?)
@@ -1282,7 +1282,7 @@ Public Class Transcript
   ''' proper-cased ("smith jones" gives "Smith Jones"). With fSaveAndRestoreSelection, the word
   ''' selection made by GetSelection is undone before returning.
   ''' </summary>
-  Public Function InitialCaps(fSaveAndRestoreSelection As Boolean) As String
+  Public Function InitialCaps(Optional fSaveAndRestoreSelection As Boolean = False) As String
     '' if we save and restore the selection the equivalent of a batch is
     '' available - otherwise everything is together
     BeginUpdate()
@@ -1323,7 +1323,7 @@ Public Class Transcript
   ''' Same toggle as InitialCaps but for the whole word: "Abc" gives "abc" and "abc" gives "ABC".
   ''' The test uses the first ASCII letter, so "3rd" counts as lower case and becomes "3RD".
   ''' </summary>
-  Public Function AllCaps(fSaveAndRestoreSelection As Boolean) As String
+  Public Function AllCaps(Optional fSaveAndRestoreSelection As Boolean = False) As String
     '' if we save and restore the selection the equivalent of a batch is
     '' available - otherwise everything is together
     BeginUpdate()
@@ -1505,7 +1505,7 @@ Public Class Transcript
   '             
 
   '  Append BEFORE the punctuation - even if we select from space to punctuation
-  Public Function AppendToWord(fSaveAndRestoreSelection As Boolean, sSuffix As String) As String
+  Public Function AppendToWord(Optional fSaveAndRestoreSelection As Boolean = False, Optional sSuffix As String = "") As String
     '' if we save and restore the selection the equivalent of a batch is
     '' available - otherwise everything is together
     Dim sValue As String = ""
@@ -2043,14 +2043,14 @@ Public Class Transcript
     mtxt.SelectAll()
   End Sub
 
-  Public ReadOnly Property AbsoluteLineNumber(iLinesPerPage As Integer) As Integer
+  Default Public ReadOnly Property Line(iLinesPerPage As Integer) As Integer
     Get
       '' if there is not input position there is not much we can do
       If mtxt Is Nothing OrElse mtxt.InputPosition Is Nothing Then
         If mtxt Is Nothing Then
-          gLogger.Write("mtxt is Nothing - AbsoluteLineNumber")
+          gLogger.Write("mtxt is Nothing - Line")
         Else
-          gLogger.Write("mtxt.InputPosition Is Nothing - AbsoluteLineNumber")
+          gLogger.Write("mtxt.InputPosition Is Nothing - Line")
         End If
             Return 0
       End If
@@ -3087,7 +3087,7 @@ Public Class Transcript
           fVertical = False
         End If
         '   Determine if Horizontal Scroll bar is visible
-        Dim cSection As Section = mtxt.Sections(mtxt.Sections.Count)
+        Dim cSection As TXTextControl.Section = mtxt.Sections(mtxt.Sections.Count)
         ' Text width is page width minus left and right margins, scaled by 14.4 before it is
         ' compared with the control width in twips.
         Dim dPageWidth As Double = (cSection.Format.PageSize.Width - cSection.Format.PageMargins.Left - cSection.Format.PageMargins.Right) * 14.4

@@ -358,7 +358,7 @@ Public Class Translations
                 ' equal length keep their sorted order.
                 If (Me.mPhrases IsNot Nothing) AndAlso (Me.mPhrases.Count > 0) Then
                     'We sort by the largest string replacement. 
-                    Me.mPhrases = (From Phrase In Me.mPhrases Order By Phrase.Source.Length Descending Select Phrase).ToArray
+                    Me.mPhrases = (From Phrase In Me.mPhrases Order By Phrase.PhraseText.Length Descending Select Phrase).ToArray
                 End If
             Else
                 gLogger.Write("The Phrase replacement file: " & sFilePhraseReplacements & " is missing")
@@ -494,7 +494,7 @@ Public Class Translations
                 'different cases are wanted here for a better fit.
 
                 For i As Integer = 0 To Me.mPhrases.Length - 1
-                    If Me.mPhrases(i).Source.Equals(Phrase.Source) Then
+                    If Me.mPhrases(i).PhraseText.Equals(Phrase.PhraseText) Then
                         Exit Sub
                     End If
                 Next
@@ -623,11 +623,11 @@ letsGo:
                 Do While True
                     ' An empty Source is skipped. Continue For moves to the next phrase without
                     ' reaching the sanity-limit log below.
-                    If (Me.mPhrases(i).Source Is Nothing) OrElse (Me.mPhrases(i).Source.Length = 0) Then
+                    If (Me.mPhrases(i).PhraseText Is Nothing) OrElse (Me.mPhrases(i).PhraseText.Length = 0) Then
                         Continue For
                     End If
                     'Find Lowest Occurrence to replace first
-                    lIndex = InStr(lStart, Me.msUtteranceText, Me.mPhrases(i).Source, CompareMethod.Text)
+                    lIndex = InStr(lStart, Me.msUtteranceText, Me.mPhrases(i).PhraseText, CompareMethod.Text)
 
                     ' No more occurrences: move on to the next phrase.
                     If lIndex < 1 Then
@@ -635,13 +635,13 @@ letsGo:
                     Else
                         'Found
                         'Prevent overlapping replacement
-                        Dim nextNight As String = Mid(Me.msUtteranceText, lIndex + Me.mPhrases(i).Source.Length, 1)
+                        Dim nextNight As String = Mid(Me.msUtteranceText, lIndex + Me.mPhrases(i).PhraseText.Length, 1)
 
                         ' A match ending in a letter that is followed by a letter lies inside a
                         ' longer word. For example, "cat" in "cats" is skipped and the search
                         ' resumes one character later. At the end of the text, Mid returns "" and
                         ' the match is accepted.
-                        If TextUtils.BadIsAlphaNoWhiteSpace(Right(Me.mPhrases(i).Source, 1)) AndAlso TextUtils.BadIsAlphaNoWhiteSpace(nextNight) Then
+                        If TextUtils.BadIsAlphaNoWhiteSpace(Right(Me.mPhrases(i).PhraseText, 1)) AndAlso TextUtils.BadIsAlphaNoWhiteSpace(nextNight) Then
                             'Right char is alpha and the next char of the utterance is alpha too, ignore it cause its 
                             'part of another word.
                             lPositionOfLastReplacement = -99999
@@ -654,7 +654,7 @@ letsGo:
                         If lIndex > 1 Then
                             ' The same check at the start of the match, so "cat" inside "bobcat"
                             ' is skipped.
-                            Dim thisOne As String = Left(Me.mPhrases(i).Source, 1)
+                            Dim thisOne As String = Left(Me.mPhrases(i).PhraseText, 1)
                             Dim tmpPos As String = Mid(Me.msUtteranceText, lIndex - 1, 1)
                             If TextUtils.BadIsAlphaNoWhiteSpace(thisOne) AndAlso TextUtils.BadIsAlphaNoWhiteSpace(tmpPos) Then
                                 lPositionOfLastReplacement = -99999
@@ -670,7 +670,7 @@ letsGo:
                         ' A hit that starts inside the Source-length span starting at the last
                         ' replacement ends work on this phrase entirely, rather than only skipping
                         ' this occurrence.
-                        If lIndex = lPositionOfLastReplacement OrElse (lIndex > lPositionOfLastReplacement AndAlso lIndex < lPositionOfLastReplacement + Me.mPhrases(i).Source.Length) Then
+                        If lIndex = lPositionOfLastReplacement OrElse (lIndex > lPositionOfLastReplacement AndAlso lIndex < lPositionOfLastReplacement + Me.mPhrases(i).PhraseText.Length) Then
                             Continue For
                         End If
 
@@ -686,7 +686,7 @@ letsGo:
                                 lOtherIndex = InStr(lStart, Me.msUtteranceText, Me.mPhrases(i).Unless(j), CompareMethod.Text)
                                 If lOtherIndex > 0 Then
                                     'location of the offending phrase is not in the current phrase
-                                    If (lOtherIndex >= lIndex) AndAlso (lOtherIndex < (lIndex + Me.mPhrases(i).Source.Length)) OrElse (lIndex >= lOtherIndex) AndAlso (lIndex < lOtherIndex + Me.mPhrases(i).Unless(j).Length) Then
+                                    If (lOtherIndex >= lIndex) AndAlso (lOtherIndex < (lIndex + Me.mPhrases(i).PhraseText.Length)) OrElse (lIndex >= lOtherIndex) AndAlso (lIndex < lOtherIndex + Me.mPhrases(i).Unless(j).Length) Then
                                         lStart = lIndex + 1
                                         GoTo letsGo
                                     End If
@@ -716,7 +716,7 @@ letsGo:
 
                 Loop
 
-                Dim sMessage As String = "ERROR: Sanity Count reached for Phase " & i.ToString & ", Utterance: '" & sHistory & "', Phrase: '" & Me.mPhrases(i).Source & "'"
+                Dim sMessage As String = "ERROR: Sanity Count reached for Phase " & i.ToString & ", Utterance: '" & sHistory & "', Phrase: '" & Me.mPhrases(i).PhraseText & "'"
                 gLogger.Write(sMessage)
             Next
 
