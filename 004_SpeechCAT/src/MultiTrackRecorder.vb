@@ -43,6 +43,10 @@ Public Class MultiTrackRecorder
     ''' Set once a device error message has been shown, so later recorder errors are only logged.
     ''' </summary>
     Private _exceptionHappened As Boolean
+    ''' <summary>
+    ''' The first track recorded: 1 when Load leaves the voice track to the speech engine.
+    ''' </summary>
+    Private _first As Integer
 
     ''' <summary>
     ''' Channel number, not track number, that StartPlayback plays. It is not checked until
@@ -385,6 +389,9 @@ Public Class MultiTrackRecorder
     ''' </summary>
     Private Function ChannelToTrack(ByVal iChannel As Integer, ByRef fUseLeft As Boolean, ByRef fIsStereo As Boolean) As Integer
         Try
+            ' The callers count the speech engine's voice track as channel 0 when it isn't
+            ' recorded here.
+            iChannel -= _first
             Dim j As Integer
             Dim i As Integer
 
@@ -495,9 +502,10 @@ Public Class MultiTrackRecorder
         Try
             _playback.Reset()
 
-            ' A voice track that goes to the speech engine (track 0) is not recorded here: the
-            ' recorders, channels and wave files then start at track 1.
-            Dim first As Integer = If(fVoiceTrackIsSRE, 1, 0)
+            ' A voice track that goes to the speech engine (track 0) is not recorded here, but in
+            ' the six-channel setup: the recorders, channels and wave files then start at track 1.
+            _first = If(fVoiceTrackIsSRE AndAlso Not gOptions.SixChannelSoundSetup, 1, 0)
+            Dim first As Integer = _first
             ' With no tracks, the recorder array and the channel count keep their previous
             ' contents.
             If TrackCount - 1 - first < 0 Then
