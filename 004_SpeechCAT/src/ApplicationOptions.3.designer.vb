@@ -1,4 +1,0 @@
-Partial Class ApplicationOptions
-    Inherits System.Windows.Forms.Form
-
-End Class
