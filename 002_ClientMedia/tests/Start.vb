@@ -36,9 +36,19 @@ Friend Module Start
         Return msRoot
     End Function
 
-    Public Function CaseFile(ByVal sName As String) As String
-        Return Path.Combine(msRoot, "Sample.cm", sName)
-    End Function
+    ''' <summary>
+    ''' Replaces a line of the copied case's CM.JOB, which keeps its CRLF line endings.
+    ''' </summary>
+    Public Sub EditJob(ByVal sLine As String, ByVal sNewLine As String)
+        Dim sJob As String = Path.Combine(msRoot, "Sample.cm", "CM.JOB")
+        Dim sText As String = IO.File.ReadAllText(sJob)
+        Assert.Contains(sLine & vbCrLf, sText)
+        IO.File.WriteAllText(sJob, sText.Replace(sLine & vbCrLf, sNewLine & vbCrLf))
+    End Sub
+
+    Public Sub WriteCaseFile(ByVal sName As String, ByVal sText As String)
+        IO.File.WriteAllText(Path.Combine(msRoot, "Sample.cm", sName), sText)
+    End Sub
 
     ''' <summary>
     ''' The text of a file in the program's data folder, which may still be open for writing.

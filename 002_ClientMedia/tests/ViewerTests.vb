@@ -144,4 +144,74 @@ Public Class ViewerTests
         Assert.Equal("Version: " & GetType(AboutCM).Assembly.GetName.Version.ToString(3), sVersion)
     End Sub
 
+    <Fact>
+    Public Sub VideoViewerStaysHiddenBesideTheAudioAndKeepsItsSlidersInRange()
+        Run(SampleFolder(),
+            OnViewer(Sub(v)
+                         Assert.False(v.splitMC.Visible)
+                         With v.VideoViewer
+                             For i As Integer = 1 To 11
+                                 .PlayBackspeedFaster()
+                             Next
+                             Assert.Equal(200, .tbPlaybackSpeed.Value)
+                             .VolumeDown(True)
+                             Assert.Equal(-10000, .tbVolume.Value)
+                             .VolumeUp()
+                             Assert.Equal(-9900, .tbVolume.Value)
+                         End With
+                         v.Close()
+                     End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub MissingTrackIsSkippedAndTheNextTakesItsChannel()
+        Dim sFolder As String = SampleFolder()
+        EditJob("Wave=Sample.cm/track0.wav", "Wave=Sample.cm/lost.wav")
+        Run(sFolder,
+            OnViewer(Sub(v)
+                         Assert.Equal(1, v.MediaController.ChannelCount)
+                         Assert.Equal("Witness", v.MediaController.lblChannel.Text)
+                         Assert.False(v.MediaController.chk2.Enabled)
+                         v.Close()
+                     End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub CaseWithoutTranscriptOrTracksShowsOnlyWhatItHas()
+        Dim sFolder As String = SampleFolder()
+        EditJob("Rich Text File=Sample.cm/Sample Hearing.rtf", "Rich Text File=Sample.cm/lost.rtf")
+        Run(sFolder,
+            OnViewer(Sub(v)
+                         Assert.False(v.pnlWords.Visible)
+                         Assert.Equal(300, v.Width)
+                         Assert.DoesNotContain("Find", ToolCaptions(v))
+                         v.Close()
+                     End Sub))
+        sFolder = SampleFolder()
+        EditJob("WaveFileCount=2", "WaveFileCount=0")
+        Run(sFolder,
+            OnViewer(Sub(v)
+                         Assert.Equal({"Find", "About"}, ToolCaptions(v))
+                         v.Close()
+                     End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub TranscriptLoadsAsRichTextOrPlainTextByItsContent()
+        Dim sFolder As String = SampleFolder()
+        WriteCaseFile("Sample Hearing.rtf", "{\rtf1 Q.  Braces?\par}" & vbCrLf & "A.  {None}.")
+        Run(sFolder,
+            OnViewer(Sub(v)
+                         Assert.Equal("Q.  Braces?", v.txtWords.Lines(0))
+                         v.Close()
+                     End Sub))
+        sFolder = SampleFolder()
+        WriteCaseFile("Sample Hearing.rtf", "Q.  Braces?" & vbCrLf & "A.  {None}.")
+        Run(sFolder,
+            OnViewer(Sub(v)
+                         Assert.Equal({"Q.  Braces?", "A.  {None}."}, v.txtWords.Lines)
+                         v.Close()
+                     End Sub))
+    End Sub
+
 End Class
