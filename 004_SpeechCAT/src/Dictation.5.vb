@@ -318,7 +318,7 @@ Partial Public Class Dictation
                                 ' commands.
                                 BeforeCorrectionPlayback()
                                 ' stop any playback that might be in progress
-                                mSpchGate.Play(0, SpchGateLib.ePlayCommand.PlayCommand_Stop)
+                                mSpchGate.Play(0, SpchGateLib.ePlayCommand.PlayCommand_Stop, 0, 0)
 
                                 ' play the utterance (removed scan since we aren't implementing that here right now)
                                 mSpchGate.Play(0, SpchGateLib.ePlayCommand.PlayCommand_Play, iEndTime, 0)

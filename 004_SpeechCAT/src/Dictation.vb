@@ -110,7 +110,7 @@ Partial Public Class Dictation
                 UltraToolbarsManager.Tools.Item("Show / Hide Speakers And Untranslates").SharedProps.Visible = False
             End If
 
-            whatForm = WhatForm.FromDictation
+            whatForm = FormType.Dictation
 
             gLogger.Write("Done initializing Dictation")
         Catch ex As Exception

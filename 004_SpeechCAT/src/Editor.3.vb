@@ -24,7 +24,7 @@ Partial Public Class Editor
                 If i > 99 Then
                     Exit For
                 End If
-                UltraToolbarsManager.Tools("Case " & (i + 1).ToString).SharedProps.Caption = oStyle.Item(i)
+                UltraToolbarsManager.Tools("Case " & (i + 1).ToString).SharedProps.Caption = oStyle.ReplacementField(i)
             Next i
             ' Carries on from the first unused index the loop above left in i, so only the unused
             ' tools are hidden.

@@ -575,7 +575,7 @@ Partial Public Class JobEditor
             End If
 
             ' The window is told whether this editor is the AutoCAT form.
-            Dim fAutoCAT As Boolean = whatForm = enumWhatForm.AUTOCAT_FORM
+            Dim fAutoCAT As Boolean = whatForm = FormType.Captioning
 
             Me.mfrmSendToMultipleSpeechCATScopists = New SendToMultipleSpeechCATScopists(Me.mStyle.File, fAutoCAT)
             Me.mfrmSendToMultipleSpeechCATScopists.Show(Me)

@@ -101,7 +101,7 @@ Public Class ReplacementFields : Inherits SpeechCAT.Replacement
                     If mJob.ReplacementFieldValue(i).Length > 0 Then
                         sValue = mJob.ReplacementFieldValue(i)
                     Else
-                        sValue = mCase.Field(i)
+                        sValue = mCase.ReplacementFieldValue(i)
                     End If
                     ' msCaseIsCalled keeps its case here. With CASE and the abbreviation
                     ' Docket, the tag is *CASE(Docket)*.

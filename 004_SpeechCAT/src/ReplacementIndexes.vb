@@ -40,7 +40,7 @@ Public Class ReplacementIndexes : Inherits SpeechCAT.Replacement
                     For j = 0 To .ItemCount - 1
                         ' Each item pairs an entry name with its page, read by index number
                         ' and by 0-based position.
-                        .Item(j) = New IndexItem(mJob.IndexName(i + 1, j), mJob.IndexPage(i + 1, j))
+                        .IndexItem(j) = New IndexItem(mJob.IndexName(i + 1, j), mJob.IndexPage(i + 1, j))
                     Next j
                     ' ItemTable is read only after BuildTable(False) has run over the filled
                     ' items.

@@ -10,6 +10,11 @@ Partial Public Class ScopeDictation
     ''' </summary>
     Private mSizeSaver As FormSizeSaver
 
+    ''' <summary>The media controller's channels: CED, the first, is the speech engine's voice track.</summary>
+    Private Enum eMediaChannel
+        CED
+    End Enum
+
     ''' <summary>
     ''' The base Dictation constructor runs first with both file paths, then the designer components
     ''' are set up, then the scope-specific toolbar changes below are applied.
@@ -227,7 +232,7 @@ Partial Public Class ScopeDictation
                 Case "Volume Up"
                     Me.MediaControl.VolumeUp()
                 Case "Volume Down"
-                    Me.MediaControl.VolumeDown()
+                    Me.MediaControl.VolumeDown(False)
                 Case "Minimize Volume"
                     Me.MediaControl.VolumeDown(True)
             End Select
@@ -262,7 +267,7 @@ Partial Public Class ScopeDictation
                     ' When the channel moves off CED while the speech gate is playing, the gate is
                     ' told to play again with position 0 and the default command.
                     If mSpchGate.IsPlaying() Then
-                        mSpchGate.Play(0, ePlayCommand.dSpchGatePlayDefault)
+                        mSpchGate.Play(0, ePlayCommand.PlayCommand_Play, 0, 0)
                     End If
 
                 End If

@@ -39,7 +39,7 @@ Public Class ScopeJob
         End If
 
         'Code needed to send correct timestamp id to feedback
-        whatForm = gWhatForms.hScope
+        whatForm = FormType.ScopeJob
         mfIsScope = True
     End Sub
 
