@@ -38,6 +38,12 @@ Partial Public Class JobEditor
         Answer
     End Enum
 
+    ''' <summary>The two new-job macros of gProduct, by the kind of work each starts.</summary>
+    Private Enum eProduct
+        Captioning
+        CourtReporting
+    End Enum
+
 
 #Region " Timestamp Functions "
 
