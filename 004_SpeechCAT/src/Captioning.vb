@@ -18,7 +18,7 @@ Public Class Captioning
     Public Sub New(ByVal sFile As String)
         MyBase.New(sFile, "", False)
         InitializeComponent()
-        whatForm = MDI_DISPLAY.ScriptDictationForm.captioning
+        whatForm = FormType.Captioning
         Try
             CaptioningSetup()
         Catch ex As Exception
