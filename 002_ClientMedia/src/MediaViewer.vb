@@ -397,6 +397,21 @@ Public Class MediaViewer
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The controller's messages go to the status bar, which each toolbar command clears first.
+    ''' </summary>
+    Private Sub MediaController_Status(ByVal sMessage As String) Handles MediaController.Status
+        mStatus.GoodMsg(sMessage)
+    End Sub
+
+    Private Sub MediaController_Warning(ByVal sMessage As String) Handles MediaController.Warning
+        mStatus.WarningMsg(sMessage)
+    End Sub
+
+    Private Sub MediaController_ErrorMsg(ByVal sMessage As String) Handles MediaController.ErrorMsg
+        mStatus.ErrorMsg(sMessage)
+    End Sub
+
     Private Sub HideUnusedOptions()
         Try
             'if a panel is not used, remove it.

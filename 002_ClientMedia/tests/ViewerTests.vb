@@ -43,6 +43,7 @@ Public Class ViewerTests
                          Assert.Equal("Judge", mc.lblChannel.Text)
                          mc.StepValue = 1
                          ClickTool(v, "Play")
+                         Assert.Equal("Play Channel 0.", v.Status.Panels("Msg").Text)
                          Threading.Thread.Sleep(300)
                          Assert.True(mc.Playing)
                          ClickTool(v, "Pause")
