@@ -78,7 +78,7 @@ Public Class ComPortNew
                     Me.mSerialPort.Parity = System.IO.Ports.Parity.None
             End Select
 
-            Me.mSerialPort.PortName = AxMSCommLib.AxMSComm.PortNameOf(iPort)
+            Me.mSerialPort.PortName = "COM" & iPort.ToString
             Me.mSerialPort.BaudRate = iBaudRate
             Me.mSerialPort.DataBits = iDataBit
             ' The port's encoding governs both Write of strings and Read into chars.
