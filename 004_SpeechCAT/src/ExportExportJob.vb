@@ -60,7 +60,7 @@ Public Class ExportExportJob
 
 
 #Region "Methods"
-    Protected Overrides Sub WndProc(ByRef m As Message)
+    Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         Select Case m.Msg
             ' Add and save progress go straight to mZip; on the done message a WParam of 1 is
             ' passed as True, which AfterZip treats as an error. MyBase.WndProc still runs for

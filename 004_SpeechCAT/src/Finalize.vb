@@ -58,11 +58,11 @@ Public Class Finalize
     ' The both-missing case is tested first; otherwise the single-file branches would report only
     ' one file. For example, if the cert is missing and the cover exists, the status shows "The
     ' Cert file does not exist."
-    If File.Exists(mStyle.Cert) = False AndAlso File.Exists(mStyle.Cover) = False Then
+    If IO.File.Exists(mStyle.Cert) = False AndAlso IO.File.Exists(mStyle.Cover) = False Then
       mStatus.ErrorMsg("The Cover and Cert files do not exist.")
-    ElseIf File.Exists(mStyle.Cert) = False Then
+    ElseIf IO.File.Exists(mStyle.Cert) = False Then
       mStatus.ErrorMsg("The Cert file does not exist.")
-    ElseIf File.Exists(mStyle.Cover) = False Then
+    ElseIf IO.File.Exists(mStyle.Cover) = False Then
       mStatus.ErrorMsg("The Cover file does not exist.")
     Else
       mStatus.Reset()
@@ -85,11 +85,11 @@ Public Class Finalize
     Utils.BrowseForFile(Me, Main.gProduct.PathInclude, "Cover Document", Me.txtCover.Text, True, False, False, "")
     ' The check runs against both text boxes rather than the style, so a path the user typed
     ' counts as well.
-    If File.Exists(Me.txtCert.Text) = False AndAlso File.Exists(Me.txtCover.Text) = False Then
+    If IO.File.Exists(Me.txtCert.Text) = False AndAlso IO.File.Exists(Me.txtCover.Text) = False Then
       mStatus.ErrorMsg("The Cover and Cert files do not exist.")
-    ElseIf File.Exists(Me.txtCert.Text) = False Then
+    ElseIf IO.File.Exists(Me.txtCert.Text) = False Then
       mStatus.ErrorMsg("The Cert file does not exist.")
-    ElseIf File.Exists(Me.txtCover.Text) = False Then
+    ElseIf IO.File.Exists(Me.txtCover.Text) = False Then
       mStatus.ErrorMsg("The Cover file does not exist.")
     Else
       mStatus.Reset()
@@ -99,11 +99,11 @@ Public Class Finalize
   Private Sub btnBrowseCert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseCert.Click
     Utils.BrowseForFile(Me, Main.gProduct.PathInclude, "Cert Document", Me.txtCert.Text, True, False, False, "")
     ' This is the same check as after a cover browse, so the status always reflects both files.
-    If File.Exists(Me.txtCert.Text) = False AndAlso File.Exists(Me.txtCover.Text) = False Then
+    If IO.File.Exists(Me.txtCert.Text) = False AndAlso IO.File.Exists(Me.txtCover.Text) = False Then
       mStatus.ErrorMsg("The Cover and Cert files do not exist.")
-    ElseIf File.Exists(Me.txtCert.Text) = False Then
+    ElseIf IO.File.Exists(Me.txtCert.Text) = False Then
       mStatus.ErrorMsg("The Cert file does not exist.")
-    ElseIf File.Exists(Me.txtCover.Text) = False Then
+    ElseIf IO.File.Exists(Me.txtCover.Text) = False Then
       mStatus.ErrorMsg("The Cover file does not exist.")
     Else
       mStatus.Reset()

@@ -52,7 +52,7 @@ Public MustInherit Class ImportJobs
     End Sub
 
     ' WndProc routine to process windows messages
-    Protected Overrides Sub WndProc(ByRef m As Message)
+    Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         Dim iPercentComplete As Integer
         Dim iOperationID As Integer
 

@@ -61,8 +61,8 @@ Public MustInherit Class JobSet
     mSetType = SetType
     If Directory.Exists(msFile) Then
       msCreated = Format(Directory.GetCreationTime(msFile), Main.gsFormatString)
-    ElseIf File.Exists(msFile) Then
-      msCreated = Format(File.GetCreationTime(msFile), Main.gsFormatString)
+    ElseIf IO.File.Exists(msFile) Then
+      msCreated = Format(IO.File.GetCreationTime(msFile), Main.gsFormatString)
     End If
 
   End Sub

@@ -46,7 +46,7 @@ Public Class SettingsBackup
         Try
             ' Overwrites any earlier copy; an error such as a missing source file is caught here,
             ' so Create goes on with the next file.
-            File.Copy(System.IO.Path.Combine(msPathData, sFile), System.IO.Path.Combine(msTargetDir, sFile), True)
+            IO.File.Copy(System.IO.Path.Combine(msPathData, sFile), System.IO.Path.Combine(msTargetDir, sFile), True)
         Catch ex As Exception
             gLogger.WriteException(ex, "SettingsBackup", "BackupFile")
         End Try
@@ -54,7 +54,7 @@ Public Class SettingsBackup
 
     Private Sub RestoreFile(ByVal sFile As String)
         Try
-            File.Copy(System.IO.Path.Combine(msTargetDir, sFile), System.IO.Path.Combine(msPathData, sFile), True)
+            IO.File.Copy(System.IO.Path.Combine(msTargetDir, sFile), System.IO.Path.Combine(msPathData, sFile), True)
         Catch ex As Exception
             gLogger.WriteException(ex, "SettingsBackup", "RestoreFile")
         End Try

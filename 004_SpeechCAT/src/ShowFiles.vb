@@ -110,7 +110,7 @@ Public Class ShowFiles
     ''' to AfterZip. Every message, these included, still goes on to the base WndProc, so normal
     ''' form processing is kept.
     ''' </summary>
-    Protected Overrides Sub WndProc(ByRef m As Message)
+    Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         Select Case m.Msg
             Case Zip.WM_ADD_PROGRESS
                 mZip.ProcessAddEvent(m)
@@ -210,7 +210,7 @@ Public Class ShowFiles
                 ' MirrorWaveFiles option is on; a missing mirror with the option off is skipped.
                 ' Each kept mirror grows the array by one slot beyond the count computed above.
                 If .WaveFileMirror(iIndex).Length > 0 Then
-                    If Not File.Exists(.WaveFileMirror(iIndex)) AndAlso Not Main.gOptions.MirrorWaveFiles Then
+                    If Not IO.File.Exists(.WaveFileMirror(iIndex)) AndAlso Not Main.gOptions.MirrorWaveFiles Then
                         ' Do nothing
                     Else
                         ReDim Preserve mSoundFiles(iOffset)
@@ -262,13 +262,13 @@ Public Class ShowFiles
             Next
             ' The three PDF outputs are listed only when the file exists on disk. The entries
             ' above are listed whenever a path is set.
-            If File.Exists(.CondensedFile) Then
+            If IO.File.Exists(.CondensedFile) Then
                 AddFile(.CondensedFile, mksTypeCondensed, mksTypeCondensed)
             End If
-            If File.Exists(.BookmarkedFile) Then
+            If IO.File.Exists(.BookmarkedFile) Then
                 AddFile(.BookmarkedFile, mksTypeBookmarked, mksTypeBookmarked)
             End If
-            If File.Exists(.PrintableIndexFile) Then
+            If IO.File.Exists(.PrintableIndexFile) Then
                 AddFile(.PrintableIndexFile, mksTypePrintableIndex, mksTypePrintableIndex)
             End If
             grdShowFiles.DataSource = mSupportFile
@@ -678,7 +678,7 @@ Public Class ShowFiles
             ' appears.
             sReturn = UniqueNewFileName(gProduct.PathAudio, "wav", Nothing, "", "", "")
 
-            If File.Exists(gProduct.PathBinary & "SpeechCATUtil.exe") Then
+            If IO.File.Exists(gProduct.PathBinary & "SpeechCATUtil.exe") Then
                 ' The form stays hidden for the whole run. It is shown again even when starting
                 ' the utility throws, because that exception is caught inside.
                 Me.Visible = False
@@ -692,8 +692,8 @@ Public Class ShowFiles
                 ' Output is expected in the audio folder, named after the source file with NEW.wav
                 ' appended. Example: cropping Track1.wav looks for Track1NEW.wav in
                 ' gProduct.PathAudio, which File.Move then renames to sReturn.
-                If File.Exists(gProduct.PathAudio & Path.GetFileNameWithoutExtension(sFile) & "NEW.wav") Then
-                    File.Move(gProduct.PathAudio & Path.GetFileNameWithoutExtension(sFile) & "NEW.wav", sReturn)
+                If IO.File.Exists(gProduct.PathAudio & Path.GetFileNameWithoutExtension(sFile) & "NEW.wav") Then
+                    IO.File.Move(gProduct.PathAudio & Path.GetFileNameWithoutExtension(sFile) & "NEW.wav", sReturn)
                     If MsgBox("Do you want to use the new wave file?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                         ' Writing at WaveFileCount and then incrementing appends the cropped
                         ' track, named "Cropped " plus the source description and given the source
@@ -954,7 +954,7 @@ Public Class ShowFiles
         End If
         oHiddenFileSound = CType(grdSound.ActiveRow.ListObject, HiddenFileSound)
         Try
-            If File.Exists(oHiddenFileSound.File) Then
+            If IO.File.Exists(oHiddenFileSound.File) Then
                 Call Process.Start(oHiddenFileSound.File)
             Else
                 mStatus.ErrorMsg("That sound file was not found.")
@@ -1000,7 +1000,7 @@ Public Class ShowFiles
         End If
         oHiddenFile = CType(grdPresented.ActiveRow.ListObject, HiddenFile)
         Try
-            If File.Exists(oHiddenFile.File) Then
+            If IO.File.Exists(oHiddenFile.File) Then
                 Call Process.Start(oHiddenFile.File)
             Else
                 mStatus.ErrorMsg("That presented file was not found.")
@@ -1352,14 +1352,14 @@ Public Class ShowFiles
             End If
 
             If mJob.ASWordListFile.Length > 0 Then
-                If Not File.Exists(mJob.ASWordListFile) Then
+                If Not IO.File.Exists(mJob.ASWordListFile) Then
                     sMessage &= "The following file does not exist: " & mJob.ASWordListFile & vbCrLf
                 End If
             Else
                 sMessage &= "AS Word List File is not set." & vbCrLf
             End If
             If mJob.VoiceDataFile.Length > 0 Then
-                If Not File.Exists(mJob.VoiceDataFile) Then
+                If Not IO.File.Exists(mJob.VoiceDataFile) Then
                     sMessage &= "The following file does not exist: " & mJob.VoiceDataFile & vbCrLf
                 End If
             Else

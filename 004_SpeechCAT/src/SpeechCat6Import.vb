@@ -85,8 +85,8 @@ Public Class SpeechCat6Import
             ' Both the database and the workgroup file must exist. If either is missing, Default
             ' Options is unticked and disabled, because ImportOptions is the import that reads the
             ' database; brief forms, word swaps and includes read plain files and stay available.
-            If File.Exists("C:\BririZo\SpeechCAT\SpeechCatDB35.mdb") = True And _
-                    File.Exists("C:\bririzo\speechcat\ZENREMEX35.MDW") = True Then
+            If IO.File.Exists("C:\BririZo\SpeechCAT\SpeechCatDB35.mdb") = True And _
+                    IO.File.Exists("C:\bririzo\speechcat\ZENREMEX35.MDW") = True Then
                 Exit Sub
             End If
             mStatus.WarningMsg("Could not open database.")
@@ -223,9 +223,9 @@ Public Class SpeechCat6Import
             Dim sPath As String = ""
             ' The copy in the SpeechCAT folder takes precedence over the one in the Scopist
             ' folder, and only the first found is imported.
-            If File.Exists("C:\BririZo\SpeechCAT\BriefSwap.txt") Then
+            If IO.File.Exists("C:\BririZo\SpeechCAT\BriefSwap.txt") Then
                 sPath = "C:\BririZo\SpeechCAT\BriefSwap.txt"
-            ElseIf File.Exists("C:\BririZo\Scopist\BriefSwap.txt") Then
+            ElseIf IO.File.Exists("C:\BririZo\Scopist\BriefSwap.txt") Then
                 sPath = "C:\BririZo\Scopist\BriefSwap.txt"
             End If
             If sPath.Length > 0 Then
@@ -246,9 +246,9 @@ Public Class SpeechCat6Import
     Private Sub ImportWordSwap()
         Try
             Dim sPath As String = ""
-            If File.Exists("C:\BririZo\SpeechCAT\WordSwap.txt") Then
+            If IO.File.Exists("C:\BririZo\SpeechCAT\WordSwap.txt") Then
                 sPath = "C:\BririZo\SpeechCAT\WordSwap.txt"
-            ElseIf File.Exists("C:\BririZo\Scopist\WordSwap.txt") Then
+            ElseIf IO.File.Exists("C:\BririZo\Scopist\WordSwap.txt") Then
                 sPath = "C:\BririZo\Scopist\WordSwap.txt"
             End If
             If sPath.Length > 0 Then
@@ -480,7 +480,7 @@ Public Class SpeechCat6Import
                             sNewFilePath = UniqueNewFileName(gProduct.PathText(), "rtf",, sCaseKey)
                         End If
                 End Select
-                If sNewFilePath.Length > 0 AndAlso File.Exists(sOldFilePath) Then
+                If sNewFilePath.Length > 0 AndAlso IO.File.Exists(sOldFilePath) Then
                     SafeCopyFile(sOldFilePath, sNewFilePath, False)
                 End If
             Else   'copy archived files 
@@ -521,7 +521,7 @@ Public Class SpeechCat6Import
                     ' only when they are not archived.
                     If Not fFromHistory OrElse Not fArchived Then
                         'get data out of speaker Files
-                        If File.Exists(sOldFilePath) = True Then
+                        If IO.File.Exists(sOldFilePath) = True Then
                             Dim aSpkUtrans() As String
                             aSpkUtrans = Split(TextFileToString(sOldFilePath), vbCrLf)
                             ParseSpkUtrans(aSpkUtrans)

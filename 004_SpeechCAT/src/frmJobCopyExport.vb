@@ -76,7 +76,7 @@ Public Class ExportRoughDraft
 
         sName = ""
         txtName.Text = Main.gOptions.GetNextSetName(sName, iNameCount) & ".txt"
-        While File.Exists(GetDestinationFile)
+        While IO.File.Exists(GetDestinationFile)
             iNameCount += 1
             txtName.Text = sName & "-" & iNameCount.ToString & ".txt"
         End While
@@ -138,7 +138,7 @@ Public Class ExportRoughDraft
             Exit Sub
         End If
 
-        If File.Exists(GetDestinationFile) Then
+        If IO.File.Exists(GetDestinationFile) Then
             txtName.Select()
             mStatus.ErrorMsg("Exported Rough Draft(s) already exist using that File Name and Path.")
             Exit Sub
@@ -199,7 +199,7 @@ Public Class ExportRoughDraft
         msRoughDraftFile = gProduct.PathTemp & txtName.Text
 
         sTemp = gProduct.PathHomework & "Header.txt"
-        If File.Exists(sTemp) Then
+        If IO.File.Exists(sTemp) Then
             ' The header is copied to the target path first because LoadTextFile reads from
             ' that same path. The job's rich text is then appended after the header.
             SafeCopyFile(sTemp, msRoughDraftFile, False)
@@ -215,7 +215,7 @@ Public Class ExportRoughDraft
 
         'Append the footer text if it exists
         sTemp = gProduct.PathHomework & "Footer.txt"
-        If File.Exists(sTemp) Then mAllText.AppendTextFile(sTemp)
+        If IO.File.Exists(sTemp) Then mAllText.AppendTextFile(sTemp)
 
         'Save the combined text.
         mAllText.SaveTextFile(msRoughDraftFile)
@@ -296,7 +296,7 @@ Public Class ExportStyle
 #End Region
 
 #Region " Functions "
-    Protected Overrides Sub WndProc(ByRef m As Message)
+    Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         'The zip component reports its progress through window messages
         Select Case m.Msg
         Case Zip.WM_ADD_PROGRESS
@@ -321,7 +321,7 @@ Public Class ExportStyle
         ' Follows the same retry scheme as the rough-draft export, but the name has no
         ' extension because GetDestinationBaseName adds the prefix and ".zip".
         txtName.Text = Main.gOptions.GetNextSetName(sName, iNameCount)
-        While File.Exists(GetDestinationFile)
+        While IO.File.Exists(GetDestinationFile)
             iNameCount += 1
             txtName.Text = sName & "-" & iNameCount.ToString
         End While
@@ -408,7 +408,7 @@ Public Class ExportStyle
                 Exit Sub
             End If
 
-            If File.Exists(GetDestinationFile) Then
+            If IO.File.Exists(GetDestinationFile) Then
                 txtName.Select()
                 mStatus.ErrorMsg("Exported styles already exist using that Export Name and Destination.")
                 Exit Sub
@@ -463,7 +463,7 @@ Public Class ExportStyle
                         ' Each missing related file is only logged and skipped, so one absent
                         ' file does not stop the export of the style.
                         If vDisplaySet.DisplaySetFile <> "" Then
-                            If (File.Exists(vDisplaySet.DisplaySetFile)) Then
+                            If (IO.File.Exists(vDisplaySet.DisplaySetFile)) Then
                                 mZip.AddFile(vDisplaySet.DisplaySetFile)
                             Else
                                 gLogger.Write(sFile & " Display Set File: " & vDisplaySet.DisplaySetFile & " is missing")
@@ -471,7 +471,7 @@ Public Class ExportStyle
                         End If
 
                         If vDisplaySet.Cert <> "" Then
-                            If (File.Exists(vDisplaySet.Cert)) Then
+                            If (IO.File.Exists(vDisplaySet.Cert)) Then
                                 mZip.AddFile(vDisplaySet.Cert)
                             Else
                                 gLogger.Write(sFile & " Cert file: " & vDisplaySet.Cert & " is missing")
@@ -482,7 +482,7 @@ Public Class ExportStyle
 
 
                         If vDisplaySet.Cover <> "" Then
-                            If (File.Exists(vDisplaySet.Cover)) Then
+                            If (IO.File.Exists(vDisplaySet.Cover)) Then
                                 mZip.AddFile(vDisplaySet.Cover)
                             Else
                                 gLogger.Write(sFile & " Cover file: " & vDisplaySet.Cover & " is missing")
@@ -491,7 +491,7 @@ Public Class ExportStyle
                         End If
 
                         If vDisplaySet.Layout <> "" Then
-                            If (File.Exists(vDisplaySet.Layout)) Then
+                            If (IO.File.Exists(vDisplaySet.Layout)) Then
                                 mZip.AddFile(vDisplaySet.Layout)
                             Else
                                 gLogger.Write(sFile & " Layout File: " & vDisplaySet.Layout & " is missing")
@@ -500,7 +500,7 @@ Public Class ExportStyle
 
                         If vDisplaySet.AttachmentCount <> 0 Then
                             For I As Integer = 0 To vDisplaySet.AttachmentCount - 1 'Add attachments
-                                If (File.Exists(vDisplaySet.Attachment(I))) Then
+                                If (IO.File.Exists(vDisplaySet.Attachment(I))) Then
                                     mZip.AddFile(vDisplaySet.Attachment(I))
                                 Else
                                     gLogger.Write(sFile & " Attachment File: " & vDisplaySet.Attachment(I) & " is missing")
@@ -610,7 +610,7 @@ Public Class ExportStyle
                     ' exits to the next style, and Cancel, the default button, stops the whole
                     ' export.
                     For x As Integer = 0 To oStyle.AttachmentCount - 1
-                        If Not (File.Exists(oStyle.Attachment(x))) Then 'the style has a missing attachment
+                        If Not (IO.File.Exists(oStyle.Attachment(x))) Then 'the style has a missing attachment
                             Dim mbr As MsgBoxResult = MsgBox("The attachment: " & oStyle.Attachment(x) & ", does not exist.  Select OK to continue the export anyway, or select Cancel to stop.", MsgBoxStyle.OkCancel Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.Question, "An Attachment Was Not Found")
                             If (mbr = MsgBoxResult.Cancel) Then
                                 Return True
