@@ -183,7 +183,7 @@ Public Class Backup
             btnCancel.Text = "Cancel"
 
             'Make sure he has a trailing slash on his destination
-            If Right(txtDestination.Text, 1) <> "\" Then txtDestination.Text &= "\"
+            If Strings.Right(txtDestination.Text, 1) <> "\" Then txtDestination.Text &= "\"
 
             'Get A total and available size in the destination during this call to UpdateMediaSize
             'This will prevent a call to burner when there is no drive selected...

@@ -49,7 +49,7 @@ Public Class CompressJob
             ' A single non-wave track rejects the whole job, so nothing is converted or deleted
             ' for a mixed job.
             For i = 0 To mJob.WaveFileCount - 1
-                If Not WaveUtils.IsWavFile(mJob(i)) Then
+                If Not File.IsWavFile(mJob(i)) Then
                     lfMp3 = False
                     Exit For
                 End If

@@ -266,7 +266,7 @@ Public MustInherit Class ExportArchive
     Private Function SetBurnerAndErrorCheck(ByRef fUsingBurner As Boolean) As Boolean
         ' The trailing backslash matters because GetDestinationDir and Go append the set folder
         ' name directly to this text.
-        If Right(txtDestination.Text, 1) <> "\" Then
+        If Strings.Right(txtDestination.Text, 1) <> "\" Then
             txtDestination.Text = txtDestination.Text & "\"
         End If
 

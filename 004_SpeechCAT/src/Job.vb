@@ -3219,6 +3219,7 @@ Public Class Job
         HiddenPresent = 21
         Job = 22
         Style = 23
+        None = 24
     End Enum
 
 End Class

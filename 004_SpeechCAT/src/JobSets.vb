@@ -72,7 +72,7 @@ Public Class JobSets
         ' The files in the list are those files to be backed up in preparation for 
         ' a restore before file collisions are resolved.
 
-        If miCount <= 0 OrElse mFileSet(0).JobSetType <> JobSet.SetType.Backup Then Return False
+        If miCount <= 0 OrElse CType(mFileSet(0), JobSet).JobSetType <> JobSet.SetType.Backup Then Return False
 
         ' Initializing these so we have them if we need them when something fails.
         sFileName = Nothing

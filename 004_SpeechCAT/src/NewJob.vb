@@ -128,7 +128,7 @@ Public Class NewJob
                     If Not (mcboEngine Is Nothing) Then
                         .EngineType = CType(mcboEngine.Value, DisplayedJob.jEngineType)
                     Else
-                        .EngineType = gOptions.EngineDefault
+                        .EngineType = CType(gOptions.EngineDefault, DisplayedJob.jEngineType)
                     End If
                     .HideLineNumbers = Not gOptions.UseLineNumbers
                     ' The style's display set replaces the one in the dialog only when that option
