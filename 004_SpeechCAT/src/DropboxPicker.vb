@@ -1,7 +1,8 @@
 Imports System.IO
 
 ''' <summary>
-''' Scans every folder directly under C:\Users and collects its immediate subfolders whose path
+''' Scans every folder directly under the users' folder (the parent of the user's own, C:\Users on
+''' Windows) and collects its immediate subfolders whose path
 ''' contains the configured folder name or "Dropbox", then binds those full paths to the combo box.
 ''' On OK, the selected path is written to gOptions and to the text box of the PromptCloudFolder
 ''' form passed to the constructor. Only one level below each profile is searched.
@@ -19,7 +20,7 @@ Public Class DropboxPicker
         ParentFolder = ParentForm
         fList = New List(Of String)
 
-        Dim folders = Directory.GetDirectories("C:\Users\").ToList()
+        Dim folders = Directory.GetDirectories(Path.GetDirectoryName(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile))).ToList()
 
         For Each folder In folders
             ' A profile that cannot be read is skipped, so one denied folder does not stop the
@@ -55,7 +56,7 @@ Public Class DropboxPicker
 
             ' "C:\Users\x\Dropbox Work" gives "Dropbox Work". With an empty list, SelectedItem is
             ' Nothing and the exception is logged.
-            gOptions.DropboxFolder = cboFolderList.SelectedItem.ToString().Split("\"c).Last()
+            gOptions.DropboxFolder = Path.GetFileName(cboFolderList.SelectedItem.ToString())
             ParentFolder.txtFolderName.Text = cboFolderList.SelectedItem.ToString()
             gOptions.DropboxPath = cboFolderList.SelectedItem.ToString()
 

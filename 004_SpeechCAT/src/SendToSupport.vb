@@ -71,7 +71,7 @@ Public Class SendToSupport
                 Dim i As Integer
                 ' A job with no recordings or acquired files skips these loops.
                 For i = 0 To .WaveFileCount - 1
-                    mZip.AddFile(.Wave(i))
+                    mZip.AddFile(.WaveFile(i))
                 Next
                 For i = 0 To .AcquiredFileCount - 1
                     mZip.AddFile(.AcquiredFile(i))
