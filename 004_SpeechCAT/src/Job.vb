@@ -2004,6 +2004,20 @@ Public Class Job
         End Set
     End Property
 
+    ''' <summary>
+    ''' True for a job whose text the editor reloads from the database, key FromDatabase of the
+    ''' job file's General section; a job kept in files leaves it out and reads False.
+    ''' </summary>
+    Public ReadOnly Property FromDatabase() As Boolean
+        Get
+            Dim b As Boolean
+            mIni.Section = "General"
+            mIni.Key = "FromDatabase"
+            mIni.GetValue(b, False)
+            Return b
+        End Get
+    End Property
+
     'Allows me to not use stream.
     Public Property TurnedOffStream() As Boolean
         Get
