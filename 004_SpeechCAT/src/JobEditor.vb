@@ -46,7 +46,7 @@ Partial Public Class JobEditor
     ''' whatever object is assigned here. Assigning a new stream moves those handlers to it, and
     ''' assigning Nothing stops them.
     ''' </summary>
-    Protected WithEvents mStream As UtteranceStreamLib.UtteranceStream
+    Protected WithEvents mStream As New UtteranceStreamLib.UtteranceStream
     Protected mDisplaySet As DisplaySet                ' display preferences for this job
     Protected mPrintSet As PrintSet ' print preferences
     Private SplitterManuallyMoved As Boolean
@@ -103,8 +103,8 @@ Partial Public Class JobEditor
     Protected msLastToken As String
     Protected miLastSelStart As Integer
 
-    Protected mTextBriefForms As BriefForms ' copy of the briefforms, unique per job
-    Protected mRTFBriefForms As BriefForms ' copy of RTF briefforms, unique per job
+    Protected mTextBriefForms As New BriefForms(BriefForm.BriefFormType.BriefPlainText) ' copy of the briefforms, unique per job
+    Protected mRTFBriefForms As New BriefForms(BriefForm.BriefFormType.BriefRichText) ' copy of RTF briefforms, unique per job
     Protected mfUseBriefFormsInCorrectionMode As Boolean
     Protected mfPassThrough As Boolean ' passthrough is true if we are doing phonetic application of sound-alike words
 
