@@ -82,6 +82,35 @@ Public Class FormSizeSaver
 
 	End Sub
 
+	''' <summary>
+	''' How a form is placed, as some callers name it: KeepOnScreen brings a restored position that
+	''' lies off every screen back onto the nearest one.
+	''' </summary>
+	Public Enum enumSize
+		KeepOnScreen
+	End Enum
+
+	''' <summary>
+	''' What is kept of the form: its size and location, which is what this class keeps.
+	''' </summary>
+	Public Enum PartsToSave
+		SizeAndLocation
+	End Enum
+
+	Public Sub New(ByVal frm As Form, ByVal sName As String, ByVal eSize As enumSize)
+		Me.New(frm, sName)
+		Try
+			Dim area As Rectangle = System.Windows.Forms.Screen.GetWorkingArea(frm)
+			If Not area.IntersectsWith(frm.Bounds) Then frm.Location = area.Location
+		Catch ex As Exception
+			gLogger.WriteException(ex, "FormSizeSaver", "New")
+		End Try
+	End Sub
+
+	Public Sub New(ByVal frm As Form, ByVal sName As String, ByVal eParts As PartsToSave)
+		Me.New(frm, sName)
+	End Sub
+
 	Private Sub Load()
 
 		Dim i As Integer

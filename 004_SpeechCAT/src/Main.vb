@@ -610,22 +610,28 @@ Module Main
     End Sub
 
     ''' <summary>
-    ''' How many lines of that font and spacing fit on the page between the margins; the count
-    ''' also goes to iLines.
+    ''' How many lines of that font fit on the page between the top and bottom margins. A line is
+    ''' the font's height, or the absolute line spacing (in twips, as TX Text Control keeps it)
+    ''' when that is larger. dLineYPositions gets the top of each line from the top of the page,
+    ''' in twips, for the line numbers the PDF printer draws.
     ''' </summary>
     Public Function LinesPerPage(ByVal txt As TXTextControl.TextControl, ByVal fBold As Boolean, ByVal fItalic As Boolean, ByVal fUnderline As Boolean, _
-            ByVal sngPageHeight As Single, ByVal sngPageWidth As Single, ByVal dSpacing As Double, ByVal sFontName As String, ByVal sngFontSize As Single, _
-            ByVal dTopInches As Double, ByVal dBottomInches As Double, ByRef iLines As Integer) As Integer
+            ByVal dPageHeightInches As Double, ByVal dPageWidthInches As Double, ByVal iLineSpacing As Integer, ByVal sFontName As String, ByVal sngFontSize As Single, _
+            ByVal dTopInches As Double, ByVal dBottomInches As Double, ByRef dLineYPositions() As Double) As Integer
         Dim style As FontStyle = FontStyle.Regular
         If fBold Then style = style Or FontStyle.Bold
         If fItalic Then style = style Or FontStyle.Italic
         If fUnderline Then style = style Or FontStyle.Underline
+        Dim dLine As Double
         Using fnt As New Font(sFontName, sngFontSize, style, GraphicsUnit.Point)
-            ' The font's line height in inches, times the line spacing.
-            Dim dLine As Double = fnt.GetHeight(72) / 72 * If(dSpacing > 0, dSpacing, 1)
-            Dim dUsable As Double = sngPageHeight - dTopInches - dBottomInches
-            iLines = If(dLine > 0 AndAlso dUsable > 0, CInt(Math.Floor(dUsable / dLine)), 0)
+            dLine = Math.Max(fnt.GetHeight(1440), iLineSpacing)
         End Using
+        Dim dUsable As Double = (dPageHeightInches - dTopInches - dBottomInches) * 1440
+        Dim iLines As Integer = If(dLine > 0 AndAlso dUsable > 0, CInt(Math.Floor(dUsable / dLine)), 0)
+        ReDim dLineYPositions(iLines - 1)
+        For i As Integer = 0 To iLines - 1
+            dLineYPositions(i) = dTopInches * 1440 + i * dLine
+        Next
         Return iLines
     End Function
 #End Region

@@ -344,18 +344,25 @@ Public Class Options
         End Set
     End Property
 
-    Public ReadOnly Property IgnoreSREs() As Boolean
+    Public Property IgnoreSREs() As Boolean
         Get
             ' With no product object yet, speech engines are treated as ignored.
             If gProduct Is Nothing Then
                 IgnoreSREs = True
             Else
-                ' Engines are ignored in any of these three product modes. For example, a
-                ' RemoteScopist product gives True, so GetAvailableEngines adds no engine and
-                ' the stored default becomes eEngineType_None.
-                IgnoreSREs = gProduct.GarrozoLite OrElse gProduct.MediaController OrElse gProduct.RemoteScopist
+                ' Engines are ignored in any of these three product modes, or when the CART
+                ' options say so. For example, a RemoteScopist product gives True, so
+                ' GetAvailableEngines adds no engine and the stored default becomes
+                ' EngineType_NoneAvailable.
+                mIni.Key = "IgnoreSREs"
+                mIni.GetValue(IgnoreSREs, False)
+                IgnoreSREs = IgnoreSREs OrElse gProduct.GarrozoLite OrElse gProduct.MediaController OrElse gProduct.RemoteScopist
             End If
         End Get
+        Set(ByVal Value As Boolean)
+            mIni.Key = "IgnoreSREs"
+            mIni.SetValue(Value)
+        End Set
     End Property
 
     ''' <summary>

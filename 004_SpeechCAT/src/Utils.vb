@@ -115,10 +115,15 @@ Module Utils
         Return sFile.IndexOfAny(Path.GetInvalidPathChars) < 0
     End Function
 
-    Public Function IsValidFileNameOrPath(ByVal sName As String) As Boolean
+    ''' <summary>
+    ''' True for a name (fPath False) or a path (fPath True) that holds none of the characters a
+    ''' file name or path may not hold.
+    ''' </summary>
+    Public Function IsValidFileNameOrPath(ByVal sName As String, Optional ByVal fPath As Boolean = False) As Boolean
         If String.IsNullOrEmpty(sName) Then Return False
         If sName.IndexOfAny(Path.GetInvalidPathChars) >= 0 Then Return False
-        Return Path.GetFileName(sName).IndexOfAny(Path.GetInvalidFileNameChars) < 0
+        If fPath Then Return sName.IndexOfAny("*?""<>|".ToCharArray) < 0
+        Return sName.IndexOfAny("\/:*?""<>|".ToCharArray) < 0
     End Function
 
     ''' <summary>
@@ -408,9 +413,12 @@ Module Utils
         End If
     End Sub
 
-    Public Function CountCharacter(ByVal sText As String, ByVal sCharacter As String) As Integer
-        If String.IsNullOrEmpty(sText) OrElse String.IsNullOrEmpty(sCharacter) Then Return 0
-        Dim iCount As Integer, i As Integer = sText.IndexOf(sCharacter(0))
+    ''' <summary>
+    ''' How often the character occurs in the text, from the (0-based) position iStart on.
+    ''' </summary>
+    Public Function CountCharacter(ByVal sText As String, ByVal sCharacter As String, Optional ByVal iStart As Integer = 0) As Integer
+        If String.IsNullOrEmpty(sText) OrElse String.IsNullOrEmpty(sCharacter) OrElse iStart >= sText.Length Then Return 0
+        Dim iCount As Integer, i As Integer = sText.IndexOf(sCharacter(0), Math.Max(0, iStart))
         Do While i >= 0
             iCount += 1
             i = sText.IndexOf(sCharacter(0), i + 1)
@@ -466,13 +474,18 @@ Module Utils
         End Try
     End Sub
 
-    Public Sub ClearClipboard()
+    ''' <summary>
+    ''' True when the clipboard was emptied.
+    ''' </summary>
+    Public Function ClearClipboard() As Boolean
         Try
             Clipboard.Clear()
+            Return True
         Catch ex As Exception
             gLogger.WriteException(ex, "Utils", "ClearClipboard")
+            Return False
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' The value of sColumn in the grid's active row (or its first selected row), with the row's

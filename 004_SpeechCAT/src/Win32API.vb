@@ -402,6 +402,17 @@ Module Win32API
         Return False
     End Function
 
+    ''' <summary>
+    ''' The handle of this program's window with that caption (the class name isn't kept here);
+    ''' 0 when it has none, as for a window of another program.
+    ''' </summary>
+    Public Function FindWindow(ByVal sClassName As String, ByVal sWindowName As String) As IntPtr
+        For Each frm As Form In Application.OpenForms
+            If sWindowName Is Nothing OrElse frm.Text = sWindowName Then Return frm.Handle
+        Next
+        Return IntPtr.Zero
+    End Function
+
     Public Function GetFocus() As Integer
         Dim ctl As Control = Nothing
         Dim frm As Form = Form.ActiveForm
