@@ -29,6 +29,11 @@ Module Main
     Public gSpchGate As SpchGateLib.SpchGate
     Public gSGUtil As SgUtilLib.ISgUtil
     ''' <summary>
+    ''' The controller of a program whose jobs come from a database (JobEditor shuts it down for
+    ''' the Historic Edit Manager). This program keeps its jobs in files, so none is made.
+    ''' </summary>
+    Public gControl As Object
+    ''' <summary>
     ''' The date and time format of file times shown in the lists.
     ''' </summary>
     Public gsFormatString As String = "yyyy/MM/dd, HH:mm:ss"
