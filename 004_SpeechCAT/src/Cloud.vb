@@ -1,12 +1,6 @@
 Public Class Cloud
 
     ''' <summary>
-    ''' Finds a top-level window by its title alone. The class name is passed as Nothing, so a
-    ''' window of any class matches.
-    ''' </summary>
-    Private Declare Auto Function FindWindow Lib "user32.dll" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
-
-    ''' <summary>
     ''' Holds the companion window's handle, or zero when no window with the title was found. Every
     ''' public operation refreshes it through FindTheCloud before sending anything.
     ''' </summary>
