@@ -133,7 +133,7 @@ Partial Public Class JobEditor
         For Each sKey As String In "File|Edit|View|Format|Hotkeys|Speech|Audio|Realtime|Captioning|Tools".Split("|"c)
             menuBar.Tools.AddTool(sKey)
         Next
-        For Each sKey As String In "Save|Print|Cut|Copy|Paste|Find|Replace|Zoom In|Zoom Out|Cursor Movement|Send To Multiple SpeechCAT Scopists".Split("|"c)
+        For Each sKey As String In "Save|Print|Cut|Copy|Paste|Find|Replace|Zoom In|Zoom Out|Cursor Movement".Split("|"c)
             toolbar.Tools.AddTool(sKey)
         Next
         additionalToolbar.Tools.AddTool("Send To Multiple SpeechCAT Scopists")
