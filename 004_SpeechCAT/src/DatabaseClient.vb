@@ -279,9 +279,11 @@ Public Class DatabaseClient
     ''' <remarks></remarks>
     Public Overrides Sub WriteData(ByVal sFile As String)
         Try
-            ' An empty list returns before the file is opened, so the old file is left unchanged.
+            ' An empty list leaves the file empty, so Load doesn't take the backup Save has just
+            ' made and bring the deleted clients back.
             If mClients Is Nothing = True Then
-                Exit Sub    'Nothing to write
+                IO.File.WriteAllText(sFile, "")    'Nothing to write
+                Exit Sub
             End If
 
             ' The file is rewritten from the start rather than appended to.

@@ -486,10 +486,11 @@ Public Class DatabaseSpeakerInformation
     ''' <remarks></remarks>
     Public Overrides Sub WriteData(ByVal sFile As String)
         Try
-            ' An empty list returns before the file is opened, so the existing file is left
-            ' unchanged.
+            ' An empty list leaves the file empty, so Load doesn't take the backup Save has just
+            ' made and bring the deleted speakers back.
             If mSpeakers Is Nothing = True Then
-                Exit Sub    'Nothing to write
+                IO.File.WriteAllText(sFile, "")    'Nothing to write
+                Exit Sub
             End If
 
             ' The file is opened with append set to False and is rewritten from the start. Fields
