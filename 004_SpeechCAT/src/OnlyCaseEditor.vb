@@ -63,8 +63,8 @@ Public Class OnlyCaseEditor
             ' The style's two speaker configuration names go in before Populate loads the file's
             ' "Speaker" entries, and Reset runs after the colours are set.
             With Me.ucSpeakers
-                .Item(0) = ucCaseEditor.thisStyle.SpeakerConfigName1
-                .Item(1) = ucCaseEditor.thisStyle.SpeakerConfigName2
+                .SpeakerConfigName(0) = ucCaseEditor.thisStyle.SpeakerConfigName1
+                .SpeakerConfigName(1) = ucCaseEditor.thisStyle.SpeakerConfigName2
                 .Populate(msFile, "Speaker")
                 .Color1 = Main.gAppAppearance.ColorGrid1
                 .Color2 = Main.gAppAppearance.ColorGrid2
@@ -96,8 +96,8 @@ Public Class OnlyCaseEditor
 
             Else
                 With Me.ucSpeakers
-                    .Item(0) = ucCaseEditor.thisStyle.SpeakerConfigName1
-                    .Item(1) = ucCaseEditor.thisStyle.SpeakerConfigName2
+                    .SpeakerConfigName(0) = ucCaseEditor.thisStyle.SpeakerConfigName1
+                    .SpeakerConfigName(1) = ucCaseEditor.thisStyle.SpeakerConfigName2
                     .UseSpeakerConfig = Me.ucCaseEditor.thisStyle.UseSpeaker2Configuration
                 End With
 

@@ -422,11 +422,11 @@ Partial Public Class StyleEditor
                 ' If just one is set, both names are used as stored. For example, names "Judge"
                 ' and "" give items "Judge" and "".
                 If mStyle.SpeakerConfigName1.Length = 0 AndAlso mStyle.SpeakerConfigName2.Length = 0 Then
-                    .Item(0) = "1"
-                    .Item(1) = "2"
+                    .SpeakerConfigName(0) = "1"
+                    .SpeakerConfigName(1) = "2"
                 Else
-                    .Item(0) = mStyle.SpeakerConfigName1
-                    .Item(1) = mStyle.SpeakerConfigName2
+                    .SpeakerConfigName(0) = mStyle.SpeakerConfigName1
+                    .SpeakerConfigName(1) = mStyle.SpeakerConfigName2
                 End If
                 ' Item names, colours and the configuration flag are all set before Populate runs.
                 .UseSpeakerConfig = mStyle.UseSpeaker2Configuration
