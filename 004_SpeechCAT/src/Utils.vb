@@ -87,6 +87,27 @@ Module Utils
     End Function
 
     ''' <summary>
+    ''' The archive set a file was moved to. An archive puts a job's files under a folder named
+    ''' ARCHIVE.&lt;set name&gt; (JobSet.Prefix), as D:\ARCHIVE.SET1\AUDIO\A.WAV. True for a file
+    ''' there (and not in the program's own audio folder sAudioPath), with the folder that holds the
+    ''' set (sSetDir, whose first letter is its drive) and the set's name.
+    ''' </summary>
+    Public Function GetSetName(ByVal sFile As String, ByVal sAudioPath As String, ByRef sSetDir As String, ByRef sSetName As String) As Boolean
+        If String.IsNullOrEmpty(sFile) Then Return False
+        If Not String.IsNullOrEmpty(sAudioPath) AndAlso sFile.StartsWith(sAudioPath, StringComparison.OrdinalIgnoreCase) Then Return False
+        Dim sPrefix As String = JobSet.Prefix(JobSet.SetType.Archive) & "."
+        Dim asParts() As String = sFile.Split("\"c, "/"c)
+        For i As Integer = 0 To asParts.Length - 2
+            If asParts(i).StartsWith(sPrefix, StringComparison.OrdinalIgnoreCase) AndAlso asParts(i).Length > sPrefix.Length Then
+                sSetName = asParts(i).Substring(sPrefix.Length)
+                sSetDir = String.Join("\", asParts, 0, i) & "\"
+                Return True
+            End If
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
     ''' Creates the folder and every missing folder above it.
     ''' </summary>
     Public Sub MakeDirs(ByVal sPath As String)

@@ -163,6 +163,20 @@ Public Class UtilsTests
         Assert.False(Win32API.PostMessage(New IntPtr(&H7FFFFF0), &H8001, 0, 0))
     End Sub
 
+    ''' <summary>
+    ''' A file moved into an archive set is known by its ARCHIVE.&lt;set&gt; folder, which the
+    ''' archive checks before present and scope ask for the set's disk.
+    ''' </summary>
+    <Fact>
+    Public Sub ArchiveSetOfAFile()
+        Dim sSetDir As String = Nothing, sSetName As String = Nothing
+        Assert.True(Utils.GetSetName("D:\ARCHIVE.SET1\AUDIO\A.WAV", "C:\Data\Audio\", sSetDir, sSetName))
+        Assert.Equal("SET1", sSetName)
+        Assert.Equal("D:\", sSetDir)
+        Assert.False(Utils.GetSetName("C:\Data\Audio\A.WAV", "C:\Data\Audio\", sSetDir, sSetName))
+        Assert.False(Utils.GetSetName("D:\Other\ARCHIVE.SET1.WAV", "C:\Data\Audio\", sSetDir, sSetName))
+    End Sub
+
     Private Class MessageCatcher
         Inherits Form
         Public Received As String
