@@ -137,9 +137,11 @@ Module Main
         gProduct = New Product(fSpeechCAT, fRemoteScopist, fTranscriptionist, fGarrozoPro, fMediaController, fGarrozoLite)
         gOptions = New Options()
         ' The program's log starts afresh each run unless the options say to let it grow (an
-        ' exception logged sets that, so its record is kept).
-        MakeDirs(Path.GetDirectoryName(gProduct.FileLog))
-        gLogger = New LoggerWithDependencies(gProduct.FileLog, gOptions.GrowLog)
+        ' exception logged sets that, so its record is kept). A log already open there goes on.
+        If gLogger Is Nothing OrElse String.Compare(gLogger.fName, gProduct.FileLog, True) <> 0 Then
+            MakeDirs(Path.GetDirectoryName(gProduct.FileLog))
+            gLogger = New LoggerWithDependencies(gProduct.FileLog, gOptions.GrowLog)
+        End If
 
         gfLogState = gOptions.LogState
         gOptionsSpeechGate = New OptionsSpeechGate
