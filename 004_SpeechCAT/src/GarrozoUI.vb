@@ -80,6 +80,15 @@ Public Class GarrozoUI
     Private mchkChannel As ControlArrayCheck
     Private mtbVolume As ControlArrayTrackBar
     Private mMeters As ControlArrayMeter
+
+    Public Sub New()
+        InitializeComponent()
+        ' The channel controls in Tag order: the voice track, then channels one to six.
+        mpnlChannel = New ControlArrayPanel(pnlChannelVR, pnlChannelOne, pnlChannelTwo, pnlChannelThree, pnlChannelFour, pnlChannelFive, pnlChannelSix)
+        mchkChannel = New ControlArrayCheck(chkVR, chkOne, chkTwo, chkThree, chkFour, chkFive, chkSix)
+        mtbVolume = New ControlArrayTrackBar(tbVR, tbOne, tbTwo, tbThree, tbFour, tbFive, tbSix)
+        mMeters = New ControlArrayMeter(MeterVR, Meter1, Meter2, Meter3, Meter4, Meter5, Meter6)
+    End Sub
     ''' <summary>
     ''' Stays False until Initialize succeeds, so tb_ValueChanged does not push slider values to the
     ''' recorder during setup.
