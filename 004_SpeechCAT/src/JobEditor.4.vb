@@ -171,11 +171,11 @@ Partial Public Class JobEditor
 
             'Speakers
             If mStyle.SpeakerConfigName1.Length = 0 AndAlso mStyle.SpeakerConfigName2.Length = 0 Then
-                Me.ucSpeakers.Item(0) = "1"
-                Me.ucSpeakers.Item(1) = "2"
+                Me.ucSpeakers(0) = "1"
+                Me.ucSpeakers(1) = "2"
             Else
-                Me.ucSpeakers.Item(0) = mStyle.SpeakerConfigName1
-                Me.ucSpeakers.Item(1) = mStyle.SpeakerConfigName2
+                Me.ucSpeakers(0) = mStyle.SpeakerConfigName1
+                Me.ucSpeakers(1) = mStyle.SpeakerConfigName2
             End If
 
             Me.ucSpeakers.UseSpeakerConfig = mStyle.UseSpeaker2Configuration
