@@ -43,8 +43,14 @@ Partial Public Class ApplicationOptions
     ''' </summary>
     Private Sub ReloadShipped(ByVal sFolder As String, ByVal sFile As String, ByVal sDestinationPath As String, ByVal sWhat As String)
         Try
-            Dim sSource As String = FindFile(InstallBase() & "Save" & IO.Path.DirectorySeparatorChar & sFolder, sFile)
-            If sSource = "" Then
+            ' Names are matched without regard to case, as on Windows (NONE.CASE is None.case).
+            Dim sSource As String = ""
+            If IO.Directory.Exists(InstallBase() & "Save") Then
+                sSource = IO.Directory.GetFiles(InstallBase() & "Save", "*", IO.SearchOption.AllDirectories).FirstOrDefault(
+                    Function(s) String.Compare(IO.Path.GetFileName(s), sFile, True) = 0 AndAlso
+                                String.Compare(IO.Path.GetFileName(IO.Path.GetDirectoryName(s)), sFolder, True) = 0)
+            End If
+            If String.IsNullOrEmpty(sSource) Then
                 mStatus.ErrorMsg("The installed " & sWhat & " wasn't found.")
             ElseIf SafeCopyFile(sSource, sDestinationPath & sFile, True) Then
                 mStatus.GoodMsg("The " & sWhat & " was reloaded.")
