@@ -43,6 +43,9 @@ namespace Infragistics.Win.UltraWinEditors
         }
         private object dataSource;
 
+        /// <summary>Fills the items anew from DataSource, which may have changed since it was set.</summary>
+        public void DataBind() => DataSource = dataSource;
+
         public new DropDownStyle DropDownStyle
         {
             get => dropDownStyle;
