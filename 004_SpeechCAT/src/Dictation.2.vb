@@ -292,12 +292,12 @@ Partial Public Class Dictation
 			  Exit Sub
 		  End If
 
-		  Dim asrc As SpchGateLib.asrc = mSpchGate.Play(0, ePlayCommand.Attach, 0, 0)
+		  Dim asrc As SpchGateLib.asrc = mSpchGate.Play(0, ePlayCommand.PlayCommand_Attach, 0, 0)
 
 		  If asrc <> SpchGateLib.asrc.asrc_SUCCESS Then
 			  ' Tells apart a job whose recorded voice file path is missing on disk from a job
 			  ' with no voice file at all.
-			  If asrc = SpchGateLib.asrc.asrcECouldNotAttachToAudioDevice Then
+			  If asrc = SpchGateLib.asrc.asrc_CouldNotAttachToAudioDevice Then
 				  If mJob.VoiceDataFile.Length > 0 AndAlso Not IO.File.Exists(mJob.VoiceDataFile) Then
 					  mStatus.WarningMsg("This Job has a Voice Data File, but it is not present.  If the job was imported, it may have been imported without Voice Data.  This job has no SRE playback.")
 				  Else
@@ -342,8 +342,8 @@ Partial Public Class Dictation
 				  End If
 				  asrc = mSpchGate.Play(0, ePlayCommand.PlayCommand_Play, iStart, iStop)
 			  End If
-			  ' asrcNone is accepted like noErr. Only other codes are logged and reported.
-			  If asrc <> SpchGateLib.asrc.asrc_SUCCESS AndAlso asrc <> SpchGateLib.asrc.asrcNone Then
+			  ' asrc_NotNeeded is accepted like success. Only other codes are logged and reported.
+			  If asrc <> SpchGateLib.asrc.asrc_SUCCESS AndAlso asrc <> SpchGateLib.asrc.asrc_NotNeeded Then
 				  gLogger.Write("Error playing voice track: " & asrc.ToString & ".")
 				  mStatus.ErrorMsg("There was a problem playing the voice track")
 			  End If

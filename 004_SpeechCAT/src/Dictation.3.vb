@@ -619,7 +619,7 @@ Partial Class Dictation
                             ' done, so no wait follows. Any other nonzero code stops the loop;
                             ' corrections applied before it keep their count and state.
                             Dim iError As ASRC = mSpchGate.CorrectAsync(CorrectionModeCode.CorrectUsingPhrases, .TimeStampStart, .TimeStampEnd, .Corrected)
-                            If iError = ASRC.ASRC_INPROGRESS Then
+                            If iError = ASRC.asrc_InProgress Then
                                 iError = ASRC.asrc_SUCCESS
                                 mfCorrectionDone = True
                             End If

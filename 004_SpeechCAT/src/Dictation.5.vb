@@ -604,7 +604,7 @@ Partial Public Class Dictation
         ' other engine types open nothing.
         If Not MicIsOn() Then
             Select Case mSpchGate.EngineType
-                Case SpchGateLib.eEngineType.EngineType_DragonNaturallySpeaking, SpchGateLib.eEngineType.eSgInsight
+                Case SpchGateLib.eEngineType.EngineType_DragonNaturallySpeaking, SpchGateLib.eEngineType.EngineType_Insight
                     Main.ShowWithHelp(True, 4, Nothing, Nothing)
                 Case SpchGateLib.eEngineType.EngineType_SAPI
                     Main.ShowWithHelp(True, 2, Nothing, Nothing)
@@ -647,7 +647,7 @@ Partial Public Class Dictation
             mfSkipWarning = True
             ' Insight engines use a different screen index from all other engine types.
             Select Case mSpchGate.EngineType
-                Case SpchGateLib.eEngineType.eSgInsight
+                Case SpchGateLib.eEngineType.EngineType_Insight
                     Main.ShowWithHelp(True, 2, Nothing, Nothing)
                 Case Else
                     Main.ShowWithHelp(True, 4, Nothing, Nothing)

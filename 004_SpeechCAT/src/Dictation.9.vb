@@ -302,7 +302,7 @@ Partial Public Class Dictation
             ' Goes through the shared gSpchGate rather than mSpchGate. Only a license-failure
             ' return is reported, as a Dragon version requirement, and other return codes pass
             ' silently.
-            If CType(gSpchGate, SpchGateLib.ISpchGate).ShowTopics(eTopic.enumT_NONE, eTopicCommand.TopicCommand_Formatting) = asrc.asrcLicenseFailure Then
+            If CType(gSpchGate, SpchGateLib.ISpchGate).ShowTopics(eTopic.enumT_NONE, eTopicCommand.TopicCommand_Formatting) = asrc.asrc_LicenseFailure Then
                 mStatus.WarningMsg("You must have Dragon Naturally Speaking 10 or greater to access Formatting Options.")
             End If
         Catch ex As Exception

@@ -174,7 +174,7 @@ Partial Public Class Dictation
 
                 ' Subscribes channel 0 to stream-data events only. The other event arguments are
                 ' passed as Nothing.
-                .SetEventEx(0, True, Nothing, doSTREAMDATA, Nothing)
+                .SetEventEx(0, True, Nothing, SpchGateLib.event2_t.EVENT2_STREAM_DATA, Nothing)
                 .hWnd = Me.Handle.ToInt32
                 .EngineType = mJob.EngineType
                 ' The speaker is read from the gate after EngineType has been copied from the job.

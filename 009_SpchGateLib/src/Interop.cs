@@ -150,6 +150,11 @@ namespace SpchGateLib
         /// Play one-third slower.
         /// </summary>
         PlayCommand_SlowDown = 7,
+
+        /// <summary>
+        /// Attach to the session's audio without playing, so that later commands play it.
+        /// </summary>
+        PlayCommand_Attach = 8,
     }
 
     /// <summary>
@@ -317,6 +322,11 @@ namespace SpchGateLib
         /// The Cancel button was clicked on the topic-open dialog box, indicating that the new topic should not go forward and therefore the previous topic should not close.
         /// </summary>
         EVENT2_OPEN_CANCEL = 32,
+
+        /// <summary>
+        /// Stream data for the utterance stream.
+        /// </summary>
+        EVENT2_STREAM_DATA = 64,
     }
 
     /// <summary>

@@ -669,6 +669,15 @@ namespace SpchGateLib {
         asrc_EngineBusy = -16,
         
         asrc_BadUser = -17,
+        
+        /// <summary>An asynchronous call (CorrectAsync) has started and finishes later.</summary>
+        asrc_InProgress = 2,
+        
+        /// <summary>The engine's licence doesn't allow the request (an engine version that lacks it).</summary>
+        asrc_LicenseFailure = -18,
+        
+        /// <summary>Play with PlayCommand_Attach found no audio device or voice file to attach to.</summary>
+        asrc_CouldNotAttachToAudioDevice = -19,
     }
     
     /// <summary>
@@ -699,5 +708,8 @@ namespace SpchGateLib {
         EngineType_Other = 4,
         
         EngineType_TrialExpired = 5,
+        
+        /// <summary>The Insight engine, which the dictation windows set up as they do Dragon.</summary>
+        EngineType_Insight = 6,
     }
 }
