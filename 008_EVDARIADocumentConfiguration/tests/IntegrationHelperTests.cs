@@ -4,6 +4,10 @@ using System.Threading;
 using EVDARIA.DocumentConfiguration;
 using Xunit;
 
+// The tests set XDG_CONFIG_HOME and start a program; under Mono, changing the environment while
+// another test thread runs can crash the test host, so the classes run one after another.
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
 namespace EVDARIA.DocumentConfiguration.Tests
 {
     /// <summary>
