@@ -29,9 +29,9 @@ Public Class IniMemory
 			Return msDiskOnlyFile
 		End Get
 		Set(ByVal Value As String)
-			' Upper-cased so it compares equal to File whatever casing the caller uses; Value must
-			' not be Nothing.
-			msDiskOnlyFile = Value.ToUpper
+			' Kept as given, like File, so that the path keeps the case the file system needs;
+			' Value must not be Nothing.
+			msDiskOnlyFile = Value
 		End Set
 	End Property
 
@@ -40,7 +40,7 @@ Public Class IniMemory
 			Return msBlockedWritesFile
 		End Get
 		Set(ByVal Value As String)
-			msBlockedWritesFile = Value.ToUpper
+			msBlockedWritesFile = Value
 		End Set
 	End Property
 
@@ -49,9 +49,10 @@ Public Class IniMemory
 			Return msFile
 		End Get
 		Set(ByVal Value As String)
-			' Upper-cased because this string is both the cache lookup key and what is compared
-			' with BlockedWritesFile and DiskOnlyFile.
-			msFile = Value.ToUpper
+			' Kept as given: this string is the cache lookup key, what is compared with
+			' BlockedWritesFile and DiskOnlyFile, and the path read and written on disk, where
+			' case matters off Windows.
+			msFile = Value
 		End Set
 	End Property
 	Public Property Section() As String
