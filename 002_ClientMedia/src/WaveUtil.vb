@@ -117,8 +117,8 @@ Namespace Global.SPEECHCATWAVEUTILLib
         Public Function Extract() As Boolean
             With mHeader
                 If .Format Is Nothing OrElse .BlockAlign = 0 Then Return False
-                Dim lStart As Long = CLng(Math.Max(0, dStartTime) * .BytesPerSecond) \ .BlockAlign * .BlockAlign
-                Dim lEnd As Long = Math.Min(.DataLength, CLng(dEndTime * .BytesPerSecond) \ .BlockAlign * .BlockAlign)
+                Dim lStart As Long = (CLng(Math.Max(0, dStartTime) * .BytesPerSecond) \ .BlockAlign) * .BlockAlign
+                Dim lEnd As Long = Math.Min(.DataLength, (CLng(dEndTime * .BytesPerSecond) \ .BlockAlign) * .BlockAlign)
                 If lEnd <= lStart Then Return False
                 Try
                     Dim abData(CInt(lEnd - lStart) - 1) As Byte

@@ -1,0 +1,376 @@
+Imports System.Reflection
+Imports NAudio.Wave
+
+''' <summary>
+''' Audio, playback and input devices: the jobs (Sound Setup from the Job Manager, the media
+''' controller of an editor), then the rules they rest on: WAV headers and crops, the keypad's
+''' codes, the foot pedal's presses, the recorder and the multi-track channel mapping.
+''' </summary>
+Public Class AudioTests
+
+    Public Sub New()
+        Support.EnsureLogger()
+    End Sub
+
+    ''' <summary>
+    ''' Sound Setup from the Job Manager behind the licence gate: the dialog opens, finds no wave-in
+    ''' device on a machine with none, and closes, with nothing logged as a fault.
+    ''' </summary>
+    <Fact>
+    Public Sub SoundSetupOpensFromTheJobManager()
+        Dim frmSeen As SoundSetup = Nothing
+        Dim iWaveIns As Integer = -1
+        Dim asFaults As List(Of String) = Audio.RunJobMgr("Sound Setup",
+            Function()
+                Dim frm As SoundSetup = Application.OpenForms.OfType(Of SoundSetup).FirstOrDefault
+                If frm Is Nothing OrElse Not frm.Visible Then Return False
+                frmSeen = frm
+                iWaveIns = frm.cboWaveIn1.Items.Count
+                Return True
+            End Function)
+
+        Assert.NotNull(frmSeen)
+        Assert.Equal(0, iWaveIns)
+        Assert.Empty(asFaults)
+    End Sub
+
+    ''' <summary>
+    ''' The media controller of an editor on a scope job, which has no audio: it starts with no
+    ''' channel, and closing the job saves the speed without a fault.
+    ''' </summary>
+    <Fact>
+    Public Sub MediaControllerOfAJobWithoutAudioTerminatesCleanly()
+        Audio.EnsureGlobals()
+        Dim sJob As String = Path.Combine(Support.NewFolder(), "scope.job")
+        IO.File.WriteAllText(sJob, "[General]" & vbCrLf)
+        Dim asFaults As New List(Of String)
+        Using frm As New Form, mc As New MediaController
+            frm.Controls.Add(mc)
+            frm.Show()
+            Audio.Capture(asFaults,
+                Sub()
+                    mc.Initialize(sJob, False, False)
+                    mc.Terminate()
+                End Sub)
+        End Using
+
+        Assert.Empty(asFaults)
+        Assert.Equal(100, New Job(sJob).PlaybackSpeed)
+    End Sub
+
+    ''' <summary>
+    ''' A WAV header is read past other chunks (an odd-sized one padded), and Crop cuts whole
+    ''' sample frames from the start to the end asked, or to the last whole second when no end is
+    ''' given; a file that isn't WAV isn't cropped.
+    ''' </summary>
+    <Fact>
+    Public Sub WaveHeaderReadAndWaveCropped()
+        Dim sFolder As String = Support.NewFolder()
+        Dim sWave As String = Path.Combine(sFolder, "a.wav")
+        Audio.WriteWave(sWave, 8000, 2, 2.5, True)
+
+        Dim header As New SPEECHCATWAVEUTILLib.WaveHeader With {.SourceFileName = sWave}
+        Assert.Equal(2, header.Channels)
+        Assert.Equal(32000, header.BytesPerSecond)
+        Assert.Equal(2.5, header.TotalTime, 6)
+
+        Dim sClip As String = Path.Combine(sFolder, "clip.wav")
+        Assert.True(WaveUtility.Crop(sWave, sClip, 0.5, 1.25))
+        Dim clip As New SPEECHCATWAVEUTILLib.WaveHeader With {.SourceFileName = sClip}
+        Assert.Equal(2, clip.Channels)
+        Assert.Equal(0.75, clip.TotalTime, 6)
+        ' The clip's first frame is frame 4000 of the source (each sample holds its frame number).
+        Dim abClip() As Byte = IO.File.ReadAllBytes(sClip)
+        Assert.Equal(CShort(4000 Mod 30000), BitConverter.ToInt16(abClip, 44))
+
+        Dim sRest As String = Path.Combine(sFolder, "rest.wav")
+        Assert.True(WaveUtility.Crop(sWave, sRest, 1.0))
+        Assert.Equal(1.0, New SPEECHCATWAVEUTILLib.WaveHeader With {.SourceFileName = sRest}.TotalTime, 6)
+
+        Dim sText As String = Path.Combine(sFolder, "a.txt")
+        IO.File.WriteAllText(sText, "not a wave file at all, just text")
+        Assert.False(WaveUtility.Crop(sText, Path.Combine(sFolder, "none.wav"), 0, 1))
+        Assert.False(IO.File.Exists(Path.Combine(sFolder, "none.wav")))
+    End Sub
+
+    ''' <summary>
+    ''' The Genovation keypad's codes arrive a character at a time: each two-character code is
+    ''' parsed into its keys, one KeyPressed each, and a gesture code cancels the keys with it.
+    ''' </summary>
+    <Fact>
+    Public Sub KeypadCodesAreMappedToKeys()
+        Dim pad As New KeyPadGenovation633(Nothing)
+        Dim asKeys As New List(Of String)
+        AddHandler pad.KeyPressed, Sub(s) asKeys.Add(s)
+        Dim received As MethodInfo = GetType(KeyPad).GetMethod("ReceivedData", BindingFlags.NonPublic Or BindingFlags.Instance)
+
+        received.Invoke(pad, {"Q"})
+        Assert.Empty(asKeys)
+        received.Invoke(pad, {"P_"})
+        Assert.Equal({"1", "2"}, asKeys)
+        received.Invoke(pad, {"^"})
+        Assert.Equal({"1", "2", "0", "."}, asKeys)
+        received.Invoke(pad, {"X]"})
+        received.Invoke(pad, {"  "})
+        Assert.Equal(4, asKeys.Count)
+        Assert.Equal("9", pad.Parse("X"))
+    End Sub
+
+    ''' <summary>
+    ''' A foot pedal press becomes the action set for that pedal and direction in the options of
+    ''' its source; a second press of the same pedal within the wait time is dropped.
+    ''' </summary>
+    <Fact>
+    Public Sub FootPedalPressBecomesItsConfiguredAction()
+        Audio.EnsureGlobals()
+        Dim src As Options.FootPedalOptionSrc = Options.FootPedalOptionSrc.FromMediaController
+        Dim asOld() As String = {Main.gOptions.Down1(src), Main.gOptions.Down2(src), Main.gOptions.Up2(src)}
+        Try
+            Main.gOptions.Down1(src) = "Rewind"
+            Main.gOptions.Down2(src) = "Play"
+            Main.gOptions.Up2(src) = "Pause"
+            Dim pedal As New TestPedal(src)
+            Dim asActions As New List(Of String)
+            AddHandler pedal.PedalAction, Sub(sAction, iPedal, fUp) asActions.Add(sAction & " " & iPedal & " " & fUp)
+            pedal.Enabled = True
+
+            pedal.Press(2, False)
+            pedal.Press(2, True)
+            pedal.Press(1, False)
+            Assert.Equal({"Play 2 False", "Rewind 1 False"}, asActions)
+            Threading.Thread.Sleep(Main.gOptions.FootPedalWaitTime + 50)
+            pedal.Press(2, True)
+            Assert.Equal("Pause 2 True", asActions.Last)
+        Finally
+            Main.gOptions.Down1(src) = asOld(0)
+            Main.gOptions.Down2(src) = asOld(1)
+            Main.gOptions.Up2(src) = asOld(2)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The recorder writes what its input reads into a WAV file that is complete after every
+    ''' block, counts whole seconds, and a second take goes on in the same file.
+    ''' </summary>
+    <Fact>
+    Public Sub RecorderWritesAWaveAndAppendsASecondTake()
+        Dim sWave As String = Path.Combine(Support.NewFolder(), "track.wav")
+        Dim input As New TestWaveIn
+        Dim iTimeEvents As Integer
+        Using rec As New AudioScribeRecorder.Recorder(input, sWave, 1)
+            AddHandler rec.RecordTimeChangedEvent, Sub(s) iTimeEvents += 1
+            rec.BeginRecording()
+            Assert.True(input.Started)
+            input.Send(11025, 1000)
+            Assert.Equal(1, rec.RecordedTime)
+            rec.Stop()
+            Assert.Equal(AudioScribeRecorder.RecordingState.Monitoring, rec.RecordingState)
+            Assert.Equal(1.0, New SPEECHCATWAVEUTILLib.WaveHeader With {.SourceFileName = sWave}.TotalTime, 6)
+        End Using
+
+        Dim input2 As New TestWaveIn
+        Using rec As New AudioScribeRecorder.Recorder(input2, sWave, 1)
+            rec.Gain = 1
+            rec.BeginRecording()
+            Assert.Equal(1, rec.RecordedTime)
+            input2.Send(11025 \ 2, 1000)
+            rec.Stop()
+        End Using
+
+        Dim header As New SPEECHCATWAVEUTILLib.WaveHeader With {.SourceFileName = sWave}
+        Assert.Equal(1, header.Channels)
+        Assert.Equal(1.5, header.TotalTime, 3)
+        Dim abWave() As Byte = IO.File.ReadAllBytes(sWave)
+        Assert.Equal(CShort(1000), BitConverter.ToInt16(abWave, 44))
+        Assert.Equal(CShort(2000), BitConverter.ToInt16(abWave, 44 + 11025 * 2))
+        Assert.Equal(1, iTimeEvents)
+    End Sub
+
+    ''' <summary>
+    ''' The multi-track recorder numbers the sides of its tracks as channels (a stereo track takes
+    ''' two): a channel's gain goes to its track's left or right gain, a channel past the last
+    ''' reads 0 and takes nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub MultiTrackChannelsMapToTheirTracks()
+        Audio.EnsureGlobals()
+        Dim mtr As New MultiTrackRecorder(New Timer, New Label, New Label, New Label, New Label)
+        Dim recs() As AudioScribeRecorder.Recorder = {
+            New AudioScribeRecorder.Recorder(New TestWaveIn, "", 1),
+            New AudioScribeRecorder.Recorder(New TestWaveIn, "", 2),
+            New AudioScribeRecorder.Recorder(New TestWaveIn, "", 1)}
+        GetType(MultiTrackRecorder).GetField("_recorder", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(mtr, recs)
+
+        For iChannel As Integer = 0 To 4
+            mtr(iChannel) = 10 + iChannel
+        Next
+        Assert.Equal({10, 11, 0, 13}, {recs(0).Gain, recs(1).Gain, recs(2).Gain2, recs(2).Gain})
+        Assert.Equal(12, recs(1).Gain2)
+        Assert.Equal(12, mtr(2))
+        Assert.Equal(0, mtr(4))
+        mtr.Volume(2) = 40
+        Assert.Equal(40, recs(1).MicrophoneLevel)
+        Assert.Equal(100, recs(2).MicrophoneLevel)
+    End Sub
+
+End Class
+
+''' <summary>
+''' A foot pedal whose presses the test makes.
+''' </summary>
+Friend Class TestPedal
+    Inherits FootPedal
+
+    Public Sub New(ByVal src As Options.FootPedalOptionSrc)
+        MyBase.New(src)
+    End Sub
+
+    Public Sub Press(ByVal iPedal As Integer, ByVal fUp As Boolean)
+        PedalChange(iPedal, fUp)
+    End Sub
+
+    Public Overrides Sub Reset()
+    End Sub
+
+    Public Overrides Function Open(ByVal Comm As AxMSCommLib.AxMSComm) As Boolean
+        Return True
+    End Function
+
+    Public Overrides Sub Close()
+    End Sub
+End Class
+
+''' <summary>
+''' A sound input whose blocks the test sends: 16-bit samples of one value.
+''' </summary>
+Friend Class TestWaveIn
+    Implements IWaveIn
+
+    Public Started As Boolean
+    Public Property WaveFormat As WaveFormat = New WaveFormat(11025, 16, 1) Implements IWaveIn.WaveFormat
+    Public Event DataAvailable As EventHandler(Of WaveInEventArgs) Implements IWaveIn.DataAvailable
+    Public Event RecordingStopped As EventHandler(Of StoppedEventArgs) Implements IWaveIn.RecordingStopped
+
+    Public Sub StartRecording() Implements IWaveIn.StartRecording
+        Started = True
+    End Sub
+
+    Public Sub StopRecording() Implements IWaveIn.StopRecording
+        Started = False
+    End Sub
+
+    Public Sub Send(ByVal iSamples As Integer, ByVal iValue As Short)
+        Dim ab(iSamples * 2 - 1) As Byte
+        For i As Integer = 0 To iSamples - 1
+            BitConverter.GetBytes(iValue).CopyTo(ab, i * 2)
+        Next
+        RaiseEvent DataAvailable(Me, New WaveInEventArgs(ab, ab.Length))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+    End Sub
+End Class
+
+''' <summary>
+''' What the audio tests share: the globals, a log that collects the faults written to it, a WAV
+''' writer and a run of the Job Manager that clicks one tool.
+''' </summary>
+Friend Module Audio
+
+    Private Class FaultLog
+        Inherits LoggerWithDependencies
+        Public ReadOnly Faults As List(Of String)
+        Public Sub New(ByVal faults As List(Of String))
+            MyBase.New(Path.Combine(Path.GetTempPath(), "SpeechCAT.AudioTests.log"), True)
+            Me.Faults = faults
+        End Sub
+        Public Overrides Sub WriteException(ex As Exception, sClass As String, sFunction As String)
+            Faults.Add(sClass & "." & sFunction & ": " & ex.Message)
+            MyBase.WriteException(ex, sClass, sFunction)
+        End Sub
+    End Class
+
+    Public Sub EnsureGlobals()
+        If Main.gOptions Is Nothing Then Main.CreateGlobals(True, False, False, False, False, False)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action with the program's log collecting the faults written into asFaults.
+    ''' </summary>
+    Public Sub Capture(ByVal asFaults As List(Of String), ByVal action As Action)
+        Dim old As LoggerWithDependencies = Main.gLogger
+        Main.gLogger = New FaultLog(asFaults)
+        Try
+            action()
+        Finally
+            Main.gLogger = old
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A PCM WAV file of 16-bit samples, each holding its frame number (mod 30000), with a LIST
+    ''' chunk of odd size before the data when fExtraChunk.
+    ''' </summary>
+    Public Sub WriteWave(ByVal sFile As String, ByVal iRate As Integer, ByVal iChannels As Integer, ByVal dSeconds As Double, ByVal fExtraChunk As Boolean)
+        Dim iFrames As Integer = CInt(iRate * dSeconds)
+        Dim iData As Integer = iFrames * iChannels * 2
+        Using w As New BinaryWriter(IO.File.Create(sFile))
+            w.Write(Text.Encoding.ASCII.GetBytes("RIFF"))
+            w.Write(36 + iData + If(fExtraChunk, 14, 0))
+            w.Write(Text.Encoding.ASCII.GetBytes("WAVEfmt "))
+            w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(iChannels)) : w.Write(iRate)
+            w.Write(iRate * iChannels * 2) : w.Write(CShort(iChannels * 2)) : w.Write(CShort(16))
+            If fExtraChunk Then
+                w.Write(Text.Encoding.ASCII.GetBytes("LIST")) : w.Write(5) : w.Write(Text.Encoding.ASCII.GetBytes("INFOx")) : w.Write(CByte(0))
+            End If
+            w.Write(Text.Encoding.ASCII.GetBytes("data")) : w.Write(iData)
+            For i As Integer = 0 To iFrames - 1
+                For c As Integer = 1 To iChannels
+                    w.Write(CShort(i Mod 30000))
+                Next
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program behind the licence gate as SpeechCAT Pro, clicks the tool in the Job
+    ''' Manager, and closes every window once fDone says the job was seen (or after 30 seconds).
+    ''' Returns the faults logged from the click on.
+    ''' </summary>
+    Public Function RunJobMgr(ByVal sTool As String, ByVal fDone As Func(Of Boolean)) As List(Of String)
+        Dim asFaults As New List(Of String)
+        Dim fClicked, fSeen As Boolean
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Dim timer As New Timer With {.Interval = 100}
+        Main.TermApp = True
+        Main.ShowRegForm = False
+        AddHandler timer.Tick,
+            Sub()
+                Dim frm As JobMgr = Application.OpenForms.OfType(Of JobMgr).FirstOrDefault
+                If Not fClicked AndAlso frm IsNot Nothing AndAlso frm.Visible Then
+                    fClicked = True
+                    Main.gLogger = New FaultLog(asFaults)
+                    Dim click As MethodInfo = GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    frm.BeginInvoke(New Action(Sub() click.Invoke(frm, {sTool})))
+                    Return
+                End If
+                If fClicked AndAlso Not fSeen Then fSeen = fDone()
+                If fSeen OrElse watch.Elapsed.TotalSeconds > 30 Then
+                    ' The dialogs first; the Job Manager once they are gone.
+                    Dim frms() As Form = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToArray
+                    If frms.Length = 0 Then frms = Application.OpenForms.Cast(Of Form).Reverse.ToArray
+                    For Each f As Form In frms
+                        f.Close()
+                    Next
+                End If
+            End Sub
+        timer.Start()
+        Try
+            Main.StartProgram(True, False, False, False, False, False, New CmdLineArgs(Nothing))
+        Finally
+            timer.Dispose()
+        End Try
+        Return asFaults
+    End Function
+
+End Module
