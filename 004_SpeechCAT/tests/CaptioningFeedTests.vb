@@ -1,0 +1,137 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Text
+
+''' <summary>
+''' The rules the captioning and realtime jobs rest on: a feed sent by the TCP sender and received
+''' back by the TCP receiver, captions encoded for Line 21, and the feed governor's pacing.
+''' Every connection goes to this machine, named by the style's settings.
+''' </summary>
+Public Class CaptioningFeedTests
+
+    Public Sub New()
+        Support.EnsureLogger()
+    End Sub
+
+    ''' <summary>A style file of its own, pointing the feed at sAddress and iPort.</summary>
+    Private Shared Function NewFeedStyle(ByVal sViewer As String, ByVal sAddress As String, ByVal iPort As Integer) As String
+        Dim sFile As String = Path.Combine(Support.NewFolder(), "feed.sty")
+        Dim oStyle As New Style(sFile)
+        oStyle.Viewer = sViewer
+        oStyle.ReceiversIPAddress(0) = sAddress
+        oStyle.ReceiversIPPort(0) = iPort.ToString
+        Return sFile
+    End Function
+
+    Private Shared Function FreePort() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Dim iPort As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        Return iPort
+    End Function
+
+    Private Shared Sub PumpUntil(ByVal fDone As Func(Of Boolean), Optional ByVal iMs As Integer = 10000)
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Do Until fDone() OrElse watch.ElapsedMilliseconds > iMs
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' The sender chosen for a TCP connection to a SpeechCAT viewer connects to the receiver
+    ''' listening on this machine; its trim command and its text arrive as the receiver's events.
+    ''' </summary>
+    <Fact>
+    Public Sub FeedSentOverTcpIsReceivedBack()
+        Dim sLocal As String = ""
+        Assert.True(Utils.LocalIpAddress(sLocal))
+        Dim sStyle As String = NewFeedStyle("SpeechCAT", sLocal, FreePort())
+
+        Dim oReceiver As RealTimeFeedReceiver = RealTimeFeedReceiver.Allocate(Nothing, Nothing, "Internet", sStyle)
+        Dim sReceived As String = ""
+        Dim iTrim As Integer = -1
+        AddHandler oReceiver.ReceivedText, Sub(s) sReceived &= s
+        AddHandler oReceiver.ReceivedTrimEnd, Sub(i) iTrim = i
+        Assert.True(oReceiver.Connect())
+        Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "TCP", sStyle)
+        Try
+            Assert.IsType(Of RealTimeFeedSenderInternet)(oSender)
+            Assert.True(oSender.Connect())
+            PumpUntil(Function() oReceiver.Connected)
+            Assert.True(oSender.Send("Good morning. "))
+            PumpUntil(Function() sReceived.Contains("morning. "))
+            Assert.Equal("Good morning. ", sReceived)
+            Assert.Equal(0, iTrim)
+        Finally
+            oSender.Disconnect()
+            oReceiver.Cancel()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A caption encoder gets Line 21 codes: the roll-up and row codes open each caption line, and
+    ''' text wraps at a space before the line's width is reached.
+    ''' </summary>
+    <Fact>
+    Public Sub TextIsEncodedForLine21()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Try
+            Dim sStyle As String = NewFeedStyle("Caption Encoder", IPAddress.Loopback.ToString, CType(listener.LocalEndpoint, IPEndPoint).Port)
+            Dim oStyle As New Style(sStyle)
+            oStyle.CharactersPerLine = 12
+            oStyle.RollupRows = 2
+            oStyle.DisplayRow = 15
+            oStyle.DataService = "C1"
+
+            Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "TCP", sStyle)
+            Assert.IsType(Of RealTimeFeedSenderInternetLine21)(oSender)
+            Assert.True(oSender.Connect())
+            Using client As TcpClient = listener.AcceptTcpClient()
+                Assert.True(oSender.Send("hello world again"))
+                oSender.Disconnect()
+                client.ReceiveTimeout = 5000
+                Dim sAll As New StringBuilder
+                Dim buffer(4095) As Byte
+                Dim n As Integer = client.GetStream.Read(buffer, 0, buffer.Length)
+                Do While n > 0
+                    sAll.Append(Encoding.UTF8.GetString(buffer, 0, n))
+                    n = client.GetStream.Read(buffer, 0, buffer.Length)
+                Loop
+
+                ' Resume caption loading, roll-up 2 rows (Chr(37)), and row 15 of field 1.
+                Dim sStart As String = ChrW(20) & "-" & ChrW(3) & ChrW(1) & "3" & ChrW(13) & ChrW(20) & "%" & ChrW(20) & "p"
+                ' The disconnect ends with two Chr(6).
+                Assert.Equal(sStart & "hello world " & sStart & "again" & ChrW(6) & ChrW(6), sAll.ToString)
+            End Using
+        Finally
+            listener.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The governor sends the first chunk at once, then one chunk a tick, each cut after its last
+    ''' space within the limit, and stops its timer when the buffer is empty.
+    ''' </summary>
+    <Fact>
+    Public Sub FeedGovernorPacesTextInChunksEndingAtASpace()
+        Using timer As New Timer
+            Dim oGovernor As New FeedGovernor(timer) With {.MaxCharsPerSend = 10, .SendInterval = 50}
+            Dim asSent As New List(Of String)
+            AddHandler oGovernor.Send, Sub(s) asSent.Add(s)
+
+            oGovernor.Add("hello world again")
+            Assert.Equal(New String() {"hello "}, asSent.ToArray)
+            Assert.True(timer.Enabled)
+            ' Text added while the timer runs waits for the ticks.
+            oGovernor.Add(" unbrokenwordlong")
+            Assert.Single(asSent)
+
+            PumpUntil(Function() Not timer.Enabled, 5000)
+            Assert.Equal(New String() {"hello ", "world ", "again ", "unbrokenwo", "rdlong"}, asSent.ToArray)
+        End Using
+    End Sub
+
+End Class
