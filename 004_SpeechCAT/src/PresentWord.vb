@@ -8,13 +8,12 @@ Public Class PresentWord : Inherits PresentWordEarlyBinding
 	End Sub
 
 	Public Overrides Function FirstOpen() As Boolean
-		' The built file is opened through ReOpen only when the base build succeeded.
-		If MyBase.FirstOpen Then
-			ReOpen()
-		End If
+		' The base build opens the built file in Word once it succeeded.
+		Return MyBase.FirstOpen
 	End Function
 
 	Public Overrides Function ReOpen() As Boolean
+		Return MyBase.ReOpen
 	End Function
 
 End Class

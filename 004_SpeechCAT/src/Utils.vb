@@ -204,10 +204,12 @@ Module Utils
     End Function
 
     ''' <summary>
-    ''' Copies every file and subfolder of sSource into sDestination, overwriting.
+    ''' Copies the folder sSource itself, with its files and subfolders, into sDestination (as
+    ''' sDestination\<its name>), overwriting.
     ''' </summary>
     Public Function SafeCopyDirectory(ByVal sSource As String, ByVal sDestination As String) As Boolean
-        Return copyDirectoryTransfer(sSource, sDestination, True)
+        Dim sName As String = sSource.TrimEnd("\"c, "/"c)
+        Return copyDirectoryTransfer(sSource, Path.Combine(sDestination, sName.Substring(sName.LastIndexOfAny(New Char() {"\"c, "/"c}) + 1)), True)
     End Function
 
     Public Function copyDirectoryTransfer(ByVal sSource As String, ByVal sDestination As String, ByVal fOverwrite As Boolean) As Boolean

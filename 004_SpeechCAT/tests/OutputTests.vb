@@ -1,0 +1,105 @@
+''' <summary>
+''' Output: presenting a job with a transcript through Main.PresentJob as the Job Manager's Present
+''' calls it, for each word processor kind, and the copy the Client Media Creator stages its case with.
+''' </summary>
+Public Class OutputTests
+    Implements IDisposable
+
+    Private ReadOnly mFolder As String
+    Private ReadOnly mJobFile As String
+    Private msPrompts As String = ""
+
+    Public Sub New()
+        Support.EnsureLogger()
+        ' Behind the licence gate: the globals as the start builds them (for SpeechCAT Pro unless a
+        ' start has built them already).
+        If Main.gProduct Is Nothing Then Main.CreateGlobals(True, False, False, False, False, False)
+        mFolder = Support.NewFolder()
+        mJobFile = Path.Combine(mFolder, "output.job")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim oJob As New Job(mJobFile)
+        If oJob.PresentFile.Length > 0 Then Utils.SafeDelete(oJob.PresentFile)
+        Directory.Delete(mFolder, True)
+    End Sub
+
+    ''' <summary>
+    ''' A job whose transcript holds the given text, with a style of its own for the word processor.
+    ''' </summary>
+    Private Function NewJob(ByVal sWordProcessor As String, ByVal sText As String) As Job
+        Dim sRtf As String = Path.Combine(mFolder, "output.rtf")
+        IO.File.WriteAllText(sRtf, "{\rtf1\ansi " & sText & "\par}")
+        Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
+        oStyle.WordProcessor = sWordProcessor
+        Dim oCase As New ASCase(Path.Combine(mFolder, "output.cas"))
+        oCase.Title = "Output " & Guid.NewGuid.ToString("N")
+        oCase.StyleFile = oStyle.File
+        Dim oJob As New Job(mJobFile)
+        oJob.CaseFile = oCase.File
+        oJob.RichTextFile = sRtf
+        Return New Job(mJobFile)
+    End Function
+
+    ''' <summary>
+    ''' Closes any modal prompt (the layout prompt, a message) so that a wrong path fails, not hangs.
+    ''' </summary>
+    Private Function PresentAnsweringPrompts() As Boolean
+        Dim timer As New Timer With {.Interval = 3000}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                       If f.Modal Then msPrompts &= f.GetType.Name & ":" & f.Text & ":" & String.Join("|", AllTexts(f)) & ";" : f.Close()
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            Return Main.PresentJob(mJobFile, Nothing, Nothing, Nothing)
+        Finally
+            timer.Dispose()
+        End Try
+    End Function
+
+    Private Function AllTexts(ByVal c As Control) As IEnumerable(Of String)
+        Return New String() {c.Text}.Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) AllTexts(x)))
+    End Function
+
+    <Fact>
+    Public Sub PresentOtherWritesThePresentFileAndOpensTheWordProcessor()
+        NewJob("Other", "Hello present")
+        Dim sOpened As String = Path.Combine(mFolder, "opened.txt")
+        Dim sScript As String = Path.Combine(mFolder, "editor.sh")
+        IO.File.WriteAllText(sScript, "#!/bin/sh" & vbLf & "printf '%s' ""$1"" > '" & sOpened & "'" & vbLf)
+        Process.Start("chmod", "+x """ & sScript & """").WaitForExit()
+        Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
+        oStyle.OtherWordProcessor = sScript
+
+        Assert.True(PresentAnsweringPrompts(), msPrompts)
+
+        Dim oJob As New Job(mJobFile)
+        Assert.True(oJob.Presented)
+        Assert.True(IO.File.Exists(oJob.PresentFile))
+        Assert.Contains("Hello present", IO.File.ReadAllText(oJob.PresentFile))
+        Dim watch As Stopwatch = Stopwatch.StartNew
+        Do Until IO.File.Exists(sOpened) OrElse watch.Elapsed.TotalSeconds > 10
+            Threading.Thread.Sleep(100)
+        Loop
+        Assert.Equal(oJob.PresentFile, IO.File.ReadAllText(sOpened).Trim)
+    End Sub
+
+    ''' <summary>
+    ''' The Client Media Creator stages its case in the temp folder and copies it to the destination,
+    ''' where it then looks for the Temp folder itself.
+    ''' </summary>
+    <Fact>
+    Public Sub SafeCopyDirectoryPutsTheFolderItselfIntoTheDestination()
+        Dim sSource As String = Path.Combine(mFolder, "Temp")
+        Directory.CreateDirectory(Path.Combine(sSource, "Audio"))
+        IO.File.WriteAllText(Path.Combine(sSource, "Audio", "a.wav"), "x")
+        Dim sDestination As String = Path.Combine(mFolder, "Out")
+
+        Assert.True(Utils.SafeCopyDirectory(sSource & Path.DirectorySeparatorChar, sDestination))
+
+        Assert.True(IO.File.Exists(Path.Combine(sDestination, "Temp", "Audio", "a.wav")))
+    End Sub
+
+End Class
