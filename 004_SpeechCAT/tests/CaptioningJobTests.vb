@@ -146,11 +146,65 @@ Public Class CaptioningJobTests
         Assert.Contains("Caption Preview Window", asTools)
     End Sub
 
-    ''' <summary>Receive (Scope) Realtime Feed opens the receiving window on the selected job.</summary>
+    ''' <summary>
+    ''' In the captioning window, the caption tools open the placement, preview and status windows,
+    ''' Test Connection opens the test feed sender for a SpeechCAT viewer, and the realtime
+    ''' settings of a multiple-encoder style open the encoders' connection details.
+    ''' </summary>
+    <Fact>
+    Public Sub CaptioningWindowOpensTheCaptionAndFeedWindows()
+        Dim sStyle As String = Path.Combine(Support.NewFolder(), "encoders.sty")
+        Dim oStyle As New Style(sStyle)
+        oStyle.Viewer = "SpeechCAT"
+        oStyle.MultipleEncoderOutput = True
+        Dim asOpened As New List(Of String)
+        Dim fEncodersShown As Boolean
+        RunJobTool("Captioning", GetType(Captioning),
+            Sub(f)
+                Dim d As Captioning = CType(f, Captioning)
+                ' Test Connection first: the status window of a multiple-encoder style makes its viewer
+                ' a caption encoder.
+                d.TestConnection()
+                Dim click As MethodInfo = GetType(UltraToolbarsManager).GetMethod("PerformClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+                For Each sTool As String In New String() {"Caption Placement Window", "Caption Preview Window", "Caption Status Window"}
+                    click.Invoke(d.UltraToolbarsManager, New Object() {d.UltraToolbarsManager.Tools(sTool)})
+                Next
+                ' The connection details are a dialog: it is closed once it shows.
+                d.BeginInvoke(New Action(
+                    Sub()
+                        Dim frmDetails As Form = Application.OpenForms.OfType(Of EncodersConnectionDetails).FirstOrDefault
+                        fEncodersShown = frmDetails IsNot Nothing
+                        If fEncodersShown Then frmDetails.Close()
+                    End Sub))
+                d.RealtimeSettings()
+                For Each frm As Form In Application.OpenForms
+                    If frm.Visible Then asOpened.Add(frm.GetType.Name)
+                Next
+            End Sub, sStyle)
+        Assert.Contains("CaptionCurrentPosition", asOpened)
+        Assert.Contains("CaptionPreviewWindow", asOpened)
+        Assert.Contains("CaptionStatusWindow", asOpened)
+        Assert.Contains("TestRealtimeFeedSender", asOpened)
+        Assert.True(fEncodersShown)
+    End Sub
+
+    ''' <summary>
+    ''' Receive (Scope) Realtime Feed opens the receiving window on the selected job; its Test
+    ''' Connection opens the test feed receiver and the realtime settings beside it.
+    ''' </summary>
     <Fact>
     Public Sub ReceiveRealtimeFeedOpensTheScopeWindow()
-        Dim frm As Form = RunJobTool("Receive (Scope) Realtime Feed", GetType(ScopeRealtimeFeed), Sub(f) Return)
-        Assert.NotNull(frm)
+        Dim asOpened As New List(Of String)
+        Dim frm As Form = RunJobTool("Receive (Scope) Realtime Feed", GetType(ScopeRealtimeFeed),
+            Sub(f)
+                CType(f, ScopeRealtimeFeed).TestConnection()
+                For Each frmOpen As Form In Application.OpenForms
+                    If frmOpen.Visible Then asOpened.Add(frmOpen.GetType.Name)
+                Next
+            End Sub)
+        Assert.IsType(Of ScopeRealtimeFeed)(frm)
+        Assert.Contains("TestRealtimeFeedReceiver", asOpened)
+        Assert.Contains("RealtimeSettings", asOpened)
     End Sub
 
 End Class
