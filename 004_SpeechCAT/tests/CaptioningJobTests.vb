@@ -70,6 +70,10 @@ Public Class CaptioningJobTests
         ' As in a fresh process: the speaker list of an earlier start in this test run would make
         ' the new one ask about every speaker it already holds.
         Main.gSpeakerInfo = Nothing
+        ' A product log left open by an earlier test whose logger was replaced is let go, so that
+        ' the start can open it again.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Try
             Main.StartProgram(True, False, False, False, False, False, New CmdLineArgs(Nothing))
         Finally
