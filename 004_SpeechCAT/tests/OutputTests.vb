@@ -87,6 +87,64 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' Word present, early and late binding: the transcript goes into the style's layout, Word opens
+    ''' the present file and the job is presented.
+    ''' </summary>
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub PresentWordFillsTheLayout(ByVal fEarlyBinding As Boolean)
+        Dim fSaved As Boolean = Main.gOptions.WordEarlyBinding
+        Main.gOptions.WordEarlyBinding = fEarlyBinding
+        Try
+            NewJob("Word", "Hello Word")
+            Dim sLayout As String = Path.Combine(mFolder, "layout.rtf")
+            IO.File.WriteAllText(sLayout, "{\rtf1\ansi Caption\par}")
+            Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
+            oStyle.Layout = sLayout
+
+            Assert.True(PresentAnsweringPrompts(), msPrompts)
+
+            Dim oJob As New Job(mJobFile)
+            Assert.True(oJob.Presented)
+            Dim sPresented As String = IO.File.ReadAllText(oJob.PresentFile)
+            Assert.Contains("Caption", sPresented)
+            Assert.Contains("Hello Word", sPresented)
+            Dim oWord As Microsoft.Office.Interop.Word.Application = New Microsoft.Office.Interop.Word.Document().Application
+            Assert.Contains(Path.GetFileName(oJob.PresentFile), oWord.Documents.Cast(Of Microsoft.Office.Interop.Word.Document).Select(Function(d) d.Name))
+        Finally
+            Main.gOptions.WordEarlyBinding = fSaved
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A transcript of three sections presented into a layout of three: each part of the text goes
+    ''' to its own section of the layout, with no prompt about the layout.
+    ''' </summary>
+    <Fact>
+    Public Sub PresentOfSeveralSectionsFillsEachSection()
+        NewJob("Word", "Cover**SectionBreak**Body**SectionBreak**Index")
+        Dim sLayout As String = Path.Combine(mFolder, "layout.rtf")
+        IO.File.WriteAllText(sLayout, "One" & vbFormFeed & "Two" & vbFormFeed & "Three")
+        Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
+        oStyle.Layout = sLayout
+
+        Assert.True(PresentAnsweringPrompts(), msPrompts)
+
+        Dim oJob As New Job(mJobFile)
+        Dim oWord As New Microsoft.Office.Interop.Word.Document
+        oWord.Application.Documents.Open(oJob.PresentFile)
+        Dim oDoc As Microsoft.Office.Interop.Word.Document = oWord.Application.ActiveDocument
+        Assert.Equal(3, oDoc.Sections.Count)
+        Assert.DoesNotContain("**SectionBreak**", IO.File.ReadAllText(oJob.PresentFile))
+        Dim asParts() As String = {"Cover", "Body", "Index"}
+        For i As Integer = 1 To 3
+            Assert.Single(asParts, Function(sPart) oDoc.Sections(i).Range.Text.Contains(sPart))
+            Assert.Contains(asParts(i - 1), oDoc.Sections(i).Range.Text)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' The Client Media Creator stages its case in the temp folder and copies it to the destination,
     ''' where it then looks for the Temp folder itself.
     ''' </summary>
