@@ -661,7 +661,7 @@ Public Class MediaController
 
                 For i = 0 To .WaveFileCount - 1
                     If iChannel = mkiMaxChannelCount Then Exit For
-                    ProcessSoundFile(iChannel, .IsStereo(i), .File(i), .TrackName(i))
+                    ProcessSoundFile(iChannel, .IsStereo(i), .WaveFile(i), .TrackName(i))
                 Next
 
                 ' Example: one stereo wave file takes channels 1 and 2, so acquired files start at

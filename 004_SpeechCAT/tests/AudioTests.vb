@@ -59,6 +59,78 @@ Public Class AudioTests
     End Sub
 
     ''' <summary>
+    ''' The media controller of an editor on a job with two WAV tracks: each track gets its
+    ''' channel, and step, position, play, pause and speed act on the players; the speed is kept in
+    ''' the job when it closes.
+    ''' </summary>
+    <Fact>
+    Public Sub MediaControllerPlaysAJobsWaveFiles()
+        Audio.EnsureGlobals()
+        Dim sJob As String = Audio.WriteJobWithWaves(Support.NewFolder())
+        Dim asFaults As New List(Of String)
+        Using frm As New Form, mc As New MediaController
+            frm.Controls.Add(mc)
+            frm.Show()
+            Audio.Capture(asFaults,
+                Sub()
+                    mc.Initialize(sJob, False, False)
+                    Dim initialized As FieldInfo = GetType(MediaController).GetField("mfInitialized", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    Dim watch As Stopwatch = Stopwatch.StartNew()
+                    Do Until CBool(initialized.GetValue(mc)) OrElse watch.Elapsed.TotalSeconds > 10
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(20)
+                    Loop
+                    Assert.True(CBool(initialized.GetValue(mc)))
+                    mc.StepValue = 2
+                    mc.StepForward()
+                    Assert.Equal(2.0, mc.Position, 3)
+                    mc.StepForward()
+                    Assert.Equal(3.0, mc.Position, 3)
+                    mc.StepBack()
+                    Assert.Equal(1.0, mc.Position, 3)
+                    mc.Position = 0.5
+                    Assert.Equal(0.5, mc.Position, 3)
+                    mc.Channel = 2
+                    Assert.Equal(2, mc.Channel)
+                    mc.Play()
+                    Assert.True(mc.Playing)
+                    mc.Pause()
+                    Assert.False(mc.Playing)
+                    mc.PlayBackspeedFaster()
+                    mc.Terminate()
+                End Sub)
+        End Using
+
+        Assert.Empty(asFaults)
+        Assert.Equal(110, New Job(sJob).PlaybackSpeed)
+    End Sub
+
+    ''' <summary>
+    ''' Wave Repair (from Show Files) lists the job's tracks to rebuild by their names.
+    ''' </summary>
+    <Fact>
+    Public Sub WaveRepairListsTheJobsTracks()
+        Audio.EnsureGlobals()
+        Dim sJob As String = Audio.WriteJobWithWaves(Support.NewFolder())
+        Dim asFaults As New List(Of String)
+        Dim asNames As New List(Of String)
+        Audio.Capture(asFaults,
+            Sub()
+                Using frm As New WaveRepair(sJob)
+                    frm.Show()
+                    Application.DoEvents()
+                    For Each o As Object In frm.cboTrack.Items
+                        asNames.Add(frm.cboTrack.GetItemText(o))
+                    Next
+                    frm.Close()
+                End Using
+            End Sub)
+
+        Assert.Equal({"Voice", "Judge"}, asNames)
+        Assert.Empty(asFaults)
+    End Sub
+
+    ''' <summary>
     ''' A WAV header is read past other chunks (an odd-sized one padded), and Crop cuts whole
     ''' sample frames from the start to the end asked, or to the last whole second when no end is
     ''' given; a file that isn't WAV isn't cropped.
@@ -281,7 +353,7 @@ Friend Module Audio
         Inherits LoggerWithDependencies
         Public ReadOnly Faults As List(Of String)
         Public Sub New(ByVal faults As List(Of String))
-            MyBase.New(Path.Combine(Path.GetTempPath(), "SpeechCAT.AudioTests.log"), True)
+            MyBase.New(Path.Combine(Support.NewFolder(), "faults.log"), True)
             Me.Faults = faults
         End Sub
         Public Overrides Sub WriteException(ex As Exception, sClass As String, sFunction As String)
@@ -333,6 +405,22 @@ Friend Module Audio
     End Sub
 
     ''' <summary>
+    ''' A job in sFolder with two mono WAV tracks of 3 seconds, Voice and Judge.
+    ''' </summary>
+    Public Function WriteJobWithWaves(ByVal sFolder As String) As String
+        Dim sJob As String = Path.Combine(sFolder, "audio.job")
+        Dim sb As New Text.StringBuilder("[General]" & vbCrLf & "WaveFileCount=2" & vbCrLf)
+        Dim asNames() As String = {"Voice", "Judge"}
+        For i As Integer = 0 To 1
+            Dim sWave As String = Path.Combine(sFolder, asNames(i) & ".wav")
+            WriteWave(sWave, 8000, 1, 3, False)
+            sb.Append("[Track" & i & "]" & vbCrLf & "Wave=" & sWave & vbCrLf & "Name=" & asNames(i) & vbCrLf & "Format=Mono" & vbCrLf)
+        Next
+        IO.File.WriteAllText(sJob, sb.ToString)
+        Return sJob
+    End Function
+
+    ''' <summary>
     ''' Starts the program behind the licence gate as SpeechCAT Pro, clicks the tool in the Job
     ''' Manager, and closes every window once fDone says the job was seen (or after 30 seconds).
     ''' Returns the faults logged from the click on.
@@ -340,6 +428,7 @@ Friend Module Audio
     Public Function RunJobMgr(ByVal sTool As String, ByVal fDone As Func(Of Boolean)) As List(Of String)
         Dim asFaults As New List(Of String)
         Dim fClicked, fSeen As Boolean
+        Dim productLog As LoggerWithDependencies = Nothing
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Dim timer As New Timer With {.Interval = 100}
         Main.TermApp = True
@@ -347,8 +436,15 @@ Friend Module Audio
         AddHandler timer.Tick,
             Sub()
                 Dim frm As JobMgr = Application.OpenForms.OfType(Of JobMgr).FirstOrDefault
+                ' A prompt the start may show (such as Duplicate Speaker) is answered by closing it.
+                If frm Is Nothing Then
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToArray
+                        f.Close()
+                    Next
+                End If
                 If Not fClicked AndAlso frm IsNot Nothing AndAlso frm.Visible Then
                     fClicked = True
+                    productLog = Main.gLogger
                     Main.gLogger = New FaultLog(asFaults)
                     Dim click As MethodInfo = GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.NonPublic Or BindingFlags.Instance)
                     frm.BeginInvoke(New Action(Sub() click.Invoke(frm, {sTool})))
@@ -369,6 +465,8 @@ Friend Module Audio
             Main.StartProgram(True, False, False, False, False, False, New CmdLineArgs(Nothing))
         Finally
             timer.Dispose()
+            ' The program's own log goes on, so that a later start finds it open.
+            If productLog IsNot Nothing Then Main.gLogger = productLog
         End Try
         Return asFaults
     End Function
