@@ -23,7 +23,11 @@ Public Class KeyHandler
 
     Public Function Register() As Boolean
         ' A modifier value of 0 registers the bare key with no Ctrl, Alt or Shift.
-        Return RegisterHotKey(hWnd, id, 0, key)
+        Try
+            Return RegisterHotKey(hWnd, id, 0, key)
+        Catch ex As TypeLoadException ' no user32 to call (off Windows): the key isn't registered
+            Return False
+        End Try
     End Function
 
     Public Function Unregiser() As Boolean

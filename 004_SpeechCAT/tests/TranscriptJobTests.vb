@@ -1,0 +1,216 @@
+Imports System.Reflection
+
+''' <summary>
+''' The transcript and dictation jobs, each run as the Job Manager runs it: the program started
+''' behind the licence gate, a new job made and selected in the grid, and the tool's key handed to
+''' JobMgr's toolbar handler. Every window the job opens is noted and then closed.
+''' </summary>
+Public Class TranscriptJobTests
+
+    Public Sub New()
+        Support.EnsureLogger()
+        Main.TermApp = True
+        Main.ShowRegForm = False
+    End Sub
+
+    ''' <summary>
+    ''' Open and Realtime: the dictation window on the job, and the text of the file handed to the
+    ''' speech engine (as Transcribe hands it) in its transcript.
+    ''' </summary>
+    <Theory>
+    <InlineData("Open")>
+    <InlineData("Realtime")>
+    Public Sub OpenDictatesIntoTheJob(ByVal sKey As String)
+        Dim sText As String = Path.Combine(Support.NewFolder(), "words.txt")
+        IO.File.WriteAllText(sText, "the witness was sworn" & vbCrLf & "good morning" & vbCrLf)
+        Dim sSeen As String = ""
+        Dim iTracks As Integer
+        Dim run As JobRun = TranscriptJobs.RunTool(sKey,
+            Sub(sJob, mgr)
+                TranscriptJobs.SetField(mgr, "msTranscribeFile", sText)
+                iTracks = New GarrozoBase().TrackCount
+                ' One recording track, as Sound Setup leaves it for a single microphone.
+                Dim g As New GarrozoBase With {.TrackCount = 1}
+            End Sub,
+            Function(f)
+                If Not TypeOf f Is Dictation Then Return True
+                TranscriptJobs.Activate(f)
+                sSeen = CType(f, JobEditor).txtWords.Text
+                Return sSeen.Contains("morning")
+            End Function)
+
+        Dim g2 As New GarrozoBase With {.TrackCount = iTracks}
+        Assert.True(run.Forms.FirstOrDefault = "Dictation", run.Describe)
+        Assert.Contains("the witness was sworn", sSeen, StringComparison.OrdinalIgnoreCase)
+        Assert.Contains("good morning", sSeen, StringComparison.OrdinalIgnoreCase)
+    End Sub
+
+    ''' <summary>
+    ''' Scope and Dictate open the engine's editor on a job with no audio; with the engine not to be
+    ''' loaded when scoping, Scope opens the plain editor. The job is scoped after.
+    ''' </summary>
+    <Theory>
+    <InlineData("Scope", False, "Dictation")>
+    <InlineData("Scope2", True, "JobEditor")>
+    <InlineData("Dictate", True, "Dictation")>
+    Public Sub ScopeOpensTheEditorForTheEngineOption(ByVal sKey As String, ByVal fNeverLoad As Boolean, ByVal sForm As String)
+        Dim fWas As Boolean
+        Dim run As JobRun = TranscriptJobs.RunTool(sKey,
+            Sub(sJob, mgr)
+                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
+                Main.gOptions.NeverLoadSpeechEngineWhenScoping = fNeverLoad
+            End Sub)
+        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
+
+        Assert.True(run.Forms.FirstOrDefault = sForm, run.Describe)
+        Assert.Equal(Main.gProduct.Scoped, New Job(run.File).Status)
+    End Sub
+
+    ''' <summary>Text typed into the editor and saved is in the job's transcript file.</summary>
+    <Fact>
+    Public Sub TypedTextIsSavedToTheTranscript()
+        Dim fWas As Boolean
+        Dim run As JobRun = TranscriptJobs.RunTool("Scope",
+            Sub(sJob, mgr)
+                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
+                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
+            End Sub,
+            Function(f)
+                Dim ed As JobEditor = TryCast(f, JobEditor)
+                If ed Is Nothing Then Return True
+                ed.txtWords.SelectedText = "Counsel approached the bench."
+                Return ed.SaveJob(False, False, True, False, False, False)
+            End Function)
+        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
+
+        Dim oJob As New Job(run.File)
+        Assert.True(IO.File.Exists(oJob.RichTextFile))
+        Assert.Contains("Counsel approached the bench.", IO.File.ReadAllText(oJob.RichTextFile))
+    End Sub
+
+    <Theory>
+    <InlineData("Scratch Pad", "ScratchPad")>
+    <InlineData("Merge Transcripts", "MergeTranscripts")>
+    <InlineData("Bust Out", "BustOut")>
+    Public Sub ToolOpensItsWindowOnTheJob(ByVal sKey As String, ByVal sForm As String)
+        Dim run As JobRun = TranscriptJobs.RunTool(sKey)
+        Assert.True(run.Forms.Contains(sForm), run.Describe)
+    End Sub
+
+End Class
+
+''' <summary>What one run of a tool saw: the job, and the windows it opened (type name, and caption).</summary>
+Friend Class JobRun
+    Public File As String
+    Public Forms As New List(Of String)
+    Public Captions As New List(Of String)
+    Public Trace As New List(Of String)
+    Public Function Describe() As String
+        Return String.Join(" | ", Forms.Zip(Captions, Function(a, b) a & ": " & b)) & " / " & String.Join(", ", Trace)
+    End Function
+End Class
+
+Friend Module TranscriptJobs
+
+    ''' <summary>
+    ''' Starts SpeechCAT Pro behind the gate, makes a job (or takes sJob) and selects it, runs the
+    ''' tool through the Job Manager's toolbar handler, and hands each window the tool opens to
+    ''' onForm (which returns True once it is done with it) before closing it. Nothing waits more
+    ''' than 20 s.
+    ''' </summary>
+    Public Function RunTool(ByVal sKey As String, Optional ByVal prepare As Action(Of String, JobMgr) = Nothing,
+                            Optional ByVal onForm As Func(Of Form, Boolean) = Nothing, Optional ByVal sJob As String = Nothing) As JobRun
+        Dim run As New JobRun
+        Dim iState As Integer = 0
+        Dim seen As New HashSet(Of Form)
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Dim timer As New Timer With {.Interval = 150}
+        AddHandler timer.Tick,
+            Sub()
+                Dim mgr As JobMgr = Application.OpenForms.OfType(Of JobMgr).FirstOrDefault
+                If iState = 0 AndAlso mgr IsNot Nothing AndAlso mgr.Visible Then
+                    iState = 1
+                    run.Trace.Add("manager " & watch.ElapsedMilliseconds)
+                    run.File = NewJob(mgr, sJob)
+                    If prepare IsNot Nothing Then prepare(run.File, mgr)
+                    mgr.BeginInvoke(New Action(
+                        Sub()
+                            Try
+                                If sKey = "Open" OrElse sKey = "Realtime" Then
+                                    ' FileMgr's toolbar handler takes these two keys itself.
+                                    GetType(FileMgr).GetMethod("UltraToolbarsManager_ToolClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr,
+                                        New Object() {mgr.UltraToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(mgr.UltraToolbarsManager.Tools(sKey))})
+                                Else
+                                    GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr, New Object() {sKey})
+                                End If
+                            Finally
+                                run.Trace.Add("tool done " & watch.ElapsedMilliseconds)
+                                iState = 2
+                            End Try
+                        End Sub))
+                ElseIf iState = 0 Then
+                    ' A prompt of the start itself is noted and answered by closing it.
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                        If TypeOf f Is JobMgr OrElse Not f.Visible Then Continue For
+                        run.Trace.Add("start: " & f.GetType.Name & " " & f.Text)
+                        f.Close()
+                    Next
+                ElseIf iState = 1 Then
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                        If TypeOf f Is JobMgr OrElse Not f.Visible Then Continue For
+                        If seen.Add(f) Then
+                            run.Forms.Add(f.GetType.Name)
+                            run.Captions.Add(f.Text)
+                            run.Trace.Add(f.GetType.Name & " " & watch.ElapsedMilliseconds)
+                        End If
+                        If onForm Is Nothing OrElse onForm(f) OrElse watch.Elapsed.TotalSeconds > 15 Then f.Close()
+                    Next
+                End If
+                If iState = 2 OrElse watch.Elapsed.TotalSeconds > 20 Then
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
+                        f.Close()
+                    Next
+                End If
+            End Sub
+        timer.Start()
+        Try
+            Main.StartProgram(True, False, False, False, False, False, New CmdLineArgs(Nothing))
+        Finally
+            timer.Dispose()
+        End Try
+        Return run
+    End Function
+
+    ''' <summary>The activation a window manager gives a window shown on a desktop (Xvfb has none).</summary>
+    Public Sub Activate(ByVal f As Form)
+        If Form.ActiveForm IsNot f Then GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {EventArgs.Empty})
+    End Sub
+
+    Public Sub SetField(ByVal o As Object, ByVal sName As String, ByVal value As Object)
+        Dim t As Type = o.GetType
+        Do Until t.GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public) IsNot Nothing
+            t = t.BaseType
+        Loop
+        t.GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(o, value)
+    End Sub
+
+    ''' <summary>A new job on the last case (or the job given), in the Job Manager's grid and selected there.</summary>
+    Private Function NewJob(ByVal mgr As JobMgr, ByVal sJob As String) As String
+        Dim oJob As Job
+        If sJob IsNot Nothing Then
+            oJob = New Job(sJob)
+        Else
+            oJob = New Job(False)
+            oJob.CaseFile = Main.gOptions.LastCaseFile
+            oJob.DisplaySetFile = DisplaySet.GetValidDisplaySetFile(Main.gOptions.LastDisplaySetFile)
+            oJob.TagFile = Utils.UniqueNewFileName(Main.gProduct.PathNotes, "tag", Nothing, "", "", "")
+            oJob.Status = Product.StatusNew
+        End If
+        GetType(FileMgr).GetMethod("AddFile", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr, New Object() {oJob.File})
+        For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In mgr.grdFiles.Rows
+            If String.Equals(CStr(row.Cells("File").Value), oJob.File, StringComparison.OrdinalIgnoreCase) Then mgr.grdFiles.ActiveRow = row
+        Next
+        Return oJob.File
+    End Function
+
+End Module
