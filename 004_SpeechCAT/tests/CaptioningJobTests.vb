@@ -193,20 +193,50 @@ Public Class CaptioningJobTests
     End Sub
 
     ''' <summary>
-    ''' Receive (Scope) Realtime Feed opens the receiving window on the selected job; its Test
-    ''' Connection opens the test feed receiver and the realtime settings beside it.
+    ''' Receive (Scope) Realtime Feed opens the receiving window on the selected job; connected, it
+    ''' listens on this machine and shows a sender's text. Its Test Connection opens the test
+    ''' feed receiver and the realtime settings beside it.
     ''' </summary>
     <Fact>
-    Public Sub ReceiveRealtimeFeedOpensTheScopeWindow()
+    Public Sub ReceiveRealtimeFeedShowsTheSendersText()
+        Dim sLocal As String = ""
+        Assert.True(Utils.LocalIpAddress(sLocal))
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim iPort As Integer = CType(listener.LocalEndpoint, IPEndPoint).Port
+        listener.Stop()
+        Dim sStyle As String = Path.Combine(Support.NewFolder(), "receive.sty")
+        Dim oStyle As New Style(sStyle)
+        oStyle.ConnectionMethodReceiver = "Internet"
+        oStyle.ReceiversIPPort(0) = iPort.ToString
+        Dim fListening As Boolean
+        Dim sShown As String = ""
         Dim asOpened As New List(Of String)
         Dim frm As Form = RunJobTool("Receive (Scope) Realtime Feed", GetType(ScopeRealtimeFeed),
             Sub(f)
-                CType(f, ScopeRealtimeFeed).TestConnection()
+                Dim d As ScopeRealtimeFeed = CType(f, ScopeRealtimeFeed)
+                fListening = d.Connect(True)
+                If fListening Then
+                    Using client As New TcpClient(sLocal, iPort)
+                        Dim bytes() As Byte = System.Text.Encoding.UTF8.GetBytes("Good morning.")
+                        client.GetStream.Write(bytes, 0, bytes.Length)
+                        Dim watch As Stopwatch = Stopwatch.StartNew()
+                        Do Until d.txtWords.Text.Contains("morning.") OrElse watch.ElapsedMilliseconds > 5000
+                            Application.DoEvents()
+                            Threading.Thread.Sleep(20)
+                        Loop
+                        sShown = d.txtWords.Text
+                    End Using
+                    d.Connect(False)
+                End If
+                d.TestConnection()
                 For Each frmOpen As Form In Application.OpenForms
                     If frmOpen.Visible Then asOpened.Add(frmOpen.GetType.Name)
                 Next
-            End Sub)
+            End Sub, sStyle)
         Assert.IsType(Of ScopeRealtimeFeed)(frm)
+        Assert.True(fListening)
+        Assert.Contains("Good morning.", sShown)
         Assert.Contains("TestRealtimeFeedReceiver", asOpened)
         Assert.Contains("RealtimeSettings", asOpened)
     End Sub
