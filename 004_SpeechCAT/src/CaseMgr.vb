@@ -64,7 +64,7 @@ Partial Public Class CaseMgr
 
             'IF THERE IS NO "NONE" CASE, CREATE ONE AND MAKE SURE THAT THERE IS A RECORD FOR IT IN mCases
             Dim fExists As Boolean
-            For Each oCase As ASCase In mCases
+            For Each oCase As ASCase In If(mCases, New ASCase() {})
                 If oCase.Title.ToUpper = "NONE" Then
                     fExists = True
                     Exit For

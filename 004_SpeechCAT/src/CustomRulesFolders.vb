@@ -64,7 +64,9 @@ Public NotInheritable Class CustomRulesFolders
             MyBase.Controls.Clear()
             ' This is the global gTranslations list of folder paths, not the private
             ' UserDefinedFolders function of this class. If it returns Nothing, the dialog is left
-            ' with no controls.
+            ' with no controls. The Rules folder is made first, so that a data folder without one
+            ' lists no folders rather than failing.
+            MakeDirs(gProduct.PathHardCodedData & "Rules")
             Dim builtin As String() = gTranslations.UserDefinedFolders()
 
             If builtin Is Nothing Then Return

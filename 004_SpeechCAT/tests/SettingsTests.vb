@@ -1,0 +1,434 @@
+''' <summary>
+''' Settings and reference data: each job run from the Job Manager's tool, behind the licence gate
+''' (the globals built as StartProgram builds them), its dialog answered from a timer; then the
+''' rules those jobs rest on.
+''' </summary>
+Public Class SettingsTests
+    Implements IDisposable
+
+    Private ReadOnly mMgr As SettingsJobMgr
+
+    Public Sub New()
+        Support.EnsureLogger()
+        ' As at a start, no speaker list is there before the one read (see ReloadSpeakers).
+        Main.gSpeakerInfo = Nothing
+        Main.CreateGlobals(True, False, False, False, False, False)
+        mMgr = New SettingsJobMgr
+        mMgr.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mMgr.Close()
+        mMgr.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DefaultSpeakerAndUntransSourcesKeepTheChoice()
+        Dim sOld As String = Main.gOptions.DefaultSpeakerSource
+        Try
+            Main.gOptions.DefaultSpeakerSource = "Style"
+            Dim sShown As Object = Nothing
+            mMgr.RunTool(Of DefaultSources)("Default Speaker and Untrans Sources", Sub(f)
+                    sShown = f.optSpeakers.Value
+                    f.optSpeakers.Value = "Case"
+                    f.btnOK.PerformClick()
+                End Sub)
+            Assert.Equal("Style", sShown)
+            Assert.Equal("Case", New Options().DefaultSpeakerSource)
+            mMgr.RunTool(Of DefaultSources)("Default Speaker and Untrans Sources", Sub(f) sShown = f.optSpeakers.Value)
+            Assert.Equal("Case", sShown)
+        Finally
+            Main.gOptions.DefaultSpeakerSource = sOld
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SetProgramViewKeepsTheView()
+        Dim iOld As Integer = Main.gOptions.ViewNumber
+        Try
+            Main.gOptions.ViewNumber = Options.View.All
+            Dim oShown As Object = Nothing
+            mMgr.RunTool(Of SetView)("Set Program View", Sub(f)
+                    oShown = f.optView.Value
+                    f.optView.Value = CInt(Options.View.CourtReporting)
+                    f.btnOK.PerformClick()
+                End Sub)
+            Assert.Equal(CInt(Options.View.All), CInt(oShown))
+            Assert.Equal(CInt(Options.View.CourtReporting), New Options().ViewNumber)
+            Assert.Contains(Main.gOptions.ViewToText(Options.View.CourtReporting), mMgr.Text)
+        Finally
+            Main.gOptions.ViewNumber = iOld
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LoginKeepsTheUserWithoutBadCharactersAndTitlesTheWindow()
+        ' The gate keeps the registration whose name the Login title shows.
+        If Main.gRegistration Is Nothing Then
+            Main.TermApp = True
+            Main.ShowRegForm = False
+            Main.CheckRegistration(New CmdLineArgs(Nothing), True)
+        End If
+        Dim fOld As Boolean = Main.gOptions.UseLogin
+        Dim sOld As String = Main.gOptions.User
+        Try
+            Main.gOptions.UseLogin = True
+            Main.gOptions.User = "Ann"
+            Dim sShown As String = Nothing
+            mMgr.RunTool(Of Login)("Login", Sub(f)
+                    sShown = f.txtUser.Text
+                    f.txtUser.Text = "B.o/b"
+                    f.btnOK.PerformClick()
+                End Sub)
+            Assert.Equal("Ann", sShown)
+            Assert.Equal("Bob", New Options().User)
+            Assert.Contains("User: Bob", mMgr.Text)
+        Finally
+            Main.gOptions.User = sOld
+            Main.gOptions.UseLogin = fOld
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DefaultsKeepAnOptionOfTheEdition()
+        Dim fOld As Boolean = Main.gOptions.OldRealtimeRulesHotkeys
+        Try
+            Dim fShown As Boolean = Not fOld
+            mMgr.RunTool(Of ApplicationOptions)("Defaults", Sub(f)
+                    Dim chk = DirectCast(f.Controls.Find("chkOldRealtimeRulesHotkeys", True)(0), CheckBox)
+                    fShown = chk.Checked
+                    chk.Checked = Not fOld
+                    DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                End Sub)
+            Assert.Equal(fOld, fShown)
+            Assert.Equal(Not fOld, New Options().OldRealtimeRulesHotkeys)
+        Finally
+            Main.gOptions.OldRealtimeRulesHotkeys = fOld
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClientMaintenanceSavesAnEditedClient()
+        Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        IO.File.AppendAllText(Main.gProduct.FileClient, sShort & "|1|Old Name" & New String("|"c, 28) & Environment.NewLine)
+        Main.gClients = New DatabaseClient()
+        Try
+            Dim sShown As String = Nothing
+            mMgr.RunTool(Of ClientMaintenance)("Client Maintenance", Sub(f)
+                    Dim grd = DirectCast(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+                    Dim row = FindRow(grd, sShort)
+                    sShown = CStr(row.Cells("LegalName").Value)
+                    EditCell(grd, row, "LegalName", "New Name")
+                    f.Close()
+                End Sub)
+            Assert.Equal("Old Name", sShown)
+            Dim db As New DatabaseClient()
+            Assert.True(db.Find(sShort))
+            Assert.Equal("New Name", db.Client.LegalName)
+        Finally
+            RemoveClient(sShort)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SpeakerInformationMaintenanceSavesAnEditedSpeaker()
+        Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        StoreSpeaker(sShort, "Old")
+        Try
+            Dim sShown As String = Nothing
+            mMgr.RunTool(Of SpeakerInformationMaintenance)("Speaker Information Maintenance", Sub(f)
+                    Dim grd = DirectCast(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+                    Dim row = FindRow(grd, sShort)
+                    sShown = CStr(row.Cells("Last").Value)
+                    EditCell(grd, row, "Last", "New")
+                    f.Close()
+                End Sub)
+            Assert.Equal("Old", sShown)
+            ReloadSpeakers()
+            Assert.True(Main.gSpeakerInfo.Find(sShort))
+            Assert.Equal("New", Main.gSpeakerInfo.Speaker.Last)
+        Finally
+            RemoveSpeaker(sShort)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub IncludeDirectorySetupListsTheIncludeFiles()
+        Directory.CreateDirectory(Main.gProduct.PathInclude)
+        Dim sFile As String = Path.Combine(Main.gProduct.PathInclude, "T" & Guid.NewGuid.ToString("N") & ".rtf")
+        IO.File.WriteAllText(sFile, "{\rtf1 included}")
+        Try
+            Dim asShown As New List(Of String)
+            mMgr.RunTool(Of IncludeDirectorySetup)("Include Directory Setup", Sub(f)
+                    Dim grd = DirectCast(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+                    For Each r In grd.Rows
+                        asShown.Add(DirectCast(r.ListObject, SpeechCAT.File).NameWithExtension)
+                    Next
+                End Sub)
+            Assert.Contains(Path.GetFileName(sFile), asShown)
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditCasesWithNoCasesCreatesTheNoneCase()
+        Dim sCases As String = Main.gProduct.PathCase
+        Dim sAside As String = sCases.TrimEnd("\"c, "/"c) & ".aside" & Guid.NewGuid.ToString("N")
+        If Directory.Exists(sCases) Then Directory.Move(sCases, sAside)
+        Try
+            Dim iRows As Integer = -1
+            mMgr.RunTool(Of CaseMgr)("Edit Cases", Sub(f) iRows = f.grdFiles.Rows.Count)
+            Assert.Equal(1, iRows)
+            Assert.Single(Directory.GetFiles(sCases, "*.case"))
+            Assert.Equal("NONE", New ASCase(Directory.GetFiles(sCases, "*.case")(0)).Title.ToUpper)
+        Finally
+            If Directory.Exists(sAside) Then
+                If Directory.Exists(sCases) Then Directory.Delete(sCases, True)
+                Directory.Move(sAside, sCases)
+            End If
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditStylesListsAStoredStyle()
+        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", "")
+        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
+        Dim oStyle As New Style(sFile)
+        oStyle.Title = sTitle
+        Try
+            Dim asShown As New List(Of String)
+            mMgr.RunTool(Of StyleMgr)("Edit Styles", Sub(f)
+                    For Each r In f.grdFiles.Rows
+                        asShown.Add(CStr(r.Cells("Title").Value))
+                    Next
+                End Sub)
+            Assert.Contains(sTitle, asShown)
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CustomRuleFoldersListsTheRuleFolders()
+        ' With no Rules folder in the data folder (set aside), the Main rules alone are listed.
+        Dim sRules As String = Main.gProduct.PathHardCodedData & "Rules"
+        Dim sAside As String = sRules & ".aside" & Guid.NewGuid.ToString("N")
+        Dim sFolder As String = Path.Combine(sRules, "T" & Guid.NewGuid.ToString("N").Substring(0, 8))
+        If Directory.Exists(sRules) Then Directory.Move(sRules, sAside)
+        Dim asShown As New List(Of String)
+        Try
+            mMgr.RunTool(Of CustomRulesFolders)("Custom Rule Folders", Sub(f) asShown.AddRange(f.Controls.OfType(Of CheckBox).Select(Function(c) c.Text)))
+        Finally
+            If Directory.Exists(sAside) Then
+                If Directory.Exists(sRules) Then Directory.Delete(sRules, True)
+                Directory.Move(sAside, sRules)
+            End If
+        End Try
+        Assert.Equal({"Main"}, asShown)
+        Try
+            Directory.CreateDirectory(sFolder)
+            asShown.Clear()
+            mMgr.RunTool(Of CustomRulesFolders)("Custom Rule Folders", Sub(f) asShown.AddRange(f.Controls.OfType(Of CheckBox).Select(Function(c) c.Text)))
+            Assert.Contains(Path.GetFileName(sFolder), asShown)
+        Finally
+            If Directory.Exists(sFolder) Then Directory.Delete(sFolder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditDisplaySetsListsAStoredSet()
+        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathDisplaySet, "set", Nothing, "", "", "")
+        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
+        Call New Ini(sFile, "General", "Title").SetValue(sTitle, False)
+        Try
+            Assert.Contains(sTitle, ListedTitles(Of DisplaySetMgr)("Edit Display Sets"))
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditPrintSetsListsAStoredSet()
+        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathPrintSet, "printset", Nothing, "", "", "")
+        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
+        Dim oSet As New PrintSet(sFile)
+        oSet.Title = sTitle
+        Try
+            Assert.Contains(sTitle, ListedTitles(Of PrintSetMgr)("Edit Print Sets"))
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RealtimeRulesOffersTheRuleLocations()
+        Dim asShown As New List(Of String)
+        mMgr.RunTool(Of RealtimeRules)("Realtime Rules", Sub(f) asShown.AddRange(f.cboManageLocation.Items.Cast(Of Object).Select(Function(o) o.ToString)))
+        Assert.Equal({"Main", "Court Reporting", "Captioning", "CART"}, asShown)
+    End Sub
+
+    <Fact>
+    Public Sub ADuplicateSpeakerIsFound()
+        Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        StoreSpeaker(sShort, "One")
+        StoreSpeaker(sShort, "Two")
+        Try
+            Assert.True(Main.gSpeakerInfo.Find(sShort))
+            Assert.Equal(1, Main.gSpeakerInfo.DuplicateCount)
+            Assert.False(Main.gSpeakerInfo.Find(sShort & "X"))
+        Finally
+            RemoveSpeaker(sShort)
+            RemoveSpeaker(sShort)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ACaseKeepsItsFields()
+        Dim sFile As String = Main.CreateCase(False, "T" & Guid.NewGuid.ToString("N"))
+        Try
+            Dim oCase As New ASCase(sFile)
+            oCase.Speakers(2) = "MR. SMITH"
+            oCase.Untranslates(1) = "xyzzy"
+            oCase(3) = "Docket 12"
+            oCase.StyleFile = "Basic.style"
+            Dim oRead As New ASCase(sFile)
+            Assert.Equal("MR. SMITH", oRead.Speakers(2))
+            Assert.Equal("xyzzy", oRead.Untranslates(1))
+            Assert.Equal("Docket 12", oRead(3))
+            Assert.Equal("Basic.style", oRead.StyleFile)
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AStyleSavedIsReadBack()
+        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", "")
+        Try
+            Dim oStyle As New Style(sFile)
+            oStyle.Title = "Read Back"
+            oStyle.SpeakerCharacterCount = 7
+            oStyle.QACapitalize = True
+            oStyle.CustomText = "BY MS. JONES:"
+            Dim oRead As New Style(sFile)
+            Assert.Equal("Read Back", oRead.Title)
+            Assert.Equal(7, oRead.SpeakerCharacterCount)
+            Assert.True(oRead.QACapitalize)
+            Assert.Equal("BY MS. JONES:", oRead.CustomText)
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The titles a file manager opened by the tool lists.
+    ''' </summary>
+    Private Function ListedTitles(Of T As FileMgr)(ByVal sKey As String) As List(Of String)
+        Dim asShown As New List(Of String)
+        mMgr.RunTool(Of T)(sKey,
+            Sub(f)
+                For Each r In f.grdFiles.Rows
+                    asShown.Add(CStr(r.Cells("Title").Value))
+                Next
+            End Sub)
+        Return asShown
+    End Function
+
+    ''' <summary>
+    ''' A user's edit of one cell, made in the grid as shown.
+    ''' </summary>
+    Private Shared Sub EditCell(ByVal grd As DataGridView, ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow, ByVal sKey As String, ByVal value As Object)
+        grd.Rows(row.Index).Cells(sKey).Value = value
+    End Sub
+
+    Private Shared Function FindRow(ByVal grd As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal sShort As String) As Infragistics.Win.UltraWinGrid.UltraGridRow
+        Dim row = grd.Rows.FirstOrDefault(Function(r) CStr(r.Cells("ShortName").Value) = sShort)
+        If row Is Nothing Then Throw New Exception(sShort & " not among " & String.Join(",", grd.Rows.Select(Function(r) CStr(r.Cells("ShortName").Value))) & " rows: " & grd.Rows.Count)
+        Return row
+    End Function
+
+    Private Shared Sub StoreSpeaker(ByVal sShort As String, ByVal sLast As String)
+        IO.File.AppendAllText(Main.gProduct.FileSpeaker, sShort & "|Mr.|A||" & sLast & "|False|False|False||||||" & Environment.NewLine)
+        ReloadSpeakers()
+    End Sub
+
+    ''' <summary>
+    ''' The speaker list read anew as the start reads it, with no list before it (a list read
+    ''' beside another keeps only the speakers that differ from it).
+    ''' </summary>
+    Private Shared Sub ReloadSpeakers()
+        Main.gSpeakerInfo = Nothing
+        Main.gSpeakerInfo = New DatabaseSpeakerInformation()
+    End Sub
+
+    Private Shared Sub RemoveClient(ByVal sShort As String)
+        Main.gClients = New DatabaseClient()
+        If Main.gClients.Find(sShort) Then
+            Main.gClients.RemoveSelected()
+            Main.gClients.Dirty = True
+            Main.gClients.Save()
+        End If
+    End Sub
+
+    Private Shared Sub RemoveSpeaker(ByVal sShort As String)
+        ReloadSpeakers()
+        If Main.gSpeakerInfo.Find(sShort) Then
+            Main.gSpeakerInfo.RemoveSelected()
+            Main.gSpeakerInfo.Dirty = True
+            Main.gSpeakerInfo.Save()
+        End If
+    End Sub
+
+End Class
+
+''' <summary>
+''' The Job Manager, with its toolbar handler reachable by a tool's key, and a modal dialog that
+''' the tool opens answered from a timer.
+''' </summary>
+Friend Class SettingsJobMgr
+    Inherits JobMgr
+
+    ''' <summary>
+    ''' Clicks the tool; once a visible dialog of type T shows, runs answer on it and closes it if
+    ''' it is still open. A dialog that never shows fails after 20 seconds, every window of the
+    ''' test but this one closed.
+    ''' </summary>
+    Public Sub RunTool(Of T As Form)(ByVal sKey As String, ByVal answer As Action(Of T))
+        Dim frmSeen As T = Nothing
+        Dim exAnswer As Exception = Nothing
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub()
+                If frmSeen Is Nothing Then
+                    Dim frm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                    If frm IsNot Nothing Then
+                        frmSeen = frm
+                        timer.Stop()
+                        Try
+                            answer(frm)
+                        Catch ex As Exception
+                            exAnswer = ex
+                        Finally
+                            If Not frm.IsDisposed AndAlso frm.Visible Then frm.Close()
+                        End Try
+                    ElseIf watch.Elapsed.TotalSeconds > 20 Then
+                        timer.Stop()
+                        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
+                            If f IsNot Me Then f.Close()
+                        Next
+                    End If
+                End If
+            End Sub
+        timer.Start()
+        Try
+            OnToolbarClick(sKey)
+        Finally
+            timer.Dispose()
+        End Try
+        Assert.True(frmSeen IsNot Nothing, sKey & " showed no " & GetType(T).Name)
+        If exAnswer IsNot Nothing Then Throw New Exception(sKey & ": " & exAnswer.Message, exAnswer)
+    End Sub
+
+End Class
