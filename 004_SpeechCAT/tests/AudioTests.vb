@@ -131,6 +131,44 @@ Public Class AudioTests
     End Sub
 
     ''' <summary>
+    ''' Key Pad Setup as the editors open it: it shows the stored keypad and port, and Apply
+    ''' stores the type and port chosen and tells the keypad's owner to reset.
+    ''' </summary>
+    <Fact>
+    Public Sub KeyPadSetupStoresTheKeypadChosen()
+        Audio.EnsureGlobals()
+        Dim sOldType As String = Main.gOptions.KeypadType
+        Dim iOldPort As Integer = Main.gOptions.KeypadCommPort
+        Dim asFaults As New List(Of String)
+        Dim frm As KeyPadSetup = Nothing
+        Dim iResets As Integer
+        Try
+            Main.gOptions.KeypadType = "Port 22-Key"
+            Main.gOptions.KeypadCommPort = 1
+            Audio.Capture(asFaults,
+                Sub()
+                    SCUtils.OpenKeyPadSetup(frm, Nothing, "AudioTests")
+                    AddHandler frm.Reset, Sub() iResets += 1
+                    Application.DoEvents()
+                    Dim cboType As Object = GetType(KeyPadSetup).GetProperty("cboType", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)
+                    Dim cboCommPort As Object = GetType(KeyPadSetup).GetProperty("cboCommPort", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)
+                    Assert.Equal("Port 22-Key", CStr(cboType.Text))
+                    cboType.Text = "Genovation Model 633"
+                    cboCommPort.SelectedRow = cboCommPort.Rows(1)
+                    GetType(KeyPadSetup).GetMethod("btnApply_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {frm, EventArgs.Empty})
+                End Sub)
+            Assert.Empty(asFaults)
+            Assert.Equal(1, iResets)
+            Assert.Equal("Genovation Model 633", Main.gOptions.KeypadType)
+            Assert.Equal(2, Main.gOptions.KeypadCommPort)
+        Finally
+            If frm IsNot Nothing Then frm.Dispose()
+            Main.gOptions.KeypadType = sOldType
+            Main.gOptions.KeypadCommPort = iOldPort
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A WAV header is read past other chunks (an odd-sized one padded), and Crop cuts whole
     ''' sample frames from the start to the end asked, or to the last whole second when no end is
     ''' given; a file that isn't WAV isn't cropped.
