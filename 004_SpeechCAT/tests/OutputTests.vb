@@ -145,6 +145,34 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' Generate Ascii File from the scope file, with page and line numbers, limited to two lines a
+    ''' page: the file is written with each line numbered, and the pages from the starting page.
+    ''' </summary>
+    <Fact>
+    Public Sub GenerateAsciiFileNumbersPagesAndLines()
+        NewJob("Word", "First line\par Second line\par Third line\par Fourth line")
+        Dim sAscii As String = Path.Combine(mFolder, "out.txt")
+        Using frm As New GenerateASCIIFile(mJobFile)
+            frm.Show()
+            Application.DoEvents()
+            frm.cboSource.SelectedIndex = 0
+            frm.txtFileName.Text = sAscii
+            frm.chkPageAndLineNumbers.Checked = True
+            frm.chkLimitToLinesOnPage.Checked = True
+            frm.txtMinimumLinesPerPage.Text = "2"
+            frm.txtStartingPageNumber.Text = "5"
+            frm.btnGo.PerformClick()
+            frm.Close()
+        End Using
+        Assert.True(IO.File.Exists(sAscii))
+        Dim sText As String = IO.File.ReadAllText(sAscii)
+        ' Two lines a page, each numbered within its page; in this limited mode a page's number is
+        ' written where that page ends and the next begins.
+        Dim sNl As String = Environment.NewLine
+        Assert.StartsWith(" 1" & vbTab & "First line" & sNl & sNl & " 2" & vbTab & "Second line" & sNl & sNl & "5" & sNl & " 1" & vbTab & "Third line" & sNl, sText)
+    End Sub
+
+    ''' <summary>
     ''' The Client Media Creator stages its case in the temp folder and copies it to the destination,
     ''' where it then looks for the Temp folder itself.
     ''' </summary>
