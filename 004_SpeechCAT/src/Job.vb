@@ -1094,17 +1094,15 @@ Public Class Job
 
     ReadOnly Property Files(ByVal iIndex As Integer) As String
         Get
-            ' Returns the path in upper case. Comparisons against paths from the settings file
-            ' need a case-insensitive test.
-            Return msFiles(iIndex).ToUpper
+            ' Returns the path as stored, so that the file is found where names differ by case.
+            Return msFiles(iIndex)
 
         End Get
     End Property
 
     ReadOnly Property FileDestinationFolder(ByVal iIndex As Integer) As String
         Get
-            ' Works on the upper-cased path from Files, so the folder name comes back upper-cased
-            ' too.
+            ' Works on the path from Files, so the folder name keeps its case.
             Return utils.GetLastFolder(Me.Files(iIndex))
         End Get
     End Property

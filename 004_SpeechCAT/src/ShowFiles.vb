@@ -497,7 +497,7 @@ Public Class ShowFiles
                     Call ShowInNotepad(sFile, mStatus)
                 Case mksTypeStream
                     ' Stream file
-                    Dim oUtterance As New UtteranceStreamLib.UtteranceStreamClass
+                    Dim oUtterance As New UtteranceStreamLib.UtteranceStream
                     ' The stream is loaded, and its debug dump is written to debug.stream.log in
                     ' the data root, which is then shown in Notepad.
                     oUtterance.Load(sFile, Nothing)

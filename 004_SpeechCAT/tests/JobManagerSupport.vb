@@ -1,0 +1,153 @@
+Imports System.Reflection
+
+''' <summary>
+''' What the Job Manager tests share: the program behind the licence gate with its Job Manager
+''' shown, jobs the test makes in the job folders, a row selected in the list, a tool clicked
+''' through the Job Manager's own handler, and the program's dialogs answered as they open.
+''' </summary>
+Friend Module JobManagerSupport
+
+    ''' <summary>The globals for SpeechCATPro and the Job Manager that the program creates, shown.</summary>
+    Public Function StartJobManager(Optional ByVal fGarrozoLite As Boolean = False) As JobMgr
+        Support.EnsureLogger()
+        Main.CreateGlobals(Not fGarrozoLite, False, False, False, False, fGarrozoLite)
+        Main.gOptions.LoadAllJobs = True
+        ' The installer makes the data folder's job folders; MakeDirs makes only the data folder.
+        For Each sFolder As String In {Main.gProduct.PathJob, Main.gProduct.PathHistory, Main.gProduct.PathCourtroom}
+            Utils.MakeDirs(sFolder)
+        Next
+        Dim frm As JobMgr = Main.CreateMainWindow()
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    ''' <summary>A job with a unique title in the current job folder, as the program makes one.</summary>
+    Public Function MakeJob(ByVal sTitle As String) As Job
+        Dim oJob As New Job(False)
+        oJob.Title = sTitle
+        oJob.Status = Product.StatusNew
+        Return oJob
+    End Function
+
+    ''' <summary>The list rescanned and the row of that job file alone selected; False when it isn't listed.</summary>
+    Public Function SelectJob(ByVal frm As JobMgr, ByVal sFile As String) As Boolean
+        Rescan(frm)
+        Dim fFound As Boolean = False
+        For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In frm.grdFiles.Rows
+            Dim f As Boolean = SameFile(row.Cells("File").Text, sFile)
+            row.Selected = f
+            If f Then frm.grdFiles.ActiveRow = row : fFound = True
+        Next
+        Return fFound
+    End Function
+
+    Public Function Listed(ByVal frm As JobMgr, ByVal sFile As String) As Boolean
+        Rescan(frm)
+        Return frm.grdFiles.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Any(
+            Function(r) SameFile(r.Cells("File").Text, sFile))
+    End Function
+
+    ''' <summary>Nothing logged as a failure.</summary>
+    Public Sub NoFault(ByVal sLogged As String)
+        Assert.True(sLogged = "", sLogged)
+    End Sub
+
+    ''' <summary>The same file, whichever slashes the two paths use.</summary>
+    Public Function SameFile(ByVal s1 As String, ByVal s2 As String) As Boolean
+        Return String.Equals(s1.Replace("\", "/"), s2.Replace("\", "/"), StringComparison.OrdinalIgnoreCase)
+    End Function
+
+    Public Sub Rescan(ByVal frm As JobMgr)
+        GetType(FileMgr).GetMethod("Gather", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The tool clicked through the Job Manager's own dispatch (OnToolbarClick with the key),
+    ''' while each window the job opens is handed to answer, once, as it shows. What the handler
+    ''' logged as a failure of this key comes back (empty when none).
+    ''' </summary>
+    Public Function Click(ByVal frm As JobMgr, ByVal sKey As String, Optional ByVal answer As Action(Of Form) = Nothing) As String
+        Dim lLogStart As Long = LogLength()
+        Using New Answerer(frm, answer)
+            GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, New Object() {sKey})
+            Application.DoEvents()
+        End Using
+        Return LogSince(lLogStart)
+    End Function
+
+    ''' <summary>Runs a job of the Job Manager's with the answerer, for what isn't a tool key (New).</summary>
+    Public Function Run(ByVal frm As JobMgr, ByVal job As Action, Optional ByVal answer As Action(Of Form) = Nothing) As String
+        Dim lLogStart As Long = LogLength()
+        Using New Answerer(frm, answer)
+            job()
+            Application.DoEvents()
+        End Using
+        Return LogSince(lLogStart)
+    End Function
+
+    ''' <summary>Answers a message box: the button with that caption is pressed.</summary>
+    Public Function Press(ByVal sCaption As String) As Action(Of Form)
+        Return Sub(f) PressButton(f, sCaption)
+    End Function
+
+    Public Sub PressButton(ByVal f As Form, ByVal sCaption As String)
+        Dim btn As Button = AllControls(f).OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = sCaption)
+        If btn IsNot Nothing Then btn.PerformClick() Else f.Close()
+    End Sub
+
+    Public Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Public Sub Close(ByVal frm As JobMgr)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
+            f.Close()
+        Next
+        frm.Dispose()
+    End Sub
+
+    Private Function LogLength() As Long
+        Return If(IO.File.Exists(Main.gLogger.fName), New FileInfo(Main.gLogger.fName).Length, 0)
+    End Function
+
+    Private Function LogSince(ByVal lStart As Long) As String
+        Using fs As New FileStream(Main.gLogger.fName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+            fs.Seek(Math.Min(lStart, fs.Length), SeekOrigin.Begin)
+            Dim s As String = New StreamReader(fs).ReadToEnd()
+            Return String.Join(vbLf, s.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("Exception") AndAlso l.Contains("In Class: JobMgr")))
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A timer that hands each new window to the test's answer once (a message box with no answer
+    ''' is answered Yes), and closes any window still open after 15 seconds, so no test hangs.
+    ''' </summary>
+    Private Class Answerer
+        Implements IDisposable
+        Private ReadOnly mTimer As New Timer With {.Interval = 150}
+        Private ReadOnly mSeen As New HashSet(Of Form)
+        Private ReadOnly mWatch As Stopwatch = Stopwatch.StartNew()
+
+        Public Sub New(ByVal frmMain As Form, ByVal answer As Action(Of Form))
+            For Each f As Form In Application.OpenForms
+                mSeen.Add(f)
+            Next
+            AddHandler mTimer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                        If mWatch.Elapsed.TotalSeconds > 15 AndAlso f IsNot frmMain Then f.Close() : Continue For
+                        If mSeen.Contains(f) OrElse Not f.Visible Then Continue For
+                        mSeen.Add(f)
+                        If answer IsNot Nothing Then answer(f) Else PressButton(f, "Yes")
+                    Next
+                End Sub
+            mTimer.Start()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            mTimer.Dispose()
+        End Sub
+    End Class
+
+End Module
