@@ -70,10 +70,6 @@ Public Class CaptioningJobTests
         ' As in a fresh process: the speaker list of an earlier start in this test run would make
         ' the new one ask about every speaker it already holds.
         Main.gSpeakerInfo = Nothing
-        ' A product log left open by an earlier test whose logger was replaced is let go, so that
-        ' the start can open it again.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
         Try
             Main.StartProgram(True, False, False, False, False, False, New CmdLineArgs(Nothing))
         Finally
@@ -134,18 +130,21 @@ Public Class CaptioningJobTests
 
     ''' <summary>
     ''' CART opens the captioning window on the job, with the caption tools on its additional
-    ''' toolbar.
+    ''' toolbar and its caption output on from its load.
     ''' </summary>
     <Fact>
     Public Sub CartOpensTheCaptioningWindow()
         Dim asTools As New List(Of String)
+        Dim fOutput As Boolean
         Dim frm As Form = RunJobTool("CART", GetType(Cart),
             Sub(f)
+                fOutput = CBool(GetType(Dictation).GetField("mfCaptioningOutput", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
                 For Each t In CType(f, Cart).UltraToolbarsManager.Toolbars("AdditionalToolbar").Tools
                     asTools.Add(t.Key)
                 Next
             End Sub)
         Assert.IsType(Of Cart)(frm)
+        Assert.True(fOutput)
         Assert.Contains("Caption Output", asTools)
         Assert.Contains("Caption Preview Window", asTools)
     End Sub
@@ -160,20 +159,19 @@ Public Class CaptioningJobTests
         Dim sStyle As String = Path.Combine(Support.NewFolder(), "encoders.sty")
         Dim oStyle As New Style(sStyle)
         oStyle.Viewer = "SpeechCAT"
-        oStyle.MultipleEncoderOutput = True
         Dim asOpened As New List(Of String)
         Dim fEncodersShown As Boolean
         RunJobTool("Captioning", GetType(Captioning),
             Sub(f)
                 Dim d As Captioning = CType(f, Captioning)
-                ' Test Connection first: the status window of a multiple-encoder style makes its viewer
-                ' a caption encoder.
                 d.TestConnection()
                 Dim click As MethodInfo = GetType(UltraToolbarsManager).GetMethod("PerformClick", BindingFlags.NonPublic Or BindingFlags.Instance)
                 For Each sTool As String In New String() {"Caption Placement Window", "Caption Preview Window", "Caption Status Window"}
                     click.Invoke(d.UltraToolbarsManager, New Object() {d.UltraToolbarsManager.Tools(sTool)})
                 Next
-                ' The connection details are a dialog: it is closed once it shows.
+                ' The connection details are for a multiple-encoder style, and a dialog: it is closed
+                ' once it shows.
+                oStyle.MultipleEncoderOutput = True
                 d.BeginInvoke(New Action(
                     Sub()
                         Dim frmDetails As Form = Application.OpenForms.OfType(Of EncodersConnectionDetails).FirstOrDefault
