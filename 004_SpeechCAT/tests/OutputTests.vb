@@ -145,6 +145,38 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' Print Set present prints to a PDF printer driver, which this machine lacks: the print fails,
+    ''' the user is told, and the job is left unpresented.
+    ''' </summary>
+    <Fact>
+    Public Sub PresentPrintSetWithNoPdfPrinterReportsAndStaysUnpresented()
+        NewJob("Word", "Printed text")
+        Dim sPrintSet As String = Path.Combine(mFolder, "output.prs")
+        IO.File.WriteAllText(sPrintSet, "[General]" & vbCrLf)
+        Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
+        oStyle.PrintSetFile = sPrintSet
+
+        Dim fPresented As Boolean
+        Dim timer As New Timer With {.Interval = 3000}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                       If f.Modal Then msPrompts &= String.Join("|", AllTexts(f)) & ";" : f.Close()
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            fPresented = Main.PresentJob(mJobFile, Nothing, New TXTextControl.TextControl, New TXTextControl.TextControl)
+        Finally
+            timer.Dispose()
+        End Try
+
+        Assert.False(fPresented)
+        ' The message box that tells of the failed print (its text is drawn, not a control's).
+        Assert.Contains("SpeechCAT|OK;", msPrompts)
+        Assert.False(New Job(mJobFile).Presented)
+    End Sub
+
+    ''' <summary>
     ''' Generate Ascii File from the scope file, with page and line numbers, limited to two lines a
     ''' page: the file is written with each line numbered, and the pages from the starting page.
     ''' </summary>
