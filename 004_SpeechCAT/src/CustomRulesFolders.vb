@@ -120,7 +120,7 @@ Public NotInheritable Class CustomRulesFolders
         Try
             Dim oDlg As New PromptText("New Folder", "Realtime Rules Folder", "", True, "Please enter the new folder name.", "OK")
             If oDlg.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
-                Dim sNewFolder As String = gProduct.PathHardCodedData & "RULES\" & oDlg.LastNewText
+                Dim sNewFolder As String = gProduct.PathHardCodedData & "Rules\" & oDlg.LastNewText
                 If Not System.IO.Directory.Exists(sNewFolder) Then
                     System.IO.Directory.CreateDirectory(sNewFolder)
                     StringToTextFile(vbCrLf, IO.Path.Combine(sNewFolder, "wordreplacements.txt"))
@@ -157,8 +157,8 @@ Public NotInheritable Class CustomRulesFolders
         Try
             Dim oDlg As New PromptText("Renamed Folder", "Realtime Rules Folder", "", True, "Please enter the new folder name.", "OK")
             If oDlg.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
-                Dim sOldFolder As String = gProduct.PathHardCodedData & "RULES\" & sender.Tag
-                Dim sNewFolder As String = gProduct.PathHardCodedData & "RULES\" & oDlg.LastNewText
+                Dim sOldFolder As String = gProduct.PathHardCodedData & "Rules\" & sender.Tag
+                Dim sNewFolder As String = gProduct.PathHardCodedData & "Rules\" & oDlg.LastNewText
                 If Not System.IO.Directory.Exists(sNewFolder) Then
                     System.IO.Directory.Move(sOldFolder, sNewFolder)
                     ShowFolders()
@@ -176,7 +176,7 @@ Public NotInheritable Class CustomRulesFolders
         Try
             Dim sExportName As String = ""
             If Not (sender.Tag = "Default-Main") Then
-                sExportName = gProduct.PathHardCodedData & "RULES\" & sender.Tag
+                sExportName = gProduct.PathHardCodedData & "Rules\" & sender.Tag
             Else
                 sExportName = gProduct.PathHardCodedData
             End If
@@ -203,7 +203,7 @@ Public NotInheritable Class CustomRulesFolders
                           MsgBoxStyle.Question Or _
                           MsgBoxStyle.DefaultButton2)
             If dr = MsgBoxResult.Yes Then
-                Microsoft.VisualBasic.FileIO.FileSystem.DeleteDirectory(gProduct.PathHardCodedData & "RULES\" & sender.Tag, _
+                Microsoft.VisualBasic.FileIO.FileSystem.DeleteDirectory(gProduct.PathHardCodedData & "Rules\" & sender.Tag, _
                                                       Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
                                                       Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
                 ShowFolders()
@@ -263,14 +263,14 @@ Public NotInheritable Class CustomRulesFolders
             System.Diagnostics.Process.Start(gProduct.PathHardCodedData & "phrasereplacements.txt")
             Exit Sub
         End If
-        System.Diagnostics.Process.Start(gProduct.PathHardCodedData & "RULES\" & sender.Tag & "\phrasereplacements.txt")
+        System.Diagnostics.Process.Start(gProduct.PathHardCodedData & "Rules\" & sender.Tag & "\phrasereplacements.txt")
     End Sub
     Private Sub wordLinkClicked(ByVal sender As Object, ByVal args As EventArgs)
         If sender.Tag = "Default-Main" Then
             System.Diagnostics.Process.Start(gProduct.PathHardCodedData & "wordreplacements.txt")
             Exit Sub
         End If
-        Dim sFileWordReplacements As String = gProduct.PathHardCodedData & "RULES\" & sender.Tag & "\wordreplacements.txt"
+        Dim sFileWordReplacements As String = gProduct.PathHardCodedData & "Rules\" & sender.Tag & "\wordreplacements.txt"
         ' Writes a file containing a single line break first, so Process.Start has a file to open
         ' for older folders that lack one.
         If Not IO.File.Exists(sFileWordReplacements) Then

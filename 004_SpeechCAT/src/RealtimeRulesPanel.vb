@@ -373,7 +373,7 @@ Public Class RealtimeRulesPanel
         Try
             Dim sTarget As String = gProduct.PathHardCodedData
             If sFolder Is Nothing = False Then
-                sTarget = sTarget & "RULES\" & sFolder & "\"
+                sTarget = sTarget & "Rules\" & sFolder & "\"
                 If fPhrase = True Then
                     sTarget = sTarget & "phrasereplacements.txt"
                 Else
@@ -389,7 +389,7 @@ Public Class RealtimeRulesPanel
                 End If
                 Return sTarget
             Else
-                sTarget = sTarget & "rules\"
+                sTarget = sTarget & "Rules\"
             End If
 
             If location = RuleLocation.ViewCourt OrElse location = RuleLocation.ViewCART OrElse location = RuleLocation.ViewCaptioning Then

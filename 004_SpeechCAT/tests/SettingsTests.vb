@@ -268,6 +268,31 @@ Public Class SettingsTests
         Assert.Equal({"Main", "Court Reporting", "Captioning", "CART"}, asShown)
     End Sub
 
+    ''' <summary>
+    ''' A word rule kept for the Court Reporting view is loaded for that view, with its upper-case
+    ''' twin, and not for another view.
+    ''' </summary>
+    <Fact>
+    Public Sub AWordRuleOfAViewAppliesInThatViewOnly()
+        Dim sFile As String = RealtimeRulesPanel.GenerateFileName(RealtimeRulesPanel.RuleLocation.ViewCourt, Nothing, False, Nothing)
+        Dim sOld As String = If(IO.File.Exists(sFile), IO.File.ReadAllText(sFile), Nothing)
+        Dim sWord As String = "zq" & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Try
+            Utils.MakeDirs(Main.gProduct.PathRealtimeRules)
+            IO.File.WriteAllText(sFile, sWord & "|replaced" & vbCrLf)
+            Dim rules As New Translations()
+            rules.Load(Nothing, Options.View.CourtReporting)
+            Assert.True(rules.Find(sWord))
+            Assert.Equal("replaced", rules.Translation.Destination)
+            Assert.True(rules.Find(sWord.ToUpper))
+            Assert.Equal("REPLACED", rules.Translation.Destination)
+            rules.Load(Nothing, Options.View.CART)
+            Assert.False(rules.Find(sWord))
+        Finally
+            If sOld Is Nothing Then IO.File.Delete(sFile) Else IO.File.WriteAllText(sFile, sOld)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ADuplicateSpeakerIsFound()
         Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
