@@ -145,6 +145,23 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' WordPerfect present: the present file is written, and presenting again reopens it in
+    ''' WordPerfect (through PerfectScript, which CreateObject makes).
+    ''' </summary>
+    <Fact>
+    Public Sub PresentWordPerfectWritesAndReopensThePresentFile()
+        NewJob("WordPerfect", "Hello WordPerfect")
+
+        Assert.True(PresentAnsweringPrompts(), msPrompts)
+        Dim oJob As New Job(mJobFile)
+        Assert.True(oJob.Presented)
+        Assert.Contains("Hello WordPerfect", IO.File.ReadAllText(oJob.PresentFile))
+
+        Assert.True(PresentAnsweringPrompts(), msPrompts)
+        Assert.Equal(oJob.PresentFile, New Job(mJobFile).PresentFile)
+    End Sub
+
+    ''' <summary>
     ''' Print Set present prints to a PDF printer driver, which this machine lacks: the print fails,
     ''' the user is told, and the job is left unpresented.
     ''' </summary>
