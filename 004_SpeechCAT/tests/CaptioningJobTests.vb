@@ -165,6 +165,8 @@ Public Class CaptioningJobTests
             Sub(f)
                 Dim d As Captioning = CType(f, Captioning)
                 d.TestConnection()
+                ' The test sender is seen as soon as it opens: a later step may close it again.
+                If Application.OpenForms.OfType(Of TestRealtimeFeedSender).Any(Function(t) t.Visible) Then asOpened.Add("TestRealtimeFeedSender")
                 Dim click As MethodInfo = GetType(UltraToolbarsManager).GetMethod("PerformClick", BindingFlags.NonPublic Or BindingFlags.Instance)
                 For Each sTool As String In New String() {"Caption Placement Window", "Caption Preview Window", "Caption Status Window"}
                     click.Invoke(d.UltraToolbarsManager, New Object() {d.UltraToolbarsManager.Tools(sTool)})
