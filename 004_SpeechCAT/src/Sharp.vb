@@ -84,7 +84,8 @@ Namespace Global.Sharp
         End Sub
 
         ''' <summary>
-        ''' Removes the edition's stored registration (the values named by its code, and the code
+        ''' Removes the edition's stored registration (the values named by its code as a number, 7 for
+        ''' "07" as Registration reads it, and that number
         ''' followed by "Reg") from every key where registrations are kept, so the next start finds
         ''' it unregistered. A key that can't be opened for writing is left as it is.
         ''' </summary>
@@ -94,8 +95,8 @@ Namespace Global.Sharp
                     Try
                         Using key As RegistryKey = hive.OpenSubKey(sKey, True)
                             If Not key Is Nothing Then
-                                key.DeleteValue(sProductPKID, False)
-                                key.DeleteValue(sProductPKID & "Reg", False)
+                                key.DeleteValue(CInt(sProductPKID).ToString, False)
+                                key.DeleteValue(CInt(sProductPKID).ToString & "Reg", False)
                             End If
                         End Using
                     Catch ex As Exception
