@@ -183,6 +183,10 @@ Public Class Product
       msClientFileBackup = msData & "ClientsBackup.txt"
 
       MakeDirs(msData)
+      ' The folders the paths above name, so that a new data folder holds the tree the jobs use.
+      For Each sDir As String In New String() {msSeatingChart, msBackup, msLayout, msInclude, msPresent, msJob, msSpeakerUntransManage, msRealtimeRules, msHistory, msCase, msStyle, msVideo, msVoice, msText, msAudio, msNotes, msPrintSet, msDisplaySet, msTemp, msAcquire, msCourtroom}
+        MakeDirs(sDir)
+      Next
       Try
         ' The scratch pad under the topic folder is created only for these three editions; a
         ' failure here is logged and the constructor carries on.
