@@ -123,6 +123,8 @@ Module Main
             gLogger.Write("Media Controller browser closed.")
         Else
             Dim frm As JobMgr = CreateMainWindow()
+            ' The cloud companion (a stand-in here, see stubs/Cloud) runs beside the Job Manager.
+            SpeechCATCloud.CloudWindow.Open()
             Application.Run(frm)
             gLogger.Write("Job Manager closed.")
         End If

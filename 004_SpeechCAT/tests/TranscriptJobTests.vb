@@ -151,13 +151,13 @@ Friend Module TranscriptJobs
                 ElseIf iState = 0 Then
                     ' A prompt of the start itself is noted and answered by closing it.
                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                        If TypeOf f Is JobMgr OrElse Not f.Visible Then Continue For
+                        If TypeOf f Is JobMgr OrElse Not f.Visible OrElse f.Text = "SpeechCAT Cloud" Then Continue For
                         run.Trace.Add("start: " & f.GetType.Name & " " & f.Text)
                         f.Close()
                     Next
                 ElseIf iState = 1 Then
                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                        If TypeOf f Is JobMgr OrElse Not f.Visible Then Continue For
+                        If TypeOf f Is JobMgr OrElse Not f.Visible OrElse f.Text = "SpeechCAT Cloud" Then Continue For
                         If seen.Add(f) Then
                             run.Forms.Add(f.GetType.Name)
                             run.Captions.Add(f.Text)
