@@ -325,6 +325,12 @@ Partial Public Class JobEditor
         Me.Controls.Add(Me._Session_Toolbars_Dock_Area_Bottom)
         Me.Controls.Add(Me._Session_Toolbars_Dock_Area_Top)
         Me.KeyPreview = True
+        AddHandler Me.Load, AddressOf JobEditor_Load
+        AddHandler Me.Activated, AddressOf Job_Activated
+        AddHandler Me.Closing, AddressOf JobEditior_Closing
+        AddHandler Me.FormClosing, AddressOf JobEditor_FormClosing
+        AddHandler Me.KeyDown, AddressOf JobEditor_KeyDown
+        AddHandler Me.KeyDown, AddressOf CaptureCommands
         Me.Name = "JobEditor"
         Me.Text = "SpeechCAT"
         CType(Me.UltraToolbarsManager, System.ComponentModel.ISupportInitialize).EndInit()

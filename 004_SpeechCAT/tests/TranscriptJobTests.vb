@@ -66,26 +66,58 @@ Public Class TranscriptJobTests
         Assert.Equal(Main.gProduct.Scoped, New Job(run.File).Status)
     End Sub
 
-    ''' <summary>Text typed into the editor and saved is in the job's transcript file.</summary>
+    ''' <summary>
+    ''' A transcript typed, a word made bold and saved through the editor's tools comes back with its
+    ''' text and bold when the job is opened again; there the spell check stops at the misspelt word
+    ''' and not at the words before it.
+    ''' </summary>
     <Fact>
-    Public Sub TypedTextIsSavedToTheTranscript()
+    Public Sub TranscriptIsSavedReopenedAndSpellChecked()
         Dim fWas As Boolean
-        Dim run As JobRun = TranscriptJobs.RunTool("Scope",
+        Dim plain As Action(Of String, JobMgr) =
             Sub(sJob, mgr)
                 fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
                 Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
-            End Sub,
+            End Sub
+        Dim run As JobRun = TranscriptJobs.RunTool("Scope", plain,
             Function(f)
                 Dim ed As JobEditor = TryCast(f, JobEditor)
                 If ed Is Nothing Then Return True
-                ed.txtWords.SelectedText = "Counsel approached the bench."
-                Return ed.SaveJob(False, False, True, False, False, False)
+                TranscriptJobs.Activate(f)
+                ed.txtWords.SelectedText = "The witness was swron."
+                ed.txtWords.Select(4, 7)
+                TranscriptJobs.ClickTool(ed, "Bold")
+                TranscriptJobs.ClickTool(ed, "Save")
+                Return True
             End Function)
+        Dim sText As String = Nothing, sFound As String = Nothing
+        Dim fBold, fPlain As Boolean
+        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
+        Dim run2 As JobRun = TranscriptJobs.RunTool("Scope", plain,
+            Function(f)
+                Dim ed As JobEditor = TryCast(f, JobEditor)
+                If ed Is Nothing Then
+                    ' The spelling dialog, on the word it stopped at.
+                    sFound = Application.OpenForms.OfType(Of JobEditor).First.txtWords.SelectedText
+                    Return True
+                End If
+                If sText Is Nothing Then
+                    TranscriptJobs.Activate(f)
+                    sText = ed.txtWords.Text
+                    ed.txtWords.Select(4, 7)
+                    fBold = ed.txtWords.Selection.Bold
+                    ed.txtWords.Select(0, 3)
+                    fPlain = Not ed.txtWords.Selection.Bold
+                    ed.txtWords.Select(0, 0)
+                    ed.BeginInvoke(New Action(Sub() TranscriptJobs.ClickTool(ed, "Entire Document")))
+                End If
+                Return sFound IsNot Nothing
+            End Function, run.File)
         Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
 
-        Dim oJob As New Job(run.File)
-        Assert.True(IO.File.Exists(oJob.RichTextFile))
-        Assert.Contains("Counsel approached the bench.", IO.File.ReadAllText(oJob.RichTextFile))
+        Assert.True(sText IsNot Nothing AndAlso sText.StartsWith("The witness was swron."), run2.Describe & " / " & sText)
+        Assert.True(fBold AndAlso fPlain)
+        Assert.Equal("swron", sFound)
     End Sub
 
     <Theory>
@@ -184,6 +216,12 @@ Friend Module TranscriptJobs
     ''' <summary>The activation a window manager gives a window shown on a desktop (Xvfb has none).</summary>
     Public Sub Activate(ByVal f As Form)
         If Form.ActiveForm IsNot f Then GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>The editor's tool clicked, as its toolbar or menu does.</summary>
+    Public Sub ClickTool(ByVal ed As JobEditor, ByVal sKey As String)
+        GetType(JobEditor).GetMethod("UltraToolbarsManager_ToolClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ed,
+            New Object() {ed.UltraToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(ed.UltraToolbarsManager.Tools(sKey))})
     End Sub
 
     Public Sub SetField(ByVal o As Object, ByVal sName As String, ByVal value As Object)
