@@ -4,8 +4,8 @@ Imports System.Text
 
 ''' <summary>
 ''' A serial port that the legacy real-time feed writes to, over the framework's SerialPort. Port n
-''' is the device that the comm control names for it (AxMSComm.PortNameOf: COMn, or the device in
-''' the environment variable COMn where that is set). A string goes out one byte a character.
+''' is COMn, as ComPortNew names it; where that can't be opened off Windows, the comm control opens
+''' its port n instead. A string goes out one byte a character.
 ''' </summary>
 Public Class Rs232
 
@@ -24,8 +24,8 @@ Public Class Rs232
     Private Shared ReadOnly mEncoding As Encoding = Encoding.GetEncoding(28591)
 
     Private mPort As SerialPort
-    ' Mono's SerialPort can't open a pseudo-terminal (it sets the DTR line, which one lacks); the
-    ' comm control opens such a device instead.
+    ' Off Windows COMn is no device, and Mono's SerialPort can't open a pseudo-terminal (it sets the
+    ' DTR line, which one lacks); the comm control opens port n instead.
     Private mComm As AxMSCommLib.AxMSComm
 
     ''' <summary>
@@ -34,7 +34,7 @@ Public Class Rs232
     Public Sub Open(ByVal iPort As Integer, ByVal iBaudRate As Integer, ByVal iDataBit As Integer, _
                     ByVal eParity As DataParity, ByVal eStopBit As DataStopBit, ByVal iBufferSize As Integer)
         Close()
-        Dim oPort As New SerialPort(AxMSCommLib.AxMSComm.PortNameOf(iPort), iBaudRate, CType(eParity, Parity), _
+        Dim oPort As New SerialPort("COM" & iPort, iBaudRate, CType(eParity, Parity), _
                                     iDataBit, CType(eStopBit, StopBits))
         oPort.ReadBufferSize = iBufferSize
         oPort.WriteBufferSize = iBufferSize

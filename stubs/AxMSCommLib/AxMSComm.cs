@@ -116,7 +116,7 @@ namespace AxMSCommLib
         public bool DSRHolding => Line(() => _port.DsrHolding);
         public bool CDHolding => Line(() => _port.CDHolding);
 
-        public static string PortNameOf(int port)
+        private static string PortNameOf(int port)
         {
             string named = Environment.GetEnvironmentVariable("COM" + port);
             if (!string.IsNullOrEmpty(named)) return named;
