@@ -3,7 +3,7 @@
 // grid's own model of the bound list; the DataGridView shows it: one shown column per column not
 // hidden, in VisiblePosition order, and one shown row per row, whose cells take their text and
 // colours from the model as they are painted. Edits that the user commits are written to the
-// list item between BeforeCellUpdate and AfterCellUpdate.
+// list item between BeforeCellUpdate and AfterCellUpdate, as are values that the program sets.
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -19,7 +19,7 @@ namespace Infragistics.Win.UltraWinGrid
         private object dataSource;
         private UltraGridRow activeRow;
         private UltraGridCell activeCell;
-        private bool syncing, syncPending, syncPosted, binding;
+        private bool syncing, syncPending, syncPosted, binding, settingEditor;
         private int updateDepth;
         private Control editor;
 
@@ -91,7 +91,7 @@ namespace Infragistics.Win.UltraWinGrid
             switch (action)
             {
                 case UltraGridAction.EnterEditMode:
-                    return CurrentCell != null && BeginEdit(true);
+                    return CurrentCell != null && (IsCurrentCellInEditMode || BeginEdit(true));
                 case UltraGridAction.ExitEditMode:
                     return !IsCurrentCellInEditMode || EndEdit();
             }
@@ -447,6 +447,24 @@ namespace Infragistics.Win.UltraWinGrid
             {
                 return;
             }
+            UpdateCell(cell, value);
+        }
+
+        /// <summary>A value set by the program: the editor shows it while the cell is edited, and the item takes it as it takes an edit.</summary>
+        internal void SetCellValue(UltraGridCell cell, object value)
+        {
+            if (cell.Column.Property != null) value = UltraGridCell.Convert(value, cell.Column.Property);
+            if (IsCurrentCellInEditMode && CellAt(CurrentCell) == cell && EditingControl != null)
+            {
+                settingEditor = true;
+                try { EditingControl.Text = cell.Format(value); }
+                finally { settingEditor = false; }
+            }
+            UpdateCell(cell, value);
+        }
+
+        private void UpdateCell(UltraGridCell cell, object value)
+        {
             if (Equals(value, cell.Value)) return;
             var before = new BeforeCellUpdateEventArgs(cell, value);
             BeforeCellUpdate?.Invoke(this, before);
@@ -521,7 +539,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         private void OnEditorTextChanged(object sender, EventArgs e)
         {
-            if (activeCell != null && IsCurrentCellInEditMode) CellChange?.Invoke(this, new CellEventArgs(activeCell));
+            if (activeCell != null && IsCurrentCellInEditMode && !settingEditor) CellChange?.Invoke(this, new CellEventArgs(activeCell));
         }
 
         /// <summary>A click on a check box cell toggles it in the editor: CellChange, as for typing.</summary>

@@ -169,12 +169,13 @@ namespace Infragistics.Win.UltraWinGrid
 
         private ILayoutHost Host => Row.Layout.Host;
 
-        /// <summary>The item's property value; a value set is converted to the property's type and written to the item.</summary>
+        /// <summary>The item's property value; a value set is converted to the property's type and written to the item (in a grid, as an edit is).</summary>
         public object Value
         {
             get => Column.Property?.GetValue(Row.ListObject);
             set
             {
+                if (Host is UltraGrid grid) { grid.SetCellValue(this, value); return; }
                 WriteValue(value);
                 Host?.CellValueChanged(this);
             }
