@@ -64,4 +64,29 @@ Public Class GridTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Job Information on a job: a case's title typed into the case combo selects that case's
+    ''' row, and OK stores the row's case file in the job.
+    ''' </summary>
+    <Fact>
+    Public Sub JobInformationStoresTheCaseWhoseTitleIsTyped()
+        Dim sCaseFile As String = Utils.UniqueNewFileName(Main.gProduct.PathCase, "case")
+        Dim oCase As New ASCase(sCaseFile)
+        oCase.Title = "GridTest " & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Try
+            Assert.True(SelectJob(mFrm, mJob.File))
+            Dim sFile As String = mFrm.grdFiles.ActiveRow.Cells("File").Text
+            NoFault(Click(mFrm, "Job Information",
+                Sub(f)
+                    If Not TypeOf f Is JobInformation Then f.Close() : Return
+                    Dim cbo As UltraCombo = CType(f.GetType.GetProperty("cboCase", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f), UltraCombo)
+                    cbo.Text = oCase.Title
+                    PressButton(f, "OK")
+                End Sub))
+            Assert.True(SameFile(sCaseFile, New Job(sFile).CaseFile))
+        Finally
+            Utils.SafeDelete(sCaseFile)
+        End Try
+    End Sub
+
 End Class
