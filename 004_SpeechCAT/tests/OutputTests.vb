@@ -238,3 +238,95 @@ Public Class OutputTests
     End Sub
 
 End Class
+
+''' <summary>
+''' The output jobs clicked through the Job Manager's own handler behind the licence gate, on a
+''' presented job with a transcript that the test makes.
+''' </summary>
+Public Class OutputJobTests
+    Implements IDisposable
+
+    Private ReadOnly mFrm As JobMgr
+    Private ReadOnly mFolder As String = Support.NewFolder()
+    Private ReadOnly mJob As Job
+
+    Public Sub New()
+        mFrm = JobManagerSupport.StartJobManager()
+        mJob = MakeJob("Output " & Guid.NewGuid.ToString("N").Substring(0, 8))
+        Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
+        oStyle.WordProcessor = "Word"
+        Dim oCase As New ASCase(Path.Combine(mFolder, "output.cas"))
+        oCase.StyleFile = oStyle.File
+        mJob.CaseFile = oCase.File
+        mJob.RichTextFile = Path.Combine(mFolder, "output.rtf")
+        IO.File.WriteAllText(mJob.RichTextFile, "{\rtf1\ansi The witness was sworn.\par}")
+        mJob.PresentFile = Path.Combine(mFolder, "present.rtf")
+        IO.File.Copy(mJob.RichTextFile, mJob.PresentFile)
+        mJob.Presented = True
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        JobManagerSupport.Close(mFrm)
+        Utils.SafeDelete(mJob.File)
+        Directory.Delete(mFolder, True)
+    End Sub
+
+    ''' <summary>The words of each minute of the job's word list, as the engine counts them.</summary>
+    <Fact>
+    Public Sub AnalysisShowsTheWordsOfEachMinute()
+        mJob.ASWordListFile = Path.Combine(mFolder, "words.awl")
+        IO.File.WriteAllText(mJob.ASWordListFile, "0 the" & vbTab & "400 witness" & vbLf & "61000 sworn" & vbLf)
+        Dim sShown As String = Nothing
+        Assert.True(SelectJob(mFrm, mJob.File))
+        NoFault(Click(mFrm, "Analysis", Sub(f)
+                                            If TypeOf f Is Analysis2 Then sShown = CType(f, Analysis2).txtHistogram.Text : f.Close() Else PressButton(f, "No")
+                                        End Sub))
+        Assert.Equal("Number of Minutes: 2|Words In Minute 1: 2|Words In Minute 2: 1|", sShown.Replace(vbCrLf, "|"))
+    End Sub
+
+    ''' <summary>
+    ''' Each indexing job writes the configuration for the outside program (here a script that keeps
+    ''' what it is handed) with the present file and the job's own output file, and starts it.
+    ''' </summary>
+    <Theory>
+    <InlineData("Indexing / Condensing", "Indexing")>
+    <InlineData("Indexing", "Indexing")>
+    <InlineData("Condensing", "Compression")>
+    Public Sub IndexingHandsTheOutsideProgramTheJobsConfiguration(ByVal sKey As String, ByVal sOperation As String)
+        Dim sReceived As String = Path.Combine(mFolder, "received.xml")
+        ' The program is handed the path as the code writes it, with Windows separators.
+        Dim sProgram As String = Path.Combine(mFolder, "TranscriptCI.sh")
+        IO.File.WriteAllText(sProgram, "#!/bin/sh" & vbLf & "cp ""$(echo ""$1"" | tr '\\' /)"" '" & sReceived & "'" & vbLf)
+        Process.Start("chmod", "+x """ & sProgram & """").WaitForExit()
+        Dim sSaved As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", mFolder)
+        Try
+            Dim sSettings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "CYRIDEX", "TranscriptCI")
+            Directory.CreateDirectory(sSettings)
+            Using fs As FileStream = IO.File.Create(Path.Combine(sSettings, "Configuration.xml"))
+                Call New Xml.Serialization.XmlSerializer(GetType(List(Of EVDARIA.DocumentConfiguration.ConfigurationItem(Of String, String)))).Serialize(fs,
+                    New List(Of EVDARIA.DocumentConfiguration.ConfigurationItem(Of String, String)) From {New EVDARIA.DocumentConfiguration.ConfigurationItem(Of String, String)("ApplicationExecutableLocation", sProgram)})
+            End Using
+            Assert.True(SelectJob(mFrm, mJob.File))
+            NoFault(Click(mFrm, sKey))
+        Finally
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", sSaved)
+        End Try
+
+        Dim watch As Stopwatch = Stopwatch.StartNew
+        Do Until IO.File.Exists(sReceived) OrElse watch.Elapsed.TotalSeconds > 10
+            Threading.Thread.Sleep(100)
+        Loop
+        Dim items As Dictionary(Of String, String) = New EVDARIA.DocumentConfiguration.DocumentConfigurationHelper().GetConfigurationListFromFile(sReceived).ToDictionary(Function(i) i.Key, Function(i) i.Value)
+        Assert.Equal(sOperation, items("OperationType"))
+        Assert.Equal(mJob.PresentFile, items("DocumentPath"))
+        ' The job as the Job Manager names it (its settings cache keeps each spelling of a path apart).
+        Dim sFile As String = Nothing
+        Utils.GetSelectedValue(mFrm.grdFiles, "File", sFile, 0)
+        Dim oJob As New Job(sFile)
+        Dim sOutput As String = If(sOperation = "Indexing", oJob.BookmarkedFile, oJob.CondensedFile)
+        Assert.StartsWith(Main.gProduct.PathData, sOutput)
+        Assert.Contains(sOutput, items.Values)
+    End Sub
+
+End Class
