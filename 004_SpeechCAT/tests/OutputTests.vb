@@ -285,6 +285,111 @@ Public Class OutputJobTests
     End Sub
 
     ''' <summary>
+    ''' Export's Create Client Media: with no disc recorder the destination is the desktop, and the case
+    ''' goes to the folder chosen instead, as a .CM folder that ClientMedia's own start opens.
+    ''' </summary>
+    <Fact>
+    Public Sub ClientMediaCreatorWritesACaseThatClientMediaOpens()
+        Dim sWave As String = Path.Combine(mFolder, "judge.wav")
+        Audio.WriteWave(sWave, 8000, 1, 1, False)
+        mJob.WaveFileCount = 1
+        mJob.WaveFile(0) = sWave
+        mJob.TrackName(0) = "Judge"
+        Dim sOut As String = Path.Combine(mFolder, "out") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(sOut)
+        Dim sDefault As String = Nothing
+        Assert.True(SelectJob(mFrm, mJob.File))
+        NoFault(Click(mFrm, "Export",
+            Sub(f)
+                If TypeOf f Is LinksExport Then
+                    Dim lbl As LinkLabel = AllControls(f).OfType(Of LinkLabel).First(Function(l) l.Text.StartsWith("Create Client Media"))
+                    f.BeginInvoke(Sub()
+                                      GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lbl, {New LinkLabelLinkClickedEventArgs(lbl.Links(0))})
+                                      f.Close()
+                                  End Sub)
+                ElseIf TypeOf f Is ClientMediaCreator Then
+                    Dim frm As ClientMediaCreator = CType(f, ClientMediaCreator)
+                    sDefault = frm.txtDestination.Text
+                    frm.txtDestination.Text = sOut
+                    CType(frm.Controls.Find("grdAudio", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid).Rows(0).Cells("Use").Value = True
+                    f.BeginInvoke(Sub()
+                                      frm.btnCreate.PerformClick()
+                                      f.Close()
+                                  End Sub)
+                Else
+                    f.Close()
+                End If
+            End Sub))
+        Assert.Equal(Utils.AddTrailingSlash(Environment.GetFolderPath(Environment.SpecialFolder.Desktop)), sDefault)
+        Dim sCase As String = sOut & Path.GetFileName(mJob.File) & ".CM"
+        Assert.True(IO.File.Exists(Path.Combine(sCase, mJob.Title & ".rtf")))
+        Assert.True(IO.File.Exists(Path.Combine(sCase, "judge.wav")))
+
+        ' ClientMedia started on the folder finds the case and reads its CM.JOB (a copy of the job
+        ' file, whose paths still name the job's own transcript and audio).
+        Dim sTitle As String = Nothing, sText As String = Nothing
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                       If f.GetType.Name = "MediaViewer" AndAlso f.Visible Then sTitle = f.Text : sText = f.Controls.Find("txtWords", True)(0).Text
+                                       If f.Modal Then f.Close()
+                                   Next
+                               End Sub
+        Dim sCurrent As String = Directory.GetCurrentDirectory
+        timer.Start()
+        Try
+            Reflection.Assembly.LoadFrom(Path.Combine(Path.GetDirectoryName(New Uri(GetType(OutputJobTests).Assembly.CodeBase).LocalPath), "ClientMedia.exe")).EntryPoint.Invoke(Nothing, {New String() {sOut}})
+        Finally
+            timer.Dispose()
+            Directory.SetCurrentDirectory(sCurrent)
+        End Try
+        Assert.Equal(mJob.Title, sTitle)
+        Assert.Contains("The witness was sworn.", sText)
+    End Sub
+
+    ''' <summary>
+    ''' A new print set from Edit Print Sets: a format section of each kind added and named in its own
+    ''' editor, and all five kept in the print set's file.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintSetEditorKeepsASectionOfEachKind()
+        Dim sTitle As String = "Output " & Guid.NewGuid.ToString("N")
+        NoFault(Click(mFrm, "Edit Print Sets",
+            Sub(f)
+                If TypeOf f Is PrintSetMgr Then
+                    f.BeginInvoke(Sub()
+                                      CType(f, PrintSetMgr).NewFile()
+                                      f.Close()
+                                  End Sub)
+                ElseIf TypeOf f Is PrintSetEditor Then
+                    Dim frm As PrintSetEditor = CType(f, PrintSetEditor)
+                    frm.txtName.Text = sTitle
+                    f.BeginInvoke(Sub()
+                                      For Each fsm As FormatSectionsManager In {frm.fsmPageNumbers, frm.fsmLineNumbers, frm.fsmImages, frm.fsmBorders, frm.fsmTextBlocks}
+                                          frm.tab.SelectedTab = frm.tab.Tabs.Cast(Of Infragistics.Win.UltraWinTabControl.UltraTab).First(Function(t) t.TabPage Is fsm.Parent)
+                                          fsm.btnAdd.PerformClick()
+                                          fsm.btnEdit.PerformClick()
+                                      Next
+                                      frm.btnOK.PerformClick()
+                                  End Sub)
+                Else
+                    ' A format section's editor: the section named after the editor.
+                    f.Controls.Find("txtName", True)(0).Text = f.GetType.Name
+                    CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                End If
+            End Sub))
+
+        Dim sFile As String = Directory.GetFiles(Main.gProduct.PathPrintSet).Single(Function(s) New PrintSet(s).Title = sTitle)
+        Try
+            Dim oSet As New PrintSet(sFile)
+            Assert.Equal({"FSPageNumbersEditor", "FSLineNumbersEditor", "FSImagesEditor", "FSBordersEditor", "FSTextBlocksEditor"},
+                         {PrintSet.FormatType.PageNumbers, PrintSet.FormatType.LineNumbers, PrintSet.FormatType.Images, PrintSet.FormatType.Borders, PrintSet.FormatType.TextBlocks}.Select(Function(t) oSet.FormatSection(t).Single.Name))
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Each indexing job writes the configuration for the outside program (here a script that keeps
     ''' what it is handed) with the present file and the job's own output file, and starts it.
     ''' </summary>
