@@ -329,10 +329,12 @@ Public Class OutputJobTests
         ' file, whose paths still name the job's own transcript and audio).
         Dim sTitle As String = Nothing, sText As String = Nothing
         Dim timer As New Timer With {.Interval = 200}
+        Dim watch As Stopwatch = Stopwatch.StartNew
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
                                        If f.GetType.Name = "MediaViewer" AndAlso f.Visible Then sTitle = f.Text : sText = f.Controls.Find("txtWords", True)(0).Text
-                                       If f.Modal Then f.Close()
+                                       ' The viewer once it has loaded the text (a message at once).
+                                       If f.Modal AndAlso (f.GetType.Name <> "MediaViewer" OrElse sText.Contains("sworn") OrElse watch.Elapsed.TotalSeconds > 10) Then f.Close()
                                    Next
                                End Sub
         Dim sCurrent As String = Directory.GetCurrentDirectory
