@@ -150,6 +150,8 @@ Module Main
         gOptionsRecorder = New OptionsRecorder
         gOptionsStream = New OptionsStream
         gAppAppearance = New AppAppearance()
+        ' The list is read whole: a list still there (an earlier start) would make its read an append.
+        gSpeakerInfo = Nothing
         gSpeakerInfo = New DatabaseSpeakerInformation()
         gClients = New DatabaseClient()
         gTranslations = New Translations()

@@ -10,8 +10,6 @@ Public Class SettingsTests
 
     Public Sub New()
         Support.EnsureLogger()
-        ' As at a start, no speaker list is there before the one read (see ReloadSpeakers).
-        Main.gSpeakerInfo = Nothing
         Main.CreateGlobals(True, False, False, False, False, False)
         mMgr = New SettingsJobMgr
         mMgr.Show()
@@ -108,6 +106,42 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub SeatingChartEditorKeepsACreatedSeatInTheJob()
+        Main.gOptions.LoadAllJobs = True
+        Dim oJob As Job = JobManagerSupport.MakeJob("T" & Guid.NewGuid.ToString("N"))
+        Try
+            Assert.True(JobManagerSupport.SelectJob(mMgr, oJob.File))
+            JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Seating Chart Editor",
+                Sub(f)
+                    If TypeOf f Is SeatingChartEditor Then
+                        ' Create Item opens the seat editor; closing the chart asks to save it.
+                        f.BeginInvoke(New Action(Sub()
+                                                     ClickTool(CType(f, SeatingChartEditor).UltraToolbarsManager, "Create Item")
+                                                     f.Close()
+                                                 End Sub))
+                    ElseIf TypeOf f Is SeatEditor Then
+                        With CType(f, SeatEditor)
+                            .cboNumber.SelectedIndex = 2
+                            .txtLeft.Text = "40"
+                            .txtTop.Text = "30"
+                            .btnOK.PerformClick()
+                        End With
+                    Else
+                        JobManagerSupport.PressButton(f, "Yes")
+                    End If
+                End Sub))
+            ' Read as the editor was handed the job (the list's path, whose copy the settings cache holds).
+            Dim sFile As String = Nothing
+            Utils.GetSelectedValue(mMgr.grdFiles, "File", sFile, 0)
+            Dim oChart As New SeatingChart
+            oChart.Load(sFile)
+            Assert.Equal(3, oChart.GetSeat(New Drawing.Point(45, 35)).Number)
+        Finally
+            IO.File.Delete(oJob.File)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ClientMaintenanceSavesAnEditedClient()
         Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
         IO.File.AppendAllText(Main.gProduct.FileClient, sShort & "|1|Old Name" & New String("|"c, 28) & Environment.NewLine)
@@ -191,19 +225,85 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub EditStylesListsAStoredStyle()
-        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", "")
+    Public Sub EditCasesKeepsATitleChangedInTheCaseEditor()
+        Dim sFile As String = ListedPath(Main.CreateCase(False, "T" & Guid.NewGuid.ToString("N")))
         Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
-        Dim oStyle As New Style(sFile)
-        oStyle.Title = sTitle
         Try
-            Dim asShown As New List(Of String)
-            mMgr.RunTool(Of StyleMgr)("Edit Styles", Sub(f)
-                    For Each r In f.grdFiles.Rows
-                        asShown.Add(CStr(r.Cells("Title").Value))
-                    Next
+            EditInManager(Of OnlyCaseEditor)("Edit Cases", sFile, Sub(f)
+                    f.ucCaseEditor.txtTitle.Text = sTitle
+                    f.btnOK.PerformClick()
                 End Sub)
-            Assert.Contains(sTitle, asShown)
+            Assert.Equal(sTitle, New ASCase(sFile).Title)
+            Assert.Contains(sTitle, ListedTitles(Of CaseMgr)("Edit Cases"))
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A style opened from the list takes a new title and a replacement field added through its
+    ''' prompt; both are in the style file, and the list shows the new title.
+    ''' </summary>
+    <Fact>
+    Public Sub EditStylesKeepsATitleAndAReplacementFieldAdded()
+        Dim sFile As String = ListedPath(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", ""))
+        Dim oStyle As New Style(sFile)
+        oStyle.Title = "T" & Guid.NewGuid.ToString("N")
+        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
+        Try
+            EditInManager(Of StyleEditor)("Edit Styles", sFile,
+                Sub(f)
+                    f.txtTitle.Text = sTitle
+                    f.tabStyle.SelectedTab = f.tabStyle.Tabs("ReplacementFields")
+                    f.btnAddReplacementField.PerformClick()
+                    f.btnOK.PerformClick()
+                End Sub,
+                Sub(f)
+                    With CType(f, PromptText)
+                        .txtPrompt.Text = "Witness"
+                        .btnAdd.PerformClick()
+                        .Close()
+                    End With
+                End Sub)
+            Dim oRead As New Style(sFile)
+            Assert.Equal(sTitle, oRead.Title)
+            Assert.Equal("Witness", oRead.ReplacementField(oRead.ReplacementFieldCount - 1))
+            Assert.Contains(sTitle, ListedTitles(Of StyleMgr)("Edit Styles"))
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditDisplaySetsKeepsATitleChangedInTheEditor()
+        Dim sFile As String = ListedPath(Utils.UniqueNewFileName(Main.gProduct.PathDisplaySet, "set", Nothing, "", "", ""))
+        Call New Ini(sFile, "General", "Title").SetValue("T" & Guid.NewGuid.ToString("N"), False)
+        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
+        Try
+            EditInManager(Of DisplaySetEditor)("Edit Display Sets", sFile, Sub(f)
+                    f.txtTitle.Text = sTitle
+                    f.btnOK.PerformClick()
+                End Sub)
+            Assert.Equal(sTitle, New DisplaySet(sFile).Title)
+            Assert.Contains(sTitle, ListedTitles(Of DisplaySetMgr)("Edit Display Sets"))
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditPrintSetsKeepsANameChangedInTheEditor()
+        Dim sFile As String = ListedPath(Utils.UniqueNewFileName(Main.gProduct.PathPrintSet, "printset", Nothing, "", "", ""))
+        Dim oSet As New PrintSet(sFile)
+        oSet.Title = "T" & Guid.NewGuid.ToString("N")
+        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
+        Try
+            EditInManager(Of PrintSetEditor)("Edit Print Sets", sFile, Sub(f)
+                    f.txtName.Text = sTitle
+                    f.btnOK.PerformClick()
+                End Sub)
+            Assert.Equal(sTitle, New PrintSet(sFile).Title)
+            Assert.Contains(sTitle, ListedTitles(Of PrintSetMgr)("Edit Print Sets"))
         Finally
             IO.File.Delete(sFile)
         End Try
@@ -233,31 +333,6 @@ Public Class SettingsTests
             Assert.Contains(Path.GetFileName(sFolder), asShown)
         Finally
             If Directory.Exists(sFolder) Then Directory.Delete(sFolder, True)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub EditDisplaySetsListsAStoredSet()
-        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathDisplaySet, "set", Nothing, "", "", "")
-        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
-        Call New Ini(sFile, "General", "Title").SetValue(sTitle, False)
-        Try
-            Assert.Contains(sTitle, ListedTitles(Of DisplaySetMgr)("Edit Display Sets"))
-        Finally
-            IO.File.Delete(sFile)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub EditPrintSetsListsAStoredSet()
-        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathPrintSet, "printset", Nothing, "", "", "")
-        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
-        Dim oSet As New PrintSet(sFile)
-        oSet.Title = sTitle
-        Try
-            Assert.Contains(sTitle, ListedTitles(Of PrintSetMgr)("Edit Print Sets"))
-        Finally
-            IO.File.Delete(sFile)
         End Try
     End Sub
 
@@ -365,6 +440,52 @@ Public Class SettingsTests
     ''' </summary>
     Private Shared Sub EditCell(ByVal grd As DataGridView, ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow, ByVal sKey As String, ByVal value As Object)
         grd.Rows(row.Index).Cells(sKey).Value = value
+    End Sub
+
+    ''' <summary>
+    ''' The tool's file manager opens the file's row (its Open tool) in the editor T, where edit
+    ''' runs; a window the editor opens goes to prompt (else, as a message box, Yes).
+    ''' </summary>
+    Private Sub EditInManager(Of T As Form)(ByVal sKey As String, ByVal sFile As String, ByVal edit As Action(Of T), Optional ByVal prompt As Action(Of Form) = Nothing)
+        Dim fEdited As Boolean
+        JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, sKey,
+            Sub(f)
+                If TypeOf f Is FileMgr Then
+                    Dim mgr As FileMgr = CType(f, FileMgr)
+                    f.BeginInvoke(New Action(
+                        Sub()
+                            For Each r In mgr.grdFiles.Rows
+                                r.Selected = JobManagerSupport.SameFile(r.Cells("File").Text, sFile)
+                                If r.Selected Then mgr.grdFiles.ActiveRow = r
+                            Next
+                            ' The grid stand-in's UpdateData at the close commits a cell left in edit
+                            ' mode even unchanged (its title as listed, over the editor's): left first.
+                            mgr.grdFiles.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
+                            ClickTool(mgr.UltraToolbarsManager, "Open")
+                            f.Close()
+                        End Sub))
+                ElseIf TypeOf f Is T Then
+                    fEdited = True
+                    f.BeginInvoke(New Action(Sub() edit(CType(f, T))))
+                ElseIf prompt IsNot Nothing Then
+                    prompt(f)
+                Else
+                    JobManagerSupport.PressButton(f, "Yes")
+                End If
+            End Sub))
+        Assert.True(fEdited, sKey & " opened no " & GetType(T).Name)
+    End Sub
+
+    ''' <summary>
+    ''' A data file's path as the managers list it (the settings cache keeps a file under the
+    ''' path it is named by).
+    ''' </summary>
+    Private Shared Function ListedPath(ByVal sFile As String) As String
+        Return sFile.Replace("\", "/")
+    End Function
+
+    Private Shared Sub ClickTool(ByVal mgr As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager, ByVal sKey As String)
+        GetType(Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).GetMethod("PerformClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(mgr, {mgr.Tools(sKey)})
     End Sub
 
     Private Shared Function FindRow(ByVal grd As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal sShort As String) As Infragistics.Win.UltraWinGrid.UltraGridRow
