@@ -350,7 +350,8 @@ Public Class RealtimeRulesPanel
                 sr.Close()
             End Using
 
-            Dim sw As New StreamWriter(sTarget, True)
+            ' The rule files are Windows text files: their readers split lines at CR LF, on any system.
+            Dim sw As New StreamWriter(sTarget, True) With {.NewLine = vbCrLf}
 
             ' A line break is written first only when the file is at least five characters long
             ' and neither its second-last character is CR nor its last is LF. This keeps the new
@@ -489,8 +490,8 @@ Public Class RealtimeRulesPanel
 
             ' Opening with append False truncates both files before the rewrite, so an exception
             ' part way through leaves them partly written.
-            Dim swPhrases As New StreamWriter(sPhrases, False)
-            Dim swWords As New StreamWriter(sWords, False)
+            Dim swPhrases As New StreamWriter(sPhrases, False) With {.NewLine = vbCrLf}
+            Dim swWords As New StreamWriter(sWords, False) With {.NewLine = vbCrLf}
 
             If rules Is Nothing = False Then
                 For ndx As Integer = 0 To iRules - 1
@@ -651,7 +652,7 @@ Public Class RealtimeRulesPanel
                 Next
 
                 If fFound = True Then
-                    Dim swOutput As New StreamWriter(sFile, False)
+                    Dim swOutput As New StreamWriter(sFile, False) With {.NewLine = vbCrLf}
 
                     For ndx As Integer = 0 To rules.GetUpperBound(0)
                         If rules(ndx) Is Nothing = False Then swOutput.WriteLine(rules(ndx).hv)
@@ -677,7 +678,7 @@ Public Class RealtimeRulesPanel
 
             If rrpOriginal.IsPhraseReplacement <> rrpNew.IsPhraseReplacement Then
                 DeleteRule(rrpOriginal.Rule, IIf(rrpOriginal.IsPhraseReplacement, sPhrases, sWords))
-                sw = New StreamWriter(IIf(rrpNew.IsPhraseReplacement, sPhrases, sWords), True)
+                sw = New StreamWriter(IIf(rrpNew.IsPhraseReplacement, sPhrases, sWords), True) With {.NewLine = vbCrLf}
                 sw.WriteLine(rrpNew.Rule)
                 sw.Close()
                 Exit Sub
@@ -719,7 +720,7 @@ Public Class RealtimeRulesPanel
                 Next
 
                 If fFound = True Then
-                    sw = New StreamWriter(sFile, False)
+                    sw = New StreamWriter(sFile, False) With {.NewLine = vbCrLf}
 
                     For ndx As Integer = 0 To rules.GetUpperBound(0)
                         If rules(ndx) Is Nothing = False Then sw.WriteLine(rules(ndx).hv)

@@ -87,22 +87,22 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Defaults opens the options of the edition and view (SpeechCAT, its CART view, GarrozoLite);
+    ''' each shows an option as stored and keeps it changed.
+    ''' </summary>
     <Fact>
-    Public Sub DefaultsKeepAnOptionOfTheEdition()
-        Dim fOld As Boolean = Main.gOptions.OldRealtimeRulesHotkeys
+    Public Sub DefaultsKeepAnOptionOfEachEdition()
+        Dim iView As Integer = Main.gOptions.ViewNumber
         Try
-            Dim fShown As Boolean = Not fOld
-            mMgr.RunTool(Of ApplicationOptions)("Defaults", Sub(f)
-                    Dim chk = DirectCast(f.Controls.Find("chkOldRealtimeRulesHotkeys", True)(0), CheckBox)
-                    fShown = chk.Checked
-                    chk.Checked = Not fOld
-                    DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
-                End Sub)
-            Assert.Equal(fOld, fShown)
-            Assert.Equal(Not fOld, New Options().OldRealtimeRulesHotkeys)
+            DefaultsKeep(Of ApplicationOptions)("chkOldRealtimeRulesHotkeys", Function(o) o.OldRealtimeRulesHotkeys, Sub(o, f) o.OldRealtimeRulesHotkeys = f)
+            Main.gOptions.ViewNumber = Options.View.CART
+            DefaultsKeep(Of ApplicationOptionsCART)("chkOldRealtimeRulesHotkeys", Function(o) o.OldRealtimeRulesHotkeys, Sub(o, f) o.OldRealtimeRulesHotkeys = f)
         Finally
-            Main.gOptions.OldRealtimeRulesHotkeys = fOld
+            Main.gOptions.ViewNumber = iView
         End Try
+        Main.CreateGlobals(False, False, False, False, False, True)
+        DefaultsKeep(Of ApplicationOptionsDTLite)("chkIgnoreDuplicateNotes", Function(o) o.IgnoreDuplicateNotes, Sub(o, f) o.IgnoreDuplicateNotes = f)
     End Sub
 
     <Fact>
@@ -186,22 +186,52 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Include Directory Setup makes a named include file through its prompt and lists it; opened,
+    ''' it asks for a style, which is kept for that file, and the file opens in the editor.
+    ''' </summary>
     <Fact>
-    Public Sub IncludeDirectorySetupListsTheIncludeFiles()
+    Public Sub IncludeDirectorySetupMakesAFileAndKeepsTheStyleItOpensWith()
         Directory.CreateDirectory(Main.gProduct.PathInclude)
-        Dim sFile As String = Path.Combine(Main.gProduct.PathInclude, "T" & Guid.NewGuid.ToString("N") & ".rtf")
-        IO.File.WriteAllText(sFile, "{\rtf1 included}")
+        Dim sName As String = "T" & Guid.NewGuid.ToString("N")
+        Dim sFile As String = ListedPath(Main.gProduct.PathInclude & sName & ".rtf")
+        Dim sStyle As String = ListedPath(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", ""))
+        Dim oStyle As New Style(sStyle)
+        oStyle.Title = "T" & Guid.NewGuid.ToString("N")
+        Dim asShown As New List(Of String)
+        Dim fEditor As Boolean
         Try
-            Dim asShown As New List(Of String)
-            mMgr.RunTool(Of IncludeDirectorySetup)("Include Directory Setup", Sub(f)
-                    Dim grd = DirectCast(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
-                    For Each r In grd.Rows
-                        asShown.Add(DirectCast(r.ListObject, SpeechCAT.File).NameWithExtension)
-                    Next
-                End Sub)
-            Assert.Contains(Path.GetFileName(sFile), asShown)
+            JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Include Directory Setup",
+                Sub(f)
+                    If TypeOf f Is IncludeDirectorySetup Then
+                        Dim frm = CType(f, IncludeDirectorySetup)
+                        Dim grd = DirectCast(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+                        f.BeginInvoke(New Action(Sub()
+                                                     ClickTool(frm.UltraToolbarsManager, "New")
+                                                     asShown.AddRange(grd.Rows.Select(Function(r) DirectCast(r.ListObject, SpeechCAT.File).NameWithExtension))
+                                                     grd.ActiveRow = grd.Rows.First(Function(r) DirectCast(r.ListObject, SpeechCAT.File).NameWithExtension = sName & ".rtf")
+                                                     ClickTool(frm.UltraToolbarsManager, "Open")
+                                                     f.Close()
+                                                 End Sub))
+                    ElseIf TypeOf f Is PromptText Then
+                        CType(f, PromptText).txtPrompt.Text = sName
+                        CType(f, PromptText).btnAdd.PerformClick()
+                    ElseIf TypeOf f Is PromptStyle Then
+                        Dim grd = DirectCast(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+                        grd.ActiveRow = grd.Rows.First(Function(r) JobManagerSupport.SameFile(CStr(r.Cells("File").Value), sStyle))
+                        CType(f, PromptStyle).btnPlay.PerformClick()
+                    Else
+                        fEditor = fEditor OrElse TypeOf f Is Editor
+                        JobManagerSupport.PressButton(f, "Yes")
+                    End If
+                End Sub))
+            Assert.Contains(sName & ".rtf", asShown)
+            Assert.True(IO.File.Exists(sFile))
+            Assert.True(JobManagerSupport.SameFile(sStyle, New Options().IncludeFileStyleFile(sFile)))
+            Assert.True(fEditor)
         Finally
             IO.File.Delete(sFile)
+            IO.File.Delete(sStyle)
         End Try
     End Sub
 
@@ -310,11 +340,10 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub CustomRuleFoldersListsTheRuleFolders()
+    Public Sub CustomRuleFoldersWithNoRulesFolderListsMainAlone()
         ' With no Rules folder in the data folder (set aside), the Main rules alone are listed.
         Dim sRules As String = Main.gProduct.PathHardCodedData & "Rules"
         Dim sAside As String = sRules & ".aside" & Guid.NewGuid.ToString("N")
-        Dim sFolder As String = Path.Combine(sRules, "T" & Guid.NewGuid.ToString("N").Substring(0, 8))
         If Directory.Exists(sRules) Then Directory.Move(sRules, sAside)
         Dim asShown As New List(Of String)
         Try
@@ -326,21 +355,120 @@ Public Class SettingsTests
             End If
         End Try
         Assert.Equal({"Main"}, asShown)
+    End Sub
+
+    ''' <summary>
+    ''' Custom Rule Folders adds a folder named through its prompt; a rule added to it, once its
+    ''' box is checked, is among the rules loaded, and the folder shows checked when opened anew.
+    ''' </summary>
+    <Fact>
+    Public Sub CustomRuleFoldersAddsAFolderWhoseRulesLoadWhenChecked()
+        Dim sName As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim sWord As String = "zq" & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim click As Reflection.MethodInfo = GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Try
-            Directory.CreateDirectory(sFolder)
-            asShown.Clear()
-            mMgr.RunTool(Of CustomRulesFolders)("Custom Rule Folders", Sub(f) asShown.AddRange(f.Controls.OfType(Of CheckBox).Select(Function(c) c.Text)))
-            Assert.Contains(Path.GetFileName(sFolder), asShown)
+            JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Custom Rule Folders",
+                Sub(f)
+                    If TypeOf f Is CustomRulesFolders Then
+                        f.BeginInvoke(New Action(Sub()
+                                                     click.Invoke(f.Controls.OfType(Of Label).First(Function(l) l.Text = "Add New Folder"), {EventArgs.Empty})
+                                                     f.Controls.OfType(Of CheckBox).First(Function(c) c.Text = sName).Checked = True
+                                                     click.Invoke(f.Controls.OfType(Of Label).First(Function(l) l.Text = "Add Phrase or Word" AndAlso CStr(l.Tag) = sName), {EventArgs.Empty})
+                                                     f.Close()
+                                                 End Sub))
+                    ElseIf TypeOf f Is PromptText Then
+                        CType(f, PromptText).txtPrompt.Text = sName
+                        CType(f, PromptText).btnAdd.PerformClick()
+                    ElseIf TypeOf f Is AddRealtimeRules Then
+                        Dim frm = CType(f, AddRealtimeRules)
+                        f.BeginInvoke(New Action(Sub()
+                                                     frm.txtLHS.Text = sWord
+                                                     frm.txtRHS.Text = "foldered"
+                                                     frm.btnAddRule.PerformClick()
+                                                     f.Close()
+                                                 End Sub))
+                    Else
+                        JobManagerSupport.PressButton(f, "Yes")
+                    End If
+                End Sub))
+            Dim rules As New Translations()
+            rules.Load(Nothing, Options.View.All)
+            Assert.True(rules.Find(sWord))
+            Assert.Equal("foldered", rules.Translation.Destination)
+            Dim fShown As Boolean
+            mMgr.RunTool(Of CustomRulesFolders)("Custom Rule Folders", Sub(f) fShown = f.Controls.OfType(Of CheckBox).First(Function(c) c.Text = sName).Checked)
+            Assert.True(fShown)
         Finally
+            Dim sFolder As String = Main.gProduct.PathHardCodedData & "Rules\" & sName
             If Directory.Exists(sFolder) Then Directory.Delete(sFolder, True)
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Realtime Rules offers the rule locations; a rule added for the CART view, with an unless
+    ''' clause written in its own dialog, goes to that view's phrase file, and an edit made from
+    ''' the location's rule list replaces it there.
+    ''' </summary>
     <Fact>
-    Public Sub RealtimeRulesOffersTheRuleLocations()
+    Public Sub RealtimeRulesAddsAndEditsARuleOfALocation()
+        Dim sFile As String = RealtimeRulesPanel.GenerateFileName(RealtimeRulesPanel.RuleLocation.ViewCART, Nothing, True, Nothing)
+        Dim sOld As String = If(IO.File.Exists(sFile), IO.File.ReadAllText(sFile), Nothing)
+        Dim sWord As String = "zq" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim asShown As New List(Of String)
-        mMgr.RunTool(Of RealtimeRules)("Realtime Rules", Sub(f) asShown.AddRange(f.cboManageLocation.Items.Cast(Of Object).Select(Function(o) o.ToString)))
-        Assert.Equal({"Main", "Court Reporting", "Captioning", "CART"}, asShown)
+        Try
+            Utils.MakeDirs(Main.gProduct.PathRealtimeRules)
+            If sOld Is Nothing Then IO.File.WriteAllText(sFile, "")
+            Dim sAdded As String = Nothing
+            JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Realtime Rules",
+                Sub(f)
+                    If TypeOf f Is RealtimeRules Then
+                        Dim frm = CType(f, RealtimeRules)
+                        asShown.AddRange(frm.cboManageLocation.Items.Cast(Of Object).Select(Function(o) o.ToString))
+                        f.BeginInvoke(New Action(Sub()
+                                                     frm.btnAdd.PerformClick()
+                                                     sAdded = IO.File.ReadAllText(sFile)
+                                                     frm.cboManageLocation.Text = "CART"
+                                                     frm.btnEditDelete.PerformClick()
+                                                     f.Close()
+                                                 End Sub))
+                    ElseIf TypeOf f Is EditRealtimeRule Then
+                        Dim frm = CType(f, EditRealtimeRule)
+                        f.BeginInvoke(New Action(Sub()
+                                                     frm.txtRHS.Text = "second"
+                                                     frm.btnAddRule.PerformClick()
+                                                 End Sub))
+                    ElseIf TypeOf f Is AddRealtimeRules Then
+                        Dim frm = CType(f, AddRealtimeRules)
+                        f.BeginInvoke(New Action(Sub()
+                                                     frm.txtLHS.Text = sWord
+                                                     frm.txtRHS.Text = "first"
+                                                     frm.cboDestination.Text = "CART"
+                                                     GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.btnEditUnlessText, {New LinkLabelLinkClickedEventArgs(Nothing)})
+                                                     frm.btnAddRule.PerformClick()
+                                                     f.Close()
+                                                 End Sub))
+                    ElseIf TypeOf f Is EditUnlessClause Then
+                        CType(f, EditUnlessClause).UnlessClause = "not here"
+                        CType(f, EditUnlessClause).btnOK.PerformClick()
+                    ElseIf TypeOf f Is RulesForLocation Then
+                        Dim frm = CType(f, RulesForLocation)
+                        f.BeginInvoke(New Action(Sub()
+                                                     frm.lstRules.SelectedIndex = frm.lstRules.Items.Cast(Of RealtimeRulesPanel).ToList.FindIndex(Function(r) r.LHS = sWord)
+                                                     ClickTool(frm.UltraToolbarsManager, "Edit")
+                                                     f.Close()
+                                                 End Sub))
+                    Else
+                        JobManagerSupport.PressButton(f, "Yes")
+                    End If
+                End Sub))
+            Assert.Equal({"Main", "Court Reporting", "Captioning", "CART"}, asShown)
+            Assert.Contains(sWord & "|first|not here", sAdded)
+            Dim sNow As String = IO.File.ReadAllText(sFile)
+            Assert.Contains(sWord & "|second|not here", sNow)
+            Assert.DoesNotContain(sWord & "|first", sNow)
+        Finally
+            If sOld Is Nothing Then IO.File.Delete(sFile) Else IO.File.WriteAllText(sFile, sOld)
+        End Try
     End Sub
 
     ''' <summary>
@@ -474,6 +602,27 @@ Public Class SettingsTests
                 End If
             End Sub))
         Assert.True(fEdited, sKey & " opened no " & GetType(T).Name)
+    End Sub
+
+    ''' <summary>
+    ''' The options form T from Defaults shows the check box as stored, takes the other value on
+    ''' OK, and the options read anew hold it; the stored value is put back.
+    ''' </summary>
+    Private Sub DefaultsKeep(Of T As Form)(ByVal sCheck As String, ByVal read As Func(Of Options, Boolean), ByVal write As Action(Of Options, Boolean))
+        Dim fOld As Boolean = read(Main.gOptions)
+        Try
+            Dim fShown As Boolean = Not fOld
+            mMgr.RunTool(Of T)("Defaults", Sub(f)
+                    Dim chk = DirectCast(f.Controls.Find(sCheck, True)(0), CheckBox)
+                    fShown = chk.Checked
+                    chk.Checked = Not fOld
+                    DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                End Sub)
+            Assert.Equal(fOld, fShown)
+            Assert.Equal(Not fOld, read(New Options()))
+        Finally
+            write(Main.gOptions, fOld)
+        End Try
     End Sub
 
     ''' <summary>
