@@ -18,6 +18,10 @@ Friend Module JobManagerSupport
         Next
         Dim frm As JobMgr = Main.CreateMainWindow()
         frm.Show()
+        frm.Activate()
+        Application.DoEvents()
+        ' The list has the focus, as after a click in it.
+        frm.grdFiles.Focus()
         Application.DoEvents()
         Return frm
     End Function
@@ -41,6 +45,13 @@ Friend Module JobManagerSupport
         Next
         Return fFound
     End Function
+
+    ''' <summary>The row of that job file alone selected in a dialog's grid, as a click on it selects it.</summary>
+    Public Sub ClickRow(ByVal grd As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal sFile As String)
+        For Each r As DataGridViewRow In CType(grd, DataGridView).Rows
+            r.Selected = SameFile(CType(r.Tag, Infragistics.Win.UltraWinGrid.UltraGridRow).Cells("File").Text, sFile)
+        Next
+    End Sub
 
     Public Function Listed(ByVal frm As JobMgr, ByVal sFile As String) As Boolean
         Rescan(frm)
@@ -96,6 +107,21 @@ Friend Module JobManagerSupport
         If btn IsNot Nothing Then btn.PerformClick() Else f.Close()
     End Sub
 
+    ''' <summary>Follows the link of a Links window (Import, Export) whose text starts with sText.</summary>
+    Public Sub FollowLink(ByVal f As Form, ByVal sText As String)
+        Dim lnk As LinkLabel = AllControls(f).OfType(Of LinkLabel).First(Function(l) l.Text.StartsWith(sText))
+        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lnk, {New LinkLabelLinkClickedEventArgs(lnk.Links(0))})
+    End Sub
+
+    ''' <summary>Lets the program run until the condition holds, 10 seconds at most.</summary>
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Do Until condition() OrElse watch.Elapsed.TotalSeconds > 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
     Public Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
@@ -139,7 +165,10 @@ Friend Module JobManagerSupport
                         If mWatch.Elapsed.TotalSeconds > 15 AndAlso f IsNot frmMain Then f.Close() : Continue For
                         If mSeen.Contains(f) OrElse Not f.Visible Then Continue For
                         mSeen.Add(f)
-                        If answer IsNot Nothing Then answer(f) Else PressButton(f, "Yes")
+                        ' Answered from the message loop rather than this tick: a dialog that the
+                        ' answer opens runs its own loop, in which the tick must come again.
+                        Dim frm As Form = f
+                        f.BeginInvoke(New Action(Sub() If answer IsNot Nothing Then answer(frm) Else PressButton(frm, "Yes")))
                     Next
                 End Sub
             mTimer.Start()

@@ -5,7 +5,7 @@
 Public Class JobManagerTests
     Implements IDisposable
 
-    Private ReadOnly mFrm As JobMgr
+    Private mFrm As JobMgr
     Private ReadOnly msTitle As String = "JobMgrTest " & Guid.NewGuid.ToString("N").Substring(0, 8)
     Private ReadOnly mJobs As New List(Of String)
 
@@ -16,6 +16,7 @@ Public Class JobManagerTests
     Public Sub Dispose() Implements IDisposable.Dispose
         JobManagerSupport.Close(mFrm)
         For Each sFile As String In mJobs
+            Utils.SafeDelete(sFile)
             For Each sFolder As String In {Main.gProduct.PathJob, Main.gProduct.PathHistory, Main.gProduct.PathCourtroom}
                 Utils.SafeDelete(sFolder & Path.GetFileName(sFile))
             Next
@@ -26,6 +27,12 @@ Public Class JobManagerTests
         Dim oJob As Job = MakeJob(msTitle)
         mJobs.Add(oJob.File)
         Return oJob
+    End Function
+
+    ''' <summary>The job as its file holds it now: the program caches settings files by the spelling of their path, and the list spells the folders otherwise than the job made here.</summary>
+    Private Shared Function Reread(ByVal sFile As String) As Job
+        Main.gMemory.Free()
+        Return New Job(sFile)
     End Function
 
     Private Sub ShowTab(ByVal sKey As String)
@@ -103,6 +110,157 @@ Public Class JobManagerTests
         Assert.False(IO.File.Exists(sAwl), "awl")
         Assert.False(IO.File.Exists(oJob.VoiceDataFile), "voice " & oJob.VoiceDataFile)
         Assert.False(Listed(mFrm, oJob.File))
+    End Sub
+
+    ''' <summary>Find asks for the text and goes to the next job whose title holds it; Find Next goes on from there, and neither changes a title.</summary>
+    <Fact>
+    Public Sub FindAndFindNext()
+        Dim oFirst As Job = NewJob(), oSecond As Job = NewJob()
+        Assert.True(SelectJob(mFrm, oFirst.File))
+        NoFault(Click(mFrm, "Find", Sub(f)
+                                        If TypeOf f IsNot FindJobList Then PressButton(f, "Yes") : Return
+                                        CType(f, FindJobList).txtPrompt.Text = msTitle
+                                        CType(f, FindJobList).optField.Value = "Title"
+                                        CType(f, FindJobList).btnFindNext.PerformClick()
+                                    End Sub))
+        Assert.True(SameFile(oSecond.File, mFrm.grdFiles.ActiveRow.Cells("File").Text))
+        NoFault(Click(mFrm, "Find Next"))
+        Assert.True(SameFile(oFirst.File, mFrm.grdFiles.ActiveRow.Cells("File").Text))
+        Assert.Equal(2, TitledRows())
+    End Sub
+
+    ''' <summary>Delete Voice Data deletes the word list and voice data and leaves the job without them.</summary>
+    <Fact>
+    Public Sub DeleteVoiceData()
+        Dim oJob As Job = NewJob()
+        oJob.ASWordListFile = Path.ChangeExtension(oJob.File, "awl")
+        oJob.EngineType = DisplayedJob.jEngineType.EngineType_DragonNaturallySpeaking
+        IO.File.WriteAllText(oJob.ASWordListFile, "word")
+        IO.File.WriteAllText(oJob.VoiceDataFile, "voice")
+        Dim sVoice As String = oJob.VoiceDataFile, sAwl As String = oJob.ASWordListFile
+        Assert.True(SelectJob(mFrm, oJob.File))
+        NoFault(Click(mFrm, "Delete Voice Data", Press("OK")))
+        Assert.False(IO.File.Exists(sAwl) OrElse IO.File.Exists(sVoice))
+        oJob = Reread(oJob.File)
+        Assert.Equal("", oJob.ASWordListFile)
+        Assert.False(oJob.AllowSRE)
+    End Sub
+
+    ''' <summary>The display date is taken again from the job file's name (yyyy_MM_dd_HHmmss).</summary>
+    <Fact>
+    Public Sub ReassignDatesFromJobFileName()
+        Dim oJob As Job = NewJob()
+        oJob.DisplayDate = "2001/01/01, 00:00:00"
+        Dim s As String = Path.GetFileNameWithoutExtension(oJob.File)
+        Assert.True(SelectJob(mFrm, oJob.File))
+        NoFault(Click(mFrm, "Reassign Dates From Job File Name", Press("OK")))
+        Assert.Equal(s.Substring(0, 4) & "/" & s.Substring(5, 2) & "/" & s.Substring(8, 2) & ", " & s.Substring(11, 2) & ":" & s.Substring(13, 2) & ":" & s.Substring(15, 2), Reread(oJob.File).DisplayDate)
+    End Sub
+
+    ''' <summary>
+    ''' Each Open ... Folder command hands its folder to the shell. Mono starts no shell for a folder,
+    ''' so there the start fails and is logged as the task's failure.
+    ''' </summary>
+    <Fact>
+    Public Sub OpenFolders()
+        For Each sKey As String In {"Open Job Folder", "Open Case Folder", "Open Style Folder", "Open Display Set Folder", "Open Print Set Folder"}
+            Dim s As String = Click(mFrm, sKey)
+            Assert.True(s = "" OrElse (s.Contains("OnToolbarClick " & sKey) AndAlso s.Contains("Process.StartWithShellExecuteEx")), s)
+        Next
+    End Sub
+
+    ''' <summary>New makes the job the dialog describes and lists it.</summary>
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub NewJobByEdition(ByVal fGarrozoLite As Boolean)
+        If fGarrozoLite Then JobManagerSupport.Close(mFrm) : mFrm = StartJobManager(True)
+        ' A case of the test's own, with a style, which the new job is given.
+        Dim oStyle As New Style(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style"))
+        oStyle.Title = msTitle
+        Dim oCase As New ASCase(Main.CreateCase(False, msTitle))
+        oCase.StyleFile = oStyle.File
+        mJobs.AddRange({oStyle.File, oCase.File})
+        Dim sFile As String = Nothing
+        NoFault(Run(mFrm, AddressOf mFrm.NewFile,
+                    Sub(f)
+                        If fGarrozoLite Then
+                            CType(f, NewJobDTLite).txtTitle.Text = msTitle
+                            sFile = CType(f, NewJobDTLite).File
+                        Else
+                            With CType(f, NewJob)
+                                .txtTitle.Text = msTitle
+                                .cboCase.SelectedRow = .cboCase.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) r.Cells("Text1").Text = msTitle)
+                                sFile = .File
+                            End With
+                        End If
+                        PressButton(f, "OK")
+                    End Sub))
+        mJobs.Add(sFile)
+        Assert.True(Listed(mFrm, sFile))
+        ' Closed as the program closes: the list's row of the job, begun to be edited as the list
+        ' took it, keeps the job's title.
+        JobManagerSupport.Close(mFrm)
+        Assert.Equal(msTitle, Reread(sFile).Title)
+    End Sub
+
+    ''' <summary>Job Information shows the job and keeps what is changed in it.</summary>
+    <Fact>
+    Public Sub JobInformation()
+        Dim oJob As Job = NewJob()
+        Assert.True(SelectJob(mFrm, oJob.File))
+        Dim sShown As String = Nothing
+        NoFault(Click(mFrm, "Job Information", Sub(f)
+                                                   sShown = CType(f, JobInformation).txtTitle.Text
+                                                   CType(f, JobInformation).txtNote.Text = "noted"
+                                                   PressButton(f, "OK")
+                                               End Sub))
+        Assert.Equal(msTitle, sShown)
+        Assert.Equal("noted", Reread(oJob.File).Note)
+    End Sub
+
+    ''' <summary>Show Files lists the job's own file and its transcript.</summary>
+    <Fact>
+    Public Sub ShowFiles()
+        Dim oJob As Job = NewJob()
+        oJob.RichTextFile = Path.ChangeExtension(oJob.File, "rtf")
+        IO.File.WriteAllText(oJob.RichTextFile, "{\rtf1 text}")
+        Assert.True(SelectJob(mFrm, oJob.File))
+        Dim sFiles As String = ""
+        NoFault(Click(mFrm, "Show Files", Sub(f)
+                                              For Each grd In AllControls(f).OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid)
+                                                  For Each r As Infragistics.Win.UltraWinGrid.UltraGridRow In grd.Rows
+                                                      sFiles &= String.Join("|", r.Cells.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridCell).Select(Function(c) c.Text)) & vbLf
+                                                  Next
+                                              Next
+                                              f.Close()
+                                          End Sub))
+        Assert.Contains(Path.GetFileName(oJob.File), sFiles)
+        Assert.Contains(Path.GetFileName(oJob.RichTextFile), sFiles)
+    End Sub
+
+    ''' <summary>Search Job(s) lists the jobs whose title holds the text, and only those.</summary>
+    <Fact>
+    Public Sub SearchJobs()
+        Dim oJob As Job = NewJob()
+        NoFault(Click(mFrm, "Search Job", Sub(f)
+                                              CType(f, SearchJobs).txtSearch.Text = msTitle
+                                              CType(f, SearchJobs).optField.Value = "Title"
+                                              CType(f, SearchJobs).btnSearch.PerformClick()
+                                          End Sub))
+        Assert.Equal(1, mFrm.grdFiles.Rows.Count)
+        Assert.True(SameFile(oJob.File, mFrm.grdFiles.Rows(0).Cells("File").Text))
+    End Sub
+
+    ''' <summary>
+    ''' The newest job, first in the list that the program starts with focused, keeps its title
+    ''' when the program closes: the list commits no edit that the user didn't make.
+    ''' </summary>
+    <Fact>
+    Public Sub FirstListedJobKeepsItsTitle()
+        JobManagerSupport.Close(mFrm)
+        Dim oJob As Job = NewJob()
+        mFrm = StartJobManager()
+        JobManagerSupport.Close(mFrm)
+        Assert.Equal(msTitle, Reread(oJob.File).Title)
     End Sub
 
 End Class

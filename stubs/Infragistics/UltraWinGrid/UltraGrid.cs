@@ -258,6 +258,8 @@ namespace Infragistics.Win.UltraWinGrid
                     if (rows[i].Height > 0) base.Rows[i].Height = rows[i].Height;
                     StoreChecks(base.Rows[i]);
                 }
+                // Adding the rows may have begun an edit of the first cell before it had its row.
+                if (IsCurrentCellInEditMode) RefreshEdit();
                 ShowCurrentCore();
                 ClearSelection();
                 foreach (UltraGridRow row in selectedRows) { DataGridViewRow r = ViewRow(row); if (r != null) r.Selected = true; }
