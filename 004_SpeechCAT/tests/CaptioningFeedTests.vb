@@ -23,7 +23,7 @@ Public Class CaptioningFeedTests
         Return sFile
     End Function
 
-    Private Shared Function FreePort() As Integer
+    Friend Shared Function FreePort() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
         Dim iPort As Integer = CType(l.LocalEndpoint, IPEndPoint).Port

@@ -19,10 +19,11 @@ Public Class CaptioningJobTests
     ''' Starts the program as SpeechCAT Pro, makes a job, selects it in the Job Manager and clicks
     ''' sTool there. fSeen is handed the window that tool opens, then every window is closed.
     ''' </summary>
-    Friend Shared Function RunJobTool(ByVal sTool As String, ByVal tWindow As Type, ByVal fSeen As Action(Of Form), Optional ByVal sStyleFile As String = Nothing) As Form
+    Friend Shared Function RunJobTool(ByVal sTool As String, ByVal tWindow As Type, ByVal fSeen As Action(Of Form), Optional ByVal sStyleFile As String = Nothing, Optional ByVal sCaseFile As String = Nothing) As Form
         Dim frmSeen As Form = Nothing
         Dim sJobFile As String = Nothing
         Dim iStep As Integer = 0
+        Dim failure As Exception = Nothing
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
@@ -37,6 +38,7 @@ Public Class CaptioningJobTests
                         oJob.JobStyleFile = sStyleFile
                         oJob.UseJobStyleFile = True
                     End If
+                    If sCaseFile IsNot Nothing Then oJob.CaseFile = sCaseFile
                     GetType(FileMgr).GetMethod("AddFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(mgr, New Object() {sJobFile})
                     For Each row In mgr.grdFiles.Rows
                         If CStr(row.Cells("File").Value) = sJobFile Then mgr.grdFiles.ActiveRow = row
@@ -51,8 +53,12 @@ Public Class CaptioningJobTests
                     If frm IsNot Nothing Then
                         iStep = 2
                         frmSeen = frm
+                        ' A failed check is handed on after the run: thrown here, it would stop the
+                        ' program's message loop with its windows open.
                         Try
                             fSeen(frm)
+                        Catch ex As Exception
+                            failure = ex
                         Finally
                             frm.Close()
                         End Try
@@ -80,6 +86,7 @@ Public Class CaptioningJobTests
                 Next
             End If
         End Try
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Return frmSeen
     End Function
 
@@ -126,6 +133,177 @@ Public Class CaptioningJobTests
         End Try
         Assert.True(fConnected)
         Assert.Equal("Good morning.", sReceived)
+    End Sub
+
+    ''' <summary>A tool of the window's toolbars clicked, as the user clicks it.</summary>
+    Private Shared Sub ClickTool(ByVal d As Dictation, ByVal sTool As String)
+        GetType(UltraToolbarsManager).GetMethod("PerformClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.UltraToolbarsManager, New Object() {d.UltraToolbarsManager.Tools(sTool)})
+    End Sub
+
+    ''' <summary>The transcript's new text, sent as the window sends what is dictated.</summary>
+    Private Shared Sub SendText(ByVal d As Dictation, ByVal sText As String)
+        d.txtWords.Text = sText
+        GetType(Captioning).GetMethod("SendTextToFeed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' A caption encoder on a COM port (COM7, named by the environment as a pseudo-terminal from
+    ''' socat, which copies what arrives to a file). Edit Position List makes two positions, one
+    ''' in the simple editor (row 12) and one in the graphical editor (row 3 moved down to 4); the
+    ''' first is used at once and Next Position takes the second. The Caption Placement window,
+    ''' open from the start on the style's row 15, moves its caption up to row 14. Each row's code
+    ''' opens the caption line of the text sent after it.
+    ''' </summary>
+    <Fact>
+    Public Sub CaptionEncoderOnAComPortTakesTheEditedPositions()
+        Dim sFolder As String = Support.NewFolder()
+        Dim sReceived As String = Path.Combine(sFolder, "received")
+        Dim socat As Process = Process.Start("socat", "-u PTY,link=" & sFolder & "/com7,raw,echo=0 CREATE:" & sReceived)
+        Dim sStyle As String = Path.Combine(sFolder, "encoder.sty")
+        Dim oStyle As New Style(sStyle)
+        oStyle.Viewer = "Caption Encoder"
+        oStyle.ConnectionMethodSender = "Serial"
+        oStyle.CommPortSender = 7
+        Environment.SetEnvironmentVariable("COM7", Path.Combine(sFolder, "com7"))
+        ' The position editors are dialogs: each step is taken once its window shows.
+        Dim iStep As Integer = 0
+        Dim editors As New Timer With {.Interval = 100}
+        AddHandler editors.Tick,
+            Sub()
+                Dim mgr As CaptionPositionsMgr = Application.OpenForms.OfType(Of CaptionPositionsMgr).FirstOrDefault(Function(f) f.Visible)
+                Dim simple As CaptionPositionEditorSimple = Application.OpenForms.OfType(Of CaptionPositionEditorSimple).FirstOrDefault
+                Dim graphical As CaptionGraphicalPosition = Application.OpenForms.OfType(Of CaptionGraphicalPosition).FirstOrDefault
+                If mgr IsNot Nothing AndAlso (iStep = 0 OrElse iStep = 2) Then
+                    mgr.chkGraphicalView.Checked = (iStep = 2)
+                    mgr.btnAdd.PerformClick()
+                    mgr.BeginInvoke(New Action(AddressOf mgr.btnEdit.PerformClick))
+                    iStep += 1
+                ElseIf simple IsNot Nothing AndAlso iStep = 1 Then
+                    simple.udDisplayRow.Value = 12
+                    simple.btnOK.PerformClick()
+                    iStep = 2
+                ElseIf graphical IsNot Nothing AndAlso iStep = 3 Then
+                    graphical.btnDown.PerformClick()
+                    graphical.btnOK.PerformClick()
+                    iStep = 4
+                ElseIf mgr IsNot Nothing AndAlso iStep = 4 Then
+                    mgr.btnOK.PerformClick()
+                    iStep = 5
+                End If
+            End Sub
+        Dim fConnected As Boolean
+        Try
+            RunJobTool("Captioning", GetType(Captioning),
+                Sub(f)
+                    Dim d As Captioning = CType(f, Captioning)
+                    ' The position tools wait, as for the user, until the speech engine is open.
+                    TranscriptJobs.Activate(d)
+                    Dim watch As Stopwatch = Stopwatch.StartNew()
+                    Do Until CBool(GetType(JobEditor).GetField("mfReadyForEditing", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)) OrElse watch.ElapsedMilliseconds > 5000
+                        Application.DoEvents()
+                    Loop
+                    fConnected = d.Connect(True)
+                    CType(d.UltraToolbarsManager.Tools("Caption Output"), StateButtonTool).Checked = True
+                    editors.Start()
+                    ClickTool(d, "Edit Position List")
+                    SendText(d, "one")
+                    ClickTool(d, "Next Position")
+                    SendText(d, "two")
+                    ClickTool(d, "Caption Placement Window")
+                    Dim placement As CaptionCurrentPosition = Application.OpenForms.OfType(Of CaptionCurrentPosition).First
+                    placement.btnUp.PerformClick()
+                    placement.btnOK.PerformClick()
+                    SendText(d, "three")
+                    d.Connect(False)
+                End Sub, sStyle, Path.Combine(sFolder, "positions.cas"))
+            Threading.Thread.Sleep(300)
+        Finally
+            editors.Dispose()
+            socat.Kill()
+        End Try
+        Assert.True(fConnected)
+        Assert.Equal(5, iStep)
+        Dim sSent As String = IO.File.ReadAllText(sReceived, Text.Encoding.GetEncoding(28591))
+        Assert.Contains(ChrW(&H13) & "Pone", sSent)
+        Assert.Contains(ChrW(&H12) & "ptwo", sSent)
+        Assert.Contains(ChrW(&H14) & "Pthree", sSent)
+    End Sub
+
+    ''' <summary>
+    ''' Captioning through the other senders a style names, each connected by the window's Connect
+    ''' and handed the transcript's new text: a caption encoder on Telnet (port 23 on this machine,
+    ''' logging in with the style's user name and password), a file, and a YouTube caption post to
+    ''' a listener on this machine, whose address the style gives.
+    ''' </summary>
+    <Fact>
+    Public Sub CaptioningSendsOverTelnetToAFileAndToYouTube()
+        Dim sFolder As String = Support.NewFolder()
+        Dim sStyle As String = Path.Combine(sFolder, "senders.sty")
+        Dim oStyle As New Style(sStyle)
+        oStyle.ReceiversIPPort(0) = "23"
+        oStyle.RealtimeHasUserPass = True
+        oStyle.UserName = "user"
+        oStyle.Password = "secret"
+        oStyle.RealtimeFile = Path.Combine(sFolder, "captions.txt")
+        ' The encoder's Telnet server asks for the name and the password, then takes the captions.
+        Dim telnet As New TcpListener(IPAddress.Loopback, 23)
+        telnet.Start()
+        Dim taken As Task(Of String) = Task.Run(
+            Function()
+                Using c As TcpClient = telnet.AcceptTcpClient()
+                    c.ReceiveTimeout = 10000
+                    Dim sAll As New System.Text.StringBuilder
+                    Dim buffer(4095) As Byte
+                    Dim n As Integer = 1
+                    For Each sPrompt As String In New String() {"login: ", "Password: ", ">"}
+                        c.GetStream.Write(System.Text.Encoding.ASCII.GetBytes(sPrompt), 0, sPrompt.Length)
+                        n = c.GetStream.Read(buffer, 0, buffer.Length)
+                        sAll.Append(System.Text.Encoding.ASCII.GetString(buffer, 0, n))
+                    Next
+                    Do While n > 0
+                        n = c.GetStream.Read(buffer, 0, buffer.Length)
+                        sAll.Append(System.Text.Encoding.ASCII.GetString(buffer, 0, n))
+                    Loop
+                    Return sAll.ToString
+                End Using
+            End Function)
+        Dim http As New HttpListener
+        Dim iPort As Integer = CaptioningFeedTests.FreePort()
+        http.Prefixes.Add("http://127.0.0.1:" & iPort & "/")
+        http.Start()
+        Dim posted As Task(Of String) = Task.Run(
+            Function()
+                Dim context As HttpListenerContext = http.GetContext()
+                Dim sBody As String = New StreamReader(context.Request.InputStream).ReadToEnd()
+                context.Response.Close()
+                Return context.Request.HttpMethod & " " & sBody
+            End Function)
+        Dim asConnected As New List(Of String)
+        Try
+            RunJobTool("Captioning", GetType(Captioning),
+                Sub(f)
+                    Dim d As Captioning = CType(f, Captioning)
+                    For Each sViewer As String In New String() {"Caption Encoder", "Captioning Feed", "YouTube Feed"}
+                        oStyle.Viewer = sViewer
+                        oStyle.ConnectionMethodSender = If(sViewer = "Captioning Feed", "File", "Internet")
+                        oStyle.ReceiversIPAddress(0) = If(sViewer = "YouTube Feed", "http://127.0.0.1:" & iPort & "/captions", "127.0.0.1")
+                        If d.Connect(True) Then asConnected.Add(sViewer)
+                        CType(d.UltraToolbarsManager.Tools("Caption Output"), StateButtonTool).Checked = True
+                        SendText(d, "Good morning.")
+                        d.Connect(False)
+                    Next
+                End Sub, sStyle)
+            Assert.True(taken.Wait(5000) AndAlso posted.Wait(5000))
+        Finally
+            telnet.Stop()
+            http.Close()
+        End Try
+        Assert.Equal(New String() {"Caption Encoder", "Captioning Feed", "YouTube Feed"}, asConnected.ToArray)
+        Assert.StartsWith("user" & vbCr & "secret" & vbCr, taken.Result)
+        Assert.Contains("Good morning.", taken.Result)
+        Assert.Equal("Good morning.", IO.File.ReadAllText(oStyle.RealtimeFile))
+        Assert.StartsWith("POST ", posted.Result)
+        Assert.EndsWith(vbCrLf & "Good morning.", posted.Result)
     End Sub
 
     ''' <summary>
@@ -195,7 +373,8 @@ Public Class CaptioningJobTests
     ''' <summary>
     ''' Receive (Scope) Realtime Feed opens the receiving window on the selected job; connected, it
     ''' listens on this machine and shows a sender's text. Its Test Connection opens the test
-    ''' feed receiver and the realtime settings beside it.
+    ''' feed receiver and the realtime settings beside it. Set to a COM port, it connects the
+    ''' COM port receiver, which finds no such port here.
     ''' </summary>
     <Fact>
     Public Sub ReceiveRealtimeFeedShowsTheSendersText()
@@ -212,6 +391,8 @@ Public Class CaptioningJobTests
         Dim fListening As Boolean
         Dim sShown As String = ""
         Dim asOpened As New List(Of String)
+        Dim fSerial As Boolean = True
+        Dim oSerial As Object = Nothing
         Dim frm As Form = RunJobTool("Receive (Scope) Realtime Feed", GetType(ScopeRealtimeFeed),
             Sub(f)
                 Dim d As ScopeRealtimeFeed = CType(f, ScopeRealtimeFeed)
@@ -233,9 +414,17 @@ Public Class CaptioningJobTests
                 For Each frmOpen As Form In Application.OpenForms
                     If frmOpen.Visible Then asOpened.Add(frmOpen.GetType.Name)
                 Next
+                ' From a COM port: the receiver opens the style's port by its Windows name (COM8)
+                ' through the framework's serial port, which this machine lacks, and says so.
+                oStyle.ConnectionMethodReceiver = "Serial"
+                oStyle.CommPortReceiver = 8
+                fSerial = d.Connect(True)
+                oSerial = GetType(ScopeRealtimeFeed).GetProperty("mFeed", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly).GetValue(d)
             End Sub, sStyle)
         Assert.IsType(Of ScopeRealtimeFeed)(frm)
         Assert.True(fListening)
+        Assert.False(fSerial)
+        Assert.IsType(Of RealTimeFeedReceiverComPort)(oSerial)
         Assert.Contains("Good morning.", sShown)
         Assert.Contains("TestRealtimeFeedReceiver", asOpened)
         Assert.Contains("RealtimeSettings", asOpened)
