@@ -7,10 +7,11 @@ Public Class Product
   Private mfUseSecurePath As Boolean
 
   ''' <summary>
-  ''' Application.StartupPath has no trailing backslash, so one is added here; PreferenceshelpFile
-  ''' relies on it when it appends a bare file name.
+  ''' The program's own folder (where its build puts the files beside it, also when a host such as
+  ''' a test runner loads it), which ends with a separator; PreferenceshelpFile relies on it when it
+  ''' appends a bare file name.
   ''' </summary>
-  Private msBinary As String = Application.StartupPath & "\"
+  Private msBinary As String = AppDomain.CurrentDomain.BaseDirectory
   Private msStreamINI As String = DataPathRoot() & "Stream.INI"
   ''' <summary>
   ''' Field initializers run in declaration order before the constructor body, so FindTopicFiles

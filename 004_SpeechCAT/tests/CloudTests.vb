@@ -66,6 +66,130 @@ Public Class CloudTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Give Permission starts DropboxPermissions.exe from the Dropbox folder beside the program,
+    ''' which grants the companion the cloud folder.
+    ''' </summary>
+    <Fact>
+    Public Sub GivePermissionGrantsTheCloud()
+        Dim sGrant As String = Path.Combine(msCloud, ".permission")
+        RunTool("Give Permission", Nothing, Nothing, Function() IO.File.Exists(sGrant))
+        Assert.True(IO.File.Exists(sGrant), Main.gProduct.PathBinary)
+    End Sub
+
+    ''' <summary>
+    ''' Upload puts the job, archived, in the cloud folder the prompt names; Download, with the
+    ''' job's transcript changed here since, brings the uploaded job back unchanged.
+    ''' </summary>
+    <Fact>
+    Public Sub UploadThenDownloadBringsTheJobBackUnchanged()
+        Dim job As Job = Nothing
+        RunTool("Upload", Sub(j) job = j, AnswerFolder("Jobs"), Function() IO.File.Exists(CloudZip(job)))
+        Assert.True(IO.File.Exists(CloudZip(job)), msCloudLog)
+        Dim sText As String = IO.File.ReadAllText(job.RichTextFile)
+        IO.File.WriteAllText(job.RichTextFile, "changed here")
+        RunTool("Download", Nothing, AnswerFolder(Nothing), Function() IO.File.ReadAllText(job.RichTextFile) = sText, job)
+        Assert.True(sText = IO.File.ReadAllText(job.RichTextFile), msCloudLog)
+    End Sub
+
+    ''' <summary>
+    ''' New Download brings back, by its cloud folder and title, an uploaded job that is gone here:
+    ''' its job file, titled, and its transcript unchanged.
+    ''' </summary>
+    <Fact>
+    Public Sub NewDownloadBringsBackAJobThatIsGone()
+        Dim job As Job = Nothing
+        RunTool("Upload", Sub(j) job = j, AnswerFolder("Jobs"), Function() IO.File.Exists(CloudZip(job)))
+        Dim sText As String = IO.File.ReadAllText(job.RichTextFile)
+        IO.File.Delete(job.RichTextFile)
+        IO.File.Delete(job.File)
+        RunTool("New Download", Nothing, AnswerFolder("Jobs", mTitles(job.File)), Function() IO.File.Exists(job.RichTextFile))
+        Assert.True(IO.File.Exists(job.File), msCloudLog)
+        Assert.Contains("Title=" & mTitles(job.File), IO.File.ReadAllText(job.File))
+        Assert.Equal(sText, IO.File.ReadAllText(job.RichTextFile))
+    End Sub
+
+    ''' <summary>Upload Transcript copies the job file and its transcript into the cloud folder, readable there.</summary>
+    <Fact>
+    Public Sub UploadTranscriptCopiesTheJobAndTranscript()
+        Dim job As Job = Nothing
+        Dim sFolder As String = Path.Combine(msCloud, "Transcripts")
+        RunTool("Upload Transcript", Sub(j) job = j, AnswerFolder("Transcripts"),
+                Function() IO.File.Exists(Path.Combine(sFolder, Path.GetFileName(job.RichTextFile))))
+        Assert.True(IO.File.Exists(Path.Combine(sFolder, Path.GetFileName(job.File))), msCloudLog)
+        Assert.Equal(IO.File.ReadAllText(job.RichTextFile), IO.File.ReadAllText(Path.Combine(sFolder, Path.GetFileName(job.RichTextFile))))
+    End Sub
+
+    ''' <summary>
+    ''' Send Job To Support, sent, packs the job's files into a ForSupport archive in the temp
+    ''' folder.
+    ''' </summary>
+    <Fact>
+    Public Sub SendJobToSupportPacksTheJobsFiles()
+        Dim job As Job = Nothing, fSent As Boolean, asNames As String() = Nothing
+        RunTool("Send Job To Support", Sub(j) job = j,
+                Function(f)
+                    If TypeOf f IsNot SendToSupport Then Return False
+                    If Not fSent Then Return ClickButton(f, "Send", fSent)
+                    Dim sTemp As String = Main.gProduct.PathTemp
+                    Dim sZip As String = If(Directory.Exists(sTemp), Directory.GetFiles(sTemp, "ForSupport-*").FirstOrDefault, Nothing)
+                    If sZip Is Nothing Then Return False
+                    Using zip As IO.Compression.ZipArchive = IO.Compression.ZipFile.OpenRead(sZip)
+                        asNames = zip.Entries.Select(Function(e) e.Name).ToArray
+                    End Using
+                    ' Close stays disabled after a send: the window's own close box ends it.
+                    f.Close()
+                    Return True
+                End Function, Nothing)
+        Assert.Contains(Path.GetFileName(job.File), asNames)
+        Assert.Contains(Path.GetFileName(job.RichTextFile), asNames)
+    End Sub
+
+    ''' <summary>
+    ''' The web links start the browser as the program does (Process.Start with the address);
+    ''' Mono can't start one here, and each link logs its own failure.
+    ''' </summary>
+    <Fact>
+    Public Sub WebLinksLogWhereNoBrowserStarts()
+        RunTool("www.bririzo.com", Nothing, Nothing, Nothing)
+        Assert.Contains("In Function: www.bririzo.com Redirect, In Class: JobMgr", msLogged)
+        RunTool("BririZo Forum", Nothing, Nothing, Nothing)
+        Assert.Contains("In Function: Bririzo Forum Redirect, In Class: JobMgr", msLogged)
+    End Sub
+
+    ''' <summary>
+    ''' Manual starts the first browser listed (xdg-open here) with the help file; with none listed
+    ''' it hands the file to the shell, which Mono can't start, and logs that.
+    ''' </summary>
+    <Fact>
+    Public Sub ManualStartsTheBrowserWithTheHelpFile()
+        RunTool("Manual", Nothing, Nothing, Nothing)
+        Assert.Equal(Utils.WebBrowserList.Count = 0, msLogged.Contains("In Function: Manual, In Class: UtilitiesWithDependencies"))
+    End Sub
+
+    ''' <summary>
+    ''' Email Log File To Support copies the log to C:\AS.LOG, tells the user to attach it, and
+    ''' starts the mail program with the mailto address; Mono can't, and the Job Manager logs that.
+    ''' </summary>
+    <Fact>
+    Public Sub EmailLogFileToSupportTriesTheMailProgram()
+        RunTool("Email Log File To Support", Nothing, Nothing, Nothing)
+        Assert.DoesNotContain("SafeCopyFile", msLogged)
+        Assert.Contains("In Function: OnToolbarClick Email Log File To Support, In Class: JobMgr", msLogged)
+    End Sub
+
+    ''' <summary>
+    ''' USB Sleep Settings opens its PDF in the PDF program; where it can't be started, as under
+    ''' Mono, the failure is logged and a message box says so.
+    ''' </summary>
+    <Fact>
+    Public Sub UsbSleepSettingsSaysWhereThePdfCannotOpen()
+        Dim fAnswered As Boolean
+        RunTool("USB Sleep Settings", Nothing, Function(f) ClickButton(f, "OK", fAnswered), Function() fAnswered)
+        Assert.True(fAnswered)
+        Assert.Contains("In Function: UsbSleepSettings, In Class: JobMgr", msLogged)
+    End Sub
+
     <Fact>
     Public Sub ExitClosesTheJobManager()
         Dim frmSeen As JobMgr = Nothing
@@ -75,12 +199,16 @@ Public Class CloudTests
 
 #Region " Helpers "
 
-    ''' <summary>
-    ''' The title each job was made with, given again to a job listed anew: the job file loses it
-    ''' once the Job Manager has had the job as its active row (see the report).
-    ''' </summary>
+    ''' <summary>The lines the companion window showed at the end of the run.</summary>
     Private msCloudLog As String
 
+    ''' <summary>What the program logged from the tool's click on.</summary>
+    Private msLogged As String
+
+    ''' <summary>
+    ''' The title each job was made with, given again to a job listed anew: the job file loses it
+    ''' once the Job Manager, closing, commits its grid's edit cell (see the report).
+    ''' </summary>
     Private Shared ReadOnly mTitles As New Dictionary(Of String, String)
 
     ''' <summary>Clicks the button of a message box or dialog that reads sText.</summary>
@@ -105,6 +233,7 @@ Public Class CloudTests
     Private Sub RunTool(ByVal sTool As String, ByVal prepare As Action(Of Job), ByVal answer As Func(Of Form, Boolean),
                         ByVal done As Func(Of Boolean), Optional ByVal jobGiven As Job = Nothing, Optional ByVal sEdition As String = "SpeechCATPro")
         Dim fStarted, fClicked, fAnswering As Boolean
+        Dim sLog As String = Path.Combine(msCloud, "Tool.log"), logProgram As LoggerWithDependencies = Nothing
         Dim exSeen As Exception = Nothing
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Dim timer As New Timer With {.Interval = 100}
@@ -130,6 +259,9 @@ Public Class CloudTests
                                     GetType(FileMgr).GetMethod("AddFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {job.File})
                                     frm.grdFiles.ActiveRow = frm.grdFiles.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(
                                         Function(r) String.Equals(CStr(r.Cells("File").Value), job.File, StringComparison.OrdinalIgnoreCase))
+                                    ' The program logs into a file of the test's own from the click on.
+                                    logProgram = Main.gLogger
+                                    Main.gLogger = New LoggerWithDependencies(sLog, False)
                                     GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {sTool})
                                 Catch ex As Exception
                                     exSeen = ex
@@ -151,7 +283,10 @@ Public Class CloudTests
                     For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Text = "SpeechCAT Cloud")
                         msCloudLog = String.Join(vbLf, CType(f.Controls(0), ListBox).Items.Cast(Of Object))
                     Next
-                    For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
+                    ' Open dialogs close first: the Job Manager, closed while a dialog runs, would
+                    ' leave the program's run going under Mono.
+                    Dim forms As Form() = Application.OpenForms.Cast(Of Form).Reverse.ToArray
+                    For Each f As Form In If(forms.Any(Function(x) x.Modal), forms.Where(Function(x) x.Modal).ToArray, forms)
                         f.Close()
                     Next
                 End If
@@ -165,10 +300,35 @@ Public Class CloudTests
             Main.StartProgram(sEdition = "SpeechCATPro", False, False, sEdition = "GarrozoPro", False, False, New CmdLineArgs(Nothing))
         Finally
             timer.Dispose()
+            If logProgram IsNot Nothing Then
+                Main.gLogger.Close()
+                Main.gLogger = logProgram
+                msLogged = IO.File.ReadAllText(sLog)
+            End If
         End Try
         If exSeen IsNot Nothing Then Throw New Exception("The tool's start failed", exSeen)
         Assert.True(fClicked, sTool & " was not clicked")
     End Sub
+
+    ''' <summary>
+    ''' Answers the cloud prompt: the folder (Nothing keeps the one shown) and, in New Download's,
+    ''' the job's title, then OK. The cloud is granted to the companion first, as Give Permission
+    ''' grants it.
+    ''' </summary>
+    Private Function AnswerFolder(ByVal sFolder As String, Optional ByVal sJob As String = Nothing) As Func(Of Form, Boolean)
+        IO.File.WriteAllText(Path.Combine(msCloud, ".permission"), "granted")
+        Return Function(f)
+                   Dim txt As Control() = f.Controls.Find("txtFolderName", True)
+                   If txt.Length = 0 Then Return False
+                   If sFolder IsNot Nothing Then txt(0).Text = sFolder
+                   If sJob IsNot Nothing Then f.Controls.Find("txtJobName", True)(0).Text = sJob
+                   Return ClickButton(f, "OK", False)
+               End Function
+    End Function
+
+    Private Function CloudZip(ByVal job As Job) As String
+        Return Path.Combine(msCloud, "Jobs", "CLOUD." & mTitles(job.File) & ".zip")
+    End Function
 
     ''' <summary>A new job in the job folder, with a title of its own and a transcript.</summary>
     Private Shared Function NewJob() As Job
