@@ -143,23 +143,26 @@ Public Class CaptioningFeedTests
     Public Sub CaseViewFeedIsWrittenToTheSerialPort()
         Dim sFolder As String = Support.NewFolder()
         Dim sReceived As String = Path.Combine(sFolder, "received")
-        Using socat As Process = Process.Start("socat", "pty,raw,echo=0,link=" & sFolder & "/tty OPEN:" & sReceived & ",creat")
-            PumpUntil(Function() IO.File.Exists(sFolder & "/tty"), 5000)
-            Environment.SetEnvironmentVariable("COM9", sFolder & "/tty")
-            Dim sStyle As String = NewFeedStyle("CaseView", "", 0)
-            Dim oStyle As New Style(sStyle)
-            oStyle.CommPortSender = 9
-            Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "Serial", sStyle)
-            Assert.IsType(Of RealtimeFeedSenderLegacy)(oSender)
-            Assert.True(oSender.Connect())
-            oSender.Send("Good morning. ")
-            oSender.Disconnect()
-            Assert.False(oSender.Connected)
-            Dim sExpected As String = "Good morning. " & ChrW(250) & "---" & ChrW(250)
-            Dim fnReceived As Func(Of String) = Function() Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(sReceived))
-            PumpUntil(Function() fnReceived() = sExpected, 5000)
-            Assert.Equal(sExpected, fnReceived())
-            If Not socat.HasExited Then socat.Kill()
+        Using socat As Process = Process.Start("socat", "-u pty,raw,echo=0,ignoreeof,link=" & sFolder & "/tty OPEN:" & sReceived & ",creat")
+            Try
+                PumpUntil(Function() IO.File.Exists(sFolder & "/tty") AndAlso IO.File.Exists(sReceived), 5000)
+                Environment.SetEnvironmentVariable("COM9", sFolder & "/tty")
+                Dim sStyle As String = NewFeedStyle("CaseView", "", 0)
+                Dim oStyle As New Style(sStyle)
+                oStyle.CommPortSender = 9
+                Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "Serial", sStyle)
+                Assert.IsType(Of RealtimeFeedSenderLegacy)(oSender)
+                Assert.True(oSender.Connect())
+                oSender.Send("Good morning. ")
+                oSender.Disconnect()
+                Assert.False(oSender.Connected)
+                Dim sExpected As String = "Good morning. " & ChrW(250) & "---" & ChrW(250)
+                Dim fnReceived As Func(Of String) = Function() Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(sReceived))
+                PumpUntil(Function() fnReceived() = sExpected, 5000)
+                Assert.Equal(sExpected, fnReceived())
+            Finally
+                If Not socat.HasExited Then socat.Kill()
+            End Try
         End Using
     End Sub
 
