@@ -330,13 +330,16 @@ Module Main
         cboEngine.Left = cbo.Left
         cboEngine.Top = y
         cboEngine.Width = cbo.Width
-        Dim names() As String = [Enum].GetNames(GetType(SpchGateLib.eEngineType))
-        Dim mt(names.Length - 1) As MemoryText
-        For i As Integer = 0 To names.Length - 1
-            mt(i) = New MemoryText(names(i))
+        ' A row an engine: its number (Count, the value that NewJob and Transcribe read) and its name.
+        Dim engines As Array = [Enum].GetValues(GetType(SpchGateLib.eEngineType))
+        Dim mt(engines.Length - 1) As MemoryCountedText
+        For i As Integer = 0 To engines.Length - 1
+            mt(i) = New MemoryCountedText(CInt(engines(i)), engines(i).ToString)
         Next
         cboEngine.DataSource = mt
-        cboEngine.Value = [Enum].GetName(GetType(SpchGateLib.eEngineType), engine)
+        cboEngine.ValueMember = "Count"
+        cboEngine.DisplayMember = "Text"
+        cboEngine.Value = CStr(CInt(engine))
         ctrls.Add(lblEngine)
         ctrls.Add(cboEngine)
     End Sub
