@@ -3166,6 +3166,7 @@ Public Class Job
             Dim s As String = ""
             Dim MyInifile = mIni
             With MyInifile
+                .Section = "KeyPadSettings"
                 .Key = "LocalKeyPadCommand" & iIndex.ToString
                 ' Unset entries read the text Use Text rather than "".
                 .GetValue(s, "Use Text", False)
@@ -3175,6 +3176,7 @@ Public Class Job
         Set(ByVal Value As String)
             Dim MyInifile = mIni
             With MyInifile
+                .Section = "KeyPadSettings"
                 .Key = "LocalKeyPadCommand" & iIndex.ToString
                 .SetValue(Value, False)
             End With
@@ -3187,6 +3189,7 @@ Public Class Job
             Dim s As String = ""
             Dim MyInifile = mIni
             With MyInifile
+                .Section = "KeyPadSettings"
                 .Key = "LocalKeyPadText" & iIndex.ToString
                 ' Key LocalKeyPadText plus the index, and empty when unset.
                 .GetValue(s, "", False)
@@ -3196,6 +3199,7 @@ Public Class Job
         Set(ByVal Value As String)
             Dim MyInifile = mIni
             With MyInifile
+                .Section = "KeyPadSettings"
                 .Key = "LocalKeyPadText" & iIndex.ToString
                 .SetValue(Value, False)
             End With

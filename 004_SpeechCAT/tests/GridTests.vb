@@ -65,6 +65,19 @@ Public Class GridTests
     End Sub
 
     ''' <summary>
+    ''' A job's own key pad keeps its keys in the job file's key pad section, whichever section
+    ''' was read last (a speaker's, before it).
+    ''' </summary>
+    <Fact>
+    Public Sub AJobsOwnKeyPadKeepsItsKeys()
+        Dim oJob As New Job(mJob.File)
+        Dim sSpeaker As String = oJob.Speakers(1)
+        oJob.LocalKeyPadCommand(0) = "Speaker 2"
+        oJob.UsesLocalKeyPad = True
+        Assert.Equal("Speaker 2", oJob.LocalKeyPadCommand(0))
+    End Sub
+
+    ''' <summary>
     ''' Job Information on a job: a case's title typed into the case combo selects that case's
     ''' row, and OK stores the row's case file in the job.
     ''' </summary>
