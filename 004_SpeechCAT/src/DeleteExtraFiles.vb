@@ -46,7 +46,7 @@ Public Class DeleteExtraFiles
         ' Binding raises SelectedIndexChanged, but the handler returns early because the guard is
         ' still True.
         cboJobSource.DataSource = msJobSource
-        cboJobSource.SelectedItem = 0
+        cboJobSource.SelectedIndex = 0
     End Sub
 
     ''' <summary>

@@ -502,10 +502,10 @@ Public MustInherit Class ExportArchive
             With oJob
                 For i = 0 To .FileCount - 1
                     If IO.File.Exists(.Files(i)) Then
-                        sDestination = sDestinationRoot & .FileDestinationFolder(i) & "\" & IO.Path.GetFileName(.Files(i))
-                        ' Paths are upper-cased both here and for the burner entry. DoArchive also
-                        ' compares names in upper case.
-                        sDestination = sDestination.ToUpper
+                        ' The folder and name in the set are upper-cased both here and for the burner
+                        ' entry; the destination chosen keeps its case, as a path does off Windows.
+                        ' DoArchive also compares names in upper case.
+                        sDestination = sDestinationRoot & (.FileDestinationFolder(i) & "\" & IO.Path.GetFileName(.Files(i))).ToUpper
                         SafeCopyFile(.Files(i), sDestination, True)
                         mBurner.Add(sDestination, (GetLastFolder(sDestinationRoot) & "\" & .FileDestinationFolder(i) & "\" & IO.Path.GetFileName(.Files(i))).ToUpper)
 

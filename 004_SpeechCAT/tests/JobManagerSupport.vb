@@ -133,15 +133,16 @@ Friend Module JobManagerSupport
         frm.Dispose()
     End Sub
 
-    Private Function LogLength() As Long
+    Public Function LogLength() As Long
         Return If(IO.File.Exists(Main.gLogger.fName), New FileInfo(Main.gLogger.fName).Length, 0)
     End Function
 
-    Private Function LogSince(ByVal lStart As Long) As String
+    ''' <summary>The failures logged since lStart by the class sClass.</summary>
+    Public Function LogSince(ByVal lStart As Long, Optional ByVal sClass As String = "JobMgr") As String
         Using fs As New FileStream(Main.gLogger.fName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             fs.Seek(Math.Min(lStart, fs.Length), SeekOrigin.Begin)
             Dim s As String = New StreamReader(fs).ReadToEnd()
-            Return String.Join(vbLf, s.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("Exception") AndAlso l.Contains("In Class: JobMgr")))
+            Return String.Join(vbLf, s.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("Exception") AndAlso l.Contains("In Class: " & sClass)))
         End Using
     End Function
 

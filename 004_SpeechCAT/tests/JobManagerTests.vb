@@ -263,4 +263,178 @@ Public Class JobManagerTests
         Assert.Equal(msTitle, Reread(oJob.File).Title)
     End Sub
 
+    ''' <summary>A job of the test's own with a transcript of 4 KB, so that the archive and export dialogs count it.</summary>
+    Private Function NewJobWithText() As Job
+        Dim oJob As Job = NewJob()
+        oJob.RichTextFile = Path.ChangeExtension(oJob.File, "rtf")
+        IO.File.WriteAllText(oJob.RichTextFile, "{\rtf1 " & New String("w"c, 4000) & "}")
+        mJobs.Add(oJob.RichTextFile)
+        Return oJob
+    End Function
+
+    ''' <summary>A job of the test's own with a recorded track of 4 KB in the audio folder.</summary>
+    Private Function NewJobWithAudio() As Job
+        Dim oJob As Job = NewJob()
+        oJob.WaveFileCount = 1
+        oJob(0) = Main.gProduct.PathAudio & Path.GetFileNameWithoutExtension(oJob.File) & ".wav"
+        IO.File.WriteAllBytes(oJob(0), New Byte(4095) {})
+        mJobs.Add(oJob(0))
+        Return oJob
+    End Function
+
+    ''' <summary>
+    ''' Job Archive moves a history job's files into the archive set and leaves the job pointing
+    ''' there; Reopen copies them back and moves the job to the current list.
+    ''' </summary>
+    <Fact>
+    Public Sub JobArchiveAndReopen()
+        Dim oJob As Job = NewJobWithText()
+        Dim sText As String = oJob.RichTextFile, sFile As String = Main.gProduct.PathHistory & Path.GetFileName(oJob.File)
+        IO.File.Move(oJob.File, sFile)
+        Dim sDest As String = Support.NewFolder() & "/"
+        NoFault(Click(mFrm, "Job Archive", Sub(f)
+                                               If TypeOf f Is Message Then Return
+                                               If TypeOf f IsNot ExportArchiveJob Then PressButton(f, "Yes") : Return
+                                               With CType(f, ExportArchiveJob)
+                                                   .txtDestination.Text = sDest
+                                                   ClickRow(.grd, sFile)
+                                                   .btnArchive.PerformClick()
+                                                   .Close()
+                                               End With
+                                           End Sub))
+        oJob = Reread(sFile)
+        Assert.True(oJob.ArchivedJob)
+        Assert.False(IO.File.Exists(sText))
+        Assert.True(oJob.RichTextFile.StartsWith(sDest, StringComparison.OrdinalIgnoreCase) AndAlso IO.File.Exists(oJob.RichTextFile), oJob.RichTextFile)
+
+        ShowTab("History")
+        Assert.True(SelectJob(mFrm, sFile))
+        NoFault(Click(mFrm, "Reopen"))
+        oJob = Reread(Main.gProduct.PathJob & Path.GetFileName(sFile))
+        Assert.False(oJob.ArchivedJob)
+        Assert.True(oJob.RichTextFile.StartsWith(Main.gProduct.PathText) AndAlso IO.File.Exists(oJob.RichTextFile), oJob.RichTextFile)
+        mJobs.Add(oJob.RichTextFile)
+    End Sub
+
+    ''' <summary>Audio Archive moves a job's recorded tracks into the archive set.</summary>
+    <Fact>
+    Public Sub AudioArchive()
+        Dim oJob As Job = NewJobWithAudio()
+        Dim sWave As String = oJob(0)
+        Dim sDest As String = Support.NewFolder() & "/"
+        NoFault(Click(mFrm, "Audio Archive", Sub(f)
+                                                 If TypeOf f Is Message Then Return
+                                                 If TypeOf f IsNot ExportArchiveAudio Then PressButton(f, "Yes") : Return
+                                                 With CType(f, ExportArchiveAudio)
+                                                     .txtDestination.Text = sDest
+                                                     ClickRow(.grd, oJob.File)
+                                                     .btnArchive.PerformClick()
+                                                     .Close()
+                                                 End With
+                                             End Sub))
+        oJob = Reread(oJob.File)
+        Assert.True(oJob.ArchivedAudio)
+        Assert.False(IO.File.Exists(sWave))
+        Assert.True(oJob(0).StartsWith(sDest, StringComparison.OrdinalIgnoreCase) AndAlso IO.File.Exists(oJob(0)), oJob(0))
+    End Sub
+
+    ''' <summary>
+    ''' Compress Job hands each track to the MP3 encoder the program installs beside itself
+    ''' (lame.exe), which isn't here: the dialog reports the failed start and the job keeps its tracks.
+    ''' </summary>
+    <Fact>
+    Public Sub CompressJobWithoutTheEncoder()
+        Dim oJob As Job = NewJobWithAudio()
+        Assert.True(SelectJob(mFrm, oJob.File))
+        Dim sStatus As String = Nothing
+        NoFault(Click(mFrm, "Compress Job", Sub(f)
+                                                With CType(f, CompressJob)
+                                                    .btnCompress.PerformClick()
+                                                    WaitFor(Function() .btnClose.Text = "Close")
+                                                    sStatus = .Status.Panels("Msg").Text
+                                                    .Close()
+                                                End With
+                                            End Sub))
+        Assert.Contains("Cannot find the specified file", sStatus)
+        oJob = Reread(oJob.File)
+        Assert.True(IO.File.Exists(oJob(0)))
+        Assert.False(oJob.HasCompressedFiles)
+    End Sub
+
+    ''' <summary>Delete Orphaned Files lists a recording that no job names, and deletes it.</summary>
+    <Fact>
+    Public Sub DeleteOrphanedFiles()
+        Dim sWave As String = Main.gProduct.PathAudio & msTitle.Replace(" ", "_") & ".wav"
+        IO.File.WriteAllBytes(sWave, New Byte(99) {})
+        mJobs.Add(sWave)
+        NoFault(Click(mFrm, "Delete Orphaned Files", Sub(f)
+                                                         ClickRow(AllControls(f).OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First, sWave)
+                                                         CType(f, DeleteOrphanedFiles).btnDelete.PerformClick()
+                                                         f.Close()
+                                                     End Sub))
+        Assert.False(IO.File.Exists(sWave))
+    End Sub
+
+    ''' <summary>Delete Extra Files deletes the stream file of an old job and leaves the job without it.</summary>
+    <Fact>
+    Public Sub DeleteExtraFiles()
+        Dim oJob As Job = NewJob()
+        oJob.DisplayDate = "2001/01/01, 00:00:00"
+        oJob.StreamFile = Path.ChangeExtension(oJob.File, "stream")
+        IO.File.WriteAllText(oJob.StreamFile, "stream")
+        Dim sStream As String = oJob.StreamFile
+        NoFault(Click(mFrm, "Delete Extra Files", Sub(f)
+                                                      If TypeOf f IsNot DeleteExtraFiles Then PressButton(f, "OK") : Return
+                                                      With CType(f, DeleteExtraFiles)
+                                                          .chkShowPresented.Checked = False
+                                                          .chkDeleteStream.Checked = True
+                                                          ClickRow(AllControls(f).OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First, oJob.File)
+                                                          .btnDelete.PerformClick()
+                                                          .Close()
+                                                      End With
+                                                  End Sub))
+        Assert.False(IO.File.Exists(sStream))
+        Assert.Equal("", Reread(oJob.File).StreamFile)
+    End Sub
+
+    ''' <summary>
+    ''' Export zips the chosen job into the destination. Import lists that export as a set to
+    ''' import and hands it to the maker's zip helper beside the program (BririZoZipper.exe), which
+    ''' isn't here: its start fails and is logged.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportAndImport()
+        Dim oJob As Job = NewJobWithText()
+        Dim sDest As String = Support.NewFolder() & "/"
+        Assert.True(SelectJob(mFrm, oJob.File))
+        NoFault(Click(mFrm, "Export", Sub(f)
+                                          If TypeOf f Is LinksExport Then FollowLink(f, "Export Jobs") : f.Close() : Return
+                                          If TypeOf f IsNot ExportExportJob Then PressButton(f, "No") : Return
+                                          With CType(f, ExportExportJob)
+                                              .txtDestination.Text = sDest
+                                              ClickRow(.grd, oJob.File)
+                                              .btnCopy.PerformClick()
+                                              WaitFor(Function() Directory.GetFiles(sDest).Any)
+                                              .Close()
+                                          End With
+                                      End Sub))
+        Assert.StartsWith("EXPORT.", Path.GetFileName(Directory.GetFiles(sDest).Single))
+
+        Dim iSets As Integer = -1
+        Dim lStart As Long = LogLength()
+        NoFault(Click(mFrm, "Import", Sub(f)
+                                          If TypeOf f Is LinksImport Then FollowLink(f, "Import Jobs") : f.Close() : Return
+                                          If TypeOf f IsNot ImportJobsExported Then PressButton(f, "OK") : Return
+                                          With CType(f, ImportJobsExported)
+                                              .txtSource.Text = sDest
+                                              iSets = .grd.Rows.Count
+                                              .grd.Rows(0).Selected = True
+                                              .btnImport.PerformClick()
+                                              .Close()
+                                          End With
+                                      End Sub))
+        Assert.Equal(1, iSets)
+        Assert.Contains("In Function: GetFileList", LogSince(lStart, "Unzip"))
+    End Sub
+
 End Class
