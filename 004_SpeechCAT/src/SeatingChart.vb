@@ -174,7 +174,8 @@ Public Class SeatingChart
             For Each currentSeat In _seats
                 If currentSeat.Type = Seat.SeatType.Speaker Then
                     Try
-                        currentSeat.Text = speakers(currentSeat.Number - 1)
+                        ' The speaker list's own item (Speakers' default property is its configuration names).
+                        currentSeat.Text = CType(speakers, SpeakerUntrans)(currentSeat.Number - 1)
                     Catch
                         gLogger.Write("ech")
                     End Try

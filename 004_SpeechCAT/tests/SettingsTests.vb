@@ -141,6 +141,38 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The editor's Seating Chart shows the job's chart, each speaker seat named by the job's
+    ''' speaker of its number.
+    ''' </summary>
+    <Fact>
+    Public Sub TheSeatingChartViewerNamesASeatByTheJobsSpeaker()
+        Dim sShown As String = Nothing
+        Dim iTracks As Integer = New GarrozoBase().TrackCount
+        Dim run As JobRun = TranscriptJobs.RunTool("Open",
+            Sub(sJob, mgr)
+                ' One recording track, as Sound Setup leaves it for a single microphone.
+                Dim g As New GarrozoBase With {.TrackCount = 1}
+                Dim oChart As New SeatingChart
+                oChart.Add(New Seat With {.Type = Seat.SeatType.Speaker, .Number = 2, .Left = 10, .Top = 10, .Width = 100, .Height = 50})
+                oChart.Save(sJob)
+                Dim oJob As New Job(sJob)
+                oJob.Speakers(1) = "MR. SMITH"
+            End Sub,
+            Function(f)
+                If TypeOf f Is JobEditor AndAlso Not Application.OpenForms.OfType(Of SeatingChartViewer).Any Then
+                    TranscriptJobs.Activate(f)
+                    TranscriptJobs.ClickTool(CType(f, JobEditor), "Seating Chart")
+                ElseIf TypeOf f Is SeatingChartViewer Then
+                    Dim oChart = CType(GetType(SeatingChartEditor).GetField("_seatingChart", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), SeatingChart)
+                    sShown = oChart.GetSeat(New Drawing.Point(20, 20)).Text
+                End If
+                Return sShown IsNot Nothing
+            End Function)
+        Dim g2 As New GarrozoBase With {.TrackCount = iTracks}
+        Assert.True(sShown = "MR. SMITH", run.Describe & " shown: " & sShown)
+    End Sub
+
     <Fact>
     Public Sub ClientMaintenanceSavesAnEditedClient()
         Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
@@ -159,6 +191,37 @@ Public Class SettingsTests
             Dim db As New DatabaseClient()
             Assert.True(db.Find(sShort))
             Assert.Equal("New Name", db.Client.LegalName)
+        Finally
+            RemoveClient(sShort)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Client Maintenance's New opens the client editor; the client typed there is stored.
+    ''' </summary>
+    <Fact>
+    Public Sub ClientMaintenanceAddsAClientInItsEditor()
+        Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Try
+            JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Client Maintenance",
+                Sub(f)
+                    If TypeOf f Is ClientMaintenance Then
+                        f.BeginInvoke(New Action(Sub()
+                                                     ClickTool(CType(f, ClientMaintenance).UltraToolbarsManager, "New")
+                                                     f.Close()
+                                                 End Sub))
+                    ElseIf TypeOf f Is ClientInformation Then
+                        Dim txt = JobManagerSupport.AllControls(f).OfType(Of TextBox).ToArray
+                        txt(0).Text = sShort
+                        txt(1).Text = "Legal Name"
+                        JobManagerSupport.PressButton(f, "OK")
+                    Else
+                        JobManagerSupport.PressButton(f, "Yes")
+                    End If
+                End Sub))
+            Dim db As New DatabaseClient()
+            Assert.True(db.Find(sShort))
+            Assert.Equal("Legal Name", db.Client.LegalName)
         Finally
             RemoveClient(sShort)
         End Try
@@ -183,6 +246,49 @@ Public Class SettingsTests
             Assert.Equal("New", Main.gSpeakerInfo.Speaker.Last)
         Finally
             RemoveSpeaker(sShort)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Speaker Information Maintenance's New opens the speaker editor, whose Copy From Speaker
+    ''' takes a short name through its prompt and copies that speaker's firm; the new speaker is stored.
+    ''' </summary>
+    <Fact>
+    Public Sub SpeakerInformationMaintenanceAddsASpeakerCopiedFromAnother()
+        Dim sFrom As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        IO.File.AppendAllText(Main.gProduct.FileSpeaker, sFrom & "|Mr.|A||From|False|False|False|Firm LLC|||||" & Environment.NewLine)
+        ReloadSpeakers()
+        Try
+            JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Speaker Information Maintenance",
+                Sub(f)
+                    If TypeOf f Is SpeakerInformationMaintenance Then
+                        f.BeginInvoke(New Action(Sub()
+                                                     ClickTool(CType(f, SpeakerInformationMaintenance).UltraToolbarsManager, "New")
+                                                     f.Close()
+                                                 End Sub))
+                    ElseIf TypeOf f Is AdditionalSpeakerInformation Then
+                        Dim frm = CType(f, AdditionalSpeakerInformation)
+                        f.BeginInvoke(New Action(Sub()
+                                                     ClickTool(frm.UltraToolbarsManager, "Copy From Speaker")
+                                                     frm.txtShortName.Text = sShort
+                                                     frm.txtLast.Text = "New"
+                                                     frm.btnOK.PerformClick()
+                                                 End Sub))
+                    ElseIf TypeOf f Is PromptShortName Then
+                        CType(f, PromptShortName).txtPrompt.Text = sFrom
+                        CType(f, PromptShortName).btnAdd.PerformClick()
+                    Else
+                        JobManagerSupport.PressButton(f, "Yes")
+                    End If
+                End Sub))
+            ReloadSpeakers()
+            Assert.True(Main.gSpeakerInfo.Find(sShort))
+            Assert.Equal("New", Main.gSpeakerInfo.Speaker.Last)
+            Assert.Equal("Firm LLC", Main.gSpeakerInfo.Speaker.JudiciaryFirm)
+        Finally
+            RemoveSpeaker(sShort)
+            RemoveSpeaker(sFrom)
         End Try
     End Sub
 
