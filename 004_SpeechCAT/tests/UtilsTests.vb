@@ -186,4 +186,33 @@ Public Class UtilsTests
         End Sub
     End Class
 
+    ''' <summary>
+    ''' A realtime rules folder exported (Custom Rule Folders' Export) comes back whole from its
+    ''' zip when imported, through the maker's zip program beside the program.
+    ''' </summary>
+    <Fact>
+    Public Sub RealtimeRulesExportedComeBackWhenImported()
+        If Main.gProduct Is Nothing Then Main.CreateGlobals(True, False, False, False, False, False)
+        Dim sName As String = "RulesTest" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim sRules As String = Main.gProduct.PathHardCodedData & "Rules\" & sName
+        Dim sDestination As String = Path.Combine(Path.GetTempPath(), "RulesExport" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(sRules)
+        IO.Directory.CreateDirectory(sDestination)
+        IO.File.WriteAllText(sRules & "\Phrases.txt", "judge" & vbTab & "Judge" & vbCrLf)
+        Try
+            Dim oZip As New Zip(0)
+            Using frm As New Form
+                Utils.ExportRealtimeRules(frm, sRules, oZip, sDestination)
+            End Using
+            ' The zip is built on a thread of its own, whose end the program hears of as WM_ZIP_DONE.
+            CType(GetType(Zip).GetField("mThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(oZip), Threading.Thread).Join()
+            IO.Directory.Delete(sRules, True)
+            ' The program names the zip as Windows does; its rules folder is taken from that name.
+            Utils.ImportRealtimeRules(Path.Combine(sDestination, sName & ".zip").Replace("/", "\"))
+            Assert.Equal("judge" & vbTab & "Judge" & vbCrLf, IO.File.ReadAllText(sRules & "\Phrases.txt"))
+        Finally
+            If IO.Directory.Exists(sRules) Then IO.Directory.Delete(sRules, True)
+        End Try
+    End Sub
+
 End Class
