@@ -60,8 +60,8 @@ Public Class AudioTests
 
     ''' <summary>
     ''' The media controller of an editor on a job with two WAV tracks: each track gets its
-    ''' channel, and step, position, play, pause and speed act on the players; the speed is kept in
-    ''' the job when it closes.
+    ''' channel and its length from the file, and step, position, play, pause and speed act on the
+    ''' players; the speed is kept in the job when it closes.
     ''' </summary>
     <Fact>
     Public Sub MediaControllerPlaysAJobsWaveFiles()
@@ -81,6 +81,7 @@ Public Class AudioTests
                         Threading.Thread.Sleep(20)
                     Loop
                     Assert.True(CBool(initialized.GetValue(mc)))
+                    Assert.Equal(3.0, mc.TotalSeconds, 3)
                     mc.StepValue = 2
                     mc.StepForward()
                     Assert.Equal(2.0, mc.Position, 3)
@@ -106,28 +107,38 @@ Public Class AudioTests
     End Sub
 
     ''' <summary>
-    ''' Wave Repair (from Show Files) lists the job's tracks to rebuild by their names.
+    ''' Wave Repair from Show Files in the Job Manager lists the job's tracks by their names; Rebuild
+    ''' of a track starts the maker's wave utility, which isn't here, so the start fails into the
+    ''' program's log and nothing is there to keep.
     ''' </summary>
     <Fact>
-    Public Sub WaveRepairListsTheJobsTracks()
-        Audio.EnsureGlobals()
-        Dim sJob As String = Audio.WriteJobWithWaves(Support.NewFolder())
+    Public Sub WaveRepairListsTracksAndRebuildNeedsTheWaveUtility()
         Dim asFaults As New List(Of String)
         Dim asNames As New List(Of String)
-        Audio.Capture(asFaults,
-            Sub()
-                Using frm As New WaveRepair(sJob)
-                    frm.Show()
-                    Application.DoEvents()
-                    For Each o As Object In frm.cboTrack.Items
-                        asNames.Add(frm.cboTrack.GetItemText(o))
-                    Next
-                    frm.Close()
-                End Using
-            End Sub)
+        Dim fRepairing, fKeep As Boolean
+        Dim run As JobRun = TranscriptJobs.RunTool("Show Files", Nothing,
+            Function(f)
+                If TypeOf f Is ShowFiles Then
+                    Dim tools As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = CType(f, ShowFiles).UltraToolbarsManager
+                    If Not fRepairing Then f.BeginInvoke(New Action(Sub() GetType(ShowFiles).GetMethod("UltraToolbarsManager_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f,
+                        {tools, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(tools.Tools("Repair Wave File"))})))
+                    fRepairing = True
+                    Return asNames.Count > 0
+                End If
+                Dim frm As WaveRepair = TryCast(f, WaveRepair)
+                If frm Is Nothing Then Return True
+                asNames.AddRange(frm.cboTrack.Items.Cast(Of Object).Select(Function(o) frm.cboTrack.GetItemText(o)))
+                frm.cboTrack.SelectedIndex = 1
+                Audio.Capture(asFaults, Sub() frm.btnRebuild.PerformClick())
+                fKeep = frm.btnKeep.Enabled
+                Return True
+            End Function, Audio.WriteJobWithWaves(Support.NewFolder()))
 
+        Assert.True(run.Forms.Contains("WaveRepair"), run.Describe)
         Assert.Equal({"Voice", "Judge"}, asNames)
-        Assert.Empty(asFaults)
+        Assert.Equal(1, asFaults.Count)
+        Assert.StartsWith("WaveRepair.btnRebuild_Click", asFaults(0))
+        Assert.False(fKeep)
     End Sub
 
     ''' <summary>
@@ -166,6 +177,46 @@ Public Class AudioTests
             Main.gOptions.KeypadType = sOldType
             Main.gOptions.KeypadCommPort = iOldPort
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Key Pad from the Job Manager on the selected job: a key raises the command set for it in
+    ''' the global keys (Play), a Use Text key adds its text as a note, and once Local is ticked the
+    ''' keys are the job's own, read past a speaker key (Rewind).
+    ''' </summary>
+    <Fact>
+    Public Sub KeyPadFromTheJobManagerMapsKeysToCommands()
+        Dim asOld() As String = {Nothing, Nothing}
+        Dim asSeen As New List(Of String)
+        Dim run As JobRun = TranscriptJobs.RunTool("Key Pad",
+            Sub(sJob, mgr)
+                asOld = {Main.gOptions.KeyPadCommand(1), Main.gOptions.KeyPadText(2)}
+                Main.gOptions.KeyPadCommand(1) = "Play"
+                Main.gOptions.KeyPadCommand(2) = "Use Text"
+                Main.gOptions.KeyPadText(2) = "Counsel approaches"
+                Dim oJob As New Job(sJob)
+                oJob.LocalKeyPadCommand(0) = "Speaker 1"
+                oJob.LocalKeyPadCommand(1) = "Rewind"
+            End Sub,
+            Function(f)
+                Dim pad As KeyPadNumlock = TryCast(f, KeyPadNumlock)
+                If pad Is Nothing Then Return True
+                asSeen.Add(pad.Text)
+                AddHandler pad.KeyPadRequest, Sub(kpr) asSeen.Add(kpr.ToString)
+                AddHandler pad.AddNote, Sub(s) asSeen.Add(s)
+                pad.KeyPressed("1")
+                pad.KeyPressed("2")
+                CType(f.Controls.Find("LocalKeypadCheckbox", True)(0), CheckBox).Checked = True
+                asSeen.Add(pad.Text)
+                pad.KeyPressed("1")
+                Return True
+            End Function)
+        Main.gOptions.KeyPadCommand(1) = asOld(0)
+        Main.gOptions.KeyPadText(2) = asOld(1)
+
+        Assert.True(run.Forms.FirstOrDefault = "KeyPadNumlock", run.Describe)
+        Assert.Equal({"Numeric Key Pad - Global", "PLAY", "Counsel approaches", "Numeric Key Pad - Local", "REWIND"}, asSeen)
+        Assert.True(New Job(run.File).UsesLocalKeyPad)
     End Sub
 
     ''' <summary>
