@@ -220,6 +220,119 @@ Public Class AudioTests
     End Sub
 
     ''' <summary>
+    ''' Key Pad in the editor that Scope opens shows the inspector on the job; with the
+    ''' Genovation keypad on port 9 (a pseudo-terminal here) connected, the code it sends for key 1
+    ''' becomes that key's command, which the editor carries out (New Job marks a new job begun).
+    ''' </summary>
+    <Fact>
+    Public Sub KeyPadInAnEditorReadsTheSerialKeypad()
+        Dim old() As Object = Nothing
+        Dim insp As KeyPadInspector = Nothing
+        Dim iDone As Integer
+        Using dev As New SerialDevice(9)
+            iDone = Audio.RunEditor(
+                Sub()
+                    old = {Main.gOptions.KeypadType, Main.gOptions.KeypadCommPort, Main.gOptions.KeyPadCommand(2)}
+                    Main.gOptions.KeypadType = "Genovation Model 633"
+                    Main.gOptions.KeypadCommPort = 9
+                    Main.gOptions.KeyPadCommand(2) = "New Job"
+                End Sub,
+                Function(ed) Audio.ClickTool(ed, "Key Pad"),
+                Function(ed)
+                    insp = Application.OpenForms.OfType(Of KeyPadInspector).FirstOrDefault
+                    If insp IsNot Nothing Then insp.Status.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "Connect").PerformClick()
+                    Return insp IsNot Nothing
+                End Function,
+                Function(ed) insp.IsConnected AndAlso dev.Send(AscW("P"), AscW("P")),
+                Function(ed) ed.txtWords.Text.Contains("New Job Begins: "))
+        End Using
+        Main.gOptions.KeypadType = CStr(old(0))
+        Main.gOptions.KeypadCommPort = CInt(old(1))
+        Main.gOptions.KeyPadCommand(2) = CStr(old(2))
+
+        Assert.Equal(4, iDone)
+    End Sub
+
+    ''' <summary>
+    ''' Foot Pedal Setup in an editor turns the pedal on (the HDP-2 on port 8, a pseudo-terminal
+    ''' here): while it is open a press only lights its pedal there; after OK the press is the
+    ''' action set for it (Question), which the editor shows.
+    ''' </summary>
+    <Fact>
+    Public Sub FootPedalSetupInAnEditorReadsTheSerialPedal()
+        Dim src As Options.FootPedalOptionSrc = Options.FootPedalOptionSrc.FromMediaController
+        Dim old() As Object = Nothing
+        Dim setup As FootpedalSetup = Nothing
+        Dim iDone As Integer
+        Using dev As New SerialDevice(8)
+            iDone = Audio.RunEditor(
+                Sub()
+                    old = {Main.gOptions.FootPedalType, Main.gOptions.FootPedalCommPort, Main.gOptions.Down1(src)}
+                    Main.gOptions.FootPedalType = "HDP-2"
+                    Main.gOptions.FootPedalCommPort = 8
+                    Main.gOptions.Down1(src) = "Question"
+                End Sub,
+                Function(ed) Audio.ClickTool(ed, "Foot Pedal Setup"),
+                Function(ed)
+                    setup = Application.OpenForms.OfType(Of FootpedalSetup).FirstOrDefault
+                    Return setup IsNot Nothing AndAlso Main.gFootPedal.Enabled AndAlso dev.Send(129, 0, 0, 0, 0)
+                End Function,
+                Function(ed) setup.Status.Panels("Msg").Text.EndsWith("Pedal: 1, Down.") AndAlso ed.Status.Panels("Msg").Text <> "Question",
+                Function(ed)
+                    setup.btnOk.PerformClick()
+                    Return Main.gFootPedal.Enabled AndAlso dev.Send(129, 0, 0, 0, 0)
+                End Function,
+                Function(ed) ed.Status.Panels("Msg").Text = "Question")
+        End Using
+        Main.gOptions.FootPedalType = CStr(old(0))
+        Main.gOptions.FootPedalCommPort = CInt(old(1))
+        Main.gOptions.Down1(src) = CStr(old(2))
+
+        Assert.Equal(5, iDone)
+    End Sub
+
+    ''' <summary>
+    ''' Move Audio from the Job Manager's Defaults: a new audio folder chosen there, and the move
+    ''' asked for, takes each job's tracks into the new folder's Audio folder, and the job follows.
+    ''' </summary>
+    <Fact>
+    Public Sub MoveAudioFollowsANewAudioFolder()
+        Dim sJobs As String = Support.NewFolder()
+        Dim sJob As String = Audio.WriteJobWithWaves(sJobs)
+        Dim sNew As String = Support.NewFolder() & "/"
+        Dim run As JobRun
+        Try
+            run = TranscriptJobs.RunTool("Defaults",
+                Sub(s, mgr)
+                    ' The job folders are the test's: its job alone, no history or courtroom jobs.
+                    TranscriptJobs.SetField(Main.gProduct, "msJob", sJobs & "/")
+                    TranscriptJobs.SetField(Main.gProduct, "msHistory", sJobs & "/none/")
+                    TranscriptJobs.SetField(Main.gProduct, "msCourtroom", sJobs & "/none/")
+                End Sub,
+                Function(f)
+                    If TypeOf f Is ApplicationOptions Then
+                        CType(f.Controls.Find("chkUseStandardAudioPath", True)(0), CheckBox).Checked = False
+                        f.Controls.Find("txtNewAudioPath", True)(0).Text = sNew
+                        CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                    ElseIf f.Text = "Move Audio" Then
+                        JobManagerSupport.PressButton(f, "Yes")
+                    End If
+                    Return True
+                End Function, sJob)
+        Finally
+            Main.gOptions.UseStandardAudioPath = True
+            Main.gOptions.NewAudioPath = ""
+            Main.gProduct.SetAudioAndAcquirePaths()
+        End Try
+
+        Assert.True(run.Forms.Contains("MoveAudio"), run.Describe)
+        Dim oJob As New Job(sJob)
+        Assert.True(JobManagerSupport.SameFile(sNew & "Audio/Voice.wav", oJob.WaveFile(0)), oJob.WaveFile(0))
+        Assert.True(IO.File.Exists(oJob.WaveFile(1)))
+        Assert.False(IO.File.Exists(Path.Combine(sJobs, "Judge.wav")))
+    End Sub
+
+    ''' <summary>
     ''' A WAV header is read past other chunks (an odd-sized one padded), and Crop cuts whole
     ''' sample frames from the start to the end asked, or to the last whole second when no end is
     ''' given; a file that isn't WAV isn't cropped.
@@ -377,6 +490,39 @@ Public Class AudioTests
 End Class
 
 ''' <summary>
+''' A serial device on a pseudo-terminal that socat makes: port n of the comm control (COMn) is its
+''' other end, where what the test sends arrives.
+''' </summary>
+Friend Class SerialDevice
+    Implements IDisposable
+    Private ReadOnly mSocat As Process
+    Private ReadOnly miPort As Integer
+
+    Public Sub New(ByVal iPort As Integer)
+        Dim sLink As String = Path.Combine(Support.NewFolder(), "tty")
+        mSocat = Process.Start(New ProcessStartInfo("socat", "-u STDIN PTY,raw,echo=0,link=" & sLink) With {.UseShellExecute = False, .RedirectStandardInput = True})
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Do Until IO.File.Exists(sLink) OrElse watch.Elapsed.TotalSeconds > 5
+            Threading.Thread.Sleep(20)
+        Loop
+        miPort = iPort
+        Environment.SetEnvironmentVariable("COM" & iPort, sLink)
+    End Sub
+
+    Public Function Send(ByVal ParamArray ab() As Byte) As Boolean
+        mSocat.StandardInput.BaseStream.Write(ab, 0, ab.Length)
+        mSocat.StandardInput.BaseStream.Flush()
+        Return True
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("COM" & miPort, Nothing)
+        If Not mSocat.HasExited Then mSocat.Kill()
+        mSocat.Dispose()
+    End Sub
+End Class
+
+''' <summary>
 ''' A foot pedal whose presses the test makes.
 ''' </summary>
 Friend Class TestPedal
@@ -510,11 +656,46 @@ Friend Module Audio
     End Function
 
     ''' <summary>
+    ''' Runs Scope (without the speech engine) on a new job selected in the Job Manager, and hands
+    ''' the editor to each step in turn on the timer until the step says it is done; the windows the
+    ''' steps open stay open meanwhile. Returns how many steps were done.
+    ''' </summary>
+    Public Function RunEditor(ByVal prepare As Action, ByVal ParamArray steps() As Func(Of JobEditor, Boolean)) As Integer
+        Dim iStep As Integer
+        Dim fOld As Boolean
+        RunJobMgr("Scope",
+            Function()
+                Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
+                If ed Is Nothing OrElse Not ed.Visible Then Return False
+                TranscriptJobs.Activate(ed)
+                If steps(iStep)(ed) Then iStep += 1
+                Return iStep = steps.Length
+            End Function,
+            Sub(mgr)
+                fOld = Main.gOptions.NeverLoadSpeechEngineWhenScoping
+                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
+                JobManagerSupport.SelectJob(mgr, JobManagerSupport.MakeJob("Audio").File)
+                prepare()
+            End Sub)
+        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fOld
+        Return iStep
+    End Function
+
+    ''' <summary>The tool clicked through the editor's own toolbar handler, once the editor is ready for it.</summary>
+    Public Function ClickTool(ByVal ed As JobEditor, ByVal sKey As String) As Boolean
+        If Not CBool(GetType(JobEditor).GetField("mfReadyForEditing", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ed)) Then Return False
+        GetType(JobEditor).GetMethod("UltraToolbarsManager_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ed,
+            {ed.UltraToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(ed.UltraToolbarsManager.Tools(sKey))})
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Starts the program behind the licence gate as SpeechCAT Pro, clicks the tool in the Job
-    ''' Manager, and closes every window once fDone says the job was seen (or after 30 seconds).
+    ''' Manager (after prepare), and closes every window once fDone says the job was seen (or after 30
+    ''' seconds).
     ''' Returns the faults logged from the click on.
     ''' </summary>
-    Public Function RunJobMgr(ByVal sTool As String, ByVal fDone As Func(Of Boolean)) As List(Of String)
+    Public Function RunJobMgr(ByVal sTool As String, ByVal fDone As Func(Of Boolean), Optional ByVal prepare As Action(Of JobMgr) = Nothing) As List(Of String)
         Dim asFaults As New List(Of String)
         Dim fClicked, fSeen As Boolean
         Dim productLog As LoggerWithDependencies = Nothing
@@ -533,6 +714,7 @@ Friend Module Audio
                 End If
                 If Not fClicked AndAlso frm IsNot Nothing AndAlso frm.Visible Then
                     fClicked = True
+                    If prepare IsNot Nothing Then prepare(frm)
                     productLog = Main.gLogger
                     Main.gLogger = New FaultLog(asFaults)
                     Dim click As MethodInfo = GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.NonPublic Or BindingFlags.Instance)

@@ -259,7 +259,16 @@ namespace Infragistics.Win.UltraWinGrid
         internal BandsCollection(UltraGridLayout layout) { this.layout = layout; }
 
         public int Count => bands.Count;
-        public UltraGridBand this[int index] => bands[index];
+
+        /// <summary>Band 0 is there before any data is bound, as the grid always has its root band.</summary>
+        public UltraGridBand this[int index]
+        {
+            get
+            {
+                if (index == 0 && bands.Count == 0) Add(new UltraGridBand("", -1));
+                return bands[index];
+            }
+        }
         public UltraGridBand this[string key] => bands.First(b => string.Equals(b.Key, key, StringComparison.OrdinalIgnoreCase));
 
         internal void Add(UltraGridBand band)
