@@ -271,6 +271,36 @@ Public Class OutputJobTests
         Directory.Delete(mFolder, True)
     End Sub
 
+    ''' <summary>
+    ''' The job as the Job Manager names it (the settings cache keeps each spelling of a path apart).
+    ''' </summary>
+    Private Function SelectedJob() As Job
+        Dim sFile As String = Nothing
+        Utils.GetSelectedValue(mFrm.grdFiles, "File", sFile, 0)
+        Return New Job(sFile)
+    End Function
+
+    ''' <summary>
+    ''' Present from the Job Manager, after its media controller prompt: the transcript put into the
+    ''' style's layout in Word's present file, and the job presented.
+    ''' </summary>
+    <Fact>
+    Public Sub PresentWritesThePresentFile()
+        Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
+        oStyle.Layout = Path.Combine(mFolder, "layout.rtf")
+        IO.File.WriteAllText(oStyle.Layout, "{\rtf1\ansi Caption\par}")
+        mJob.Presented = False
+        mJob.PresentFile = ""
+        Assert.True(SelectJob(mFrm, mJob.File))
+        NoFault(Click(mFrm, "Present", Press("OK")))
+        Dim oJob As Job = SelectedJob()
+        Assert.True(oJob.Presented)
+        Dim sPresented As String = IO.File.ReadAllText(oJob.PresentFile)
+        Utils.SafeDelete(oJob.PresentFile)
+        Assert.Contains("Caption", sPresented)
+        Assert.Contains("The witness was sworn.", sPresented)
+    End Sub
+
     ''' <summary>The words of each minute of the job's word list, as the engine counts them.</summary>
     <Fact>
     Public Sub AnalysisShowsTheWordsOfEachMinute()
@@ -302,11 +332,7 @@ Public Class OutputJobTests
         NoFault(Click(mFrm, "Export",
             Sub(f)
                 If TypeOf f Is LinksExport Then
-                    Dim lbl As LinkLabel = AllControls(f).OfType(Of LinkLabel).First(Function(l) l.Text.StartsWith("Create Client Media"))
-                    f.BeginInvoke(Sub()
-                                      GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lbl, {New LinkLabelLinkClickedEventArgs(lbl.Links(0))})
-                                      f.Close()
-                                  End Sub)
+                    FollowLink(f, "Create Client Media")
                 ElseIf TypeOf f Is ClientMediaCreator Then
                     Dim frm As ClientMediaCreator = CType(f, ClientMediaCreator)
                     sDefault = frm.txtDestination.Text
@@ -391,6 +417,48 @@ Public Class OutputJobTests
         End Try
     End Sub
 
+    ''' <summary>The choice of a links window that starts with that text, clicked; the window closed after.</summary>
+    Private Sub FollowLink(ByVal f As Form, ByVal sChoice As String)
+        Dim lbl As LinkLabel = AllControls(f).OfType(Of LinkLabel).First(Function(l) l.Text.StartsWith(sChoice))
+        f.BeginInvoke(Sub()
+                          GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lbl, {New LinkLabelLinkClickedEventArgs(lbl.Links(0))})
+                          f.Close()
+                      End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Media Controller Audio Browse: a WAV file chosen in the file dialog plays in the media controller.
+    ''' </summary>
+    <Fact>
+    Public Sub AudioBrowseOpensAChosenWaveInTheMediaController()
+        Dim sWave As String = Path.Combine(mFolder, "witness.wav")
+        Audio.WriteWave(sWave, 8000, 1, 2, False)
+        Dim iChannels As Integer = -1
+        Dim sCaption As String = Nothing, sChannel As String = Nothing
+        NoFault(Click(mFrm, "Media Controller Audio Browse",
+            Sub(f)
+                If TypeOf f Is LinksMCAudio Then
+                    FollowLink(f, "Use Audio From File")
+                ElseIf TypeOf f Is OnlyMediaController Then
+                    sCaption = f.Text
+                    iChannels = CType(f, OnlyMediaController).MediaController.ChannelCount
+                    sChannel = f.Controls.Find("lblChannel", True)(0).Text
+                    f.Close()
+                Else
+                    ' The file dialog: the file's path typed into its name box, and Open.
+                    Dim lbl As Label = AllControls(f).OfType(Of Label).FirstOrDefault(Function(l) l.Text = "File name:")
+                    Dim cbo As ComboBox = AllControls(f).OfType(Of ComboBox).FirstOrDefault(Function(c) lbl IsNot Nothing AndAlso Math.Abs(c.Top - lbl.Top) < 10)
+                    If cbo Is Nothing Then sCaption = f.Text : f.Close() : Return
+                    cbo.Text = sWave
+                    AllControls(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                End If
+            End Sub))
+        Assert.Equal("Media Controller", sCaption)
+        ' The voice track's channel, and the file's.
+        Assert.Equal(2, iChannels)
+        Assert.Equal("File 1 (WITNESS.WAV)", sChannel)
+    End Sub
+
     ''' <summary>
     ''' Each indexing job writes the configuration for the outside program (here a script that keeps
     ''' what it is handed) with the present file and the job's own output file, and starts it.
@@ -427,10 +495,7 @@ Public Class OutputJobTests
         Dim items As Dictionary(Of String, String) = New EVDARIA.DocumentConfiguration.DocumentConfigurationHelper().GetConfigurationListFromFile(sReceived).ToDictionary(Function(i) i.Key, Function(i) i.Value)
         Assert.Equal(sOperation, items("OperationType"))
         Assert.Equal(mJob.PresentFile, items("DocumentPath"))
-        ' The job as the Job Manager names it (its settings cache keeps each spelling of a path apart).
-        Dim sFile As String = Nothing
-        Utils.GetSelectedValue(mFrm.grdFiles, "File", sFile, 0)
-        Dim oJob As New Job(sFile)
+        Dim oJob As Job = SelectedJob()
         Dim sOutput As String = If(sOperation = "Indexing", oJob.BookmarkedFile, oJob.CondensedFile)
         Assert.StartsWith(Main.gProduct.PathData, sOutput)
         Assert.Contains(sOutput, items.Values)
