@@ -495,7 +495,7 @@ Partial Public Class JobMgr
                     Utils.SafeCopyFile(CorrespondingVoiceData(oJob.ASWordListFile, oJob.EngineType), CorrespondingVoiceData(oJob.Homework2AWLFile, oJob.EngineType))
 
                     'Has the homework file been copied successfully
-                    If Not HomeworkArchiveCheckText(oJob) Then
+                    If HomeworkArchiveCheckText(oJob) Then
                         mStatus.ErrorMsg("Not all Homework files are present.")
                         ' The voice data path is derived from Homework2AWLFile, so it is deleted
                         ' before that entry is blanked. With the entry empty, the next call tries

@@ -120,6 +120,70 @@ Public Class TranscriptJobTests
         Assert.Equal("swron", sFound)
     End Sub
 
+    ''' <summary>
+    ''' On a job dictated through Open and saved as its window closed: Create Homework Files copies
+    ''' its word list, voice data, transcript and stream; Homework and Open In Scratch Pad open the
+    ''' dictated text in their correction windows.
+    ''' </summary>
+    <Theory>
+    <InlineData("Create Homework Files", Nothing)>
+    <InlineData("Homework", "Homework2")>
+    <InlineData("Open In Scratch Pad", "ScratchPad")>
+    Public Sub VoiceDataJobsOpenTheDictatedJob(ByVal sKey As String, ByVal sForm As String)
+        Dim sJob As String = TranscriptJobs.DictatedJob()
+        Dim sSeen As String = ""
+        Dim run As JobRun = TranscriptJobs.RunTool(sKey, Nothing,
+            Function(f)
+                Dim ed As JobEditor = TryCast(f, JobEditor)
+                If ed Is Nothing Then Return True
+                TranscriptJobs.Activate(f)
+                sSeen = ed.txtWords.Text
+                Return sSeen.Contains("sworn")
+            End Function, sJob)
+
+        Dim oJob As New Job(sJob)
+        If sForm Is Nothing Then
+            Assert.True({oJob.Homework2AWLFile, IO.Path.ChangeExtension(oJob.Homework2AWLFile, ".DRA"), oJob.Homework2RichTextFile, oJob.Homework2StreamFile}.All(Function(s) IO.File.Exists(s)), run.Describe)
+        Else
+            Assert.True(run.Forms.FirstOrDefault = sForm, run.Describe)
+            Assert.Contains("the witness was sworn", sSeen, StringComparison.OrdinalIgnoreCase)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Transcribe on a job with a recorded track: the dialog offers the track's WAV file, and the
+    ''' engine's editor hands it to the engine, which tells that the transcription is complete.
+    ''' </summary>
+    <Fact>
+    Public Sub TranscribeHandsTheTrackToTheEngine()
+        Dim sWave As String = Path.Combine(Support.NewFolder(), "voice.wav")
+        Audio.WriteWave(sWave, 8000, 1, 1, False)
+        Dim sOffered As String = Nothing
+        Dim fDone As Boolean
+        Dim run As JobRun = TranscriptJobs.RunTool("Transcribe",
+            Sub(sJob, mgr)
+                Dim oJob As New Job(sJob)
+                oJob.WaveFileCount = 1
+                oJob(0) = sWave
+                oJob.TrackName(0) = "Voice"
+            End Sub,
+            Function(f)
+                If TypeOf f Is Transcribe Then
+                    sOffered = CType(f, Transcribe).WaveFile
+                    f.DialogResult = DialogResult.OK
+                ElseIf TypeOf f Is JobEditor Then
+                    TranscriptJobs.Activate(f)
+                    Return fDone
+                Else
+                    fDone = fDone OrElse f.Text = "TranscriptionComplete"
+                End If
+                Return True
+            End Function)
+
+        Assert.Equal(sWave, sOffered)
+        Assert.True(fDone, run.Describe)
+    End Sub
+
     <Theory>
     <InlineData("Scratch Pad", "ScratchPad")>
     <InlineData("Merge Transcripts", "MergeTranscripts")>
@@ -176,7 +240,7 @@ Friend Module TranscriptJobs
                                     GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr, New Object() {sKey})
                                 End If
                             Finally
-                                run.Trace.Add("tool done " & watch.ElapsedMilliseconds)
+                                run.Trace.Add("tool done " & watch.ElapsedMilliseconds & " " & mgr.Status.Panels(0).Text)
                                 iState = 2
                             End Try
                         End Sub))
@@ -213,6 +277,26 @@ Friend Module TranscriptJobs
         Return run
     End Function
 
+    ''' <summary>A job dictated through Open, its text given to the engine, and saved as the dictation window closes.</summary>
+    Public Function DictatedJob() As String
+        Dim sText As String = Path.Combine(Support.NewFolder(), "words.txt")
+        IO.File.WriteAllText(sText, "the witness was sworn" & vbCrLf)
+        Dim iTracks As Integer
+        Dim run As JobRun = RunTool("Open",
+            Sub(sJob, mgr)
+                SetField(mgr, "msTranscribeFile", sText)
+                iTracks = New GarrozoBase().TrackCount
+                Dim g As New GarrozoBase With {.TrackCount = 1}
+            End Sub,
+            Function(f)
+                If Not TypeOf f Is Dictation Then Return True
+                Activate(f)
+                Return CType(f, JobEditor).txtWords.Text.Contains("sworn")
+            End Function)
+        Dim g2 As New GarrozoBase With {.TrackCount = iTracks}
+        Return run.File
+    End Function
+
     ''' <summary>The activation a window manager gives a window shown on a desktop (Xvfb has none).</summary>
     Public Sub Activate(ByVal f As Form)
         If Form.ActiveForm IsNot f Then GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {EventArgs.Empty})
@@ -239,9 +323,11 @@ Friend Module TranscriptJobs
             oJob = New Job(sJob)
         Else
             oJob = New Job(False)
-            oJob.CaseFile = Main.gOptions.LastCaseFile
+            ' A case, as the New Job dialog asks for one.
+            oJob.CaseFile = If(Main.gOptions.LastCaseFile <> "", Main.gOptions.LastCaseFile, Main.gProduct.PathCase & "TranscriptTests.case")
             oJob.DisplaySetFile = DisplaySet.GetValidDisplaySetFile(Main.gOptions.LastDisplaySetFile)
             oJob.TagFile = Utils.UniqueNewFileName(Main.gProduct.PathNotes, "tag", Nothing, "", "", "")
+            oJob.EngineType = CType(Main.gOptions.EngineDefault, DisplayedJob.jEngineType)
             oJob.Status = Product.StatusNew
         End If
         GetType(FileMgr).GetMethod("AddFile", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr, New Object() {oJob.File})

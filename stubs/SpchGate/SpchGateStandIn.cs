@@ -367,10 +367,32 @@ namespace SpchGateLib
             return other.Read(sFileName) ? other.Histogram(ref plMinuteArray) : asrc.asrc_NotFound;
         }
 
-        /// <summary>One line an utterance, its words as time, a space and the word, tab-separated.</summary>
+        /// <summary>Written first in a saved session.</summary>
+        private const string SessionHeader = "SpchGate session";
+
+        /// <summary>
+        /// The session as the program reads a word list (AWL): a header line, then five lines a
+        /// word (text with spaces as &lt;s&gt;, tag, time, correction flag, utterance number), with a
+        /// space of its own between words but for ViaVoice. Beside it goes the voice data that the
+        /// engine type names (.DRA, .VPS, .MSS), which holds the utterances' audio with a real
+        /// engine and their times here, one line an utterance.
+        /// </summary>
         public asrc SaveSession(int lFlags, string sFileName)
         {
-            File.WriteAllLines(sFileName, mUtterances.Select(u => string.Join("\t", u.Select(w => w.lTime + " " + w.sWord))));
+            List<string> lines = new List<string> { SessionHeader };
+            for (int u = 0; u < mUtterances.Count; u++)
+                foreach (text_t w in mUtterances[u])
+                {
+                    // Dragon's list holds the spaces between words; the program spaces ViaVoice's itself.
+                    if (lines.Count > 1 && w.fPeriod == 0 && EngineType != eEngineType.EngineType_IBMViaVoice)
+                        lines.AddRange(new[] { "<s>", "0", w.lTime.ToString(), "0", (u + 1).ToString() });
+                    lines.AddRange(new[] { w.sWord.Replace(" ", "<s>"), "0", w.lTime.ToString(), "0", (u + 1).ToString() });
+                }
+            File.WriteAllLines(sFileName, lines);
+            string extension = EngineType == eEngineType.EngineType_DragonNaturallySpeaking ? ".DRA"
+                : EngineType == eEngineType.EngineType_IBMViaVoice ? ".VPS" : EngineType == eEngineType.EngineType_SAPI ? ".MSS" : null;
+            if (extension != null)
+                File.WriteAllLines(Path.ChangeExtension(sFileName, extension), mUtterances.Select(u => string.Join("\t", u.Select(w => w.lTime.ToString()))));
             mSessionModified = false;
             if (On(event_t.EVENT_SAVE_SESSION_SUCCESS)) SaveSessionSuccess?.Invoke();
             return asrc.asrc_SUCCESS;
@@ -395,21 +417,21 @@ namespace SpchGateLib
         private bool Read(string sFileName)
         {
             List<List<text_t>> utterances = new List<List<text_t>>();
-            foreach (string line in File.ReadAllLines(sFileName))
+            string[] lines = File.ReadAllLines(sFileName);
+            if (lines.Length == 0 || lines[0] != SessionHeader || (lines.Length - 1) % 5 != 0) return false;
+            string last = null;
+            for (int i = 1; i < lines.Length; i += 5)
             {
-                List<text_t> words = new List<text_t>();
-                foreach (string item in line.Split(new[] { '\t' }, StringSplitOptions.RemoveEmptyEntries))
-                {
-                    int space = item.IndexOf(' ');
-                    int time;
-                    if (space < 1 || !int.TryParse(item.Substring(0, space), out time)) return false;
-                    string word = item.Substring(space + 1);
-                    words.Add(new text_t { lTime = time, sWord = word, fPeriod = (short)(word == "." ? -1 : 0) });
-                }
-                if (words.Count > 0) utterances.Add(words);
+                int time;
+                if (!int.TryParse(lines[i + 2], out time)) return false;
+                if (lines[i + 4] != last) utterances.Add(new List<text_t>());
+                last = lines[i + 4];
+                string word = lines[i].Replace("<s>", " ");
+                if (word.Trim().Length == 0) continue;
+                utterances[utterances.Count - 1].Add(new text_t { lTime = time, sWord = word, fPeriod = (short)(word == "." ? -1 : 0) });
             }
             mUtterances.Clear();
-            mUtterances.AddRange(utterances);
+            mUtterances.AddRange(utterances.Where(u => u.Count > 0));
             mNextTime = mUtterances.Count == 0 ? 0 : mUtterances.Last().Last().lTime + WordMs;
             mSessionModified = false;
             return true;
