@@ -100,7 +100,7 @@ Partial Public Class JobEditor
     Protected mhWndVal As Integer     ' used by SendMessage
 
     ' Combine last two words
-    Protected msLastToken As String
+    Protected msLastToken As String = ""
     Protected miLastSelStart As Integer
 
     Protected mTextBriefForms As New BriefForms(BriefForm.BriefFormType.BriefPlainText) ' copy of the briefforms, unique per job
@@ -262,8 +262,8 @@ Partial Public Class JobEditor
     ''' mWordSwaps and mConflicts share the WordSwaps type but are separate fields, so either can be
     ''' replaced without affecting the other.
     ''' </summary>
-    Protected mWordSwaps As WordSwaps                      ' the main case-sensitive library of word swaps
-    Protected mConflicts As WordSwaps                      ' the main conflict library for word swaps
+    Protected mWordSwaps As New WordSwaps("Word Swap")    ' the main case-sensitive library of word swaps
+    Protected mConflicts As New WordSwaps("Conflicts")    ' the main conflict library for word swaps
     Private miLastLineNumber As Integer             ' last line where keydown was pressed
     ''' <summary>
     ''' KeyList is a non-generic Queue. Its items come back as Object and must be cast to their real

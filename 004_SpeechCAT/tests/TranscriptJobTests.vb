@@ -184,6 +184,68 @@ Public Class TranscriptJobTests
         Assert.True(fDone, run.Describe)
     End Sub
 
+    ''' <summary>
+    ''' The editing rules of the editor: a brief form typed with Brief Forms on is expanded at the
+    ''' space after it, Word Swap exchanges the word at the caret for the next of its list, and
+    ''' Replace All in the Find and Replace window replaces each match. The brief form and the swap
+    ''' list are added to the program's lists for the run and taken out after.
+    ''' </summary>
+    <Fact>
+    Public Sub EditorExpandsBriefFormsSwapsWordsAndReplaces()
+        Dim fWas As Boolean
+        Dim sTyped As String = Nothing, sSwapped As String = Nothing, sReplaced As String = Nothing
+        Dim run As JobRun = TranscriptJobs.RunTool("Scope",
+            Sub(sJob, mgr)
+                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
+                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
+                Dim forms As New BriefForms(BriefForm.BriefFormType.BriefBoth)
+                forms.Add("zpt", False, "patient", False)
+                forms.Persist()
+                Dim swaps As New WordSwaps("Word Swap")
+                swaps.Add({"thare", "thear"})
+                swaps.Persist()
+            End Sub,
+            Function(f)
+                Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
+                If TypeOf f Is FindReplace Then
+                    Dim fr As FindReplace = CType(f, FindReplace)
+                    If sReplaced IsNot Nothing Then Return True
+                    fr.cboFindWhat.Text = "patient"
+                    fr.cboReplaceWith.Text = "witness"
+                    fr.BeginInvoke(New Action(Sub() fr.btnReplaceAll.PerformClick()))
+                    sReplaced = ""
+                    Return False
+                ElseIf f IsNot ed Then
+                    JobManagerSupport.PressButton(f, "No")
+                    Return False
+                ElseIf sTyped Is Nothing Then
+                    TranscriptJobs.Activate(f)
+                    CType(ed.UltraToolbarsManager.Tools("Brief Forms"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True
+                    For Each k As Keys In {Keys.Z, Keys.P, Keys.T, Keys.Space, Keys.T, Keys.H, Keys.A, Keys.R, Keys.E, Keys.Space}
+                        ed.KeyStroke(New KeyEventArgs(k))
+                    Next
+                    sTyped = ed.txtWords.Text
+                    ed.txtWords.Select(sTyped.IndexOf("thare") + 2, 0)
+                    TranscriptJobs.ClickTool(ed, "Word Swap")
+                    sSwapped = ed.txtWords.Text
+                    TranscriptJobs.ClickTool(ed, "Replace")
+                ElseIf sReplaced = "" Then
+                    If ed.txtWords.Text.Contains("witness") Then sReplaced = ed.txtWords.Text
+                End If
+                Return sReplaced IsNot Nothing AndAlso sReplaced <> ""
+            End Function)
+        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
+        Dim forms2 As New BriefForms(BriefForm.BriefFormType.BriefBoth)
+        forms2.Delete("zpt")
+        forms2.Persist()
+        Dim swaps2 As New WordSwaps("Word Swap")
+        If swaps2.Find("thare", True) Then swaps2.Delete(swaps2.DataSource(swaps2.Row).ManagerIndex) : swaps2.Persist()
+
+        Assert.True(sTyped IsNot Nothing AndAlso sTyped.StartsWith("patient thare"), run.Describe & " / " & sTyped)
+        Assert.StartsWith("patient thear", sSwapped)
+        Assert.StartsWith("witness thear", sReplaced)
+    End Sub
+
     <Theory>
     <InlineData("Scratch Pad", "ScratchPad")>
     <InlineData("Merge Transcripts", "MergeTranscripts")>
