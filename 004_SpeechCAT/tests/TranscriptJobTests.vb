@@ -246,6 +246,104 @@ Public Class TranscriptJobTests
         Assert.StartsWith("witness thear", sReplaced)
     End Sub
 
+    ''' <summary>
+    ''' View Notes and Record hand the job to programs outside this one: the job's notes file to the
+    ''' system's text editor (which Mono's shell-open refuses here, as the file isn't a program), and
+    ''' the job to the recorder, Garrozo.exe in the program's Garrozo folder, which isn't on this
+    ''' machine, so its start fails and is logged.
+    ''' </summary>
+    <Theory>
+    <InlineData("View Notes")>
+    <InlineData("Record")>
+    Public Sub ToolsHandTheJobToOutsidePrograms(ByVal sKey As String)
+        Dim sLog As String = Path.Combine(Support.NewFolder(), "run.log")
+        Dim programLog As LoggerWithDependencies = Nothing
+        Dim run As JobRun = TranscriptJobs.RunTool(sKey,
+            Sub(sJob, mgr)
+                IO.File.WriteAllText(New Job(sJob).TagFile, "10:02 exhibit 4")
+                programLog = Main.gLogger
+                Main.gLogger = New LoggerWithDependencies(sLog, True)
+                mgr.Status.Panels(0).Text = "before"
+            End Sub)
+        ' The program's own log goes on, so that a later start finds it open.
+        Main.gLogger = programLog
+
+        If sKey = "View Notes" Then
+            Assert.True(run.Status <> "before" AndAlso Not run.Status.Contains("notes file"), run.Describe)
+        Else
+            Assert.Contains("In Class: Record2", IO.File.ReadAllText(sLog))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Create SRE User, Tools (SpeechGATE) and SpeechGATE Options open windows of the speech engine
+    ''' itself (its new user wizard, its accuracy tools, its options), which the engine stand-in
+    ''' doesn't show: it tells that the user was made or the window asked for.
+    ''' </summary>
+    <Theory>
+    <InlineData("Create SRE User")>
+    <InlineData("Tools (SpeechGATE)")>
+    <InlineData("SpeechGATE Options")>
+    Public Sub EngineToolsAskTheEngineForItsWindows(ByVal sKey As String)
+        Dim iAsked As Integer
+        Dim run As JobRun = TranscriptJobs.RunTool(sKey,
+            Sub(sJob, mgr)
+                AddHandler Main.gSpchGate.OpenDialog, Sub() iAsked += 1
+                AddHandler Main.gSpchGate.AfterDragonOpenUserCreate, Sub() iAsked += 1
+            End Sub)
+        Assert.True(iAsked = 1, run.Describe)
+    End Sub
+
+    ''' <summary>
+    ''' A correction in the dictation window: with Correction Mode on, a dictated word typed over
+    ''' and Perform Single Correction hands the new text to the engine, whose session, saved as the
+    ''' window closes, then holds it.
+    ''' </summary>
+    <Fact>
+    Public Sub DictationHandsATypedCorrectionToTheEngine()
+        Dim sText As String = Path.Combine(Support.NewFolder(), "words.txt")
+        IO.File.WriteAllText(sText, "the witness was sworn" & vbCrLf)
+        Dim iStep As Integer, iTracks As Integer
+        Dim sSeen As String = ""
+        Dim run As JobRun = TranscriptJobs.RunTool("Open",
+            Sub(sJob, mgr)
+                TranscriptJobs.SetField(mgr, "msTranscribeFile", sText)
+                iTracks = New GarrozoBase().TrackCount
+                Dim g As New GarrozoBase With {.TrackCount = 1}
+            End Sub,
+            Function(f)
+                Dim ed As Dictation = TryCast(f, Dictation)
+                If ed Is Nothing Then
+                    JobManagerSupport.PressButton(f, "OK")
+                    Return False
+                End If
+                TranscriptJobs.Activate(f)
+                sSeen = ed.txtWords.Text
+                If iStep = 0 AndAlso sSeen.Contains("sworn") Then
+                    iStep = 1
+                    ed.BeginInvoke(New Action(Sub() CType(ed.UltraToolbarsManager.Tools("Correction Mode"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True))
+                ElseIf iStep = 1 Then
+                    iStep = 2
+                    ed.txtWords.Select(sSeen.IndexOf("witness"), 7)
+                    For Each k As Keys In {Keys.W, Keys.I, Keys.T, Keys.N, Keys.E, Keys.S, Keys.S, Keys.E, Keys.S}
+                        ed.KeyStroke(New KeyEventArgs(k))
+                    Next
+                    ed.txtWords.Select(sSeen.IndexOf("witness") + 2, 0)
+                    ed.BeginInvoke(New Action(
+                        Sub()
+                            TranscriptJobs.ClickTool(ed, "Perform Single Correction")
+                            iStep = 3
+                        End Sub))
+                End If
+                Return iStep = 3
+            End Function)
+        Dim g2 As New GarrozoBase With {.TrackCount = iTracks}
+
+        Assert.True(iStep = 3, run.Describe)
+        Assert.Contains("the witnesses was sworn", sSeen, StringComparison.OrdinalIgnoreCase)
+        Assert.Contains("witnesses", IO.File.ReadAllText(New Job(run.File).ASWordListFile))
+    End Sub
+
     <Theory>
     <InlineData("Scratch Pad", "ScratchPad")>
     <InlineData("Merge Transcripts", "MergeTranscripts")>
@@ -260,6 +358,7 @@ End Class
 ''' <summary>What one run of a tool saw: the job, and the windows it opened (type name, and caption).</summary>
 Friend Class JobRun
     Public File As String
+    Public Status As String
     Public Forms As New List(Of String)
     Public Captions As New List(Of String)
     Public Trace As New List(Of String)
@@ -302,7 +401,8 @@ Friend Module TranscriptJobs
                                     GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr, New Object() {sKey})
                                 End If
                             Finally
-                                run.Trace.Add("tool done " & watch.ElapsedMilliseconds & " " & mgr.Status.Panels(0).Text)
+                                run.Status = mgr.Status.Panels(0).Text
+                                run.Trace.Add("tool done " & watch.ElapsedMilliseconds & " " & run.Status)
                                 iState = 2
                             End Try
                         End Sub))
@@ -364,10 +464,10 @@ Friend Module TranscriptJobs
         If Form.ActiveForm IsNot f Then GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {EventArgs.Empty})
     End Sub
 
-    ''' <summary>The editor's tool clicked, as its toolbar or menu does.</summary>
+    ''' <summary>The editor's tool clicked: each of the editor's ToolClick handlers called, as its toolbar or menu does.</summary>
     Public Sub ClickTool(ByVal ed As JobEditor, ByVal sKey As String)
-        GetType(JobEditor).GetMethod("UltraToolbarsManager_ToolClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ed,
-            New Object() {ed.UltraToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(ed.UltraToolbarsManager.Tools(sKey))})
+        Dim handlers As [Delegate] = CType(GetType(Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).GetField("ToolClick", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ed.UltraToolbarsManager), [Delegate])
+        handlers.DynamicInvoke(ed.UltraToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(ed.UltraToolbarsManager.Tools(sKey)))
     End Sub
 
     Public Sub SetField(ByVal o As Object, ByVal sName As String, ByVal value As Object)

@@ -156,13 +156,19 @@ namespace SpchGateLib
             return asrc.asrc_SUCCESS;
         }
 
+        /// <summary>The engine's topic and setup windows aren't here: OpenDialog tells that one was asked for.</summary>
         public asrc ShowTopics(int lFlags, eTopicCommand cmd)
         {
+            OpenDialog?.Invoke();
             if (On(event_t.EVENT_TOPIC_CHANGED)) TopicChanged?.Invoke("General");
             return asrc.asrc_SUCCESS;
         }
 
-        public asrc ShowSetup(int lFlags, eSetupCommand cmd) { return asrc.asrc_SUCCESS; }
+        public asrc ShowSetup(int lFlags, eSetupCommand cmd)
+        {
+            OpenDialog?.Invoke();
+            return asrc.asrc_SUCCESS;
+        }
 
         public void ShowDragonDialog(int DialogId) { }
 
