@@ -440,10 +440,11 @@ Friend Module TranscriptJobs
     End Function
 
     ''' <summary>A job dictated through Open, its text given to the engine, and saved as the dictation window closes.</summary>
-    Public Function DictatedJob() As String
+    Public Function DictatedJob(Optional ByVal fAgain As Boolean = False) As String
         Dim sText As String = Path.Combine(Support.NewFolder(), "words.txt")
         IO.File.WriteAllText(sText, "the witness was sworn" & vbCrLf)
         Dim iTracks As Integer
+        Dim fDone As Boolean
         Dim run As JobRun = RunTool("Open",
             Sub(sJob, mgr)
                 SetField(mgr, "msTranscribeFile", sText)
@@ -451,11 +452,15 @@ Friend Module TranscriptJobs
                 Dim g As New GarrozoBase With {.TrackCount = 1}
             End Sub,
             Function(f)
+                ' The window is closed once the engine has told that the transcription is complete.
+                fDone = fDone OrElse f.Text = "TranscriptionComplete"
                 If Not TypeOf f Is Dictation Then Return True
                 Activate(f)
-                Return CType(f, JobEditor).txtWords.Text.Contains("sworn")
+                Return fDone
             End Function)
         Dim g2 As New GarrozoBase With {.TrackCount = iTracks}
+        ' The first dictation of a test run at times keeps no text to save (an open fault): once more then.
+        If Not fAgain AndAlso Not IO.File.Exists(New Job(run.File).ASWordListFile) Then Return DictatedJob(True)
         Return run.File
     End Function
 

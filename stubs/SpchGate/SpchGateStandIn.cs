@@ -381,7 +381,7 @@ namespace SpchGateLib
         /// word (text with spaces as &lt;s&gt;, tag, time, correction flag, utterance number), with a
         /// space of its own between words but for ViaVoice. Beside it goes the voice data that the
         /// engine type names (.DRA, .VPS, .MSS), which holds the utterances' audio with a real
-        /// engine and their times here, one line an utterance.
+        /// engine and here their timed words, one line an utterance; either file loads again.
         /// </summary>
         public asrc SaveSession(int lFlags, string sFileName)
         {
@@ -398,7 +398,7 @@ namespace SpchGateLib
             string extension = EngineType == eEngineType.EngineType_DragonNaturallySpeaking ? ".DRA"
                 : EngineType == eEngineType.EngineType_IBMViaVoice ? ".VPS" : EngineType == eEngineType.EngineType_SAPI ? ".MSS" : null;
             if (extension != null)
-                File.WriteAllLines(Path.ChangeExtension(sFileName, extension), mUtterances.Select(u => string.Join("\t", u.Select(w => w.lTime.ToString()))));
+                File.WriteAllLines(Path.ChangeExtension(sFileName, extension), mUtterances.Select(u => string.Join("\t", u.Select(w => w.lTime + " " + w.sWord))));
             mSessionModified = false;
             if (On(event_t.EVENT_SAVE_SESSION_SUCCESS)) SaveSessionSuccess?.Invoke();
             return asrc.asrc_SUCCESS;
@@ -424,7 +424,9 @@ namespace SpchGateLib
         {
             List<List<text_t>> utterances = new List<List<text_t>>();
             string[] lines = File.ReadAllLines(sFileName);
-            if (lines.Length == 0 || lines[0] != SessionHeader || (lines.Length - 1) % 5 != 0) return false;
+            if (lines.Length > 0 && lines[0] != SessionHeader)
+                return ReadUtteranceLines(lines);
+            if (lines.Length == 0 || (lines.Length - 1) % 5 != 0) return false;
             string last = null;
             for (int i = 1; i < lines.Length; i += 5)
             {
@@ -436,6 +438,31 @@ namespace SpchGateLib
                 if (word.Trim().Length == 0) continue;
                 utterances[utterances.Count - 1].Add(new text_t { lTime = time, sWord = word, fPeriod = (short)(word == "." ? -1 : 0) });
             }
+            return Keep(utterances);
+        }
+
+        /// <summary>A session as its voice data holds it: one line an utterance, its words as time, a space and the word, tab-separated.</summary>
+        private bool ReadUtteranceLines(string[] lines)
+        {
+            List<List<text_t>> utterances = new List<List<text_t>>();
+            foreach (string line in lines)
+            {
+                List<text_t> words = new List<text_t>();
+                foreach (string item in line.Split(new[] { '\t' }, StringSplitOptions.RemoveEmptyEntries))
+                {
+                    int space = item.IndexOf(' ');
+                    int time;
+                    if (space < 1 || !int.TryParse(item.Substring(0, space), out time)) return false;
+                    string word = item.Substring(space + 1);
+                    words.Add(new text_t { lTime = time, sWord = word, fPeriod = (short)(word == "." ? -1 : 0) });
+                }
+                utterances.Add(words);
+            }
+            return Keep(utterances);
+        }
+
+        private bool Keep(List<List<text_t>> utterances)
+        {
             mUtterances.Clear();
             mUtterances.AddRange(utterances.Where(u => u.Count > 0));
             mNextTime = mUtterances.Count == 0 ? 0 : mUtterances.Last().Last().lTime + WordMs;
