@@ -400,7 +400,7 @@ Public Class JobManagerTests
     ''' <summary>
     ''' Export zips the chosen job into the destination. Import lists that export as a set to
     ''' import and hands it to the maker's zip helper beside the program (BririZoZipper.exe), which
-    ''' isn't here: its start fails and is logged.
+    ''' lists and extracts it without a fault.
     ''' </summary>
     <Fact>
     Public Sub ExportAndImport()
@@ -434,7 +434,7 @@ Public Class JobManagerTests
                                           End With
                                       End Sub))
         Assert.Equal(1, iSets)
-        Assert.Contains("In Function: GetFileList", LogSince(lStart, "Unzip"))
+        Assert.Empty(LogSince(lStart, "Unzip"))
     End Sub
 
 End Class

@@ -48,12 +48,22 @@ namespace BririZoZipper
             }
         }
 
-        /// <summary>A Windows path as this machine names it: off Windows without its drive, with / between folders.</summary>
+        /// <summary>
+        /// A Windows path as this machine names it: off Windows without its drive, with / between
+        /// folders, and each part that exists in another case named as it is (Windows ignores case).
+        /// </summary>
         private static string LocalPath(string s)
         {
             if (Path.DirectorySeparatorChar == '\\') return s;
             if (s.Length > 1 && s[1] == ':') s = s.Substring(2);
-            return s.Replace('\\', '/');
+            string sPath = "/";
+            foreach (string sPart in s.Split(new[] { '\\', '/' }, StringSplitOptions.RemoveEmptyEntries))
+            {
+                string sFound = Directory.Exists(sPath) ? Directory.GetFileSystemEntries(sPath)
+                    .FirstOrDefault(e => string.Equals(Path.GetFileName(e), sPart, StringComparison.OrdinalIgnoreCase)) : null;
+                sPath = sFound ?? Path.Combine(sPath, sPart);
+            }
+            return sPath;
         }
     }
 }
