@@ -360,15 +360,8 @@ Module Main
         Else
             frm = New ApplicationOptions()
         End If
-        Dim sAudio As String = gProduct.PathAudio
         frm.ShowDialog(frmOwner)
         frm.Dispose()
-        ' A new audio folder takes the jobs' audio along when the user wants it moved.
-        If gProduct.PathAudio <> sAudio AndAlso MsgBox("Move the audio of the jobs to the new audio folder?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Move Audio") = MsgBoxResult.Yes Then
-            Using frmMove As New MoveAudio()
-                frmMove.ShowDialog(frmOwner)
-            End Using
-        End If
     End Sub
 
     ''' <summary>

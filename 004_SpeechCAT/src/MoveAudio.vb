@@ -15,22 +15,6 @@ Public Class MoveAudio
     Private msHistoryFile As String()
     Private msCourtRoomFile As String()
 
-    ''' <summary>
-    ''' Takes the jobs of the current, history and courtroom folders; a folder that isn't there gives
-    ''' no list.
-    ''' </summary>
-    Public Sub New()
-        InitializeComponent()
-        msCurrentFile = JobFiles(gProduct.PathJob)
-        msHistoryFile = JobFiles(gProduct.PathHistory)
-        msCourtRoomFile = JobFiles(gProduct.PathCourtroom)
-    End Sub
-
-    Private Shared Function JobFiles(ByVal sPath As String) As String()
-        If IO.Directory.Exists(sPath) Then Return IO.Directory.GetFiles(sPath, "*.job")
-        Return Nothing
-    End Function
-
 #Region "Event Handlers"
     ''' <summary>
     ''' The move starts on focus rather than on load, so the form is already on screen while files

@@ -292,47 +292,6 @@ Public Class AudioTests
     End Sub
 
     ''' <summary>
-    ''' Move Audio from the Job Manager's Defaults: a new audio folder chosen there, and the move
-    ''' asked for, takes each job's tracks into the new folder's Audio folder, and the job follows.
-    ''' </summary>
-    <Fact>
-    Public Sub MoveAudioFollowsANewAudioFolder()
-        Dim sJobs As String = Support.NewFolder()
-        Dim sJob As String = Audio.WriteJobWithWaves(sJobs)
-        Dim sNew As String = Support.NewFolder() & "/"
-        Dim run As JobRun
-        Try
-            run = TranscriptJobs.RunTool("Defaults",
-                Sub(s, mgr)
-                    ' The job folders are the test's: its job alone, no history or courtroom jobs.
-                    TranscriptJobs.SetField(Main.gProduct, "msJob", sJobs & "/")
-                    TranscriptJobs.SetField(Main.gProduct, "msHistory", sJobs & "/none/")
-                    TranscriptJobs.SetField(Main.gProduct, "msCourtroom", sJobs & "/none/")
-                End Sub,
-                Function(f)
-                    If TypeOf f Is ApplicationOptions Then
-                        CType(f.Controls.Find("chkUseStandardAudioPath", True)(0), CheckBox).Checked = False
-                        f.Controls.Find("txtNewAudioPath", True)(0).Text = sNew
-                        CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
-                    ElseIf f.Text = "Move Audio" Then
-                        JobManagerSupport.PressButton(f, "Yes")
-                    End If
-                    Return True
-                End Function, sJob)
-        Finally
-            Main.gOptions.UseStandardAudioPath = True
-            Main.gOptions.NewAudioPath = ""
-            Main.gProduct.SetAudioAndAcquirePaths()
-        End Try
-
-        Assert.True(run.Forms.Contains("MoveAudio"), run.Describe)
-        Dim oJob As New Job(sJob)
-        Assert.True(JobManagerSupport.SameFile(sNew & "Audio/Voice.wav", oJob.WaveFile(0)), oJob.WaveFile(0))
-        Assert.True(IO.File.Exists(oJob.WaveFile(1)))
-        Assert.False(IO.File.Exists(Path.Combine(sJobs, "Judge.wav")))
-    End Sub
-
-    ''' <summary>
     ''' A WAV header is read past other chunks (an odd-sized one padded), and Crop cuts whole
     ''' sample frames from the start to the end asked, or to the last whole second when no end is
     ''' given; a file that isn't WAV isn't cropped.
