@@ -83,7 +83,7 @@ namespace Infragistics.Win.UltraWinGrid
         /// <summary>Writes a pending cell edit to the item; the cell stays in edit mode.</summary>
         public void UpdateData()
         {
-            if (IsCurrentCellInEditMode) CommitEdit(DataGridViewDataErrorContexts.Commit);
+            if (IsCurrentCellInEditMode && IsCurrentCellDirty) CommitEdit(DataGridViewDataErrorContexts.Commit);
         }
 
         public bool PerformAction(UltraGridAction action)
