@@ -433,6 +433,8 @@ Public Class OutputJobTests
     Public Sub AudioBrowseOpensAChosenWaveInTheMediaController()
         Dim sWave As String = Path.Combine(mFolder, "witness.wav")
         Audio.WriteWave(sWave, 8000, 1, 2, False)
+        ' The file dialog starts in the folder it last used, the desktop here, which may be gone.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Dim iChannels As Integer = -1
         Dim sCaption As String = Nothing, sChannel As String = Nothing
         NoFault(Click(mFrm, "Media Controller Audio Browse",
@@ -446,9 +448,15 @@ Public Class OutputJobTests
                     f.Close()
                 Else
                     ' The file dialog: the file's path typed into its name box, and Open.
-                    Dim lbl As Label = AllControls(f).OfType(Of Label).FirstOrDefault(Function(l) l.Text = "File name:")
-                    Dim cbo As ComboBox = AllControls(f).OfType(Of ComboBox).FirstOrDefault(Function(c) lbl IsNot Nothing AndAlso Math.Abs(c.Top - lbl.Top) < 10)
-                    If cbo Is Nothing Then sCaption = f.Text : f.Close() : Return
+                    Dim cbo As ComboBox = Nothing
+                    ' Its controls may come a little after the dialog shows.
+                    WaitFor(Function()
+                                Dim lbl As Label = AllControls(f).OfType(Of Label).FirstOrDefault(Function(l) l.Text = "File name:")
+                                cbo = AllControls(f).OfType(Of ComboBox).FirstOrDefault(Function(c) lbl IsNot Nothing AndAlso Math.Abs(c.Top - lbl.Top) < 10)
+                                Return cbo IsNot Nothing
+                            End Function)
+                    ' A message of the dialog's (a remembered folder that is gone) is answered OK.
+                    If cbo Is Nothing Then PressButton(f, "OK") : Return
                     cbo.Text = sWave
                     AllControls(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
                 End If

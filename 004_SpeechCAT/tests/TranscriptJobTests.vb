@@ -421,10 +421,10 @@ Friend Module TranscriptJobs
                             run.Captions.Add(f.Text)
                             run.Trace.Add(f.GetType.Name & " " & watch.ElapsedMilliseconds)
                         End If
-                        If onForm Is Nothing OrElse onForm(f) OrElse watch.Elapsed.TotalSeconds > 15 Then f.Close()
+                        If onForm Is Nothing OrElse onForm(f) OrElse watch.Elapsed.TotalSeconds > 25 Then f.Close()
                     Next
                 End If
-                If iState = 2 OrElse watch.Elapsed.TotalSeconds > 20 Then
+                If iState = 2 OrElse watch.Elapsed.TotalSeconds > 30 Then
                     For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
                         f.Close()
                     Next
