@@ -398,13 +398,17 @@ Public Class JobManagerTests
     End Sub
 
     ''' <summary>
-    ''' Export zips the chosen job into the destination. Import lists that export as a set to
-    ''' import and hands it to the maker's zip helper beside the program (BririZoZipper.exe), which
-    ''' lists and extracts it without a fault.
+    ''' Export zips the chosen job into the destination. Once the job is deleted, Import lists that
+    ''' export as a set, the job is shown and accepted, and the maker's zip helper beside the program
+    ''' (BririZoZipper.exe) puts its files back: the job is listed again with its text.
     ''' </summary>
     <Fact>
     Public Sub ExportAndImport()
         Dim oJob As Job = NewJobWithText()
+        oJob.WaveFileCount = 1
+        oJob(0) = Main.gProduct.PathAudio & Path.GetFileNameWithoutExtension(oJob.File) & ".wav"
+        IO.File.WriteAllBytes(oJob(0), {1, 2, 3})
+        mJobs.Add(oJob(0))
         Dim sDest As String = Support.NewFolder() & "/"
         Assert.True(SelectJob(mFrm, oJob.File))
         NoFault(Click(mFrm, "Export", Sub(f)
@@ -420,11 +424,15 @@ Public Class JobManagerTests
                                       End Sub))
         Assert.StartsWith("EXPORT.", Path.GetFileName(Directory.GetFiles(sDest).Single))
 
+        Dim sText As String = IO.File.ReadAllText(oJob.RichTextFile)
+        NoFault(Click(mFrm, "Delete"))
+        Assert.False(Listed(mFrm, oJob.File) OrElse IO.File.Exists(oJob.RichTextFile) OrElse IO.File.Exists(oJob(0)))
+
         Dim iSets As Integer = -1
         Dim lStart As Long = LogLength()
         NoFault(Click(mFrm, "Import", Sub(f)
                                           If TypeOf f Is LinksImport Then FollowLink(f, "Import Jobs") : f.Close() : Return
-                                          If TypeOf f IsNot ImportJobsExported Then PressButton(f, "OK") : Return
+                                          If TypeOf f IsNot ImportJobsExported Then PressButton(f, If(TypeOf f Is ViewImport, "Yes", "OK")) : Return
                                           With CType(f, ImportJobsExported)
                                               .txtSource.Text = sDest
                                               iSets = .grd.Rows.Count
@@ -435,6 +443,49 @@ Public Class JobManagerTests
                                       End Sub))
         Assert.Equal(1, iSets)
         Assert.Empty(LogSince(lStart, "Unzip"))
+        Assert.True(Listed(mFrm, oJob.File))
+        Assert.Equal(sText, IO.File.ReadAllText(Reread(oJob.File).RichTextFile))
+        Assert.Equal({1, 2, 3}, IO.File.ReadAllBytes(Reread(oJob.File)(0)))
+    End Sub
+
+    ''' <summary>
+    ''' Export Styles zips a style into the destination; once the style is deleted, Import Styles
+    ''' from the Import window lists that zip and the zip helper puts the style back with its title.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportAndImportStyles()
+        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", "")
+        mJobs.Add(sFile)
+        Dim oStyle As New Style(sFile) With {.Title = msTitle}
+        Dim sDest As String = Support.NewFolder() & "/"
+        NoFault(Click(mFrm, "Export", Sub(f)
+                                          If TypeOf f Is LinksExport Then FollowLink(f, "Export Styles") : f.Close() : Return
+                                          If TypeOf f IsNot ExportStyle Then PressButton(f, "No") : Return
+                                          With CType(f, ExportStyle)
+                                              .txtDestination.Text = sDest
+                                              ClickRow(.grd, sFile)
+                                              .btnCopy.PerformClick()
+                                              WaitFor(Function() Directory.GetFiles(sDest).Any)
+                                              .Close()
+                                          End With
+                                      End Sub))
+        IO.File.Delete(sFile)
+
+        Dim iSets As Integer = -1
+        NoFault(Click(mFrm, "Import", Sub(f)
+                                          If TypeOf f Is LinksImport Then FollowLink(f, "Import Styles") : f.Close() : Return
+                                          If TypeOf f IsNot ImportStyle Then PressButton(f, "OK") : Return
+                                          With CType(f, ImportStyle)
+                                              .txtSource.Text = sDest
+                                              iSets = .grd.Rows.Count
+                                              .grd.Rows(0).Selected = True
+                                              .btnImport.PerformClick()
+                                              .Close()
+                                          End With
+                                      End Sub))
+        Assert.Equal(1, iSets)
+        Main.gMemory.Free()
+        Assert.Equal(msTitle, New Style(sFile).Title)
     End Sub
 
 End Class

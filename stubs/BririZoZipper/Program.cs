@@ -5,6 +5,9 @@
 //   extract-rename <zip> <file specs> <original map> <final map> <window>: the maps hold, line for
 //     line, each entry as Unzip named it and the path it is to be written to; every entry whose
 //     name fits one of the space-separated specs (*.job *.rtf ...) is extracted to its final path.
+//     The program upper-cases those paths, as Windows ignores case: here a file keeps the case of
+//     the folders and file already there, and a new file the entry's own name, so that the names
+//     the program reads later (a job's text, the job shown before the import) are found.
 using System;
 using System.IO;
 using System.IO.Compression;
@@ -35,6 +38,9 @@ namespace BririZoZipper
                     {
                         if (finals[i].Length == 0 || !specs.Any(r => r.IsMatch(entries[i].Name))) continue;
                         string sFinal = LocalPath(finals[i]);
+                        // A new file takes the entry's own name where the program only changed its case.
+                        if (!File.Exists(sFinal) && string.Equals(Path.GetFileName(sFinal), entries[i].Name, StringComparison.OrdinalIgnoreCase))
+                            sFinal = Path.Combine(Path.GetDirectoryName(sFinal), entries[i].Name);
                         Directory.CreateDirectory(Path.GetDirectoryName(sFinal));
                         entries[i].ExtractToFile(sFinal, true);
                     }
