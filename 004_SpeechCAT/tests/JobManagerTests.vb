@@ -428,10 +428,11 @@ Public Class JobManagerTests
         NoFault(Click(mFrm, "Delete"))
         Assert.False(Listed(mFrm, oJob.File) OrElse IO.File.Exists(oJob.RichTextFile) OrElse IO.File.Exists(oJob(0)))
 
-        Dim iSets As Integer = -1
+        Dim iSets As Integer = -1, sShown As String = ""
         Dim lStart As Long = LogLength()
         NoFault(Click(mFrm, "Import", Sub(f)
                                           If TypeOf f Is LinksImport Then FollowLink(f, "Import Jobs") : f.Close() : Return
+                                          If TypeOf f Is ViewImport Then sShown = CType(f, ViewImport).lblTitle.Text
                                           If TypeOf f IsNot ImportJobsExported Then PressButton(f, If(TypeOf f Is ViewImport, "Yes", "OK")) : Return
                                           With CType(f, ImportJobsExported)
                                               .txtSource.Text = sDest
@@ -442,6 +443,7 @@ Public Class JobManagerTests
                                           End With
                                       End Sub))
         Assert.Equal(1, iSets)
+        Assert.Equal(msTitle, sShown)
         Assert.Empty(LogSince(lStart, "Unzip"))
         Assert.True(Listed(mFrm, oJob.File))
         Assert.Equal(sText, IO.File.ReadAllText(Reread(oJob.File).RichTextFile))
