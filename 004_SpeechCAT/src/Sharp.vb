@@ -26,7 +26,9 @@ Namespace Global.Sharp
             Next
             files.Sort(Function(f1, f2) f2.LastWriteTime.CompareTo(f1.LastWriteTime))
             If iLimit > 0 AndAlso files.Count > iLimit Then files.RemoveRange(iLimit, files.Count - iLimit)
-            asFiles = (From f In files Select f.FullName).ToArray
+            ' Named under the folder as the caller spells it, as the program builds its own paths.
+            Dim sFolder As String = If(sPath.EndsWith("\") OrElse sPath.EndsWith("/"), sPath, sPath & "\")
+            asFiles = (From f In files Select sFolder & f.Name).ToArray
             Return asFiles.Length > 0
         End Function
 

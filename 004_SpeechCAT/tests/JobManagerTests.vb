@@ -29,7 +29,7 @@ Public Class JobManagerTests
         Return oJob
     End Function
 
-    ''' <summary>The job as its file holds it now: the program caches settings files by the spelling of their path, and the list spells the folders otherwise than the job made here.</summary>
+    ''' <summary>The job as its file holds it now, read past the program's settings cache.</summary>
     Private Shared Function Reread(ByVal sFile As String) As Job
         Main.gMemory.Free()
         Return New Job(sFile)

@@ -272,7 +272,7 @@ Public Class OutputJobTests
     End Sub
 
     ''' <summary>
-    ''' The job as the Job Manager names it (the settings cache keeps each spelling of a path apart).
+    ''' The job as the Job Manager names it.
     ''' </summary>
     Private Function SelectedJob() As Job
         Dim sFile As String = Nothing
