@@ -300,8 +300,8 @@ Public Class SettingsTests
     Public Sub IncludeDirectorySetupMakesAFileAndKeepsTheStyleItOpensWith()
         Directory.CreateDirectory(Main.gProduct.PathInclude)
         Dim sName As String = "T" & Guid.NewGuid.ToString("N")
-        Dim sFile As String = ListedPath(Main.gProduct.PathInclude & sName & ".rtf")
-        Dim sStyle As String = ListedPath(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", ""))
+        Dim sFile As String = Main.gProduct.PathInclude & sName & ".rtf"
+        Dim sStyle As String = Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", "")
         Dim oStyle As New Style(sStyle)
         oStyle.Title = "T" & Guid.NewGuid.ToString("N")
         Dim asShown As New List(Of String)
@@ -362,7 +362,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub EditCasesKeepsATitleChangedInTheCaseEditor()
-        Dim sFile As String = ListedPath(Main.CreateCase(False, "T" & Guid.NewGuid.ToString("N")))
+        Dim sFile As String = Main.CreateCase(False, "T" & Guid.NewGuid.ToString("N"))
         Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
         Try
             EditInManager(Of OnlyCaseEditor)("Edit Cases", sFile, Sub(f)
@@ -382,7 +382,7 @@ Public Class SettingsTests
     ''' </summary>
     <Fact>
     Public Sub EditStylesKeepsATitleAndAReplacementFieldAdded()
-        Dim sFile As String = ListedPath(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", ""))
+        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", "")
         Dim oStyle As New Style(sFile)
         oStyle.Title = "T" & Guid.NewGuid.ToString("N")
         Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
@@ -412,7 +412,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub EditDisplaySetsKeepsATitleChangedInTheEditor()
-        Dim sFile As String = ListedPath(Utils.UniqueNewFileName(Main.gProduct.PathDisplaySet, "set", Nothing, "", "", ""))
+        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathDisplaySet, "set", Nothing, "", "", "")
         Call New Ini(sFile, "General", "Title").SetValue("T" & Guid.NewGuid.ToString("N"), False)
         Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
         Try
@@ -429,7 +429,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub EditPrintSetsKeepsANameChangedInTheEditor()
-        Dim sFile As String = ListedPath(Utils.UniqueNewFileName(Main.gProduct.PathPrintSet, "printset", Nothing, "", "", ""))
+        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathPrintSet, "printset", Nothing, "", "", "")
         Dim oSet As New PrintSet(sFile)
         oSet.Title = "T" & Guid.NewGuid.ToString("N")
         Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
@@ -730,14 +730,6 @@ Public Class SettingsTests
             write(Main.gOptions, fOld)
         End Try
     End Sub
-
-    ''' <summary>
-    ''' A data file's path as the managers list it (the settings cache keeps a file under the
-    ''' path it is named by).
-    ''' </summary>
-    Private Shared Function ListedPath(ByVal sFile As String) As String
-        Return sFile.Replace("\", "/")
-    End Function
 
     Private Shared Sub ClickTool(ByVal mgr As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager, ByVal sKey As String)
         GetType(Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).GetMethod("PerformClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(mgr, {mgr.Tools(sKey)})
