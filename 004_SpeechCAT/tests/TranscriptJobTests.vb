@@ -341,7 +341,9 @@ Public Class TranscriptJobTests
 
         Assert.True(iStep = 3, run.Describe)
         Assert.Contains("the witnesses was sworn", sSeen, StringComparison.OrdinalIgnoreCase)
-        Assert.Contains("witnesses", IO.File.ReadAllText(New Job(run.File).ASWordListFile))
+        ' The saved word list: a header, then five lines a word, the spaces between words as <s>.
+        Dim asWords = IO.File.ReadAllLines(New Job(run.File).ASWordListFile).Skip(1).Where(Function(s, i) i Mod 5 = 0 AndAlso s <> "<s>")
+        Assert.Equal("the witnesses was sworn", String.Join(" ", asWords))
     End Sub
 
     <Theory>
@@ -459,7 +461,8 @@ Friend Module TranscriptJobs
                 Return fDone
             End Function)
         Dim g2 As New GarrozoBase With {.TrackCount = iTracks}
-        ' The first dictation of a test run at times keeps no text to save (an open fault): once more then.
+        ' The first start in a test process (its code compiled as it runs) can outlast the runner's limit
+        ' before the transcription has ended, and the window is closed unsaved: once more then.
         If Not fAgain AndAlso Not IO.File.Exists(New Job(run.File).ASWordListFile) Then Return DictatedJob(True)
         Return run.File
     End Function

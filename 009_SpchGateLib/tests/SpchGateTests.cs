@@ -86,6 +86,7 @@ public class SpchGateTests : IDisposable
         Assert.Equal(new[] { "start", "witness", "end" }, order);
         Assert.Equal("the witness is sworn", gate.GetPhrase(said[0].lTime, said[3].lTime));
         Assert.Equal(asrc.asrc_NotFound, gate.CorrectAsync(0, said[3].lTime + 10000, said[3].lTime + 20000, "x"));
+        Assert.Equal(new[] { "start", "witness", "end", "end" }, order);
     }
 
     [Fact]

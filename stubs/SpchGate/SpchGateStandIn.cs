@@ -26,7 +26,8 @@ namespace SpchGateLib
         private readonly Dictionary<string, string> mWords = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
         private readonly Stopwatch mClock = new Stopwatch();
         private int mTimeBase;
-        private int mNextTime;
+        /// <summary>The time of the next recognised word; a session's words start after 0, which the program's stream takes for no time.</summary>
+        private int mNextTime = WordMs;
         private bool mOpen;
         private bool mMicOn;
         private bool mSessionModified;
@@ -307,6 +308,8 @@ namespace SpchGateLib
         {
             if (!mOpen) return asrc.asrc_EngineClosed;
             List<text_t> utterance = mUtterances.FirstOrDefault(u => u.Any(w => w.lTime >= lTimeStart && w.lTime <= lTimeEnd));
+            // The program waits for the end of every correction it asks for, one that matches no word too.
+            if (utterance == null && On(event_t.EVENT_CORRECTION_END)) CorrectionEnd?.Invoke();
             if (utterance == null) return asrc.asrc_NotFound;
             if (On(event_t.EVENT_CORRECTION_START)) CorrectionStart?.Invoke();
             int first = utterance.FindIndex(w => w.lTime >= lTimeStart);
@@ -465,7 +468,7 @@ namespace SpchGateLib
         {
             mUtterances.Clear();
             mUtterances.AddRange(utterances.Where(u => u.Count > 0));
-            mNextTime = mUtterances.Count == 0 ? 0 : mUtterances.Last().Last().lTime + WordMs;
+            mNextTime = mUtterances.Count == 0 ? WordMs : mUtterances.Last().Last().lTime + WordMs;
             mSessionModified = false;
             return true;
         }
