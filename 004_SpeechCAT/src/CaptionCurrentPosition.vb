@@ -45,6 +45,14 @@ Public Class CaptionCurrentPosition
         End Get
         Set(ByVal vNewValue As CaptionPosition)
             mCaptionPosition = vNewValue
+            ' A window already open shows the new position, as Load shows the first.
+            If Created Then
+                miDisplayRow = vNewValue.DisplayRow
+                txtCharactersPerLine.Text = vNewValue.CharactersPerLine
+                udRollupRows.Value = vNewValue.RollupRows
+                pnlDraw.Invalidate()
+                SetUpdateMe(False)
+            End If
         End Set
     End Property
 

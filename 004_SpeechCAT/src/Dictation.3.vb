@@ -227,6 +227,7 @@ Partial Class Dictation
         MyBase.LoadJob()
 
         mCaptionPosition = CaptionPosition.Load(Me.mCase.File)
+        If mCaptionPosition IsNot Nothing AndAlso mfrmCaptionCurrentPosition IsNot Nothing Then mfrmCaptionCurrentPosition.CaptionPosition = mCaptionPosition(miCurrentPosition)
 
         MoveToFirstField()
 

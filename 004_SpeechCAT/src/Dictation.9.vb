@@ -182,6 +182,7 @@ Partial Public Class Dictation
                        AndAlso miCurrentPosition <= mCaptionPosition.GetUpperBound(0) Then
                 CType(mFeed, RealTimeFeedSenderComPort).CaptionPostion = mCaptionPosition(miCurrentPosition)
             End If
+            If mfrmCaptionCurrentPosition IsNot Nothing Then mfrmCaptionCurrentPosition.CaptionPosition = mCaptionPosition(miCurrentPosition)
             ' The status shows the one-based number, so index 0 is reported as Caption Position 1.
             mStatus.GoodMsg("Now using Caption Position " & (miCurrentPosition + 1).ToString, "Msg")
         Catch ex As Exception
@@ -217,6 +218,7 @@ Partial Public Class Dictation
                        AndAlso miCurrentPosition <= mCaptionPosition.GetUpperBound(0) Then
                 CType(mFeed, RealTimeFeedSenderComPort).CaptionPostion = mCaptionPosition(miCurrentPosition)
             End If
+            If mfrmCaptionCurrentPosition IsNot Nothing Then mfrmCaptionCurrentPosition.CaptionPosition = mCaptionPosition(miCurrentPosition)
             mStatus.GoodMsg("Now using Caption Position " & iPosition.ToString, "Msg")
         Catch ex As Exception
             gLogger.WriteException(ex, "Dictation", "SetCaptionPosition")

@@ -151,8 +151,8 @@ Public Class CaptioningJobTests
     ''' socat, which copies what arrives to a file). Edit Position List makes two positions, one
     ''' in the simple editor (row 12) and one in the graphical editor (row 3 moved down to 4); the
     ''' first is used at once and Next Position takes the second. The Caption Placement window,
-    ''' open from the start on the style's row 15, moves its caption up to row 14. Each row's code
-    ''' opens the caption line of the text sent after it.
+    ''' open from the start, follows the position in use: it moves the second up to row 3. Each
+    ''' row's code opens the caption line of the text sent after it.
     ''' </summary>
     <Fact>
     Public Sub CaptionEncoderOnAComPortTakesTheEditedPositions()
@@ -226,7 +226,7 @@ Public Class CaptioningJobTests
         Dim sSent As String = IO.File.ReadAllText(sReceived, Text.Encoding.GetEncoding(28591))
         Assert.Contains(ChrW(&H13) & "Pone", sSent)
         Assert.Contains(ChrW(&H12) & "ptwo", sSent)
-        Assert.Contains(ChrW(&H14) & "Pthree", sSent)
+        Assert.Contains(ChrW(&H12) & "Pthree", sSent)
     End Sub
 
     ''' <summary>
