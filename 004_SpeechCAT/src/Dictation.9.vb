@@ -167,7 +167,7 @@ Partial Public Class Dictation
     ''' </summary>
     Private Sub SetNextCaptionPosition()
         Try
-            If mStyle.Viewer <> "Caption Encoder" OrElse mStyle.ConnectionMethodReceiver <> "Serial" Then
+            If mStyle.Viewer <> "Caption Encoder" OrElse mStyle.ConnectionMethodSender <> "Serial" Then
                 mStatus.WarningMsg("Positions only work when sending to the Caption Encoder through the com port.")
                 Exit Sub
             End If
@@ -197,7 +197,7 @@ Partial Public Class Dictation
     Private Sub SetCaptionPosition(ByVal iPosition As Integer)
         Try
             If iPosition = 0 Then iPosition = 10
-            If mStyle.Viewer <> "Caption Encoder" OrElse mStyle.ConnectionMethodReceiver <> "Serial" Then
+            If mStyle.Viewer <> "Caption Encoder" OrElse mStyle.ConnectionMethodSender <> "Serial" Then
                 mStatus.WarningMsg("Positions only work when sending to the Caption Encoder through the com port.")
                 Exit Sub
             End If

@@ -152,7 +152,8 @@ Public Class CaptioningJobTests
     ''' in the simple editor (row 12) and one in the graphical editor (row 3 moved down to 4); the
     ''' first is used at once and Next Position takes the second. The Caption Placement window,
     ''' open from the start, follows the position in use: it moves the second up to row 3. Each
-    ''' row's code opens the caption line of the text sent after it.
+    ''' row's code opens the caption line of the text sent after it. The style receives from the
+    ''' Internet: positions go by the sending method.
     ''' </summary>
     <Fact>
     Public Sub CaptionEncoderOnAComPortTakesTheEditedPositions()
@@ -163,6 +164,7 @@ Public Class CaptioningJobTests
         Dim oStyle As New Style(sStyle)
         oStyle.Viewer = "Caption Encoder"
         oStyle.ConnectionMethodSender = "Serial"
+        oStyle.ConnectionMethodReceiver = "Internet"
         oStyle.CommPortSender = 7
         Environment.SetEnvironmentVariable("COM7", Path.Combine(sFolder, "com7"))
         ' The position editors are dialogs: each step is taken once its window shows.
