@@ -417,7 +417,8 @@ Public Class CaptioningJobTests
                     If frmOpen.Visible Then asOpened.Add(frmOpen.GetType.Name)
                 Next
                 ' From a COM port: the receiver opens the style's port by its Windows name (COM8)
-                ' through the framework's serial port, which this machine lacks, and says so.
+                ' through the framework's serial port. Mono's can't open a pseudo-terminal (its
+                ' modem-line ioctl fails) and never raises DataReceived, so it can't connect here.
                 oStyle.ConnectionMethodReceiver = "Serial"
                 oStyle.CommPortReceiver = 8
                 fSerial = d.Connect(True)
