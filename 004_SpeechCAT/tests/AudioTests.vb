@@ -650,54 +650,26 @@ Friend Module Audio
 
     ''' <summary>
     ''' Starts the program behind the licence gate as SpeechCAT Pro, clicks the tool in the Job
-    ''' Manager (after prepare), and closes every window once fDone says the job was seen (or after 30
+    ''' Manager (after prepare), and closes the windows once fDone says the job was seen (or after 25
     ''' seconds).
     ''' Returns the faults logged from the click on.
     ''' </summary>
     Public Function RunJobMgr(ByVal sTool As String, ByVal fDone As Func(Of Boolean), Optional ByVal prepare As Action(Of JobMgr) = Nothing) As List(Of String)
         Dim asFaults As New List(Of String)
-        Dim fClicked, fSeen As Boolean
+        Dim fSeen As Boolean
         Dim productLog As LoggerWithDependencies = Nothing
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Dim timer As New Timer With {.Interval = 100}
-        Main.TermApp = True
-        Main.ShowRegForm = False
-        AddHandler timer.Tick,
-            Sub()
-                Dim frm As JobMgr = Application.OpenForms.OfType(Of JobMgr).FirstOrDefault
-                ' A prompt the start may show (such as Duplicate Speaker) is answered by closing it.
-                If frm Is Nothing Then
-                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToArray
-                        f.Close()
-                    Next
-                End If
-                If Not fClicked AndAlso frm IsNot Nothing AndAlso frm.Visible Then
-                    fClicked = True
-                    If prepare IsNot Nothing Then prepare(frm)
-                    productLog = Main.gLogger
-                    Main.gLogger = New FaultLog(asFaults)
-                    Dim click As MethodInfo = GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    frm.BeginInvoke(New Action(Sub() click.Invoke(frm, {sTool})))
-                    Return
-                End If
-                If fClicked AndAlso Not fSeen Then fSeen = fDone()
-                If fSeen OrElse watch.Elapsed.TotalSeconds > 30 Then
-                    ' The dialogs first; the Job Manager once they are gone.
-                    Dim frms() As Form = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToArray
-                    If frms.Length = 0 Then frms = Application.OpenForms.Cast(Of Form).Reverse.ToArray
-                    For Each f As Form In frms
-                        f.Close()
-                    Next
-                End If
-            End Sub
-        timer.Start()
-        Try
-            Main.StartProgram(True, False, False, False, False, False, New CmdLineArgs(Nothing))
-        Finally
-            timer.Dispose()
-            ' The program's own log goes on, so that a later start finds it open.
-            If productLog IsNot Nothing Then Main.gLogger = productLog
-        End Try
+        TranscriptJobs.RunTool(sTool,
+            Sub(sJob, mgr)
+                If prepare IsNot Nothing Then prepare(mgr)
+                productLog = Main.gLogger
+                Main.gLogger = New FaultLog(asFaults)
+            End Sub,
+            Function(f)
+                fSeen = fSeen OrElse fDone()
+                Return fSeen
+            End Function)
+        ' The program's own log goes on, so that a later start finds it open.
+        If productLog IsNot Nothing Then Main.gLogger = productLog
         Return asFaults
     End Function
 

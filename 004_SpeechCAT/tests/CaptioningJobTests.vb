@@ -21,71 +21,34 @@ Public Class CaptioningJobTests
     ''' </summary>
     Friend Shared Function RunJobTool(ByVal sTool As String, ByVal tWindow As Type, ByVal fSeen As Action(Of Form), Optional ByVal sStyleFile As String = Nothing, Optional ByVal sCaseFile As String = Nothing) As Form
         Dim frmSeen As Form = Nothing
-        Dim sJobFile As String = Nothing
-        Dim iStep As Integer = 0
         Dim failure As Exception = Nothing
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub()
-                Dim mgr As JobMgr = Application.OpenForms.OfType(Of JobMgr).FirstOrDefault
-                If iStep = 0 AndAlso mgr IsNot Nothing AndAlso mgr.Visible Then
-                    iStep = 1
-                    Dim oJob As New Job(False)
-                    oJob.Title = "Captioning test " & Guid.NewGuid.ToString("N")
-                    sJobFile = oJob.File
-                    If sStyleFile IsNot Nothing Then
-                        oJob.JobStyleFile = sStyleFile
-                        oJob.UseJobStyleFile = True
-                    End If
-                    If sCaseFile IsNot Nothing Then oJob.CaseFile = sCaseFile
-                    GetType(FileMgr).GetMethod("AddFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(mgr, New Object() {sJobFile})
-                    For Each row In mgr.grdFiles.Rows
-                        If CStr(row.Cells("File").Value) = sJobFile Then mgr.grdFiles.ActiveRow = row
-                    Next
-                    mgr.BeginInvoke(New Action(
-                        Sub()
-                            GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(mgr, New Object() {sTool})
-                            iStep = 3
-                        End Sub))
-                ElseIf iStep = 1 Then
-                    Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) tWindow.IsInstanceOfType(f) AndAlso f.Visible)
-                    If frm IsNot Nothing Then
-                        iStep = 2
-                        frmSeen = frm
-                        ' A failed check is handed on after the run: thrown here, it would stop the
-                        ' program's message loop with its windows open.
-                        Try
-                            fSeen(frm)
-                        Catch ex As Exception
-                            failure = ex
-                        Finally
-                            frm.Close()
-                        End Try
-                    End If
+        Dim run As JobRun = TranscriptJobs.RunTool(sTool,
+            Sub(sJob, mgr)
+                Dim oJob As New Job(sJob)
+                oJob.Title = "Captioning test " & Guid.NewGuid.ToString("N")
+                If sStyleFile IsNot Nothing Then
+                    oJob.JobStyleFile = sStyleFile
+                    oJob.UseJobStyleFile = True
                 End If
-                ' Once the tool has returned (or after 20 seconds), every window is closed on each
-                ' tick, until the program's Application.Run returns.
-                If iStep = 3 OrElse watch.Elapsed.TotalSeconds > 20 Then
-                    For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
-                        f.Close()
-                    Next
-                End If
-            End Sub
-        timer.Start()
-        ' As in a fresh process: the speaker list of an earlier start in this test run would make
-        ' the new one ask about every speaker it already holds.
-        Main.gSpeakerInfo = Nothing
-        Try
-            Main.StartProgram(True, False, False, False, False, False, New CmdLineArgs(Nothing))
-        Finally
-            timer.Dispose()
-            If sJobFile IsNot Nothing Then
-                For Each sFile As String In Directory.GetFiles(Path.GetDirectoryName(sJobFile), Path.GetFileNameWithoutExtension(sJobFile) & ".*")
-                    IO.File.Delete(sFile)
-                Next
-            End If
-        End Try
+                If sCaseFile IsNot Nothing Then oJob.CaseFile = sCaseFile
+            End Sub,
+            Function(f)
+                If frmSeen IsNot Nothing OrElse Not tWindow.IsInstanceOfType(f) Then Return False
+                frmSeen = f
+                ' A failed check is handed on after the run: thrown here, it would stop the
+                ' program's message loop with its windows open.
+                Try
+                    fSeen(f)
+                Catch ex As Exception
+                    failure = ex
+                End Try
+                Return True
+            End Function)
+        If run.File IsNot Nothing Then
+            For Each sFile As String In Directory.GetFiles(Path.GetDirectoryName(run.File), Path.GetFileNameWithoutExtension(run.File) & ".*")
+                IO.File.Delete(sFile)
+            Next
+        End If
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Return frmSeen
     End Function

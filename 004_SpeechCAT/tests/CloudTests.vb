@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Microsoft.Win32
 
 ''' <summary>
@@ -227,87 +226,48 @@ Public Class CloudTests
     ''' <summary>
     ''' Starts the program as sEdition and, once the Job Manager shows, makes a job (or takes
     ''' jobGiven) with a transcript, lists and selects it, lets prepare change it, and clicks
-    ''' the tool. Every other window is handed to answer until done holds (or 20 s pass), then
-    ''' all windows close and the program's start returns.
+    ''' the tool. Every other window is handed to answer until done holds, then all windows
+    ''' close and the program's start returns.
     ''' </summary>
     Private Sub RunTool(ByVal sTool As String, ByVal prepare As Action(Of Job), ByVal answer As Func(Of Form, Boolean),
                         ByVal done As Func(Of Boolean), Optional ByVal jobGiven As Job = Nothing, Optional ByVal sEdition As String = "SpeechCATPro")
-        Dim fStarted, fClicked, fAnswering As Boolean
+        Dim fAnswering As Boolean
         Dim sLog As String = Path.Combine(msCloud, "Tool.log"), logProgram As LoggerWithDependencies = Nothing
-        Dim exSeen As Exception = Nothing
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub()
-                Try
-                    ' The shared speaker list may hold a duplicate that another run left; the start
-                    ' then asks whether to review it, which is no part of these tools.
-                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Text = "Duplicate Speaker").ToArray
-                        ClickButton(f, "No", False)
-                    Next
-                    Dim frm As JobMgr = Application.OpenForms.OfType(Of JobMgr).FirstOrDefault
-                    If Not fStarted AndAlso frm IsNot Nothing AndAlso frm.Visible Then
-                        fStarted = True
-                        ' Clicked from the message loop rather than this tick, so that the tick
-                        ' comes again while the tool's dialogs run.
-                        frm.BeginInvoke(New Action(
-                            Sub()
-                                Try
-                                    Dim job As Job = If(jobGiven, NewJob())
-                                    job.Title = mTitles(job.File)
-                                    If prepare IsNot Nothing Then prepare(job)
-                                    GetType(FileMgr).GetMethod("AddFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {job.File})
-                                    frm.grdFiles.ActiveRow = frm.grdFiles.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(
-                                        Function(r) String.Equals(CStr(r.Cells("File").Value), job.File, StringComparison.OrdinalIgnoreCase))
-                                    ' The program logs into a file of the test's own from the click on.
-                                    logProgram = Main.gLogger
-                                    Main.gLogger = New LoggerWithDependencies(sLog, False)
-                                    GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {sTool})
-                                Catch ex As Exception
-                                    exSeen = ex
-                                End Try
-                                fClicked = True
-                            End Sub))
-                    ElseIf fStarted AndAlso answer IsNot Nothing AndAlso Not fAnswering Then
-                        fAnswering = True
-                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                            If TypeOf f IsNot JobMgr AndAlso f.Text <> "SpeechCAT Cloud" AndAlso f.Visible Then answer(f)
-                        Next
-                        fAnswering = False
-                    End If
-                Catch ex As Exception
-                    exSeen = ex
-                    fClicked = True
-                End Try
-                If (fClicked AndAlso (done Is Nothing OrElse exSeen IsNot Nothing OrElse done())) OrElse watch.Elapsed.TotalSeconds > 20 Then
-                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Text = "SpeechCAT Cloud")
-                        msCloudLog = String.Join(vbLf, CType(f.Controls(0), ListBox).Items.Cast(Of Object))
-                    Next
-                    ' Open dialogs close first: the Job Manager, closed while a dialog runs, would
-                    ' leave the program's run going under Mono.
-                    Dim forms As Form() = Application.OpenForms.Cast(Of Form).Reverse.ToArray
-                    For Each f As Form In If(forms.Any(Function(x) x.Modal), forms.Where(Function(x) x.Modal).ToArray, forms)
-                        f.Close()
-                    Next
-                End If
-            End Sub
         ' The gate first, which the program passes before it starts (no registration is made here).
-        Main.TermApp = True
-        Main.ShowRegForm = False
         Main.CheckRegistration(New CmdLineArgs(Nothing), True)
-        timer.Start()
-        Try
-            Main.StartProgram(sEdition = "SpeechCATPro", False, False, sEdition = "GarrozoPro", False, False, New CmdLineArgs(Nothing))
-        Finally
-            timer.Dispose()
-            If logProgram IsNot Nothing Then
-                Main.gLogger.Close()
-                Main.gLogger = logProgram
-                msLogged = IO.File.ReadAllText(sLog)
-            End If
-        End Try
-        If exSeen IsNot Nothing Then Throw New Exception("The tool's start failed", exSeen)
-        Assert.True(fClicked, sTool & " was not clicked")
+        Dim run As JobRun = TranscriptJobs.RunTool(sTool,
+            Sub(s, frm)
+                Dim job As Job = If(jobGiven, NewJob())
+                job.Title = mTitles(job.File)
+                If prepare IsNot Nothing Then prepare(job)
+                TranscriptJobs.ListJob(frm, job.File)
+                ' The program logs into a file of the test's own from the click on.
+                logProgram = Main.gLogger
+                Main.gLogger = New LoggerWithDependencies(sLog, False)
+            End Sub,
+            If(answer Is Nothing, Nothing,
+               Function(f)
+                   ' Not again while an answer runs: a dialog it opens runs the tick again.
+                   If fAnswering Then Return False
+                   fAnswering = True
+                   answer(f)
+                   fAnswering = False
+                   Return False
+               End Function),
+            "",
+            Function()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Text = "SpeechCAT Cloud")
+                    msCloudLog = String.Join(vbLf, CType(f.Controls(0), ListBox).Items.Cast(Of Object))
+                Next
+                Return done Is Nothing OrElse done()
+            End Function, sEdition)
+        If logProgram IsNot Nothing Then
+            Main.gLogger.Close()
+            Main.gLogger = logProgram
+            msLogged = IO.File.ReadAllText(sLog)
+        End If
+        If run.Failure IsNot Nothing Then Throw New Exception("The tool's start failed", run.Failure)
+        Assert.True(run.Status IsNot Nothing, sTool & " was not clicked")
     End Sub
 
     ''' <summary>

@@ -363,17 +363,10 @@ Public Class SettingsTests
     <Fact>
     Public Sub EditCasesKeepsATitleChangedInTheCaseEditor()
         Dim sFile As String = Main.CreateCase(False, "T" & Guid.NewGuid.ToString("N"))
-        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
-        Try
-            EditInManager(Of OnlyCaseEditor)("Edit Cases", sFile, Sub(f)
-                    f.ucCaseEditor.txtTitle.Text = sTitle
-                    f.btnOK.PerformClick()
-                End Sub)
-            Assert.Equal(sTitle, New ASCase(sFile).Title)
-            Assert.Contains(sTitle, ListedTitles(Of CaseMgr)("Edit Cases"))
-        Finally
-            IO.File.Delete(sFile)
-        End Try
+        EditInManager(Of OnlyCaseEditor, CaseMgr)("Edit Cases", sFile, Function() New ASCase(sFile).Title, Sub(f, sTitle)
+                f.ucCaseEditor.txtTitle.Text = sTitle
+                f.btnOK.PerformClick()
+            End Sub)
     End Sub
 
     ''' <summary>
@@ -385,46 +378,37 @@ Public Class SettingsTests
         Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", "")
         Dim oStyle As New Style(sFile)
         oStyle.Title = "T" & Guid.NewGuid.ToString("N")
-        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
-        Try
-            EditInManager(Of StyleEditor)("Edit Styles", sFile,
-                Sub(f)
-                    f.txtTitle.Text = sTitle
-                    f.tabStyle.SelectedTab = f.tabStyle.Tabs("ReplacementFields")
-                    f.btnAddReplacementField.PerformClick()
-                    f.btnOK.PerformClick()
-                End Sub,
-                Sub(f)
-                    With CType(f, PromptText)
-                        .txtPrompt.Text = "Witness"
-                        .btnAdd.PerformClick()
-                        .Close()
-                    End With
-                End Sub)
-            Dim oRead As New Style(sFile)
-            Assert.Equal(sTitle, oRead.Title)
-            Assert.Equal("Witness", oRead.ReplacementField(oRead.ReplacementFieldCount - 1))
-            Assert.Contains(sTitle, ListedTitles(Of StyleMgr)("Edit Styles"))
-        Finally
-            IO.File.Delete(sFile)
-        End Try
+        Dim sField As String = Nothing
+        EditInManager(Of StyleEditor, StyleMgr)("Edit Styles", sFile,
+            Function()
+                Dim oRead As New Style(sFile)
+                sField = oRead.ReplacementField(oRead.ReplacementFieldCount - 1)
+                Return oRead.Title
+            End Function,
+            Sub(f, sTitle)
+                f.txtTitle.Text = sTitle
+                f.tabStyle.SelectedTab = f.tabStyle.Tabs("ReplacementFields")
+                f.btnAddReplacementField.PerformClick()
+                f.btnOK.PerformClick()
+            End Sub,
+            Sub(f)
+                With CType(f, PromptText)
+                    .txtPrompt.Text = "Witness"
+                    .btnAdd.PerformClick()
+                    .Close()
+                End With
+            End Sub)
+        Assert.Equal("Witness", sField)
     End Sub
 
     <Fact>
     Public Sub EditDisplaySetsKeepsATitleChangedInTheEditor()
         Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathDisplaySet, "set", Nothing, "", "", "")
         Call New Ini(sFile, "General", "Title").SetValue("T" & Guid.NewGuid.ToString("N"), False)
-        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
-        Try
-            EditInManager(Of DisplaySetEditor)("Edit Display Sets", sFile, Sub(f)
-                    f.txtTitle.Text = sTitle
-                    f.btnOK.PerformClick()
-                End Sub)
-            Assert.Equal(sTitle, New DisplaySet(sFile).Title)
-            Assert.Contains(sTitle, ListedTitles(Of DisplaySetMgr)("Edit Display Sets"))
-        Finally
-            IO.File.Delete(sFile)
-        End Try
+        EditInManager(Of DisplaySetEditor, DisplaySetMgr)("Edit Display Sets", sFile, Function() New DisplaySet(sFile).Title, Sub(f, sTitle)
+                f.txtTitle.Text = sTitle
+                f.btnOK.PerformClick()
+            End Sub)
     End Sub
 
     <Fact>
@@ -432,17 +416,10 @@ Public Class SettingsTests
         Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathPrintSet, "printset", Nothing, "", "", "")
         Dim oSet As New PrintSet(sFile)
         oSet.Title = "T" & Guid.NewGuid.ToString("N")
-        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
-        Try
-            EditInManager(Of PrintSetEditor)("Edit Print Sets", sFile, Sub(f)
-                    f.txtName.Text = sTitle
-                    f.btnOK.PerformClick()
-                End Sub)
-            Assert.Equal(sTitle, New PrintSet(sFile).Title)
-            Assert.Contains(sTitle, ListedTitles(Of PrintSetMgr)("Edit Print Sets"))
-        Finally
-            IO.File.Delete(sFile)
-        End Try
+        EditInManager(Of PrintSetEditor, PrintSetMgr)("Edit Print Sets", sFile, Function() New PrintSet(sFile).Title, Sub(f, sTitle)
+                f.txtName.Text = sTitle
+                f.btnOK.PerformClick()
+            End Sub)
     End Sub
 
     <Fact>
@@ -678,36 +655,45 @@ Public Class SettingsTests
 
     ''' <summary>
     ''' The tool's file manager opens the file's row (its Open tool) in the editor T, where edit
-    ''' runs; a window the editor opens goes to prompt (else, as a message box, Yes).
+    ''' gives it a new title; a window the editor opens goes to prompt (else, as a message box,
+    ''' Yes). The file read anew (readTitle) and the list of the manager TMgr hold the title; the
+    ''' file is deleted after.
     ''' </summary>
-    Private Sub EditInManager(Of T As Form)(ByVal sKey As String, ByVal sFile As String, ByVal edit As Action(Of T), Optional ByVal prompt As Action(Of Form) = Nothing)
+    Private Sub EditInManager(Of T As Form, TMgr As FileMgr)(ByVal sKey As String, ByVal sFile As String, ByVal readTitle As Func(Of String), ByVal edit As Action(Of T, String), Optional ByVal prompt As Action(Of Form) = Nothing)
+        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
         Dim fEdited As Boolean
-        JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, sKey,
-            Sub(f)
-                If TypeOf f Is FileMgr Then
-                    Dim mgr As FileMgr = CType(f, FileMgr)
-                    f.BeginInvoke(New Action(
-                        Sub()
-                            For Each r In mgr.grdFiles.Rows
-                                r.Selected = JobManagerSupport.SameFile(r.Cells("File").Text, sFile)
-                                If r.Selected Then mgr.grdFiles.ActiveRow = r
-                            Next
-                            ' The grid stand-in's UpdateData at the close commits a cell left in edit
-                            ' mode even unchanged (its title as listed, over the editor's): left first.
-                            mgr.grdFiles.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
-                            ClickTool(mgr.UltraToolbarsManager, "Open")
-                            f.Close()
-                        End Sub))
-                ElseIf TypeOf f Is T Then
-                    fEdited = True
-                    f.BeginInvoke(New Action(Sub() edit(CType(f, T))))
-                ElseIf prompt IsNot Nothing Then
-                    prompt(f)
-                Else
-                    JobManagerSupport.PressButton(f, "Yes")
-                End If
-            End Sub))
-        Assert.True(fEdited, sKey & " opened no " & GetType(T).Name)
+        Try
+            JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, sKey,
+                Sub(f)
+                    If TypeOf f Is FileMgr Then
+                        Dim mgr As FileMgr = CType(f, FileMgr)
+                        f.BeginInvoke(New Action(
+                            Sub()
+                                For Each r In mgr.grdFiles.Rows
+                                    r.Selected = JobManagerSupport.SameFile(r.Cells("File").Text, sFile)
+                                    If r.Selected Then mgr.grdFiles.ActiveRow = r
+                                Next
+                                ' The grid stand-in's UpdateData at the close commits a cell left in edit
+                                ' mode even unchanged (its title as listed, over the editor's): left first.
+                                mgr.grdFiles.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
+                                ClickTool(mgr.UltraToolbarsManager, "Open")
+                                f.Close()
+                            End Sub))
+                    ElseIf TypeOf f Is T Then
+                        fEdited = True
+                        f.BeginInvoke(New Action(Sub() edit(CType(f, T), sTitle)))
+                    ElseIf prompt IsNot Nothing Then
+                        prompt(f)
+                    Else
+                        JobManagerSupport.PressButton(f, "Yes")
+                    End If
+                End Sub))
+            Assert.True(fEdited, sKey & " opened no " & GetType(T).Name)
+            Assert.Equal(sTitle, readTitle())
+            Assert.Contains(sTitle, ListedTitles(Of TMgr)(sKey))
+        Finally
+            IO.File.Delete(sFile)
+        End Try
     End Sub
 
     ''' <summary>
@@ -784,42 +770,23 @@ Friend Class SettingsJobMgr
 
     ''' <summary>
     ''' Clicks the tool; once a visible dialog of type T shows, runs answer on it and closes it if
-    ''' it is still open. A dialog that never shows fails after 20 seconds, every window of the
-    ''' test but this one closed.
+    ''' it is still open. A dialog that never shows fails once the windows are closed (15 s).
     ''' </summary>
     Public Sub RunTool(Of T As Form)(ByVal sKey As String, ByVal answer As Action(Of T))
         Dim frmSeen As T = Nothing
         Dim exAnswer As Exception = Nothing
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub()
-                If frmSeen Is Nothing Then
-                    Dim frm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
-                    If frm IsNot Nothing Then
-                        frmSeen = frm
-                        timer.Stop()
-                        Try
-                            answer(frm)
-                        Catch ex As Exception
-                            exAnswer = ex
-                        Finally
-                            If Not frm.IsDisposed AndAlso frm.Visible Then frm.Close()
-                        End Try
-                    ElseIf watch.Elapsed.TotalSeconds > 20 Then
-                        timer.Stop()
-                        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
-                            If f IsNot Me Then f.Close()
-                        Next
-                    End If
-                End If
-            End Sub
-        timer.Start()
-        Try
-            OnToolbarClick(sKey)
-        Finally
-            timer.Dispose()
-        End Try
+        JobManagerSupport.Run(Me, Sub() OnToolbarClick(sKey),
+            Sub(f)
+                If frmSeen IsNot Nothing OrElse TypeOf f IsNot T Then Return
+                frmSeen = CType(f, T)
+                Try
+                    answer(frmSeen)
+                Catch ex As Exception
+                    exAnswer = ex
+                Finally
+                    If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                End Try
+            End Sub)
         Assert.True(frmSeen IsNot Nothing, sKey & " showed no " & GetType(T).Name)
         If exAnswer IsNot Nothing Then Throw New Exception(sKey & ": " & exAnswer.Message, exAnswer)
     End Sub

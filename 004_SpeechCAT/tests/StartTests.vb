@@ -59,40 +59,21 @@ Public Class StartTests
     Public Sub StartBehindTheGateOpensTheJobManager(ByVal sEdition As String, ByVal fRecord As Boolean, ByVal fHomework As Boolean, ByVal fReceiveFeed As Boolean)
         Dim frmSeen As JobMgr = Nothing
         Dim asMissing As New List(Of String)
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub()
-                Dim frm As JobMgr = Application.OpenForms.OfType(Of JobMgr).FirstOrDefault
-                If frm IsNot Nothing AndAlso frm.Visible AndAlso frmSeen Is Nothing Then
-                    frmSeen = frm
-                    With frm.UltraToolbarsManager
-                        For Each sMenu As String In New String() {"File", "Edit", "View", "Help"}
-                            If Not .Toolbars("Menu").Tools.Exists(sMenu) Then asMissing.Add("menu " & sMenu)
-                        Next
-                        For Each sTool As String In New String() {"New", "Open", "Present", "Import", "Export", "Defaults"}
-                            If Not .Toolbars("Main").Tools.Exists(sTool) Then asMissing.Add("tool " & sTool)
-                        Next
-                        If .Toolbars("Main").Tools.Exists("Record") <> fRecord Then asMissing.Add("Record shown: " & (Not fRecord).ToString)
-                        If .Toolbars("Main").Tools.Exists("Homework") <> fHomework Then asMissing.Add("Homework shown: " & (Not fHomework).ToString)
-                        If .Toolbars("Main").Tools.Exists("Receive (Scope) Realtime Feed") <> fReceiveFeed Then asMissing.Add("Receive shown: " & (Not fReceiveFeed).ToString)
-                    End With
-                End If
-                ' Once seen (or after a minute), every window is closed on each tick, a prompt the
-                ' start may show included, until the program's Application.Run returns.
-                If frmSeen IsNot Nothing OrElse watch.Elapsed.TotalSeconds > 60 Then
-                    For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
-                        f.Close()
+        TranscriptJobs.RunTool(Nothing,
+            Sub(sJob, frm)
+                frmSeen = frm
+                With frm.UltraToolbarsManager
+                    For Each sMenu As String In New String() {"File", "Edit", "View", "Help"}
+                        If Not .Toolbars("Menu").Tools.Exists(sMenu) Then asMissing.Add("menu " & sMenu)
                     Next
-                End If
-            End Sub
-        timer.Start()
-        Try
-            Main.StartProgram(sEdition = "SpeechCATPro", sEdition = "RemoteScopist", sEdition = "Transcriptionist",
-                              sEdition = "GarrozoPro", sEdition = "MediaController", sEdition = "GarrozoLite", New CmdLineArgs(Nothing))
-        Finally
-            timer.Dispose()
-        End Try
+                    For Each sTool As String In New String() {"New", "Open", "Present", "Import", "Export", "Defaults"}
+                        If Not .Toolbars("Main").Tools.Exists(sTool) Then asMissing.Add("tool " & sTool)
+                    Next
+                    If .Toolbars("Main").Tools.Exists("Record") <> fRecord Then asMissing.Add("Record shown: " & (Not fRecord).ToString)
+                    If .Toolbars("Main").Tools.Exists("Homework") <> fHomework Then asMissing.Add("Homework shown: " & (Not fHomework).ToString)
+                    If .Toolbars("Main").Tools.Exists("Receive (Scope) Realtime Feed") <> fReceiveFeed Then asMissing.Add("Receive shown: " & (Not fReceiveFeed).ToString)
+                End With
+            End Sub, sJob:="", sEdition:=sEdition)
 
         Assert.NotNull(frmSeen)
         Assert.Equal(sEdition = "MediaController", TypeOf frmSeen Is MCJobMgr)

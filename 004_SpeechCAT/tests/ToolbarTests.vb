@@ -31,34 +31,19 @@ Public Class ToolbarTests
         Dim fOpenAfterDisabledClick As Boolean
         Dim iItems As Integer
         Dim watch As Stopwatch = Stopwatch.StartNew()
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick,
-            Sub()
-                Dim frm As JobMgr = Application.OpenForms.OfType(Of JobMgr).FirstOrDefault
-                If frm IsNot Nothing AndAlso frm.Visible AndAlso Not fSeen Then
-                    fSeen = True
-                    Dim items As List(Of ToolStripItem) = ItemsOf(frm, "Exit")
-                    iItems = items.Count
-                    If iItems > 0 Then
-                        frm.UltraToolbarsManager.Tools("Exit").SharedProps.Enabled = False
-                        items(0).PerformClick()
-                        fOpenAfterDisabledClick = Not frm.IsDisposed AndAlso frm.Visible
-                        frm.UltraToolbarsManager.Tools("Exit").SharedProps.Enabled = True
-                        items(0).PerformClick()
-                    End If
+        TranscriptJobs.RunTool(Nothing,
+            Sub(sJob, frm)
+                fSeen = True
+                Dim items As List(Of ToolStripItem) = ItemsOf(frm, "Exit")
+                iItems = items.Count
+                If iItems > 0 Then
+                    frm.UltraToolbarsManager.Tools("Exit").SharedProps.Enabled = False
+                    items(0).PerformClick()
+                    fOpenAfterDisabledClick = Not frm.IsDisposed AndAlso frm.Visible
+                    frm.UltraToolbarsManager.Tools("Exit").SharedProps.Enabled = True
+                    items(0).PerformClick()
                 End If
-                ' A prompt the start shows, or anything left after a minute, is closed.
-                For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
-                    If Not TypeOf f Is JobMgr OrElse watch.Elapsed.TotalSeconds > 60 Then f.Close()
-                Next
-            End Sub
-        timer.Start()
-        Try
-            Main.gSpeakerInfo = Nothing
-            Main.StartProgram(True, False, False, False, False, False, New CmdLineArgs(Nothing))
-        Finally
-            timer.Dispose()
-        End Try
+            End Sub, sJob:="")
 
         Assert.True(fSeen)
         Assert.True(iItems > 0)

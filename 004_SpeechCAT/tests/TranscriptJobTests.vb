@@ -364,6 +364,7 @@ Friend Class JobRun
     Public Forms As New List(Of String)
     Public Captions As New List(Of String)
     Public Trace As New List(Of String)
+    Public Failure As Exception
     Public Function Describe() As String
         Return String.Join(" | ", Forms.Zip(Captions, Function(a, b) a & ": " & b)) & " / " & String.Join(", ", Trace)
     End Function
@@ -372,13 +373,16 @@ End Class
 Friend Module TranscriptJobs
 
     ''' <summary>
-    ''' Starts SpeechCAT Pro behind the gate, makes a job (or takes sJob) and selects it, runs the
-    ''' tool through the Job Manager's toolbar handler, and hands each window the tool opens to
-    ''' onForm (which returns True once it is done with it) before closing it. Nothing waits more
-    ''' than 20 s.
+    ''' The one runner of the tests: starts sEdition behind the gate, makes a job (or takes sJob; ""
+    ''' for none) and selects it, runs prepare, and clicks the tool through the Job Manager's toolbar
+    ''' handler (no key, no click). Each window but the Job Manager and the cloud companion is handed
+    ''' to onForm on each tick and closed when it returns True (at once with no onForm), until the
+    ''' tool has returned and done holds; then every window closes, dialogs first. A prompt of the
+    ''' start is closed. Nothing waits more than 30 s (a window handed on, 25 s).
     ''' </summary>
     Public Function RunTool(ByVal sKey As String, Optional ByVal prepare As Action(Of String, JobMgr) = Nothing,
-                            Optional ByVal onForm As Func(Of Form, Boolean) = Nothing, Optional ByVal sJob As String = Nothing) As JobRun
+                            Optional ByVal onForm As Func(Of Form, Boolean) = Nothing, Optional ByVal sJob As String = Nothing,
+                            Optional ByVal done As Func(Of Boolean) = Nothing, Optional ByVal sEdition As String = "SpeechCATPro") As JobRun
         Dim run As New JobRun
         Dim iState As Integer = 0
         Dim seen As New HashSet(Of Form)
@@ -390,24 +394,29 @@ Friend Module TranscriptJobs
                 If iState = 0 AndAlso mgr IsNot Nothing AndAlso mgr.Visible Then
                     iState = 1
                     run.Trace.Add("manager " & watch.ElapsedMilliseconds)
-                    run.File = NewJob(mgr, sJob)
+                    If sJob Is Nothing OrElse sJob <> "" Then run.File = NewJob(mgr, sJob)
                     If prepare IsNot Nothing Then prepare(run.File, mgr)
-                    mgr.BeginInvoke(New Action(
-                        Sub()
-                            Try
-                                If sKey = "Open" OrElse sKey = "Realtime" Then
-                                    ' FileMgr's toolbar handler takes these two keys itself.
-                                    GetType(FileMgr).GetMethod("UltraToolbarsManager_ToolClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr,
-                                        New Object() {mgr.UltraToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(mgr.UltraToolbarsManager.Tools(sKey))})
-                                Else
-                                    GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr, New Object() {sKey})
-                                End If
-                            Finally
-                                run.Status = mgr.Status.Panels(0).Text
-                                run.Trace.Add("tool done " & watch.ElapsedMilliseconds & " " & run.Status)
-                                iState = 2
-                            End Try
-                        End Sub))
+                    If sKey Is Nothing Then
+                        iState = 2
+                    Else
+                        mgr.BeginInvoke(New Action(
+                            Sub()
+                                Try
+                                    If sKey = "Open" OrElse sKey = "Realtime" Then
+                                        ' FileMgr's toolbar handler takes these two keys itself.
+                                        GetType(FileMgr).GetMethod("UltraToolbarsManager_ToolClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr,
+                                            New Object() {mgr.UltraToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(mgr.UltraToolbarsManager.Tools(sKey))})
+                                    Else
+                                        GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr, New Object() {sKey})
+                                    End If
+                                Catch ex As Exception When Failed(run, ex)
+                                Finally
+                                    run.Status = mgr.Status.Panels(0).Text
+                                    run.Trace.Add("tool done " & watch.ElapsedMilliseconds & " " & run.Status)
+                                    iState = 2
+                                End Try
+                            End Sub))
+                    End If
                 ElseIf iState = 0 Then
                     ' A prompt of the start itself is noted and answered by closing it.
                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
@@ -415,7 +424,7 @@ Friend Module TranscriptJobs
                         run.Trace.Add("start: " & f.GetType.Name & " " & f.Text)
                         f.Close()
                     Next
-                ElseIf iState = 1 Then
+                ElseIf iState = 1 OrElse done IsNot Nothing Then
                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
                         If TypeOf f Is JobMgr OrElse Not f.Visible OrElse f.Text = "SpeechCAT Cloud" Then Continue For
                         If seen.Add(f) Then
@@ -426,19 +435,31 @@ Friend Module TranscriptJobs
                         If onForm Is Nothing OrElse onForm(f) OrElse watch.Elapsed.TotalSeconds > 25 Then f.Close()
                     Next
                 End If
-                If iState = 2 OrElse watch.Elapsed.TotalSeconds > 30 Then
-                    For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToArray
+                If (iState = 2 AndAlso (done Is Nothing OrElse done())) OrElse watch.Elapsed.TotalSeconds > 30 Then
+                    ' Open dialogs close first: the Job Manager, closed while a dialog runs, would
+                    ' leave the program's run going under Mono.
+                    Dim forms As Form() = Application.OpenForms.Cast(Of Form).Reverse.ToArray
+                    For Each f As Form In If(forms.Any(Function(x) x.Modal), forms.Where(Function(x) x.Modal).ToArray, forms)
                         f.Close()
                     Next
                 End If
             End Sub
         timer.Start()
+        Main.TermApp = True
+        Main.ShowRegForm = False
         Try
-            Main.StartProgram(True, False, False, False, False, False, New CmdLineArgs(Nothing))
+            Main.StartProgram(sEdition = "SpeechCATPro", sEdition = "RemoteScopist", sEdition = "Transcriptionist",
+                              sEdition = "GarrozoPro", sEdition = "MediaController", sEdition = "GarrozoLite", New CmdLineArgs(Nothing))
         Finally
             timer.Dispose()
         End Try
         Return run
+    End Function
+
+    ''' <summary>Notes what the tool threw, and lets it go on to the program's own handler.</summary>
+    Private Function Failed(ByVal run As JobRun, ByVal ex As Exception) As Boolean
+        run.Failure = ex
+        Return False
     End Function
 
     ''' <summary>A job dictated through Open, its text given to the engine, and saved as the dictation window closes.</summary>
@@ -500,11 +521,16 @@ Friend Module TranscriptJobs
             oJob.EngineType = CType(Main.gOptions.EngineDefault, DisplayedJob.jEngineType)
             oJob.Status = Product.StatusNew
         End If
-        GetType(FileMgr).GetMethod("AddFile", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr, New Object() {oJob.File})
-        For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In mgr.grdFiles.Rows
-            If String.Equals(CStr(row.Cells("File").Value), oJob.File, StringComparison.OrdinalIgnoreCase) Then mgr.grdFiles.ActiveRow = row
-        Next
+        ListJob(mgr, oJob.File)
         Return oJob.File
     End Function
+
+    ''' <summary>The job file added to the Job Manager's grid and its row made the active one.</summary>
+    Public Sub ListJob(ByVal mgr As JobMgr, ByVal sFile As String)
+        GetType(FileMgr).GetMethod("AddFile", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr, New Object() {sFile})
+        For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In mgr.grdFiles.Rows
+            If String.Equals(CStr(row.Cells("File").Value), sFile, StringComparison.OrdinalIgnoreCase) Then mgr.grdFiles.ActiveRow = row
+        Next
+    End Sub
 
 End Module
