@@ -179,15 +179,7 @@ Public Class SettingsTests
         IO.File.AppendAllText(Main.gProduct.FileClient, sShort & "|1|Old Name" & New String("|"c, 28) & Environment.NewLine)
         Main.gClients = New DatabaseClient()
         Try
-            Dim sShown As String = Nothing
-            mMgr.RunTool(Of ClientMaintenance)("Client Maintenance", Sub(f)
-                    Dim grd = DirectCast(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
-                    Dim row = FindRow(grd, sShort)
-                    sShown = CStr(row.Cells("LegalName").Value)
-                    EditCell(grd, row, "LegalName", "New Name")
-                    f.Close()
-                End Sub)
-            Assert.Equal("Old Name", sShown)
+            Assert.Equal("Old Name", EditCell(Of ClientMaintenance)("Client Maintenance", sShort, "LegalName", "New Name"))
             Dim db As New DatabaseClient()
             Assert.True(db.Find(sShort))
             Assert.Equal("New Name", db.Client.LegalName)
@@ -232,15 +224,7 @@ Public Class SettingsTests
         Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
         StoreSpeaker(sShort, "Old")
         Try
-            Dim sShown As String = Nothing
-            mMgr.RunTool(Of SpeakerInformationMaintenance)("Speaker Information Maintenance", Sub(f)
-                    Dim grd = DirectCast(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
-                    Dim row = FindRow(grd, sShort)
-                    sShown = CStr(row.Cells("Last").Value)
-                    EditCell(grd, row, "Last", "New")
-                    f.Close()
-                End Sub)
-            Assert.Equal("Old", sShown)
+            Assert.Equal("Old", EditCell(Of SpeakerInformationMaintenance)("Speaker Information Maintenance", sShort, "Last", "New"))
             ReloadSpeakers()
             Assert.True(Main.gSpeakerInfo.Find(sShort))
             Assert.Equal("New", Main.gSpeakerInfo.Speaker.Last)
@@ -495,12 +479,9 @@ Public Class SettingsTests
     <Fact>
     Public Sub RealtimeRulesAddsAndEditsARuleOfALocation()
         Dim sFile As String = RealtimeRulesPanel.GenerateFileName(RealtimeRulesPanel.RuleLocation.ViewCART, Nothing, True, Nothing)
-        Dim sOld As String = If(IO.File.Exists(sFile), IO.File.ReadAllText(sFile), Nothing)
-        Dim sWord As String = "zq" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim asShown As New List(Of String)
-        Try
-            Utils.MakeDirs(Main.gProduct.PathRealtimeRules)
-            If sOld Is Nothing Then IO.File.WriteAllText(sFile, "")
+        KeepRulesFile(sFile, Sub(sWord)
+            If Not IO.File.Exists(sFile) Then IO.File.WriteAllText(sFile, "")
             Dim sAdded As String = Nothing
             JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Realtime Rules",
                 Sub(f)
@@ -549,9 +530,7 @@ Public Class SettingsTests
             Dim sNow As String = IO.File.ReadAllText(sFile)
             Assert.Contains(sWord & "|second|not here", sNow)
             Assert.DoesNotContain(sWord & "|first", sNow)
-        Finally
-            If sOld Is Nothing Then IO.File.Delete(sFile) Else IO.File.WriteAllText(sFile, sOld)
-        End Try
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -561,10 +540,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub AWordRuleOfAViewAppliesInThatViewOnly()
         Dim sFile As String = RealtimeRulesPanel.GenerateFileName(RealtimeRulesPanel.RuleLocation.ViewCourt, Nothing, False, Nothing)
-        Dim sOld As String = If(IO.File.Exists(sFile), IO.File.ReadAllText(sFile), Nothing)
-        Dim sWord As String = "zq" & Guid.NewGuid.ToString("N").Substring(0, 6)
-        Try
-            Utils.MakeDirs(Main.gProduct.PathRealtimeRules)
+        KeepRulesFile(sFile, Sub(sWord)
             IO.File.WriteAllText(sFile, sWord & "|replaced" & vbCrLf)
             Dim rules As New Translations()
             rules.Load(Nothing, Options.View.CourtReporting)
@@ -574,9 +550,7 @@ Public Class SettingsTests
             Assert.Equal("REPLACED", rules.Translation.Destination)
             rules.Load(Nothing, Options.View.CART)
             Assert.False(rules.Find(sWord))
-        Finally
-            If sOld Is Nothing Then IO.File.Delete(sFile) Else IO.File.WriteAllText(sFile, sOld)
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
@@ -647,11 +621,20 @@ Public Class SettingsTests
     End Function
 
     ''' <summary>
-    ''' A user's edit of one cell, made in the grid as shown.
+    ''' A user's edit of one cell, made in the grid as shown by the window T the tool opens: the
+    ''' cell sKey of the row of sShort takes value, and the window closes. Returns what it showed.
     ''' </summary>
-    Private Shared Sub EditCell(ByVal grd As DataGridView, ByVal row As Infragistics.Win.UltraWinGrid.UltraGridRow, ByVal sKey As String, ByVal value As Object)
-        grd.Rows(row.Index).Cells(sKey).Value = value
-    End Sub
+    Private Function EditCell(Of T As Form)(ByVal sTool As String, ByVal sShort As String, ByVal sKey As String, ByVal value As Object) As String
+        Dim sShown As String = Nothing
+        mMgr.RunTool(Of T)(sTool, Sub(f)
+                Dim grd = DirectCast(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+                Dim row = FindRow(grd, sShort)
+                sShown = CStr(row.Cells(sKey).Value)
+                CType(grd, DataGridView).Rows(row.Index).Cells(sKey).Value = value
+                f.Close()
+            End Sub)
+        Return sShown
+    End Function
 
     ''' <summary>
     ''' The tool's file manager opens the file's row (its Open tool) in the editor T, where edit
@@ -714,6 +697,19 @@ Public Class SettingsTests
             Assert.Equal(Not fOld, read(New Options()))
         Finally
             write(Main.gOptions, fOld)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs test on the rules file sFile, with a word of its own; the file is put back as it was.
+    ''' </summary>
+    Private Shared Sub KeepRulesFile(ByVal sFile As String, ByVal test As Action(Of String))
+        Dim sOld As String = If(IO.File.Exists(sFile), IO.File.ReadAllText(sFile), Nothing)
+        Try
+            Utils.MakeDirs(Main.gProduct.PathRealtimeRules)
+            test("zq" & Guid.NewGuid.ToString("N").Substring(0, 6))
+        Finally
+            If sOld Is Nothing Then IO.File.Delete(sFile) Else IO.File.WriteAllText(sFile, sOld)
         End Try
     End Sub
 
