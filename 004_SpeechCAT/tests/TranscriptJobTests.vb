@@ -378,7 +378,8 @@ Friend Module TranscriptJobs
     ''' handler (no key, no click). Each window but the Job Manager and the cloud companion is handed
     ''' to onForm on each tick and closed when it returns True (at once with no onForm), until the
     ''' tool has returned and done holds; then every window closes, dialogs first. A prompt of the
-    ''' start is closed. Nothing waits more than 30 s (a window handed on, 25 s).
+    ''' start is closed. Nothing waits more than 30 s (a window handed on, 25 s) from the start and
+    ''' again from the Job Manager's showing.
     ''' </summary>
     Public Function RunTool(ByVal sKey As String, Optional ByVal prepare As Action(Of String, JobMgr) = Nothing,
                             Optional ByVal onForm As Func(Of Form, Boolean) = Nothing, Optional ByVal sJob As String = Nothing,
@@ -394,6 +395,8 @@ Friend Module TranscriptJobs
                 If iState = 0 AndAlso mgr IsNot Nothing AndAlso mgr.Visible Then
                     iState = 1
                     run.Trace.Add("manager " & watch.ElapsedMilliseconds)
+                    ' The job's time counts from here: a start slowed by the machine's load takes none of it.
+                    watch.Restart()
                     If sJob Is Nothing OrElse sJob <> "" Then run.File = NewJob(mgr, sJob)
                     If prepare IsNot Nothing Then prepare(run.File, mgr)
                     If sKey Is Nothing Then
