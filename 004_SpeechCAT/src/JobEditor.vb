@@ -269,7 +269,7 @@ Partial Public Class JobEditor
     ''' KeyList is a non-generic Queue. Its items come back as Object and must be cast to their real
     ''' type after Dequeue.
     ''' </summary>
-    Private KeyList As Queue
+    Private KeyList As New Queue
 
     Protected mfDictatedWords As Boolean
     Protected mfSomethingChanged As Boolean
