@@ -386,7 +386,7 @@ Partial Class Dictation
 
     End Function
 
-    Private Sub Dictation_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub Dictation_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
         Try
             ' Activated fires on every activation; the rest of this handler runs once.
             If mfActivated Then Return

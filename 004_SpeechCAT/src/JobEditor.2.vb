@@ -327,6 +327,7 @@ Partial Public Class JobEditor
         Me.KeyPreview = True
         AddHandler Me.Load, AddressOf JobEditor_Load
         AddHandler Me.Activated, AddressOf Job_Activated
+        AddHandler Me.Shown, AddressOf Job_Activated
         AddHandler Me.Closing, AddressOf JobEditior_Closing
         AddHandler Me.FormClosing, AddressOf JobEditor_FormClosing
         AddHandler Me.KeyDown, AddressOf JobEditor_KeyDown

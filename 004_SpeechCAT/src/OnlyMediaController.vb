@@ -323,7 +323,7 @@ Partial Public Class OnlyMediaController
     ''' Activated fires each time the window gains focus. mfActivated limits the restore to the
     ''' first activation, which comes after Load.
     ''' </summary>
-    Private Sub OnlyMediaController_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub OnlyMediaController_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
         Try
             If Not mfActivated Then
                 mfActivated = True

@@ -814,7 +814,7 @@ Public Class RecordedDictation
     End Function
 
     'If no sound card - that is, mfGarrozoOk is false, show the message to run sound setup and close the job
-    Private Sub RecordedDictation_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub RecordedDictation_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
         ' Errors are only logged.
         Try
             ' Acts only when Garrozo failed to start in the constructor.

@@ -447,7 +447,7 @@ Public Class RecordedNotelessDictation
         End Try
     End Function
 
-    Private Sub RecordedNotelessDictation_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub RecordedNotelessDictation_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
         ' Activated fires on every focus change, so mfDisplayedCloseMsg makes the message box
         ' and the close happen only once.
         If Not mfGarrozoOk AndAlso Not mfDisplayedCloseMsg Then

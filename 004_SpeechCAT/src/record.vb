@@ -291,7 +291,7 @@ Public Class Record
     'whenever the form is activated, check if sound card has been setup.  Also
     'force the splitter to not keep moving.
 
-    Private Sub Record_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub Record_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
         Try
             ' Activated fires every time the form regains focus; the flag lets this block run only
             ' once. A stored splitter position of 0 means nothing was saved, so the designer
