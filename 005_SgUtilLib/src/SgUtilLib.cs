@@ -16,8 +16,6 @@ using System.Drawing;
 using System.IO;
 using System.Windows.Forms;
 
-[assembly: InternalsVisibleTo("SgUtilLib.Tests")]
-
 namespace SgUtilLib
 {
     /// <summary>
@@ -173,11 +171,11 @@ namespace SgUtilLib
         /// The file LogMessage appends to: SgUtil/SgUtil.log in the user's local application data
         /// (on Linux ~/.local/share).
         /// </summary>
-        internal string LogFile { get; set; } = Path.Combine(
+        private string LogFile { get; } = Path.Combine(
             Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "SgUtil", "SgUtil.log");
 
         /// <summary>The program PreviousInstance looks for: the one this process runs.</summary>
-        internal string ProgramName { get; set; } = ProcessNames.CurrentProgram();
+        private string ProgramName { get; } = ProcessNames.CurrentProgram();
 
         /// <summary>
         /// Dragon's Open User dialog can't be hooked without Dragon, so this reports False.

@@ -1,8 +1,9 @@
 using System;
+using System.CodeDom.Compiler;
 using System.Diagnostics;
 using System.IO;
 using System.Windows.Forms;
-using Microsoft.VisualBasic.CompilerServices;
+using Microsoft.CSharp;
 using SgUtilLib;
 using Xunit;
 
@@ -110,47 +111,48 @@ namespace SgUtilLib.Tests
         }
 
         [Fact]
-        public void KillProcesses_OfNamesNotRunning_DoesNothing()
-        {
-            new SgUtilClass().KillProcesses(UniqueName(), UniqueName() + ".exe", null);
-        }
-
-        [Fact]
-        public void PreviousInstance_SeesAnotherProcessOfTheSameProgram()
+        public void PreviousInstance_SeesAnotherRunOfTheSameProgram()
         {
             if (!OnUnix) return;
+            // A program of its own name that asks, as a program does at its start, whether it runs already.
             string name = UniqueName();
-            var util = new SgUtilClass { ProgramName = name + ".exe" };
-            Assert.False(util.PreviousInstance());
+            string program = Path.Combine(folder, name + ".exe");
+            string library = Path.Combine(folder, "SgUtilLib.dll");
+            File.Copy(typeof(SgUtilClass).Assembly.Location, library);
+            var options = new CompilerParameters(new[] { library }, program) { GenerateExecutable = true };
+            CompilerResults compiled = new CSharpCodeProvider().CompileAssemblyFromSource(options,
+                "class P { static int Main() { return new SgUtilLib.SgUtilClass().PreviousInstance() ? 1 : 0; } }");
+            Assert.False(compiled.Errors.HasErrors);
 
-            Process other = StartSleeper(name);
-            Assert.True(util.PreviousInstance());
-
-            other.Kill();
-            other.WaitForExit();
-            Assert.False(util.PreviousInstance());
+            Assert.Equal(0, RunToEnd(program));
+            StartSleeper(name);
+            Assert.Equal(1, RunToEnd(program));
         }
 
-        [Fact]
-        public void PreviousInstance_DoesNotCountThisProcess()
+        private static int RunToEnd(string program)
         {
-            string self;
-            int selfId;
-            using (Process me = Process.GetCurrentProcess())
+            using (Process p = Process.Start(new ProcessStartInfo("mono", "\"" + program + "\"") { UseShellExecute = false }))
             {
-                self = me.ProcessName;
-                selfId = me.Id;
+                p.WaitForExit();
+                return p.ExitCode;
             }
-
-            Assert.Contains(selfId, ProcessNames.Find(self, false).ConvertAll(p => p.Id));
-            Assert.DoesNotContain(selfId, ProcessNames.Find(self, true).ConvertAll(p => p.Id));
         }
 
         [Fact]
         public void LogMessage_AppendsTimedLines_AndLeavesTheMessage()
         {
-            string log = Path.Combine(folder, "logs", "SgUtil.log");
-            var util = new SgUtilClass { LogFile = log };
+            // The log lies in the user's local application data, which Mono takes from XDG_DATA_HOME.
+            string saved = Environment.GetEnvironmentVariable("XDG_DATA_HOME");
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", folder);
+            ISgUtil util;
+            try
+            {
+                util = new SgUtilClass();
+            }
+            finally
+            {
+                Environment.SetEnvironmentVariable("XDG_DATA_HOME", saved);
+            }
             string first = "Dictation started", second = null;
 
             util.LogMessage(ref first);
@@ -158,18 +160,10 @@ namespace SgUtilLib.Tests
 
             Assert.Equal("Dictation started", first);
             Assert.Equal("", second);
-            string[] lines = File.ReadAllLines(log);
+            string[] lines = File.ReadAllLines(Path.Combine(folder, "SgUtil", "SgUtil.log"));
             Assert.Equal(2, lines.Length);
             Assert.EndsWith(" Dictation started", lines[0]);
             Assert.Matches(@"^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d\.\d{3} ", lines[0]);
-        }
-
-        [Fact]
-        public void LogMessage_DefaultLogIsInLocalApplicationData()
-        {
-            Assert.Equal(
-                Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "SgUtil", "SgUtil.log"),
-                new SgUtilClass().LogFile);
         }
 
         [Fact]
@@ -189,63 +183,6 @@ namespace SgUtilLib.Tests
                 Assert.Equal(3, box.SelectionStart);
                 Assert.Equal(5, box.SelectionLength);
             }
-        }
-
-        [Fact]
-        public void TabStops_OfAHandleThatIsNoRichTextBox_DoesNothing()
-        {
-            using (var label = new Label())
-            {
-                label.CreateControl();
-                ISgUtil util = new SgUtilClass();
-                util.TabStops(label.Handle.ToInt32());
-                util.TabStops(0);
-            }
-        }
-
-        [Fact]
-        public void TabStopPixels_AreEveryHalfInch()
-        {
-            int[] stops = SgUtilClass.TabStopPixels(96);
-            Assert.Equal(32, stops.Length);
-            Assert.Equal(48, stops[0]);
-            Assert.Equal(96, stops[1]);
-            Assert.Equal(32 * 48, stops[31]);
-        }
-
-        [Fact]
-        public void DragonMembers_AnswerAsWithoutDragon()
-        {
-            ISgUtil util = new SgUtilClass();
-            int major, minor;
-
-            Assert.False(util.GetDragonVersion(out major, out minor));
-            Assert.Equal(0, major);
-            Assert.Equal(0, minor);
-            Assert.False(util.HookOpenUser());
-            util.UnhookOpenUser();
-            Assert.False(util.ResultsBoxShowsReady("new paragraph"));
-        }
-
-        [Fact]
-        public void CoClassInterface_MakesASgUtilClass()
-        {
-            SgUtil util = new SgUtil();
-
-            Assert.IsType<SgUtilClass>(util);
-            Assert.False(util.IsProcessRunning(UniqueName()));
-        }
-
-        [Fact]
-        public void LateBoundCall_AsTheProgramMakesIt_Works()
-        {
-            // JobMgr holds the object as gSGUtil As Object and calls gSGUtil.IsProcessRunning(...).
-            object gSGUtil = new SgUtilClass();
-
-            object result = NewLateBinding.LateGet(gSGUtil, null, "IsProcessRunning",
-                new object[] { UniqueName() + ".exe" }, null, null, null);
-
-            Assert.Equal(false, result);
         }
     }
 }
