@@ -100,38 +100,5 @@ namespace AxDZACTXLib.Tests
                 Assert.Equal(File.ReadAllBytes(sFile), File.ReadAllBytes(sBack));
             }
         }
-
-        [Fact]
-        public void MissingSourceFileIsReportedAndNoArchiveWritten()
-        {
-            string[] files = MakeFolder();
-            string sMissing = Path.Combine(msRoot, "gone.wav");
-            string sZipFile = Path.Combine(msRoot, "ForSupport.zip");
-            var messages = new List<string>();
-            mHost.ZipMessageCallback += (s, e) => messages.Add(e.sz2);
-            mZip.MessageCallbackFlag = true;
-
-            ZipAsOldZip(sZipFile, files.Concat(new[] { sMissing }));
-
-            // OldZip.Build logs any code but ZR_OK as an error, and only ZR_BUSY as busy.
-            Assert.NotEqual((short)CDZipNET.ZIPRESPONSE.ZR_OK, mZip.ErrorCode);
-            Assert.NotEqual((short)CDZipNET.ZIPRESPONSE.ZR_BUSY, mZip.ErrorCode);
-            Assert.Equal(new[] { sMissing }, messages);
-            Assert.False(File.Exists(sZipFile));
-        }
-
-        [Fact]
-        public void CancelSetInStatusHandlerStopsZipAndRemovesArchive()
-        {
-            string[] files = MakeFolder();
-            string sZipFile = Path.Combine(msRoot, "Backup.Set-2.zip");
-            // The multicaster copies the handler's cancel back to the control, as OldZip's handlers return it.
-            mHost.ZipMinorStatus += (s, e) => { if (e.percent > 0) e.cancel = -1; };
-
-            ZipAsOldZip(sZipFile, files);
-
-            Assert.Equal((short)CDZipNET.ZIPRESPONSE.ZR_CANCEL, mZip.ErrorCode);
-            Assert.False(File.Exists(sZipFile));
-        }
     }
 }

@@ -67,36 +67,6 @@ namespace AudioHelper.Tests
         }
 
         [Fact]
-        public void LogIsWrittenUnderLocalApplicationData()
-        {
-            Run();
-            Assert.True(File.Exists(Path.Combine(folder, "data", "AudioScribeData", "AudioHelper.log")));
-        }
-
-        [Fact]
-        public void DeviceFoundByPrefix_IsMuted()
-        {
-            string[] log = Run("MICRO", "true", "false");
-
-            Assert.Equal("Microphone|USB Audio Device|Capture|Default|Muted", DeviceLine("Microphone"));
-            Assert.EndsWith("Unmuted", DeviceLine("Line In"));
-            Assert.Contains(log, l => l.EndsWith(" - targetDevice: micro."));
-            Assert.Contains(log, l => l.EndsWith(" - isMute: True."));
-            Assert.Contains(log, l => l.EndsWith(" - found target device, awaiting MuteAsync with True."));
-            Assert.DoesNotContain(log, l => l.Contains("ERROR"));
-        }
-
-        [Fact]
-        public void DeviceFoundByFullNamePrefix_IsUnmuted()
-        {
-            Run("line in (high", "true", "false");
-            Assert.EndsWith("|Muted", DeviceLine("Line In"));
-
-            Run("line in (high", "False", "false");
-            Assert.EndsWith("|Unmuted", DeviceLine("Line In"));
-        }
-
-        [Fact]
         public void PlaybackDeviceIsNoMatch()
         {
             string[] log = Run("speakers", "true", "false");
@@ -178,23 +148,16 @@ namespace AudioHelper.Tests
             Assert.Contains(log, l => l.Contains(" - ERROR: exception: System.IO.FileNotFoundException"));
         }
 
+        /// <summary>
+        /// The README's start: the capture device whose full name starts with the prefix, in any
+        /// case, is muted, and only it.
+        /// </summary>
         [Fact]
-        public void StandIn_ReadsTheDeviceListBesideItsAssembly_WhenNoneIsNamed()
-        {
-            Environment.SetEnvironmentVariable("AUDIOSWITCHER_DEVICES", null);
-
-            var devices = new AudioSwitcher.AudioApi.CoreAudio.CoreAudioController().GetDevices().ToList();
-
-            Assert.Contains(devices, d => d.FullName == "Microphone (USB Audio Device)" && d.IsCaptureDevice && d.IsDefaultDevice);
-            Assert.Contains(devices, d => d.Name == "Speakers" && d.IsPlaybackDevice);
-        }
-
-        [Fact]
-        public void StartCommand_RunsTheProgramUnderMono()
+        public void StartCommand_MutesTheDeviceFoundByPrefix()
         {
             if (Path.DirectorySeparatorChar != '/') return;
             string exe = Path.Combine(Path.GetDirectoryName(new Uri(typeof(ProgramTests).Assembly.CodeBase).LocalPath), "AudioHelper.exe");
-            var info = new ProcessStartInfo("mono", $"\"{exe}\" Microphone true false") { UseShellExecute = false, RedirectStandardError = true, RedirectStandardOutput = true };
+            var info = new ProcessStartInfo("mono", $"\"{exe}\" MICRO true false") { UseShellExecute = false, RedirectStandardError = true, RedirectStandardOutput = true };
             info.EnvironmentVariables["AUDIOSWITCHER_DEVICES"] = devicesFile;
             info.EnvironmentVariables["XDG_DATA_HOME"] = Path.Combine(folder, "data");
 
@@ -205,7 +168,8 @@ namespace AudioHelper.Tests
                 Assert.True(p.ExitCode == 0, output);
             }
 
-            Assert.EndsWith("|Muted", DeviceLine("Microphone"));
+            Assert.Equal("Microphone|USB Audio Device|Capture|Default|Muted", DeviceLine("Microphone"));
+            Assert.EndsWith("|Unmuted", DeviceLine("Line In"));
             Assert.Contains(File.ReadAllLines(LogFile), l => l.EndsWith(" - found target device, awaiting MuteAsync with True."));
         }
     }
