@@ -1,3 +1,5 @@
+' Stand-in for the disc burner library AudioScribeBurner, a device: it finds no disc recorder, so
+' Backup, Export and the Client Media Creator write to a folder instead.
 Namespace Global.AudioScribeBurner
 
     ''' <summary>

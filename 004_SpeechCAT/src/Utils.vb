@@ -752,7 +752,7 @@ Module Utils
 
     ''' <summary>
     ''' The serial number of the system disk's volume, as eight hex digits. Windows keeps it in the
-    ''' volume; elsewhere the file system's UUID stands for it.
+    ''' volume; elsewhere the file system's UUID stands for it, or else the machine's id.
     ''' </summary>
     Public Function GetHDSerial() As String
         Try
@@ -763,11 +763,15 @@ Module Utils
                         Return CStr(mo("VolumeSerialNumber"))
                     Next
                 End Using
-            ElseIf Directory.Exists("/dev/disk/by-uuid") Then
-                ' The first in name order, so the same machine always gives the same serial.
-                Dim asLinks() As String = Directory.GetFileSystemEntries("/dev/disk/by-uuid")
-                Array.Sort(asLinks, StringComparer.Ordinal)
-                If asLinks.Length > 0 Then Return Path.GetFileName(asLinks(0)).Replace("-", "").ToUpper
+            Else
+                If Directory.Exists("/dev/disk/by-uuid") Then
+                    ' The first in name order, so the same machine always gives the same serial.
+                    Dim asLinks() As String = Directory.GetFileSystemEntries("/dev/disk/by-uuid")
+                    Array.Sort(asLinks, StringComparer.Ordinal)
+                    If asLinks.Length > 0 Then Return Path.GetFileName(asLinks(0)).Replace("-", "").ToUpper
+                End If
+                ' Where no disk is listed by its UUID (a container), this machine's own id.
+                If IO.File.Exists("/etc/machine-id") Then Return IO.File.ReadAllText("/etc/machine-id").Trim.ToUpper
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "Utils", "GetHDSerial")

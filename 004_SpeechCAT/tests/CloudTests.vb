@@ -71,9 +71,7 @@ Public Class CloudTests
     ''' </summary>
     <Fact>
     Public Sub GivePermissionGrantsTheCloud()
-        Dim sGrant As String = Path.Combine(msCloud, ".permission")
-        RunTool("Give Permission", Nothing, Nothing, Function() IO.File.Exists(sGrant))
-        Assert.True(IO.File.Exists(sGrant), Main.gProduct.PathBinary)
+        GivePermission()
     End Sub
 
     ''' <summary>
@@ -83,6 +81,7 @@ Public Class CloudTests
     <Fact>
     Public Sub UploadThenDownloadBringsTheJobBackUnchanged()
         Dim job As Job = Nothing
+        GivePermission()
         RunTool("Upload", Sub(j) job = j, AnswerFolder("Jobs"), Function() IO.File.Exists(CloudZip(job)))
         Assert.True(IO.File.Exists(CloudZip(job)), msCloudLog)
         Dim sText As String = IO.File.ReadAllText(job.RichTextFile)
@@ -98,6 +97,7 @@ Public Class CloudTests
     <Fact>
     Public Sub NewDownloadBringsBackAJobThatIsGone()
         Dim job As Job = Nothing
+        GivePermission()
         RunTool("Upload", Sub(j) job = j, AnswerFolder("Jobs"), Function() IO.File.Exists(CloudZip(job)))
         Dim sText As String = IO.File.ReadAllText(job.RichTextFile)
         IO.File.Delete(job.RichTextFile)
@@ -113,6 +113,7 @@ Public Class CloudTests
     Public Sub UploadTranscriptCopiesTheJobAndTranscript()
         Dim job As Job = Nothing
         Dim sFolder As String = Path.Combine(msCloud, "Transcripts")
+        GivePermission()
         RunTool("Upload Transcript", Sub(j) job = j, AnswerFolder("Transcripts"),
                 Function() IO.File.Exists(Path.Combine(sFolder, Path.GetFileName(job.RichTextFile))))
         Assert.True(IO.File.Exists(Path.Combine(sFolder, Path.GetFileName(job.File))), msCloudLog)
@@ -271,12 +272,20 @@ Public Class CloudTests
     End Sub
 
     ''' <summary>
+    ''' Give Permission, which a user runs before the first upload, until the companion is granted
+    ''' the cloud folder.
+    ''' </summary>
+    Private Sub GivePermission()
+        Dim sGrant As String = Path.Combine(msCloud, ".permission")
+        RunTool("Give Permission", Nothing, Nothing, Function() IO.File.Exists(sGrant))
+        Assert.True(IO.File.Exists(sGrant), Main.gProduct.PathBinary)
+    End Sub
+
+    ''' <summary>
     ''' Answers the cloud prompt: the folder (Nothing keeps the one shown) and, in New Download's,
-    ''' the job's title, then OK. The cloud is granted to the companion first, as Give Permission
-    ''' grants it.
+    ''' the job's title, then OK.
     ''' </summary>
     Private Function AnswerFolder(ByVal sFolder As String, Optional ByVal sJob As String = Nothing) As Func(Of Form, Boolean)
-        IO.File.WriteAllText(Path.Combine(msCloud, ".permission"), "granted")
         Return Function(f)
                    Dim txt As Control() = f.Controls.Find("txtFolderName", True)
                    If txt.Length = 0 Then Return False

@@ -3,7 +3,9 @@
 // name and the path of a text file listing the files (one a line); WM_USER + 1 then uploads them
 // (wParam 1: a transcript) and WM_USER + 2 downloads the archive. Windows can't pass messages between
 // processes here, so the window is opened in SpeechCAT's own process (Open), where its messages reach
-// this WndProc. The cloud behind it is a local folder (CloudFolder).
+// this WndProc. SpeechCAT hands over the data of each request before its command, and a command acts
+// on the data handed over once: Mono sends WM_USER + 1 to a window itself when the pointer enters it,
+// which, with no request waiting, goes on to the form. The cloud behind it is a local folder (CloudFolder).
 // A job is uploaded as the zip archive named, holding each listed file under its full path, and is
 // downloaded by putting each file back at that path. A transcript's files are copied into the cloud
 // folder as they are, to be read there. Each result is written as a line in the window.
@@ -45,6 +47,7 @@ namespace SpeechCATCloud
         private static CloudWindow mOpen;
         private readonly ListBox lstLog = new ListBox();
         private CloudData mData;
+        private bool mfRequest;
 
         public CloudWindow()
         {
@@ -78,12 +81,17 @@ namespace SpeechCATCloud
                     var cds = (COPYDATASTRUCT)Marshal.PtrToStructure(m.LParam, typeof(COPYDATASTRUCT));
                     if (cds.cbData < Marshal.SizeOf(typeof(CloudData))) return;
                     mData = (CloudData)Marshal.PtrToStructure(cds.lpData, typeof(CloudData));
+                    mfRequest = true;
                     m.Result = new IntPtr(1);
                     return;
                 case WM_UPLOAD_JOB:
+                    if (!mfRequest) break;
+                    mfRequest = false;
                     Transfer(m.WParam.ToInt64() == 1 ? "Upload transcript" : "Upload", m.WParam.ToInt64() == 1);
                     return;
                 case WM_DOWNLOAD_JOB:
+                    if (!mfRequest) break;
+                    mfRequest = false;
                     Transfer("Download", false);
                     return;
             }

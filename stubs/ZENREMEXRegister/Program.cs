@@ -66,7 +66,7 @@ namespace ZENREMEXRegister
                 return;
             }
             Console.WriteLine(DateTime.Now + " " + operation + ": refused");
-            byte[] reply = Encoding.UTF8.GetBytes(Envelope(operation, Encrypt(Refusal, ReplyPassPhrase, ReplySalt)));
+            byte[] reply = Encoding.UTF8.GetBytes(Envelope(operation, EncryptedRefusal()));
             context.Response.ContentType = "text/xml; charset=utf-8";
             context.Response.ContentLength64 = reply.Length;
             context.Response.OutputStream.Write(reply, 0, reply.Length);
@@ -109,18 +109,18 @@ namespace ZENREMEXRegister
         static string SecurityElementEscape(string s) => System.Security.SecurityElement.Escape(s);
 
         /// <summary>
-        /// Rijndael (AES block) in CBC mode with key and IV the MD5 hashes of the pass phrase and
-        /// salt, written as upper-case hex: the form the client decrypts.
+        /// The refusal, encrypted as the client decrypts a reply: Rijndael (AES block) in CBC mode
+        /// with key and IV the MD5 hashes of its pass phrase and salt, written as upper-case hex.
         /// </summary>
-        public static string Encrypt(string text, string passPhrase, string salt)
+        static string EncryptedRefusal()
         {
             using (var rijndael = new RijndaelManaged())
             using (var md5 = MD5.Create())
             {
-                rijndael.Key = md5.ComputeHash(Encoding.ASCII.GetBytes(passPhrase));
-                rijndael.IV = md5.ComputeHash(Encoding.ASCII.GetBytes(salt));
+                rijndael.Key = md5.ComputeHash(Encoding.ASCII.GetBytes(ReplyPassPhrase));
+                rijndael.IV = md5.ComputeHash(Encoding.ASCII.GetBytes(ReplySalt));
                 rijndael.Mode = CipherMode.CBC;
-                byte[] input = Encoding.UTF8.GetBytes(text);
+                byte[] input = Encoding.UTF8.GetBytes(Refusal);
                 byte[] cipher = rijndael.CreateEncryptor().TransformFinalBlock(input, 0, input.Length);
                 var hex = new StringBuilder(cipher.Length * 2);
                 foreach (byte b in cipher) hex.Append(b.ToString("X2"));
