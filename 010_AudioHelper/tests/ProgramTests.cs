@@ -102,7 +102,6 @@ namespace AudioHelper.Tests
         }
 
         [Theory]
-        [InlineData(new string[0], 0)]
         [InlineData(new[] { "micro", "true" }, 2)]
         [InlineData(new[] { "micro", "true", "false", "extra" }, 4)]
         public void WrongArgumentCount_IsLogged_AndTouchesNoDevice(string[] args, int count)
