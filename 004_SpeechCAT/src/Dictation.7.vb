@@ -219,16 +219,21 @@ Partial Public Class Dictation
 
     ''' <summary>
     ''' Starts with caption output disabled and, when AutoOpenViewAndPlacement is set, opens the
-    ''' placement, preview and status windows in that order. Errors are logged only, with no message
-    ''' to the user.
+    ''' placement, preview and status windows in that order, once the editor's own message loop
+    ''' runs: windows shown before it starts are disabled with the program's other windows under
+    ''' Mono. The transcript then takes the keyboard back, as when the editor showed after them.
+    ''' Errors are logged only, with no message to the user.
     ''' </summary>
     Protected Overridable Sub CaptioningLoad()
         Try
             EnableCaptionOutput(False)
             If gOptions.AutoOpenViewAndPlacement Then
-                CaptionPlacementWindow()
-                CaptionPreviewWindow()
-                CaptionStatusWindow()
+                BeginInvoke(New MethodInvoker(Sub()
+                                                  CaptionPlacementWindow()
+                                                  CaptionPreviewWindow()
+                                                  CaptionStatusWindow()
+                                                  txtWords.Focus()
+                                              End Sub))
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "Dictation", "CaptioningLoad")

@@ -333,7 +333,7 @@ Partial Public Class JobEditor
     ''' of the phone book window.
     ''' </summary>
     Protected msLastPhoneNumber As String
-    Protected msLastDescription As String
+    Protected msLastDescription As String = ""
 
     Protected mfShowMarkers As Boolean
     Protected mfReadOnly As Boolean

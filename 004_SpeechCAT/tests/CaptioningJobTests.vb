@@ -162,7 +162,6 @@ Public Class CaptioningJobTests
                 Sub(f)
                     Dim d As Captioning = CType(f, Captioning)
                     ' The position tools wait, as for the user, until the speech engine is open.
-                    TranscriptJobs.Activate(d)
                     Dim watch As Stopwatch = Stopwatch.StartNew()
                     Do Until CBool(GetType(JobEditor).GetField("mfReadyForEditing", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)) OrElse watch.ElapsedMilliseconds > 5000
                         Application.DoEvents()
@@ -290,6 +289,62 @@ Public Class CaptioningJobTests
         Assert.True(fOutput)
         Assert.Contains("Caption Output", asTools)
         Assert.Contains("Caption Preview Window", asTools)
+    End Sub
+
+    ''' <summary>
+    ''' Captioning and CART, opened as the Job Manager opens them and never activated: the editor
+    ''' becomes ready by itself, and the caption windows that Captioning opens with it react (Mono
+    ''' disables windows shown before the editor's modal loop starts). OK in the feed settings
+    ''' window closes it with its values kept and shown in the caption status window; Save and
+    ''' Exit keep the transcript, and no caption window stays open after the editor.
+    ''' </summary>
+    <Theory>
+    <InlineData("Captioning", 3)>
+    <InlineData("CART", 0)>
+    Public Sub CaptionEditorOpensReadyAndKeepsItsFeedSettings(ByVal sTool As String, ByVal iCaptionWindows As Integer)
+        Dim sStyle As String = Path.Combine(Support.NewFolder(), "feed.sty")
+        Dim oStyle As New Style(sStyle) With {.ConnectionMethodSender = "Serial"}
+        Dim fReady, fSettingsClosed, fClosed As Boolean
+        Dim iEnabled As Integer = -1
+        Dim sShown As String = Nothing, sSaved As String = ""
+        Dim asLeft As String() = Nothing
+        Dim fnCaptionWindows As Func(Of Form()) = Function() Application.OpenForms.Cast(Of Form).Where(Function(w) TypeOf w Is CaptionCurrentPosition OrElse TypeOf w Is CaptionPreviewWindow OrElse TypeOf w Is CaptionStatusWindow).ToArray
+        RunJobTool(sTool, GetType(Captioning),
+            Sub(f)
+                Dim d As Captioning = CType(f, Captioning)
+                Dim watch As Stopwatch = Stopwatch.StartNew()
+                Do Until CBool(GetType(JobEditor).GetField("mfReadyForEditing", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)) OrElse watch.ElapsedMilliseconds > 10000
+                    Application.DoEvents()
+                Loop
+                fReady = watch.ElapsedMilliseconds <= 10000
+                ' A window disabled by the modal loop keeps its Enabled property: Mono's window layer tells.
+                Dim isEnabled As MethodInfo = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("IsEnabled", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static)
+                iEnabled = fnCaptionWindows().Count(Function(w) CBool(isEnabled.Invoke(Nothing, New Object() {w.Handle})))
+                TranscriptJobs.ClickTool(d, "Captioning Feed Settings")
+                Dim settings As RealtimeSettings = Application.OpenForms.OfType(Of RealtimeSettings).First
+                settings.Controls.Find("cboConnectionMethod", True)(0).Text = "Internet"
+                settings.txtReceiversIPAddress.Text = "127.0.0.1"
+                settings.txtIPPort.Text = "7777"
+                settings.btnOK.PerformClick()
+                fSettingsClosed = settings.IsDisposed
+                Dim status As CaptionStatusWindow = Application.OpenForms.OfType(Of CaptionStatusWindow).FirstOrDefault
+                If status IsNot Nothing Then sShown = status.lblConnectionType.Text
+                d.txtWords.SelectedText = "Good morning."
+                TranscriptJobs.ClickTool(d, "Save")
+                TranscriptJobs.ClickTool(d, "Exit")
+                fClosed = Not d.Visible
+                asLeft = fnCaptionWindows().Select(Function(w) w.GetType.Name).ToArray
+                Dim oJob As Job = CType(GetType(JobEditor).GetField("mJob", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d), Job)
+                If IO.File.Exists(oJob.RichTextFile) Then sSaved = IO.File.ReadAllText(oJob.RichTextFile)
+            End Sub, sStyle)
+        Assert.True(fReady)
+        Assert.Equal(iCaptionWindows, iEnabled)
+        Assert.True(fSettingsClosed)
+        Assert.Equal("Internet 127.0.0.1 7777", oStyle.ConnectionMethodSender & " " & oStyle.ReceiversIPAddress(0) & " " & oStyle.ReceiversIPPort(0))
+        If iCaptionWindows > 0 Then Assert.Contains("127.0.0.1", sShown)
+        Assert.True(fClosed)
+        Assert.Empty(asLeft)
+        Assert.Contains("Good morning.", sSaved)
     End Sub
 
     ''' <summary>
