@@ -1,3 +1,7 @@
+' The program's recorder: its wave-in devices and the Recorder that writes one device into a WAV
+' file. Where the machine has no wave-in device (no sound card, or no Windows sound system),
+' SilentInput stands in for the sound card's input: one device of that name is listed, and
+' recording through it writes silence in real time.
 Imports System.IO
 Imports System.Text
 Imports NAudio.Wave
@@ -55,9 +59,14 @@ Namespace Global.AudioScribeRecorder
 
     ''' <summary>
     ''' The names of the wave-in devices, numbered as the sound system numbers them. A machine
-    ''' without a sound card, or without the Windows sound system, has none.
+    ''' without a sound card, or without the Windows sound system, has only the stand-in device.
     ''' </summary>
     Public Class RecordingDevices
+
+        ''' <summary>
+        ''' The device listed where there is no wave-in device; a Recorder of it reads SilentInput.
+        ''' </summary>
+        Public Const SilentInputName As String = "Silent Input (no sound card)"
 
         ''' <summary>
         ''' The device names in device-number order; Sound Setup shows them in its wave-in lists.
@@ -73,6 +82,7 @@ Namespace Global.AudioScribeRecorder
                 ' No winmm.dll (not Windows) or no driver: there are no devices.
                 _devices.Clear()
             End Try
+            If _devices.Count = 0 Then _devices.Add(SilentInputName)
         End Sub
 
         ''' <summary>
@@ -199,11 +209,15 @@ Namespace Global.AudioScribeRecorder
         Public Sub Load()
             Try
                 If _waveIn IsNot Nothing Then Return
-                Dim device As New WaveIn()
-                device.DeviceNumber = _deviceNumber
-                device.WaveFormat = Format
-                device.BufferMilliseconds = 100
-                _waveIn = device
+                If _deviceName = RecordingDevices.SilentInputName Then
+                    _waveIn = New SilentInput(Format)
+                Else
+                    Dim device As New WaveIn()
+                    device.DeviceNumber = _deviceNumber
+                    device.WaveFormat = Format
+                    device.BufferMilliseconds = 100
+                    _waveIn = device
+                End If
                 AddHandler _waveIn.DataAvailable, AddressOf waveIn_DataAvailable
                 AddHandler _waveIn.RecordingStopped, AddressOf waveIn_RecordingStopped
                 Log("loaded")
@@ -467,6 +481,56 @@ Namespace Global.AudioScribeRecorder
             End Try
         End Sub
 
+    End Class
+
+    ''' <summary>
+    ''' Stand-in for a sound card's input where there is none: once started, it hands on silence at
+    ''' its format as fast as a device records, in blocks of about 100 ms on the thread that
+    ''' started it, as a wave-in device with window callbacks does.
+    ''' </summary>
+    Friend Class SilentInput
+        Implements IWaveIn
+
+        Private ReadOnly _timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        Private ReadOnly _clock As New Diagnostics.Stopwatch
+        Private _bytesGiven As Long
+
+        Public Sub New(ByVal format As WaveFormat)
+            WaveFormat = format
+            AddHandler _timer.Tick, AddressOf Tick
+        End Sub
+
+        Public Property WaveFormat() As WaveFormat Implements IWaveIn.WaveFormat
+        Public Event DataAvailable As EventHandler(Of WaveInEventArgs) Implements IWaveIn.DataAvailable
+        Public Event RecordingStopped As EventHandler(Of StoppedEventArgs) Implements IWaveIn.RecordingStopped
+
+        Public Sub StartRecording() Implements IWaveIn.StartRecording
+            _bytesGiven = 0
+            _clock.Restart()
+            _timer.Start()
+        End Sub
+
+        Public Sub StopRecording() Implements IWaveIn.StopRecording
+            If Not _timer.Enabled Then Return
+            _timer.Stop()
+            _clock.Reset()
+            RaiseEvent RecordingStopped(Me, New StoppedEventArgs())
+        End Sub
+
+        Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+            Dim lDue As Long = CLng(_clock.Elapsed.TotalSeconds * WaveFormat.AverageBytesPerSecond)
+            Dim iBytes As Integer = CInt(lDue - _bytesGiven)
+            iBytes -= iBytes Mod WaveFormat.BlockAlign
+            If iBytes <= 0 Then Return
+            _bytesGiven += iBytes
+            Dim buffer(iBytes - 1) As Byte
+            RaiseEvent DataAvailable(Me, New WaveInEventArgs(buffer, iBytes))
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            StopRecording()
+            _timer.Dispose()
+        End Sub
     End Class
 
 End Namespace

@@ -13,25 +13,48 @@ Public Class AudioTests
     End Sub
 
     ''' <summary>
-    ''' Sound Setup from the Job Manager behind the licence gate: the dialog opens, finds no wave-in
-    ''' device on a machine with none, and closes, with nothing logged as a fault.
+    ''' Sound Setup from the Job Manager behind the licence gate, on a machine with no sound card:
+    ''' the dialog lists the stand-in device, its Apply saves a one-microphone configuration with
+    ''' it, and its test recording, stopped and started again, leaves one WAV file as long as the
+    ''' time recorded, with nothing logged as a fault.
     ''' </summary>
     <Fact>
-    Public Sub SoundSetupOpensFromTheJobManager()
-        Dim frmSeen As SoundSetup = Nothing
-        Dim iWaveIns As Integer = -1
+    Public Sub SoundSetupSavesTheStandInDeviceAndRecordsForTheTimeRecorded()
+        Dim asWaveIns() As String = Nothing
+        Dim iTick As Integer
+        Dim watch As New Stopwatch
         Dim asFaults As List(Of String) = Audio.RunJobMgr("Sound Setup",
             Function()
                 Dim frm As SoundSetup = Application.OpenForms.OfType(Of SoundSetup).FirstOrDefault
                 If frm Is Nothing OrElse Not frm.Visible Then Return False
-                frmSeen = frm
-                iWaveIns = frm.cboWaveIn1.Items.Count
-                Return True
+                iTick += 1
+                Select Case iTick
+                    Case 1
+                        asWaveIns = frm.cboWaveIn1.Items.Cast(Of Object).Select(Function(o) frm.cboWaveIn1.GetItemText(o)).ToArray
+                        frm.numChannelCount.Value = 0
+                        frm.btnUp.PerformClick()
+                        frm.cboName1.SelectedIndex = 0
+                        frm.cboFormat1.SelectedIndex = 0
+                        frm.btnApply.PerformClick()
+                        frm.chkRecord.Checked = True
+                        watch.Start()
+                    Case 8, 9, 16
+                        frm.chkRecord.Checked = Not frm.chkRecord.Checked
+                        If watch.IsRunning Then watch.Stop() Else watch.Start()
+                End Select
+                Return iTick = 16
             End Function)
 
-        Assert.NotNull(frmSeen)
-        Assert.Equal(0, iWaveIns)
+        Assert.Equal({AudioScribeRecorder.RecordingDevices.SilentInputName}, asWaveIns)
         Assert.Empty(asFaults)
+        Dim config As New GarrozoBase
+        Assert.Equal(1, config.TrackCount)
+        Assert.Equal(AudioScribeRecorder.RecordingDevices.SilentInputName, config.WaveIn(0))
+        Assert.Contains("WaveIn=|" & AudioScribeRecorder.RecordingDevices.SilentInputName & "|", IO.File.ReadAllText(Main.gProduct.FileApplicationINI))
+        Dim sWave As String = New DirectoryInfo(Main.gProduct.PathTemp).GetFiles("SoundSetup0-*.wav").OrderBy(Function(f) f.LastWriteTimeUtc).Last.FullName
+        Dim header As New SPEECHCATWAVEUTILLib.WaveHeader With {.SourceFileName = sWave}
+        Assert.Equal(1, header.Channels)
+        Assert.InRange(header.TotalTime, watch.Elapsed.TotalSeconds - 0.4, watch.Elapsed.TotalSeconds + 0.4)
     End Sub
 
     ''' <summary>
