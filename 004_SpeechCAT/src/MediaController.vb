@@ -1177,7 +1177,7 @@ Public Class MediaController
             If dCurrentSeconds > 0 Then
                 'Is the audio scrolled near the end? WMP will often report 0.5 seconds less than duration
                 'since the last audio played doesn't include the complete final second of audio
-                If dTotalSeconds - dCurrentSeconds < 2000 Then
+                If dTotalSeconds - dCurrentSeconds < 2 Then
                     'If the audio is near the end and playing, set mfNearEnd so the
                     'position can be moved to the end once playback stops
                     If Not mfNearEnd AndAlso mPlayback(miChannel - 1).Playing Then

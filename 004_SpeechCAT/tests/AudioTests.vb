@@ -84,7 +84,8 @@ Public Class AudioTests
     ''' <summary>
     ''' The media controller of an editor on a job with two WAV tracks: each track gets its
     ''' channel and its length from the file, and step, position, play, pause and speed act on the
-    ''' players; the speed is kept in the job when it closes.
+    ''' players; a track played to its end plays again from its start; the speed is kept in the job
+    ''' when it closes.
     ''' </summary>
     <Fact>
     Public Sub MediaControllerPlaysAJobsWaveFiles()
@@ -120,6 +121,19 @@ Public Class AudioTests
                     Assert.True(mc.Playing)
                     mc.Pause()
                     Assert.False(mc.Playing)
+                    ' Played to its end, with the position shown by the timer, Play starts it over.
+                    mc.Position = 1.5
+                    mc.Play()
+                    For Each dSeconds As Double In {2.6, 1.2}
+                        If dSeconds < 2 Then mc.Play()
+                        watch.Restart()
+                        Do Until watch.Elapsed.TotalSeconds > dSeconds
+                            Application.DoEvents()
+                            Threading.Thread.Sleep(20)
+                        Loop
+                    Next
+                    Assert.NotEqual("00:00:00", mc.GarrozoTime)
+                    mc.Pause()
                     mc.PlayBackspeedFaster()
                     mc.Terminate()
                 End Sub)

@@ -1,7 +1,8 @@
 // Stand-in for the Windows Media Player ActiveX control (AxWMPLib.AxWindowsMediaPlayer). ActiveX
 // can't be hosted on Mono, so this is a plain control: it opens the file set as its URL, reports
 // the length from its WAV header, and keeps position, rate, volume, balance, mute and play state as
-// the code sets them. It renders no sound and no picture.
+// the code sets them; media played to its end stops there and goes back to its start, as the control
+// does. It renders no sound and no picture.
 using System;
 using System.ComponentModel;
 using System.Windows.Forms;
@@ -53,10 +54,20 @@ namespace AxWMPLib
         {
             get
             {
-                if (_state == WMPPlayState.wmppsPlaying && _clock.Ended)
-                    _state = WMPPlayState.wmppsMediaEnded;
+                Settle();
                 return _state;
             }
+        }
+
+        /// <summary>
+        /// Media that has played to its end has stopped, and its position is back at the start,
+        /// whether or not anything looked at the player meanwhile.
+        /// </summary>
+        private void Settle()
+        {
+            if (_state != WMPPlayState.wmppsPlaying || !_clock.Ended) return;
+            _clock.Stop();
+            _state = WMPPlayState.wmppsStopped;
         }
 
         private sealed class Controls : IWMPControls
@@ -66,13 +77,14 @@ namespace AxWMPLib
 
             public double currentPosition
             {
-                get => _player._clock.Position;
-                set => _player._clock.Position = value;
+                get { _player.Settle(); return _player._clock.Position; }
+                set { _player.Settle(); _player._clock.Position = value; }
             }
 
             public void play()
             {
                 if (_player._media == null) return;
+                _player.Settle();
                 _player._clock.Start();
                 _player._state = WMPPlayState.wmppsPlaying;
             }
@@ -80,6 +92,7 @@ namespace AxWMPLib
             public void pause()
             {
                 if (_player._media == null) return;
+                _player.Settle();
                 _player._clock.Pause();
                 _player._state = WMPPlayState.wmppsPaused;
             }
