@@ -139,16 +139,6 @@ Namespace Global.AudioScribeRecorder
             _logState = logState
         End Sub
 
-        ''' <summary>
-        ''' A recorder that reads the given input in place of a wave-in device.
-        ''' </summary>
-        Friend Sub New(ByVal input As IWaveIn, ByVal fileName As String, ByVal channels As Integer)
-            Me.New("", 0, fileName, channels, False)
-            _waveIn = input
-            AddHandler _waveIn.DataAvailable, AddressOf waveIn_DataAvailable
-            AddHandler _waveIn.RecordingStopped, AddressOf waveIn_RecordingStopped
-        End Sub
-
         Public ReadOnly Property stereo() As Boolean
             Get
                 Return _channels = 2

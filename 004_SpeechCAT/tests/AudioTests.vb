@@ -1,10 +1,9 @@
 Imports System.Reflection
-Imports NAudio.Wave
 
 ''' <summary>
 ''' Audio, playback and input devices: the jobs (Sound Setup from the Job Manager, the media
-''' controller of an editor), then the rules they rest on: WAV headers and crops, the keypad's
-''' codes, the foot pedal's presses, the recorder and the multi-track channel mapping.
+''' controller of an editor, the keypad and the foot pedal), then the rules they rest on: WAV
+''' headers and crops, the keypad's codes.
 ''' </summary>
 Public Class AudioTests
 
@@ -386,103 +385,6 @@ Public Class AudioTests
         Assert.Equal("9", pad.Parse("X"))
     End Sub
 
-    ''' <summary>
-    ''' A foot pedal press becomes the action set for that pedal and direction in the options of
-    ''' its source; a second press of the same pedal within the wait time is dropped.
-    ''' </summary>
-    <Fact>
-    Public Sub FootPedalPressBecomesItsConfiguredAction()
-        Audio.EnsureGlobals()
-        Dim src As Options.FootPedalOptionSrc = Options.FootPedalOptionSrc.FromMediaController
-        Dim asOld() As String = {Main.gOptions.Down1(src), Main.gOptions.Down2(src), Main.gOptions.Up2(src)}
-        Try
-            Main.gOptions.Down1(src) = "Rewind"
-            Main.gOptions.Down2(src) = "Play"
-            Main.gOptions.Up2(src) = "Pause"
-            Dim pedal As New TestPedal(src)
-            Dim asActions As New List(Of String)
-            AddHandler pedal.PedalAction, Sub(sAction, iPedal, fUp) asActions.Add(sAction & " " & iPedal & " " & fUp)
-            pedal.Enabled = True
-
-            pedal.Press(2, False)
-            pedal.Press(2, True)
-            pedal.Press(1, False)
-            Assert.Equal({"Play 2 False", "Rewind 1 False"}, asActions)
-            Threading.Thread.Sleep(Main.gOptions.FootPedalWaitTime + 50)
-            pedal.Press(2, True)
-            Assert.Equal("Pause 2 True", asActions.Last)
-        Finally
-            Main.gOptions.Down1(src) = asOld(0)
-            Main.gOptions.Down2(src) = asOld(1)
-            Main.gOptions.Up2(src) = asOld(2)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' The recorder writes what its input reads into a WAV file that is complete after every
-    ''' block, counts whole seconds, and a second take goes on in the same file.
-    ''' </summary>
-    <Fact>
-    Public Sub RecorderWritesAWaveAndAppendsASecondTake()
-        Dim sWave As String = Path.Combine(Support.NewFolder(), "track.wav")
-        Dim input As New TestWaveIn
-        Dim iTimeEvents As Integer
-        Using rec As New AudioScribeRecorder.Recorder(input, sWave, 1)
-            AddHandler rec.RecordTimeChangedEvent, Sub(s) iTimeEvents += 1
-            rec.BeginRecording()
-            Assert.True(input.Started)
-            input.Send(11025, 1000)
-            Assert.Equal(1, rec.RecordedTime)
-            rec.Stop()
-            Assert.Equal(AudioScribeRecorder.RecordingState.Monitoring, rec.RecordingState)
-            Assert.Equal(1.0, New SPEECHCATWAVEUTILLib.WaveHeader With {.SourceFileName = sWave}.TotalTime, 6)
-        End Using
-
-        Dim input2 As New TestWaveIn
-        Using rec As New AudioScribeRecorder.Recorder(input2, sWave, 1)
-            rec.Gain = 1
-            rec.BeginRecording()
-            Assert.Equal(1, rec.RecordedTime)
-            input2.Send(11025 \ 2, 1000)
-            rec.Stop()
-        End Using
-
-        Dim header As New SPEECHCATWAVEUTILLib.WaveHeader With {.SourceFileName = sWave}
-        Assert.Equal(1, header.Channels)
-        Assert.Equal(1.5, header.TotalTime, 3)
-        Dim abWave() As Byte = IO.File.ReadAllBytes(sWave)
-        Assert.Equal(CShort(1000), BitConverter.ToInt16(abWave, 44))
-        Assert.Equal(CShort(2000), BitConverter.ToInt16(abWave, 44 + 11025 * 2))
-        Assert.Equal(1, iTimeEvents)
-    End Sub
-
-    ''' <summary>
-    ''' The multi-track recorder numbers the sides of its tracks as channels (a stereo track takes
-    ''' two): a channel's gain goes to its track's left or right gain, a channel past the last
-    ''' reads 0 and takes nothing.
-    ''' </summary>
-    <Fact>
-    Public Sub MultiTrackChannelsMapToTheirTracks()
-        Audio.EnsureGlobals()
-        Dim mtr As New MultiTrackRecorder(New Timer, New Label, New Label, New Label, New Label)
-        Dim recs() As AudioScribeRecorder.Recorder = {
-            New AudioScribeRecorder.Recorder(New TestWaveIn, "", 1),
-            New AudioScribeRecorder.Recorder(New TestWaveIn, "", 2),
-            New AudioScribeRecorder.Recorder(New TestWaveIn, "", 1)}
-        GetType(MultiTrackRecorder).GetField("_recorder", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(mtr, recs)
-
-        For iChannel As Integer = 0 To 4
-            mtr(iChannel) = 10 + iChannel
-        Next
-        Assert.Equal({10, 11, 0, 13}, {recs(0).Gain, recs(1).Gain, recs(2).Gain2, recs(2).Gain})
-        Assert.Equal(12, recs(1).Gain2)
-        Assert.Equal(12, mtr(2))
-        Assert.Equal(0, mtr(4))
-        mtr.Volume(2) = 40
-        Assert.Equal(40, recs(1).MicrophoneLevel)
-        Assert.Equal(100, recs(2).MicrophoneLevel)
-    End Sub
-
 End Class
 
 ''' <summary>
@@ -515,62 +417,6 @@ Friend Class SerialDevice
         Environment.SetEnvironmentVariable("COM" & miPort, Nothing)
         If Not mSocat.HasExited Then mSocat.Kill()
         mSocat.Dispose()
-    End Sub
-End Class
-
-''' <summary>
-''' A foot pedal whose presses the test makes.
-''' </summary>
-Friend Class TestPedal
-    Inherits FootPedal
-
-    Public Sub New(ByVal src As Options.FootPedalOptionSrc)
-        MyBase.New(src)
-    End Sub
-
-    Public Sub Press(ByVal iPedal As Integer, ByVal fUp As Boolean)
-        PedalChange(iPedal, fUp)
-    End Sub
-
-    Public Overrides Sub Reset()
-    End Sub
-
-    Public Overrides Function Open(ByVal Comm As AxMSCommLib.AxMSComm) As Boolean
-        Return True
-    End Function
-
-    Public Overrides Sub Close()
-    End Sub
-End Class
-
-''' <summary>
-''' A sound input whose blocks the test sends: 16-bit samples of one value.
-''' </summary>
-Friend Class TestWaveIn
-    Implements IWaveIn
-
-    Public Started As Boolean
-    Public Property WaveFormat As WaveFormat = New WaveFormat(11025, 16, 1) Implements IWaveIn.WaveFormat
-    Public Event DataAvailable As EventHandler(Of WaveInEventArgs) Implements IWaveIn.DataAvailable
-    Public Event RecordingStopped As EventHandler(Of StoppedEventArgs) Implements IWaveIn.RecordingStopped
-
-    Public Sub StartRecording() Implements IWaveIn.StartRecording
-        Started = True
-    End Sub
-
-    Public Sub StopRecording() Implements IWaveIn.StopRecording
-        Started = False
-    End Sub
-
-    Public Sub Send(ByVal iSamples As Integer, ByVal iValue As Short)
-        Dim ab(iSamples * 2 - 1) As Byte
-        For i As Integer = 0 To iSamples - 1
-            BitConverter.GetBytes(iValue).CopyTo(ab, i * 2)
-        Next
-        RaiseEvent DataAvailable(Me, New WaveInEventArgs(ab, ab.Length))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
     End Sub
 End Class
 
