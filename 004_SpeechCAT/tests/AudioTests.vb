@@ -291,7 +291,7 @@ Public Class AudioTests
 
     ''' <summary>
     ''' Foot Pedal Setup in an editor turns the pedal on (the HDP-2 on port 8, a pseudo-terminal
-    ''' here): while it is open a press only lights its pedal there; after OK the press is the
+    ''' here): while it is open a press or a release only lights its pedal there; after OK the press is the
     ''' action set for it (Question), which the editor shows.
     ''' </summary>
     <Fact>
@@ -313,7 +313,8 @@ Public Class AudioTests
                     setup = Application.OpenForms.OfType(Of FootpedalSetup).FirstOrDefault
                     Return setup IsNot Nothing AndAlso Main.gFootPedal.Enabled AndAlso dev.Send(129, 0, 0, 0, 0)
                 End Function,
-                Function(ed) setup.Status.Panels("Msg").Text.EndsWith("Pedal: 1, Down.") AndAlso ed.Status.Panels("Msg").Text <> "Question",
+                Function(ed) setup.Status.Panels("Msg").Text.EndsWith("Pedal: 1, Down.") AndAlso ed.Status.Panels("Msg").Text <> "Question" AndAlso dev.Send(135, 0, 0, 0, 3),
+                Function(ed) setup.Status.Panels("Msg").Text.EndsWith("Pedal: 2, Up."),
                 Function(ed)
                     setup.btnOk.PerformClick()
                     Return Main.gFootPedal.Enabled AndAlso dev.Send(129, 0, 0, 0, 0)
@@ -324,7 +325,7 @@ Public Class AudioTests
         Main.gOptions.FootPedalCommPort = CInt(old(1))
         Main.gOptions.Down1(src) = CStr(old(2))
 
-        Assert.Equal(5, iDone)
+        Assert.Equal(6, iDone)
     End Sub
 
     ''' <summary>

@@ -18,7 +18,7 @@ namespace AxMSCommLib
 {
     public class AxMSComm : Control, ISupportInitialize
     {
-        private static readonly Encoding Bytes = Encoding.GetEncoding(28591); // one char per byte
+        private static readonly Encoding Bytes = Encoding.GetEncoding(1252); // one char per byte, in the ANSI code page that Asc and Chr use
 
         private readonly SerialPort _port = new SerialPort();
         private readonly StringBuilder _received = new StringBuilder();
