@@ -50,9 +50,12 @@ Public Class Links
     oLabel.ActiveLinkColor = Me.mcolorClicked
     oLabel.LinkColor = Me.mcolorStandard
     oLabel.VisitedLinkColor = Me.mcolorStandard
-    oLabel.Left = lblQuestion.Left
-    oLabel.Width = lblQuestion.Width
-    oLabel.Anchor = (AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right)
+    ' Under Mono a link centred in a label wider than its text is measured away from its text,
+    ' so it is neither drawn nor clicked: the label takes its text's width instead and is centred
+    ' under the question, where it stays as the window is resized.
+    oLabel.AutoSize = True
+    oLabel.Left = lblQuestion.Left + (lblQuestion.Width - oLabel.Width) \ 2
+    oLabel.Anchor = AnchorStyles.Top
     oLabel.Tag = miChoiceCount
     oLabel.BackColor = Color.Transparent
 

@@ -107,10 +107,13 @@ Friend Module JobManagerSupport
         If btn IsNot Nothing Then btn.PerformClick() Else f.Close()
     End Sub
 
-    ''' <summary>Follows the link of a Links window (Import, Export) whose text starts with sText.</summary>
+    ''' <summary>Clicks the middle of the link of a Links window (Import, Export) whose text starts with sText, as the mouse does.</summary>
     Public Sub FollowLink(ByVal f As Form, ByVal sText As String)
         Dim lnk As LinkLabel = AllControls(f).OfType(Of LinkLabel).First(Function(l) l.Text.StartsWith(sText))
-        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lnk, {New LinkLabelLinkClickedEventArgs(lnk.Links(0))})
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, lnk.Width \ 2, lnk.Height \ 2, 0)
+        For Each sEvent As String In {"OnMouseDown", "OnMouseUp"}
+            GetType(LinkLabel).GetMethod(sEvent, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lnk, {e})
+        Next
     End Sub
 
     ''' <summary>Lets the program run until the condition holds, 10 seconds at most.</summary>
