@@ -157,10 +157,11 @@ Public Class FileManagement
 				For i = 0 To aoInfo.GetUpperBound(0)
 					If File.IsAudioFile(aoInfo(i).FullName) OrElse File.IsVoiceData(aoInfo(i).FullName) Then
 						' Hashtable.Add throws on a key already present, which ends the loop for
-						' this folder and is logged, leaving the entries added so far. The key is
-						' upper-cased for the match; the path keeps its case, so that the file is
-						' found where names differ by case.
-						mhashFiles.Add(aoInfo(i).FullName.ToUpper, aoInfo(i).FullName)
+						' this folder and is logged, leaving the entries added so far. The key is the
+						' folder as the caller spells it and the file's name, as the jobs name their
+						' files, upper-cased for the match; the path keeps its case, so that the file
+						' is found where names differ by case.
+						mhashFiles.Add((sPath & aoInfo(i).Name).ToUpper, aoInfo(i).FullName)
 					End If
 				Next 
 			End If

@@ -176,7 +176,7 @@ Public Class Unzip
   Public Sub ExtractRealtimeRules()
     Try
       Dim sRuleName As String = File
-      Dim sFolderName As String = Split(Split(File, ".")(0), "\").Last
+      Dim sFolderName As String = Split(Split(File, ".")(0).Replace("/", "\"), "\").Last
       Dim sFiles() As String = {File}
       If Not IO.Directory.Exists(Main.gProduct.PathHardCodedData & "Rules\" & sFolderName) Then
         IO.Directory.CreateDirectory(Main.gProduct.PathHardCodedData & "Rules\" & sFolderName)

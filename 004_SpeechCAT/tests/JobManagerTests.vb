@@ -361,17 +361,23 @@ Public Class JobManagerTests
         Assert.False(oJob.HasCompressedFiles)
     End Sub
 
-    ''' <summary>Delete Orphaned Files lists a recording that no job names, and deletes it.</summary>
+    ''' <summary>Delete Orphaned Files lists a recording that no job names, and not a job's, and deletes it.</summary>
     <Fact>
     Public Sub DeleteOrphanedFiles()
         Dim sWave As String = Main.gProduct.PathAudio & msTitle.Replace(" ", "_") & ".wav"
         IO.File.WriteAllBytes(sWave, New Byte(99) {})
         mJobs.Add(sWave)
+        Dim sUsed As String = Path.GetFileName(NewJobWithAudio()(0))
+        Dim asListed As New List(Of String)
         NoFault(Click(mFrm, "Delete Orphaned Files", Sub(f)
-                                                         ClickRow(AllControls(f).OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First, sWave)
+                                                         Dim grd = AllControls(f).OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First
+                                                         asListed.AddRange(grd.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.Cells("NameWithExtension").Text))
+                                                         ClickRow(grd, sWave)
                                                          CType(f, DeleteOrphanedFiles).btnDelete.PerformClick()
                                                          f.Close()
                                                      End Sub))
+        Assert.Contains(Path.GetFileName(sWave), asListed)
+        Assert.DoesNotContain(sUsed, asListed)
         Assert.False(IO.File.Exists(sWave))
     End Sub
 
