@@ -443,9 +443,9 @@ Public Class DisplayedJob
             Return sStyle
         End Get
         Set(ByVal Value As String)
-            ' The value goes wherever the style is currently taken from; the case branch needs
-            ' mCase to exist and writes the case's own settings instead of this job's.
-            If UseJobStyleFile Then
+            ' The value goes wherever the style is currently taken from: a job with no case keeps
+            ' it as its own; the case branch writes the case's own settings instead of this job's.
+            If UseJobStyleFile OrElse mCase Is Nothing Then
                 JobStyleFile = Value
             Else
                 mCase.StyleFile = Value

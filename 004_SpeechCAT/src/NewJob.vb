@@ -140,7 +140,7 @@ Public Class NewJob
                     .Version = Application.ProductVersion
                     ' Copies all 250 slots, 0 to 249, of speakers, their config and untranslates.
                     For iIndex As Integer = 0 To 249
-                        .Speakers(iIndex) = ucSpeakers(iIndex)
+                        .Speakers(iIndex) = ucSpeakers.Item(iIndex)
                         .Config(iIndex) = ucSpeakers.Config(iIndex)
                         .Untranslates(iIndex) = ucUntrans(iIndex)
                     Next

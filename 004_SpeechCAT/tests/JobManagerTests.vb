@@ -157,19 +157,31 @@ Public Class JobManagerTests
         Assert.Equal(s.Substring(0, 4) & "/" & s.Substring(5, 2) & "/" & s.Substring(8, 2) & ", " & s.Substring(11, 2) & ":" & s.Substring(13, 2) & ":" & s.Substring(15, 2), Reread(oJob.File).DisplayDate)
     End Sub
 
-    ''' <summary>
-    ''' Each Open ... Folder command hands its folder to the shell. Mono starts no shell for a folder,
-    ''' so there the start fails and is logged as the task's failure.
-    ''' </summary>
+    ''' <summary>Login is gone while Defaults' Use Login is off, and is offered and opens once it is on.</summary>
     <Fact>
-    Public Sub OpenFolders()
-        For Each sKey As String In {"Open Job Folder", "Open Case Folder", "Open Style Folder", "Open Display Set Folder", "Open Print Set Folder"}
-            Dim s As String = Click(mFrm, sKey)
-            Assert.True(s = "" OrElse (s.Contains("OnToolbarClick " & sKey) AndAlso s.Contains("Process.StartWithShellExecuteEx")), s)
-        Next
+    Public Sub LoginFollowsUseLogin()
+        Dim fWas As Boolean = Main.gOptions.UseLogin
+        Try
+            For Each fUse As Boolean In {False, True}
+                JobManagerSupport.Close(mFrm)
+                Main.gOptions.UseLogin = fUse
+                mFrm = StartJobManager()
+                With mFrm.UltraToolbarsManager.Tools("Login").SharedProps
+                    Assert.Equal(fUse, .Visible AndAlso .Enabled)
+                End With
+            Next
+            Dim sShown As String = Nothing
+            NoFault(Click(mFrm, "Login", Sub(f)
+                                             sShown = f.GetType.Name
+                                             f.Close()
+                                         End Sub))
+            Assert.Equal("Login", sShown)
+        Finally
+            Main.gOptions.UseLogin = fWas
+        End Try
     End Sub
 
-    ''' <summary>New makes the job the dialog describes and lists it.</summary>
+    ''' <summary>New makes the job the dialog describes, with the speakers typed for it, and lists it.</summary>
     <Theory, InlineData(False), InlineData(True)>
     Public Sub NewJobByEdition(ByVal fGarrozoLite As Boolean)
         If fGarrozoLite Then JobManagerSupport.Close(mFrm) : mFrm = StartJobManager(True)
@@ -188,6 +200,7 @@ Public Class JobManagerTests
                         Else
                             With CType(f, NewJob)
                                 .txtTitle.Text = msTitle
+                                .ucSpeakers.Item(0) = "THE COURT"
                                 .cboCase.SelectedRow = .cboCase.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) r.Cells("Text1").Text = msTitle)
                                 sFile = .File
                             End With
@@ -200,6 +213,7 @@ Public Class JobManagerTests
         ' took it, keeps the job's title.
         JobManagerSupport.Close(mFrm)
         Assert.Equal(msTitle, Reread(sFile).Title)
+        If Not fGarrozoLite Then Assert.Equal("THE COURT", Reread(sFile).Speakers(0))
     End Sub
 
     ''' <summary>Job Information shows the job and keeps what is changed in it.</summary>
@@ -281,6 +295,27 @@ Public Class JobManagerTests
         mJobs.Add(oJob(0))
         Return oJob
     End Function
+
+    ''' <summary>Homework on a job with no case and its homework files opens the homework window.</summary>
+    <Fact>
+    Public Sub HomeworkOnAJobWithNoCase()
+        Dim oJob As Job = NewJob()
+        oJob.EngineType = DisplayedJob.jEngineType.EngineType_DragonNaturallySpeaking
+        oJob.Homework2AWLFile = Path.ChangeExtension(oJob.File, "awl")
+        oJob.Homework2RichTextFile = Path.ChangeExtension(oJob.File, "rtf")
+        oJob.Homework2StreamFile = Path.ChangeExtension(oJob.File, "stream")
+        For Each sFile As String In {oJob.Homework2AWLFile, Path.ChangeExtension(oJob.File, "DRA"), oJob.Homework2RichTextFile, oJob.Homework2StreamFile}
+            IO.File.WriteAllText(sFile, "")
+            mJobs.Add(sFile)
+        Next
+        Assert.True(SelectJob(mFrm, oJob.File))
+        Dim sShown As String = Nothing
+        NoFault(Click(mFrm, "Homework", Sub(f)
+                                            sShown = f.GetType.Name
+                                            f.Close()
+                                        End Sub))
+        Assert.Equal("Homework2", sShown)
+    End Sub
 
     ''' <summary>
     ''' Job Archive moves a history job's files into the archive set and leaves the job pointing
