@@ -797,7 +797,7 @@ Public Class JobInformation
             If IO.File.Exists(ucCaseEditor.CaseFile) Then
                 Dim whichCase As New ASCase(ucCaseEditor.CaseFile)
                 For i As Integer = 0 To 249
-                    ucSpeakers(i) = whichCase.Speakers(i)
+                    ucSpeakers.Item(i) = whichCase.Speakers(i)
                     ucSpeakers.Config(i) = whichCase.Config(i)
                 Next
                 ucSpeakers.setPop()
@@ -837,7 +837,7 @@ Public Class JobInformation
     Private Sub GetSpeakersFromStyle()
         Try
             For i As Integer = 0 To 249
-                ucSpeakers(i) = ucCaseEditor.thisStyle.Speakers(i)
+                ucSpeakers.Item(i) = ucCaseEditor.thisStyle.Speakers(i)
                 ucSpeakers.Config(i) = ucCaseEditor.thisStyle.Config(i)
             Next
             ucSpeakers.setPop()
@@ -866,13 +866,12 @@ Public Class JobInformation
     End Sub
 
     ''' <summary>
-    ''' Blanks all 250 speaker slots, including 0 and 1, which the constructor and StyleChanged fill
-    ''' with config names. Configs are left as they are.
+    ''' Blanks all 250 speaker slots. Configs are left as they are.
     ''' </summary>
     Private Sub ClearSpeakers()
         Try
             For i As Integer = 0 To 249
-                ucSpeakers(i) = ""
+                ucSpeakers.Item(i) = ""
             Next
             ucSpeakers.Reset()
         Catch ex As Exception

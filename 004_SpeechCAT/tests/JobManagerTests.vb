@@ -216,19 +216,25 @@ Public Class JobManagerTests
         If Not fGarrozoLite Then Assert.Equal("THE COURT", Reread(sFile).Speakers(0))
     End Sub
 
-    ''' <summary>Job Information shows the job and keeps what is changed in it.</summary>
+    ''' <summary>Job Information shows the job and keeps what is changed in it: a note, and its case's speakers once Case is chosen as their source.</summary>
     <Fact>
     Public Sub JobInformation()
         Dim oJob As Job = NewJob()
+        Dim oCase As New ASCase(Main.CreateCase(False, msTitle))
+        oCase.Speakers(0) = "THE WITNESS"
+        mJobs.Add(oCase.File)
+        oJob.CaseFile = oCase.File
         Assert.True(SelectJob(mFrm, oJob.File))
         Dim sShown As String = Nothing
         NoFault(Click(mFrm, "Job Information", Sub(f)
                                                    sShown = CType(f, JobInformation).txtTitle.Text
                                                    CType(f, JobInformation).txtNote.Text = "noted"
+                                                   CType(f, JobInformation).rdbCase.PerformClick()
                                                    PressButton(f, "OK")
                                                End Sub))
         Assert.Equal(msTitle, sShown)
         Assert.Equal("noted", Reread(oJob.File).Note)
+        Assert.Equal("THE WITNESS", Reread(oJob.File).Speakers(0))
     End Sub
 
     ''' <summary>Show Files lists the job's own file and its transcript.</summary>
