@@ -115,8 +115,7 @@ Public Class UtilsTests
             ' The zip is built on a thread of its own, whose end the program hears of as WM_ZIP_DONE.
             CType(GetType(Zip).GetField("mThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(oZip), Threading.Thread).Join()
             IO.Directory.Delete(sRules, True)
-            ' The program names the zip as Windows does; its rules folder is taken from that name.
-            Utils.ImportRealtimeRules(Path.Combine(sDestination, sName & ".zip").Replace("/", "\"))
+            Utils.ImportRealtimeRules(Path.Combine(sDestination, sName & ".zip"))
             Assert.Equal("judge" & vbTab & "Judge" & vbCrLf, IO.File.ReadAllText(sRules & "\Phrases.txt"))
         Finally
             If IO.Directory.Exists(sRules) Then IO.Directory.Delete(sRules, True)
