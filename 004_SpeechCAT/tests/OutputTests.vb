@@ -195,7 +195,8 @@ Public Class OutputTests
 
     ''' <summary>
     ''' Generate Ascii File from the scope file, with page and line numbers, limited to two lines a
-    ''' page: the file is written with each line numbered, and the pages from the starting page.
+    ''' page: the file is written with each line numbered, the last one too, and the pages from the
+    ''' starting page.
     ''' </summary>
     <Fact>
     Public Sub GenerateAsciiFileNumbersPagesAndLines()
@@ -215,10 +216,10 @@ Public Class OutputTests
         End Using
         Assert.True(IO.File.Exists(sAscii))
         Dim sText As String = IO.File.ReadAllText(sAscii)
-        ' Two lines a page, each numbered within its page; in this limited mode a page's number is
-        ' written where that page ends and the next begins.
+        ' Every line, the last one too, two a page, each numbered within its page; in this limited
+        ' mode a page's number is written where that page ends and the next begins.
         Dim sNl As String = Environment.NewLine
-        Assert.StartsWith(" 1" & vbTab & "First line" & sNl & sNl & " 2" & vbTab & "Second line" & sNl & sNl & "5" & sNl & " 1" & vbTab & "Third line" & sNl, sText)
+        Assert.Equal(" 1" & vbTab & "First line" & sNl & " 2" & vbTab & "Second line" & sNl & "5" & sNl & " 1" & vbTab & "Third line" & sNl & " 2" & vbTab & "Fourth line" & sNl, sText)
     End Sub
 
     ''' <summary>

@@ -9,7 +9,10 @@ using System.Drawing;
 
 namespace TXTextControl
 {
-    /// <summary>One display line of the text.</summary>
+    /// <summary>
+    /// One display line of the text. After the last one comes the line that holds the end of the
+    /// document: the break that ends the last paragraph in rich text, which Text leaves out.
+    /// </summary>
     public class Line
     {
         private readonly TextControl mControl;
@@ -31,13 +34,18 @@ namespace TXTextControl
         /// <summary>Characters on the line, its paragraph break included.</summary>
         public int Length
         {
-            get { return mControl.LineEnd(Number - 1) - mControl.LineStart(Number - 1); }
+            get { return IsEnd ? 1 : mControl.LineEnd(Number - 1) - mControl.LineStart(Number - 1); }
         }
 
-        /// <summary>The line's characters, one for each position, its paragraph break being "\n".</summary>
+        /// <summary>The line's characters, its paragraph break as CR LF, as Selection.Text gives it.</summary>
         public string Text
         {
-            get { return mControl.Text.Substring(Start - 1, Length); }
+            get { return TextControl.ToFileText(IsEnd ? "\n" : mControl.Text.Substring(Start - 1, Length)); }
+        }
+
+        private bool IsEnd
+        {
+            get { return Number > mControl.LineCount(); }
         }
 
         public int Page
@@ -66,9 +74,10 @@ namespace TXTextControl
             mControl = control;
         }
 
+        /// <summary>The display lines and, when there is text, the line of the document's end.</summary>
         public int Count
         {
-            get { return mControl.LineCount(); }
+            get { return mControl.TextLength == 0 ? 1 : mControl.LineCount() + 1; }
         }
 
         public Line this[int number]
