@@ -63,8 +63,8 @@ Module CMMain
     ''' <summary>
     ''' Searches only the direct subfolders of the current directory. The first one whose name ends
     ''' in ".cm", case-insensitive, becomes PathData. For example, "D:\Jobs\Smith.CM" gives ".CM",
-    ''' which becomes ".cm" and matches, so PathData is set to "D:\Jobs\Smith.CM\". The result stays
-    ''' False when there is no match or an exception occurs.
+    ''' which becomes ".cm" and matches, so PathData is set to "D:\Jobs\Smith.CM\", which becomes the
+    ''' current directory. The result stays False when there is no match or an exception occurs.
     ''' </summary>
     Private Function SetJobDirectory() As Boolean
         Dim sDirs() As String, i As Integer
@@ -79,11 +79,12 @@ Module CMMain
             For i = 0 To sDirs.GetUpperBound(0)
                 If Right$(sDirs(i), 3).ToLower = ".cm" Then
                     gProduct.PathData = Utils.AddTrailingSlash(sDirs(i))
+                    ' The case's paths are relative to its folder, as the Client Media Creator writes them.
+                    Directory.SetCurrentDirectory(gProduct.PathJob)
                     SetJobDirectory = True
                     Exit Function
                 End If
             Next i
-            Directory.SetCurrentDirectory("""" & gProduct.PathJob & """")
 
         Catch ex As Exception
             If Not gLogger Is Nothing Then

@@ -167,7 +167,7 @@ Public Class ViewerTests
     <Fact>
     Public Sub MissingTrackIsSkippedAndTheNextTakesItsChannel()
         Dim sFolder As String = SampleFolder()
-        EditJob("Wave=Sample.cm/track0.wav", "Wave=Sample.cm/lost.wav")
+        EditJob("Wave=track0.wav", "Wave=lost.wav")
         Run(sFolder,
             OnViewer(Sub(v)
                          Assert.Equal(1, v.MediaController.ChannelCount)
@@ -180,7 +180,7 @@ Public Class ViewerTests
     <Fact>
     Public Sub CaseWithoutTranscriptOrTracksShowsOnlyWhatItHas()
         Dim sFolder As String = SampleFolder()
-        EditJob("Rich Text File=Sample.cm/Sample Hearing.rtf", "Rich Text File=Sample.cm/lost.rtf")
+        EditJob("Rich Text File=Sample Hearing.rtf", "Rich Text File=lost.rtf")
         Run(sFolder,
             OnViewer(Sub(v)
                          Assert.False(v.pnlWords.Visible)

@@ -913,6 +913,15 @@ Public Class ClientMediaCreator
 
             ' File.Copy does not overwrite here, so an existing CM.JOB throws and the move fails.
             System.IO.File.Copy(jobfile, dir.FullName & "\CM.JOB")
+            ' The case names its own copies of the transcript and audio, by paths from its folder.
+            Dim oCase As New Job(dir.FullName & "\CM.JOB")
+            oCase.RichTextFile = ClientMediaPath(gProduct.PathTemp & txtTitle.Text & If(msPdfFile Is Nothing, ".rtf", ".pdf"))
+            For iIndex As Integer = 0 To oCase.WaveFileCount - 1
+                oCase.WaveFile(iIndex) = ClientMediaPath(gProduct.PathTemp & System.IO.Path.GetFileName(oCase.WaveFile(iIndex)))
+            Next
+            For iIndex As Integer = 0 To oCase.AcquiredFileCount - 1
+                oCase.AcquiredFile(iIndex) = ClientMediaPath(gProduct.PathTemp & System.IO.Path.GetFileName(oCase.AcquiredFile(iIndex)))
+            Next
 
             ' The folder is renamed to the destination plus the job file name plus .CM, e.g.
             ' D:\Out\ with Smith.job gives D:\Out\Smith.job.CM. The destination needs a trailing

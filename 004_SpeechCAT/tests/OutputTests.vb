@@ -352,14 +352,17 @@ Public Class OutputJobTests
         Assert.True(IO.File.Exists(Path.Combine(sCase, mJob.Title & ".rtf")))
         Assert.True(IO.File.Exists(Path.Combine(sCase, "judge.wav")))
 
-        ' ClientMedia started on the folder finds the case and reads its CM.JOB (a copy of the job
-        ' file, whose paths still name the job's own transcript and audio).
-        Dim sTitle As String = Nothing, sText As String = Nothing
+        ' ClientMedia started on the folder, on a client's machine without the job's own files, finds
+        ' the case and reads its CM.JOB, whose transcript and audio are the case's own copies.
+        For Each sFile As String In {mJob.RichTextFile, mJob.PresentFile, sWave}
+            IO.File.Delete(sFile)
+        Next
+        Dim sTitle As String = Nothing, sText As String = Nothing, sChannel As String = Nothing
         Dim timer As New Timer With {.Interval = 200}
         Dim watch As Stopwatch = Stopwatch.StartNew
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                       If f.GetType.Name = "MediaViewer" AndAlso f.Visible Then sTitle = f.Text : sText = f.Controls.Find("txtWords", True)(0).Text
+                                       If f.GetType.Name = "MediaViewer" AndAlso f.Visible Then sTitle = f.Text : sText = f.Controls.Find("txtWords", True)(0).Text : sChannel = f.Controls.Find("lblChannel", True)(0).Text
                                        ' The viewer once it has loaded the text (a message at once).
                                        If f.Modal AndAlso (f.GetType.Name <> "MediaViewer" OrElse sText.Contains("sworn") OrElse watch.Elapsed.TotalSeconds > 10) Then f.Close()
                                    Next
@@ -374,6 +377,7 @@ Public Class OutputJobTests
         End Try
         Assert.Equal(mJob.Title, sTitle)
         Assert.Contains("The witness was sworn.", sText)
+        Assert.Equal("Judge", sChannel)
     End Sub
 
     ''' <summary>
