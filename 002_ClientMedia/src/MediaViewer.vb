@@ -170,9 +170,9 @@ Public Class MediaViewer
 
     Private Sub LoadAudio()
         Try
-            ' With a wave count of 0, the flag stays False and the controller is never
-            ' initialized. This also makes CloseAudio do nothing.
-            If mJob.WaveFileCount > 0 Then
+            ' With no track and no acquired file, the flag stays False and the controller is
+            ' never initialized. This also makes CloseAudio do nothing.
+            If mJob.WaveFileCount > 0 OrElse mJob.AcquiredFileCount > 0 Then
                 'there is an audio file
                 mfUsingAudio = True
                 ' The controller receives the whole job file, not a single wave path.

@@ -195,6 +195,16 @@ Public Class ViewerTests
                          Assert.Equal({"Find", "About"}, ToolCaptions(v))
                          v.Close()
                      End Sub))
+        ' Audio acquired for the job, with no recorded track, is played as its own channel.
+        sFolder = SampleFolder()
+        EditJob("WaveFileCount=2", "WaveFileCount=0" & vbCrLf & "[Acquired Audio]" & vbCrLf & "FileCount=1" & vbCrLf & "File0=track1.wav")
+        Run(sFolder,
+            OnViewer(Sub(v)
+                         Assert.Contains("Play", ToolCaptions(v))
+                         Assert.Equal(1, v.MediaController.ChannelCount)
+                         Assert.Equal("Acquired File 1", v.MediaController.lblChannel.Text)
+                         v.Close()
+                     End Sub))
     End Sub
 
     <Fact>

@@ -326,6 +326,10 @@ Public Class OutputJobTests
         mJob.WaveFileCount = 1
         mJob.WaveFile(0) = sWave
         mJob.TrackName(0) = "Judge"
+        Dim sAcquired As String = Path.Combine(mFolder, "exhibit.wav")
+        Audio.WriteWave(sAcquired, 8000, 1, 1, False)
+        mJob.AcquiredFileCount = 1
+        mJob.AcquiredFile(0) = sAcquired
         Dim sOut As String = Path.Combine(mFolder, "out") & Path.DirectorySeparatorChar
         Directory.CreateDirectory(sOut)
         Dim sDefault As String = Nothing
@@ -338,7 +342,9 @@ Public Class OutputJobTests
                     Dim frm As ClientMediaCreator = CType(f, ClientMediaCreator)
                     sDefault = frm.txtDestination.Text
                     frm.txtDestination.Text = sOut
-                    CType(frm.Controls.Find("grdAudio", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid).Rows(0).Cells("Use").Value = True
+                    For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In CType(frm.Controls.Find("grdAudio", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid).Rows
+                        row.Cells("Use").Value = True
+                    Next
                     f.BeginInvoke(Sub()
                                       frm.btnCreate.PerformClick()
                                       f.Close()
@@ -354,17 +360,17 @@ Public Class OutputJobTests
 
         ' ClientMedia started on the folder, on a client's machine without the job's own files, finds
         ' the case and reads its CM.JOB, whose transcript and audio are the case's own copies.
-        For Each sFile As String In {mJob.RichTextFile, mJob.PresentFile, sWave}
+        For Each sFile As String In {mJob.RichTextFile, mJob.PresentFile, sWave, sAcquired}
             IO.File.Delete(sFile)
         Next
-        Dim sTitle As String = Nothing, sText As String = Nothing, sChannel As String = Nothing
-        Dim timer As New Timer With {.Interval = 200}
+        Dim sTitle As String = Nothing, sText As String = Nothing, sChannel As String = Nothing, iChannels As Integer
+        Dim timer As New Timer With {.Interval = 50}
         Dim watch As Stopwatch = Stopwatch.StartNew
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                       If f.GetType.Name = "MediaViewer" AndAlso f.Visible Then sTitle = f.Text : sText = f.Controls.Find("txtWords", True)(0).Text : sChannel = f.Controls.Find("lblChannel", True)(0).Text
-                                       ' The viewer once it has loaded the text (a message at once).
-                                       If f.Modal AndAlso (f.GetType.Name <> "MediaViewer" OrElse sText.Contains("sworn") OrElse watch.Elapsed.TotalSeconds > 10) Then f.Close()
+                                       If f.GetType.Name = "MediaViewer" AndAlso f.Visible AndAlso f.Cursor Is Cursors.Default Then sTitle = f.Text : sText = f.Controls.Find("txtWords", True)(0).Text : sChannel = f.Controls.Find("lblChannel", True)(0).Text : iChannels = CObj(f.Controls.Find("MediaController", True)(0)).ChannelCount
+                                       ' The viewer once it has loaded the text and audio, its wait cursor gone (a message at once).
+                                       If f.Modal AndAlso (f.GetType.Name <> "MediaViewer" OrElse (sText IsNot Nothing AndAlso sText.Contains("sworn")) OrElse watch.Elapsed.TotalSeconds > 10) Then f.Close()
                                    Next
                                End Sub
         Dim sCurrent As String = Directory.GetCurrentDirectory
@@ -378,6 +384,7 @@ Public Class OutputJobTests
         Assert.Equal(mJob.Title, sTitle)
         Assert.Contains("The witness was sworn.", sText)
         Assert.Equal("Judge", sChannel)
+        Assert.Equal(2, iChannels)
     End Sub
 
     ''' <summary>
