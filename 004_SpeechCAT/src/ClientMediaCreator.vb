@@ -914,6 +914,8 @@ Public Class ClientMediaCreator
             ' File.Copy does not overwrite here, so an existing CM.JOB throws and the move fails.
             System.IO.File.Copy(jobfile, dir.FullName & "\CM.JOB")
             ' The case names its own copies of the transcript and audio, by paths from its folder.
+            ' A case made here before left its CM.JOB cached under the same path: it is read anew.
+            gMemory.ReloadFile(dir.FullName & "\CM.JOB")
             Dim oCase As New Job(dir.FullName & "\CM.JOB")
             oCase.RichTextFile = ClientMediaPath(gProduct.PathTemp & txtTitle.Text & If(msPdfFile Is Nothing, ".rtf", ".pdf"))
             For iIndex As Integer = 0 To oCase.WaveFileCount - 1
