@@ -195,7 +195,8 @@ Public Class OutputTests
 
     ''' <summary>
     ''' Generate Ascii File from the scope file, with page and line numbers, limited to two lines a
-    ''' page: the file is written with each line numbered, and the pages from the starting page.
+    ''' page: the file is written with each line numbered, the last one too, and the pages from the
+    ''' starting page.
     ''' </summary>
     <Fact>
     Public Sub GenerateAsciiFileNumbersPagesAndLines()
@@ -215,10 +216,10 @@ Public Class OutputTests
         End Using
         Assert.True(IO.File.Exists(sAscii))
         Dim sText As String = IO.File.ReadAllText(sAscii)
-        ' Two lines a page, each numbered within its page; in this limited mode a page's number is
-        ' written where that page ends and the next begins.
+        ' Every line, the last one too, two a page, each numbered within its page; in this limited
+        ' mode a page's number is written where that page ends and the next begins.
         Dim sNl As String = Environment.NewLine
-        Assert.StartsWith(" 1" & vbTab & "First line" & sNl & sNl & " 2" & vbTab & "Second line" & sNl & sNl & "5" & sNl & " 1" & vbTab & "Third line" & sNl, sText)
+        Assert.Equal(" 1" & vbTab & "First line" & sNl & " 2" & vbTab & "Second line" & sNl & "5" & sNl & " 1" & vbTab & "Third line" & sNl & " 2" & vbTab & "Fourth line" & sNl, sText)
     End Sub
 
     ''' <summary>
@@ -325,6 +326,10 @@ Public Class OutputJobTests
         mJob.WaveFileCount = 1
         mJob.WaveFile(0) = sWave
         mJob.TrackName(0) = "Judge"
+        Dim sAcquired As String = Path.Combine(mFolder, "exhibit.wav")
+        Audio.WriteWave(sAcquired, 8000, 1, 1, False)
+        mJob.AcquiredFileCount = 1
+        mJob.AcquiredFile(0) = sAcquired
         Dim sOut As String = Path.Combine(mFolder, "out") & Path.DirectorySeparatorChar
         Directory.CreateDirectory(sOut)
         Dim sDefault As String = Nothing
@@ -337,7 +342,9 @@ Public Class OutputJobTests
                     Dim frm As ClientMediaCreator = CType(f, ClientMediaCreator)
                     sDefault = frm.txtDestination.Text
                     frm.txtDestination.Text = sOut
-                    CType(frm.Controls.Find("grdAudio", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid).Rows(0).Cells("Use").Value = True
+                    For Each row As Infragistics.Win.UltraWinGrid.UltraGridRow In CType(frm.Controls.Find("grdAudio", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid).Rows
+                        row.Cells("Use").Value = True
+                    Next
                     f.BeginInvoke(Sub()
                                       frm.btnCreate.PerformClick()
                                       f.Close()
@@ -351,16 +358,19 @@ Public Class OutputJobTests
         Assert.True(IO.File.Exists(Path.Combine(sCase, mJob.Title & ".rtf")))
         Assert.True(IO.File.Exists(Path.Combine(sCase, "judge.wav")))
 
-        ' ClientMedia started on the folder finds the case and reads its CM.JOB (a copy of the job
-        ' file, whose paths still name the job's own transcript and audio).
-        Dim sTitle As String = Nothing, sText As String = Nothing
-        Dim timer As New Timer With {.Interval = 200}
+        ' ClientMedia started on the folder, on a client's machine without the job's own files, finds
+        ' the case and reads its CM.JOB, whose transcript and audio are the case's own copies.
+        For Each sFile As String In {mJob.RichTextFile, mJob.PresentFile, sWave, sAcquired}
+            IO.File.Delete(sFile)
+        Next
+        Dim sTitle As String = Nothing, sText As String = Nothing, sChannel As String = Nothing, iChannels As Integer
+        Dim timer As New Timer With {.Interval = 50}
         Dim watch As Stopwatch = Stopwatch.StartNew
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                       If f.GetType.Name = "MediaViewer" AndAlso f.Visible Then sTitle = f.Text : sText = f.Controls.Find("txtWords", True)(0).Text
-                                       ' The viewer once it has loaded the text (a message at once).
-                                       If f.Modal AndAlso (f.GetType.Name <> "MediaViewer" OrElse sText.Contains("sworn") OrElse watch.Elapsed.TotalSeconds > 10) Then f.Close()
+                                       If f.GetType.Name = "MediaViewer" AndAlso f.Visible AndAlso f.Cursor Is Cursors.Default Then sTitle = f.Text : sText = f.Controls.Find("txtWords", True)(0).Text : sChannel = f.Controls.Find("lblChannel", True)(0).Text : iChannels = CObj(f.Controls.Find("MediaController", True)(0)).ChannelCount
+                                       ' The viewer once it has loaded the text and audio, its wait cursor gone (a message at once).
+                                       If f.Modal AndAlso (f.GetType.Name <> "MediaViewer" OrElse (sText IsNot Nothing AndAlso sText.Contains("sworn")) OrElse watch.Elapsed.TotalSeconds > 10) Then f.Close()
                                    Next
                                End Sub
         Dim sCurrent As String = Directory.GetCurrentDirectory
@@ -373,6 +383,8 @@ Public Class OutputJobTests
         End Try
         Assert.Equal(mJob.Title, sTitle)
         Assert.Contains("The witness was sworn.", sText)
+        Assert.Equal("Judge", sChannel)
+        Assert.Equal(2, iChannels)
     End Sub
 
     ''' <summary>
