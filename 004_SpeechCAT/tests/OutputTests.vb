@@ -431,9 +431,8 @@ Public Class OutputJobTests
 
     ''' <summary>The choice of a links window that starts with that text, clicked; the window closed after.</summary>
     Private Sub FollowLink(ByVal f As Form, ByVal sChoice As String)
-        Dim lbl As LinkLabel = AllControls(f).OfType(Of LinkLabel).First(Function(l) l.Text.StartsWith(sChoice))
         f.BeginInvoke(Sub()
-                          GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lbl, {New LinkLabelLinkClickedEventArgs(lbl.Links(0))})
+                          JobManagerSupport.FollowLink(f, sChoice)
                           f.Close()
                       End Sub)
     End Sub
