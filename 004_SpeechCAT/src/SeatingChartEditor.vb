@@ -181,7 +181,7 @@ Partial Public Class SeatingChartEditor
             Try
                 Dim sed As New SeatEditor
                 If sed.ShowDialog(Me) <> DialogResult.Cancel Then
-                    Dim sText As String = sed.Text
+                    Dim sText As String = sed.Seat.Text
                     ' The flags come from the seat type: a Speaker seat passes (True, False), an
                     ' Untranslate seat (False, True), and any other type (False, False).
                     RaiseEvent NewSeat(sed.Seat.Type = Seat.SeatType.Speaker, sed.Seat.Type = Seat.SeatType.Untranslate, sText, sed.Seat.Number)
@@ -211,7 +211,7 @@ Partial Public Class SeatingChartEditor
                 Dim sed As New SeatEditor
                 sed.Seat = _seatSelected
                 If sed.ShowDialog(Me) <> DialogResult.Cancel Then
-                    Dim sText As String = sed.Text
+                    Dim sText As String = sed.Seat.Text
                     RaiseEvent NewSeat(sed.Seat.Type = Seat.SeatType.Speaker, sed.Seat.Type = Seat.SeatType.Untranslate, sText, sed.Seat.Number)
                     _seatSelected.Text = sText
                     Me.pnlMain.Invalidate()

@@ -109,6 +109,7 @@ Public Class SettingsTests
     Public Sub SeatingChartEditorKeepsACreatedSeatInTheJob()
         Main.gOptions.LoadAllJobs = True
         Dim oJob As Job = JobManagerSupport.MakeJob("T" & Guid.NewGuid.ToString("N"))
+        Dim sText As String = Nothing
         Try
             Assert.True(JobManagerSupport.SelectJob(mMgr, oJob.File))
             JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Seating Chart Editor",
@@ -117,6 +118,7 @@ Public Class SettingsTests
                         ' Create Item opens the seat editor; closing the chart asks to save it.
                         f.BeginInvoke(New Action(Sub()
                                                      ClickTool(CType(f, SeatingChartEditor).UltraToolbarsManager, "Create Item")
+                                                     sText = ChartShown(f).GetSeat(New Drawing.Point(45, 35)).Text
                                                      f.Close()
                                                  End Sub))
                     ElseIf TypeOf f Is SeatEditor Then
@@ -136,6 +138,8 @@ Public Class SettingsTests
             Dim oChart As New SeatingChart
             oChart.Load(sFile)
             Assert.Equal(3, oChart.GetSeat(New Drawing.Point(45, 35)).Number)
+            ' Labelled by the seat's own text, not by the seat dialog's caption.
+            Assert.Equal(New Seat().Text, sText)
         Finally
             IO.File.Delete(oJob.File)
         End Try
@@ -164,8 +168,7 @@ Public Class SettingsTests
                     TranscriptJobs.Activate(f)
                     TranscriptJobs.ClickTool(CType(f, JobEditor), "Seating Chart")
                 ElseIf TypeOf f Is SeatingChartViewer Then
-                    Dim oChart = CType(GetType(SeatingChartEditor).GetField("_seatingChart", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), SeatingChart)
-                    sShown = oChart.GetSeat(New Drawing.Point(20, 20)).Text
+                    sShown = ChartShown(f).GetSeat(New Drawing.Point(20, 20)).Text
                 End If
                 Return sShown IsNot Nothing
             End Function)
@@ -712,6 +715,11 @@ Public Class SettingsTests
             If sOld Is Nothing Then IO.File.Delete(sFile) Else IO.File.WriteAllText(sFile, sOld)
         End Try
     End Sub
+
+    ''' <summary>The seating chart that the editor (or viewer) shows.</summary>
+    Private Shared Function ChartShown(ByVal f As Form) As SeatingChart
+        Return CType(GetType(SeatingChartEditor).GetField("_seatingChart", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), SeatingChart)
+    End Function
 
     Private Shared Sub ClickTool(ByVal mgr As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager, ByVal sKey As String)
         GetType(Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).GetMethod("PerformClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(mgr, {mgr.Tools(sKey)})
