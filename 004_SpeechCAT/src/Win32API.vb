@@ -474,7 +474,7 @@ Module Win32API
     Public Function GetPrivateProfileString(ByVal sSection As String, ByVal sKey As String, ByVal sDefault As String, ByVal sReturned As StringBuilder, ByVal nSize As Integer, ByVal sFile As String) As Integer
         Dim sValue As String = sDefault
         If sValue Is Nothing Then sValue = ""
-        Dim asLines() As String = ReadProfile(sFile)
+        Dim asLines() As String = ReadProfile(ActualPath(sFile))
         Dim iLine As Integer = FindProfileKey(asLines, sSection, sKey)
         If iLine >= 0 Then
             Dim s As String = asLines(iLine)
@@ -492,11 +492,13 @@ Module Win32API
 
     ''' <summary>
     ''' Sets the key in the section, adding the section and the key where missing and creating the
-    ''' file. A sValue of Nothing deletes the key; a sKey of Nothing deletes the whole section.
+    ''' file, but not its folder: False where the folder is missing, as on Windows. A sValue of
+    ''' Nothing deletes the key; a sKey of Nothing deletes the whole section.
     ''' </summary>
     Public Function WritePrivateProfileString(ByVal sSection As String, ByVal sKey As String, ByVal sValue As String, ByVal sFile As String) As Boolean
         If String.IsNullOrEmpty(sSection) OrElse String.IsNullOrEmpty(sFile) Then Return False
         Try
+            sFile = ActualPath(sFile)
             Dim lines As New List(Of String)(ReadProfile(sFile))
             Dim iSection As Integer = FindProfileSection(lines.ToArray, sSection)
             If sKey Is Nothing Then
@@ -528,8 +530,6 @@ Module Win32API
                     lines.Add(sKey & "=" & sValue)
                 End If
             End If
-            Dim sFolder As String = Path.GetDirectoryName(sFile)
-            If sFolder <> "" AndAlso Not Directory.Exists(sFolder) Then Directory.CreateDirectory(sFolder)
             Global.System.IO.File.WriteAllText(sFile, String.Join(vbCrLf, lines.ToArray) & vbCrLf, Encoding.Default)
             Return True
         Catch ex As Exception
@@ -579,6 +579,41 @@ Module Win32API
 #End Region
 
 #Region " Helpers "
+    ''' <summary>
+    ''' The path as this machine's file system spells it. Windows finds a file or folder whatever
+    ''' the case of its name, and the program upper-cases many paths; so each part of the path that
+    ''' names nothing as written takes the name of the entry in its folder that matches it without
+    ''' regard to case. The parts from the first one that matches nothing on stay as given.
+    ''' </summary>
+    Public Function ActualPath(ByVal sPath As String) As String
+        If String.IsNullOrEmpty(sPath) Then Return sPath
+        Dim sResult As String = ""
+        Dim iStart As Integer = 0
+        Dim fFound As Boolean = True
+        Do
+            Dim iEnd As Integer = sPath.IndexOfAny(New Char() {"\"c, "/"c}, iStart)
+            If iEnd < 0 Then iEnd = sPath.Length
+            Dim sPart As String = sPath.Substring(iStart, iEnd - iStart)
+            If fFound AndAlso sResult.Length > 0 AndAlso sPart.Length > 0 AndAlso _
+                    Not Global.System.IO.File.Exists(sResult & sPart) AndAlso Not Directory.Exists(sResult & sPart) Then
+                fFound = False
+                If Directory.Exists(sResult) Then
+                    For Each sEntry As String In Directory.GetFileSystemEntries(sResult)
+                        If String.Compare(Path.GetFileName(sEntry), sPart, True) = 0 Then
+                            sPart = Path.GetFileName(sEntry)
+                            fFound = True
+                            Exit For
+                        End If
+                    Next
+                End If
+            End If
+            sResult &= sPart
+            If iEnd < sPath.Length Then sResult &= sPath(iEnd)
+            iStart = iEnd + 1
+        Loop While iStart <= sPath.Length
+        Return sResult
+    End Function
+
     Private Function ToPtr(ByVal o As Object) As IntPtr
         If o Is Nothing Then Return IntPtr.Zero
         If TypeOf o Is IntPtr Then Return CType(o, IntPtr)

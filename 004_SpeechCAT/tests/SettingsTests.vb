@@ -590,6 +590,24 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A setting written through the upper-cased path the program makes of a file lands in that
+    ''' file, as on Windows; one for a file in a folder that doesn't exist makes no folder.
+    ''' </summary>
+    <Fact>
+    Public Sub ASettingOfAnUpperCasedPathLandsInItsFileAndMakesNoFolder()
+        Dim sFile As String = Main.CreateCase(False, "T" & Guid.NewGuid.ToString("N"))
+        Dim sMissing As String = Main.gProduct.PathCase & Guid.NewGuid.ToString("N")
+        Try
+            Call New Ini(sFile.ToUpper, "General", "Title").SetValue("Smith v Jones", False)
+            Assert.Contains("Title=Smith v Jones", IO.File.ReadAllText(sFile))
+            Call New Ini(sMissing & "\x.case", "General", "Title").SetValue("Smith v Jones", False)
+            Assert.False(Directory.Exists(sMissing))
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AStyleSavedIsReadBack()
         Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", "")
