@@ -47,9 +47,10 @@ Public Class IniFile
         Dim sValue As String
         Dim iEntry As Integer
 
-        If IO.File.Exists(msName) Then
+        Dim sFile As String = Win32API.ActualPath(msName)
+        If IO.File.Exists(sFile) Then
 
-            sLines = Split(Utils.TextFileToString(msName), vbCrLf)
+            sLines = Split(Utils.TextFileToString(sFile), vbCrLf)
 
             If sLines Is Nothing Then
                 gLogger.Write("Load is exiting on file: " & msName)

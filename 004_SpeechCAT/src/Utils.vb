@@ -171,6 +171,7 @@ Module Utils
     Public Function SafeDelete(ByVal sFile As String) As Boolean
         Try
             If String.IsNullOrEmpty(sFile) Then Return True
+            sFile = Win32API.ActualPath(sFile)
             If Global.System.IO.File.Exists(sFile) Then
                 Global.System.IO.File.SetAttributes(sFile, FileAttributes.Normal)
                 Global.System.IO.File.Delete(sFile)

@@ -591,6 +591,97 @@ Public Class SettingsTests
     End Sub
 
     ''' <summary>
+    ''' A case typed into New Job, and made when its prompt is answered OK, is the job's case by its
+    ''' title; no upper-cased tree is made beside the data root.
+    ''' </summary>
+    <Fact>
+    Public Sub NewJobMakesACaseTypedIntoIt()
+        Dim sTitle As String = "T" & Guid.NewGuid.ToString("N")
+        Dim sFile As String = Nothing
+        JobManagerSupport.NoFault(JobManagerSupport.Run(mMgr, AddressOf mMgr.NewFile,
+            Sub(f)
+                If TypeOf f Is NewJob Then
+                    With CType(f, NewJob)
+                        .txtTitle.Text = sTitle
+                        .cboCase.Text = sTitle
+                        sFile = .File
+                    End With
+                End If
+                JobManagerSupport.PressButton(f, "OK")
+            End Sub))
+        Dim oCase As New ASCase(New Job(sFile).CaseFile)
+        Try
+            Assert.Equal(sTitle, oCase.Title)
+            Assert.False(Directory.Exists(Main.DataPathRoot.ToUpper))
+        Finally
+            IO.File.Delete(sFile)
+            IO.File.Delete(oCase.File)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Delete Case deletes the case selected in Edit Cases, but not the NONE case.
+    ''' </summary>
+    <Fact>
+    Public Sub DeleteCaseDeletesACaseButNotNone()
+        Dim sFile As String = Main.CreateCase(False, "T" & Guid.NewGuid.ToString("N"))
+        Dim sNone As String = Nothing
+        For Each sDelete As String In {sFile, Nothing}
+            JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Edit Cases",
+                Sub(f)
+                    If TypeOf f Is CaseMgr Then
+                        Dim mgr As CaseMgr = CType(f, CaseMgr)
+                        f.BeginInvoke(New Action(Sub()
+                                                     For Each r In mgr.grdFiles.Rows
+                                                         If sDelete Is Nothing AndAlso CStr(r.Cells("Title").Value).ToUpper = "NONE" Then sNone = r.Cells("File").Text
+                                                         r.Selected = JobManagerSupport.SameFile(r.Cells("File").Text, If(sDelete, sNone))
+                                                         If r.Selected Then mgr.grdFiles.ActiveRow = r
+                                                     Next
+                                                     ClickTool(mgr.UltraToolbarsManager, "Delete")
+                                                     f.Close()
+                                                 End Sub))
+                    Else
+                        JobManagerSupport.PressButton(f, "OK")
+                    End If
+                End Sub))
+        Next
+        Assert.False(IO.File.Exists(sFile))
+        Assert.True(IO.File.Exists(sNone))
+    End Sub
+
+    ''' <summary>The Print Set Editor of a new print set lists each style by its title.</summary>
+    <Fact>
+    Public Sub ThePrintSetEditorListsTheStylesByTitle()
+        Dim oStyle As New Style(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", ""))
+        oStyle.Title = "T" & Guid.NewGuid.ToString("N")
+        Dim asShown As New List(Of String)
+        Dim sPrintSet As String = Nothing
+        Try
+            JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Edit Print Sets",
+                Sub(f)
+                    If TypeOf f Is PrintSetMgr Then
+                        f.BeginInvoke(New Action(Sub()
+                                                     ClickTool(CType(f, PrintSetMgr).UltraToolbarsManager, "New")
+                                                     f.Close()
+                                                 End Sub))
+                    ElseIf TypeOf f Is PrintSetEditor Then
+                        sPrintSet = CType(f, PrintSetEditor).PrintSet.File
+                        With CType(f, PrintSetEditor).cboStyle
+                            asShown.AddRange(.Items.Cast(Of Object).Select(Function(o) .GetItemText(o)))
+                        End With
+                        f.Close()
+                    Else
+                        JobManagerSupport.PressButton(f, "No")
+                    End If
+                End Sub))
+            Assert.Contains(oStyle.Title, asShown)
+        Finally
+            IO.File.Delete(oStyle.File)
+            If sPrintSet IsNot Nothing Then IO.File.Delete(sPrintSet)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A setting written through the upper-cased path the program makes of a file lands in that
     ''' file, as on Windows; one for a file in a folder that doesn't exist makes no folder.
     ''' </summary>
