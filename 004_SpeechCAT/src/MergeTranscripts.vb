@@ -348,9 +348,9 @@ Public Class MergeTranscripts
                                 ' The job's stream, from character 0 to its Length, is written as
                                 ' a chunk to a file and then read back into sOut; either step
                                 ' failing turns streams off.
-                                If sIn.SaveStreamChunk("C:\blah.txt", 0, iCharLast) = False Then
+                                If sIn.SaveStreamChunk(gProduct.PathTemp & "blah.txt", 0, iCharLast) = False Then
                                     bUseStream = False
-                                ElseIf sOut.AppendStreamChunk("C:\blah.txt", iCharLast) = False Then
+                                ElseIf sOut.AppendStreamChunk(gProduct.PathTemp & "blah.txt", iCharLast) = False Then
                                     bUseStream = False
                                 End If
                             End If

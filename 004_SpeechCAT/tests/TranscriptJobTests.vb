@@ -34,7 +34,6 @@ Public Class TranscriptJobTests
             End Sub,
             Function(f)
                 If Not TypeOf f Is Dictation Then Return True
-                TranscriptJobs.Activate(f)
                 sSeen = CType(f, JobEditor).txtWords.Text
                 Return sSeen.Contains("morning")
             End Function)
@@ -83,7 +82,7 @@ Public Class TranscriptJobTests
             Function(f)
                 Dim ed As JobEditor = TryCast(f, JobEditor)
                 If ed Is Nothing Then Return True
-                TranscriptJobs.Activate(f)
+                If Not TranscriptJobs.Ready(ed) Then Return False
                 ed.txtWords.SelectedText = "The witness was swron."
                 ed.txtWords.Select(4, 7)
                 TranscriptJobs.ClickTool(ed, "Bold")
@@ -102,7 +101,7 @@ Public Class TranscriptJobTests
                     Return True
                 End If
                 If sText Is Nothing Then
-                    TranscriptJobs.Activate(f)
+                    If Not TranscriptJobs.Ready(ed) Then Return False
                     sText = ed.txtWords.Text
                     ed.txtWords.Select(4, 7)
                     fBold = ed.txtWords.Selection.Bold
@@ -136,7 +135,6 @@ Public Class TranscriptJobTests
             Function(f)
                 Dim ed As JobEditor = TryCast(f, JobEditor)
                 If ed Is Nothing Then Return True
-                TranscriptJobs.Activate(f)
                 sSeen = ed.txtWords.Text
                 Return sSeen.Contains("sworn")
             End Function, sJob)
@@ -172,7 +170,6 @@ Public Class TranscriptJobTests
                     sOffered = CType(f, Transcribe).WaveFile
                     f.DialogResult = DialogResult.OK
                 ElseIf TypeOf f Is JobEditor Then
-                    TranscriptJobs.Activate(f)
                     Return fDone
                 Else
                     fDone = fDone OrElse f.Text = "TranscriptionComplete"
@@ -185,8 +182,8 @@ Public Class TranscriptJobTests
     End Sub
 
     ''' <summary>
-    ''' The editing rules of the editor: a brief form typed with Brief Forms on is expanded at the
-    ''' space after it, Word Swap exchanges the word at the caret for the next of its list, and
+    ''' The editing rules of the editor, its keys pressed on its text: a brief form typed with Brief
+    ''' Forms on is expanded at the space after it, Word Swap exchanges the word at the caret for the next of its list, and
     ''' Replace All in the Find and Replace window replaces each match. The brief form and the swap
     ''' list are added to the program's lists for the run and taken out after.
     ''' </summary>
@@ -219,11 +216,13 @@ Public Class TranscriptJobTests
                     JobManagerSupport.PressButton(f, "No")
                     Return False
                 ElseIf sTyped Is Nothing Then
-                    TranscriptJobs.Activate(f)
+                    If Not TranscriptJobs.Ready(ed) Then Return False
                     CType(ed.UltraToolbarsManager.Tools("Brief Forms"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True
-                    For Each k As Keys In {Keys.Z, Keys.P, Keys.T, Keys.Space, Keys.T, Keys.H, Keys.A, Keys.R, Keys.E, Keys.Space}
-                        ed.KeyStroke(New KeyEventArgs(k))
-                    Next
+                    TranscriptJobs.PressKeys(ed.txtWords, Keys.Z, Keys.P, Keys.T, Keys.Space, Keys.T, Keys.H, Keys.A, Keys.R, Keys.E, Keys.Space)
+                    sTyped = ""
+                ElseIf sTyped = "" Then
+                    ' The keys reach the editor through its message loop after this tick.
+                    If Not ed.txtWords.Text.EndsWith("thare ") Then Return False
                     sTyped = ed.txtWords.Text
                     ed.txtWords.Select(sTyped.IndexOf("thare") + 2, 0)
                     TranscriptJobs.ClickTool(ed, "Word Swap")
@@ -317,7 +316,6 @@ Public Class TranscriptJobTests
                     JobManagerSupport.PressButton(f, "OK")
                     Return False
                 End If
-                TranscriptJobs.Activate(f)
                 sSeen = ed.txtWords.Text
                 If iStep = 0 AndAlso sSeen.Contains("sworn") Then
                     iStep = 1
@@ -346,9 +344,69 @@ Public Class TranscriptJobTests
         Assert.Equal("the witnesses was sworn", String.Join(" ", asWords))
     End Sub
 
+    ''' <summary>
+    ''' Scratch Pad opens ready on its own: keys pressed on its text reach it, and Save writes the
+    ''' text to the file its save dialog names.
+    ''' </summary>
+    <Fact>
+    Public Sub ScratchPadSavesTheTypedText()
+        Dim sSaved As String = Nothing
+        Dim iStep As Integer
+        Dim run As JobRun = TranscriptJobs.RunTool("Scratch Pad", Nothing,
+            Function(f)
+                Dim ed As ScratchPad = TryCast(f, ScratchPad)
+                If ed Is Nothing Then
+                    ' The save dialog, the new file's name given: Save, once its buttons are there.
+                    If Not JobManagerSupport.AllControls(f).OfType(Of Button).Any(Function(b) b.Text.Replace("&", "") = "Save") Then Return False
+                    JobManagerSupport.PressButton(f, "Save")
+                    Return False
+                ElseIf iStep = 0 AndAlso TranscriptJobs.Ready(ed) Then
+                    TranscriptJobs.PressKeys(ed.txtWords, Keys.N, Keys.O, Keys.T, Keys.E, Keys.S)
+                    iStep = 1
+                ElseIf iStep = 1 AndAlso ed.txtWords.Text = "notes" Then
+                    iStep = 2
+                    ed.BeginInvoke(New Action(Sub() TranscriptJobs.ClickTool(ed, "Save")))
+                ElseIf iStep = 2 AndAlso ed.Text.EndsWith(".txt") Then
+                    ' The saved file's name is the window's caption.
+                    sSaved = ed.Text
+                    Return True
+                End If
+                Return False
+            End Function)
+
+        Assert.True(sSaved IsNot Nothing, run.Describe)
+        Assert.Equal("notes", IO.File.ReadAllText(sSaved).Trim(ChrW(&HFEFF)))
+    End Sub
+
+    ''' <summary>
+    ''' Merge Transcripts on a new job: a dictated job, double-clicked in its list and merged, has
+    ''' its text and its word times put into the new job, whose status names it.
+    ''' </summary>
+    <Fact>
+    Public Sub MergeTranscriptsPutsTheSourceIntoTheDestination()
+        Dim sSource As String = TranscriptJobs.DictatedJob()
+        Dim sStatus As String = Nothing
+        Dim run As JobRun = TranscriptJobs.RunTool("Merge Transcripts", Nothing,
+            Function(f)
+                If Not TypeOf f Is MergeTranscripts Then Return True
+                If sStatus Is Nothing Then
+                    Dim grd As Infragistics.Win.UltraWinGrid.UltraGrid = CType(f.Controls.Find("grdAvailable", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+                    JobManagerSupport.ClickRow(grd, sSource)
+                    GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grd, {EventArgs.Empty})
+                    JobManagerSupport.PressButton(f, "Merge")
+                    sStatus = CType(f, MergeTranscripts).Status.Panels("Msg").Text
+                End If
+                Return True
+            End Function)
+
+        Dim dest As New Job(run.File)
+        Assert.True(sStatus = "Merge Transcripts is complete.", run.Describe & " / " & sStatus)
+        Assert.Contains("the witness was sworn", New RichTextBox With {.Rtf = IO.File.ReadAllText(dest.RichTextFile)}.Text, StringComparison.OrdinalIgnoreCase)
+        Assert.True(dest.UseStream AndAlso IO.File.Exists(dest.StreamFile))
+        Assert.Equal("Merged From " & New Job(sSource).Title, dest.Status)
+    End Sub
+
     <Theory>
-    <InlineData("Scratch Pad", "ScratchPad")>
-    <InlineData("Merge Transcripts", "MergeTranscripts")>
     <InlineData("Bust Out", "BustOut")>
     Public Sub ToolOpensItsWindowOnTheJob(ByVal sKey As String, ByVal sForm As String)
         Dim run As JobRun = TranscriptJobs.RunTool(sKey)
@@ -481,7 +539,6 @@ Friend Module TranscriptJobs
                 ' The window is closed once the engine has told that the transcription is complete.
                 fDone = fDone OrElse f.Text = "TranscriptionComplete"
                 If Not TypeOf f Is Dictation Then Return True
-                Activate(f)
                 Return fDone
             End Function)
         Dim g2 As New GarrozoBase With {.TrackCount = iTracks}
@@ -490,6 +547,27 @@ Friend Module TranscriptJobs
         If Not fAgain AndAlso Not IO.File.Exists(New Job(run.File).ASWordListFile) Then Return DictatedJob(True)
         Return run.File
     End Function
+
+    ''' <summary>The editor has loaded its job and, where it has an engine, opened it: its tools are taken.</summary>
+    Public Function Ready(ByVal ed As JobEditor) As Boolean
+        Return CBool(GetType(JobEditor).GetField("mfReadyForEditing", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ed))
+    End Function
+
+    ''' <summary>
+    ''' Keys pressed on a control as the keyboard presses them: each key's down, character and up
+    ''' posted to the control's window, for the program's message loop to take.
+    ''' </summary>
+    Public Sub PressKeys(ByVal ctl As Control, ByVal ParamArray keys() As Keys)
+        Dim xplat As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim msg As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
+        Dim post As MethodInfo = xplat.GetMethod("PostMessage", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        For Each k As Keys In keys
+            ' WM_KEYDOWN with the key, WM_CHAR with its character (a letter in lower case), WM_KEYUP.
+            For Each m As KeyValuePair(Of Integer, Integer) In {New KeyValuePair(Of Integer, Integer)(&H100, k), New KeyValuePair(Of Integer, Integer)(&H102, AscW(Char.ToLower(ChrW(k)))), New KeyValuePair(Of Integer, Integer)(&H101, k)}
+                post.Invoke(Nothing, New Object() {ctl.Handle, [Enum].ToObject(msg, m.Key), New IntPtr(m.Value), IntPtr.Zero})
+            Next
+        Next
+    End Sub
 
     ''' <summary>The activation a window manager gives a window shown on a desktop (Xvfb has none).</summary>
     Public Sub Activate(ByVal f As Form)
