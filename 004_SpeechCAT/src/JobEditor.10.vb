@@ -81,13 +81,13 @@ Partial Public Class JobEditor
                 iSpeakerNumber = GetIndex(sWord, 8, 1 + sExtraText.Length) 'speaker number
                 ' Speaker numbers are 1-based, while the speaker list is read at number minus one.
                 ' A defined number with an empty name counts as undefined.
-                If iSpeakerNumber > 0 AndAlso ucSpeakers(iSpeakerNumber - 1).Length > 0 Then   'replace with speaker defn
+                If iSpeakerNumber > 0 AndAlso ucSpeakers.Item(iSpeakerNumber - 1).Length > 0 Then   'replace with speaker defn
                     If ucSpeakers.UseSpeakerConfig Then
                         If ucSpeakers(1) = ucSpeakers.Config(iSpeakerNumber - 1) Then
                             MacroType = JobEditor.MacroType.Speaker2
                         End If
                     End If
-                    sSpeakerText = ucSpeakers(iSpeakerNumber - 1)
+                    sSpeakerText = ucSpeakers.Item(iSpeakerNumber - 1)
                     sWord = sSpeakerText
                 Else 'speaker not defined
                     ' When not captioning, an undefined speaker keeps the raw macro text as the

@@ -708,7 +708,7 @@ Partial Public Class JobEditor
     Private Sub mfrmSeatingChart_ChangedText(isSpeaker As Boolean, isUntrans As Boolean, value As String, number As Integer) Handles mfrmSeatingChart.ChangedText
         Try
             If isSpeaker Then
-                ucSpeakers(number - 1) = value
+                ucSpeakers.Item(number - 1) = value
                 ucSpeakers.Refresh()
             ElseIf isUntrans Then
                 ucUntrans(number - 1) = value

@@ -55,7 +55,7 @@ Partial Public Class JobEditor
     Private Sub mfrmSeatingChart_NewSeat(ByVal isSpeaker As Boolean, ByVal isUntrans As Boolean, ByRef value As String, ByVal number As Integer) Handles mfrmSeatingChart.NewSeat
         Try
             If isSpeaker Then
-                value = Me.ucSpeakers(number - 1)
+                value = Me.ucSpeakers.Item(number - 1)
             ElseIf isUntrans Then
                 value = Me.ucUntrans(number - 1)
             End If

@@ -246,6 +246,41 @@ Public Class TranscriptJobTests
     End Sub
 
     ''' <summary>
+    ''' Speaker Macro inserts the name that the editor's speaker list holds for the number given
+    ''' (the third here: the list's own default is the two speaker configurations' names).
+    ''' </summary>
+    <Fact>
+    Public Sub SpeakerMacroInsertsTheSpeakersName()
+        Dim fWas As Boolean
+        Dim sText As String = Nothing
+        Dim run As JobRun = TranscriptJobs.RunTool("Scope",
+            Sub(sJob, mgr)
+                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
+                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
+            End Sub,
+            Function(f)
+                Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
+                If TypeOf f Is PromptNumber Then
+                    CType(f, PromptNumber).txtPrompt.Text = "3"
+                    CType(f, PromptNumber).btnAdd.PerformClick()
+                ElseIf sText Is Nothing Then
+                    If Not TranscriptJobs.Ready(ed) Then Return False
+                    ' The name as the seating chart writes it into the list.
+                    ed.ucSpeakers.Item(2) = "THE WITNESS"
+                    sText = ""
+                    ed.BeginInvoke(New Action(Sub() TranscriptJobs.ClickTool(ed, "Speaker Macro")))
+                ElseIf ed.txtWords.TextLength > 0 Then
+                    sText = ed.txtWords.Text
+                    Return True
+                End If
+                Return False
+            End Function)
+        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
+
+        Assert.True(sText IsNot Nothing AndAlso sText.Contains("THE WITNESS"), run.Describe & " / " & sText)
+    End Sub
+
+    ''' <summary>
     ''' View Notes and Record hand the job to programs outside this one: the job's notes file to the
     ''' system's text editor (which Mono's shell-open refuses here, as the file isn't a program), and
     ''' the job to the recorder, Garrozo.exe in the program's Garrozo folder, which isn't on this
