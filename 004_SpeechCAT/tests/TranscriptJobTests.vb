@@ -183,9 +183,9 @@ Public Class TranscriptJobTests
 
     ''' <summary>
     ''' The editing rules of the editor, its keys pressed on its text: a brief form typed with Brief
-    ''' Forms on is expanded at the space after it, Word Swap exchanges the word at the caret for the next of its list, and
-    ''' Replace All in the Find and Replace window replaces each match. The brief form and the swap
-    ''' list are added to the program's lists for the run and taken out after.
+    ''' Forms on is expanded at the space after it, Word Swap exchanges the word at the caret for the
+    ''' next of its list, and Replace All in the Find and Replace window replaces each match. The
+    ''' brief form and the swap list are added to the program's lists for the run and taken out after.
     ''' </summary>
     <Fact>
     Public Sub EditorExpandsBriefFormsSwapsWordsAndReplaces()
