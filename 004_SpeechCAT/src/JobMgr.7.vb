@@ -520,7 +520,7 @@ Partial Public Class JobMgr
                         Return False
                     End If
 
-                    oJob.Homework2RichTextFile = Utils.UniqueNewFileName(Main.gProduct.PathText)
+                    oJob.Homework2RichTextFile = Utils.UniqueNewFileName(Main.gProduct.PathText, "rtf")
                     Utils.SafeCopyFile(oJob.RichTextFile, oJob.Homework2RichTextFile)
 
                     oJob.Homework2StreamFile = Utils.UniqueNewFileName(Main.gProduct.PathText)

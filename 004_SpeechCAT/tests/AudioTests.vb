@@ -509,8 +509,7 @@ Friend Module Audio
         RunJobMgr("Scope",
             Function()
                 Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
-                If ed Is Nothing OrElse Not ed.Visible Then Return False
-                TranscriptJobs.Activate(ed)
+                If ed Is Nothing OrElse Not ed.Visible OrElse Not TranscriptJobs.Ready(ed) Then Return False
                 If steps(iStep)(ed) Then iStep += 1
                 Return iStep = steps.Length
             End Function,

@@ -147,11 +147,11 @@ Public Class SettingsTests
 
     ''' <summary>
     ''' The editor's Seating Chart shows the job's chart, each speaker seat named by the job's
-    ''' speaker of its number.
+    ''' speaker of its number, and so is a seat made in it.
     ''' </summary>
     <Fact>
     Public Sub TheSeatingChartViewerNamesASeatByTheJobsSpeaker()
-        Dim sShown As String = Nothing
+        Dim sShown As String = Nothing, sCreated As String = Nothing
         Dim iTracks As Integer = New GarrozoBase().TrackCount
         Dim run As JobRun = TranscriptJobs.RunTool("Open",
             Sub(sJob, mgr)
@@ -164,16 +164,27 @@ Public Class SettingsTests
                 oJob.Speakers(1) = "MR. SMITH"
             End Sub,
             Function(f)
-                If TypeOf f Is JobEditor AndAlso Not Application.OpenForms.OfType(Of SeatingChartViewer).Any Then
-                    TranscriptJobs.Activate(f)
-                    TranscriptJobs.ClickTool(CType(f, JobEditor), "Seating Chart")
-                ElseIf TypeOf f Is SeatingChartViewer Then
+                If TypeOf f Is JobEditor AndAlso sShown Is Nothing AndAlso Not Application.OpenForms.OfType(Of SeatingChartViewer).Any Then
+                    If TranscriptJobs.Ready(CType(f, JobEditor)) Then TranscriptJobs.ClickTool(CType(f, JobEditor), "Seating Chart")
+                ElseIf TypeOf f Is SeatingChartViewer AndAlso sShown Is Nothing Then
                     sShown = ChartShown(f).GetSeat(New Drawing.Point(20, 20)).Text
+                    f.BeginInvoke(New Action(Sub() ClickTool(CType(f, SeatingChartViewer).UltraToolbarsManager, "Create Item")))
+                ElseIf TypeOf f Is SeatEditor Then
+                    With CType(f, SeatEditor)
+                        .cboNumber.SelectedIndex = 1
+                        .txtLeft.Text = "300"
+                        .txtTop.Text = "10"
+                        .btnOK.PerformClick()
+                    End With
+                ElseIf TypeOf f Is SeatingChartViewer AndAlso sCreated Is Nothing Then
+                    Dim oSeat As Seat = ChartShown(f).GetSeat(New Drawing.Point(305, 15))
+                    ' Saved, the viewer closes without asking.
+                    If oSeat IsNot Nothing Then sCreated = oSeat.Text : f.BeginInvoke(New Action(Sub() ClickTool(CType(f, SeatingChartViewer).UltraToolbarsManager, "Save")))
                 End If
-                Return sShown IsNot Nothing
+                Return sCreated IsNot Nothing AndAlso If(TypeOf f Is SeatingChartViewer, Not ChartShown(f).NeedsSave, Not Application.OpenForms.OfType(Of SeatingChartViewer).Any)
             End Function)
         Dim g2 As New GarrozoBase With {.TrackCount = iTracks}
-        Assert.True(sShown = "MR. SMITH", run.Describe & " shown: " & sShown)
+        Assert.True(sShown = "MR. SMITH" AndAlso sCreated = "MR. SMITH", run.Describe & " shown: " & sShown & ", made: " & sCreated)
     End Sub
 
     <Fact>

@@ -144,7 +144,7 @@ Public Class TranscriptJobTests
             Assert.True({oJob.Homework2AWLFile, IO.Path.ChangeExtension(oJob.Homework2AWLFile, ".DRA"), oJob.Homework2RichTextFile, oJob.Homework2StreamFile}.All(Function(s) IO.File.Exists(s)), run.Describe)
         Else
             Assert.True(run.Forms.FirstOrDefault = sForm, run.Describe)
-            Assert.Contains("the witness was sworn", sSeen, StringComparison.OrdinalIgnoreCase)
+            Assert.StartsWith("the witness was sworn", sSeen, StringComparison.OrdinalIgnoreCase)
         End If
     End Sub
 
@@ -602,11 +602,6 @@ Friend Module TranscriptJobs
                 post.Invoke(Nothing, New Object() {ctl.Handle, [Enum].ToObject(msg, m.Key), New IntPtr(m.Value), IntPtr.Zero})
             Next
         Next
-    End Sub
-
-    ''' <summary>The activation a window manager gives a window shown on a desktop (Xvfb has none).</summary>
-    Public Sub Activate(ByVal f As Form)
-        If Form.ActiveForm IsNot f Then GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {EventArgs.Empty})
     End Sub
 
     ''' <summary>The editor's tool clicked: each of the editor's ToolClick handlers called, as its toolbar or menu does.</summary>

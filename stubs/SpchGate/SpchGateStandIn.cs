@@ -110,6 +110,9 @@ namespace SpchGateLib
         {
             Open();
             if (On(event_t.EVENT_OPEN_SUCCESS)) OpenSuccess?.Invoke();
+            // The engine opens on its user and topic, and says so as when they are chosen.
+            if (On(event_t.EVENT_SPEAKER_CHANGED)) SpeakerChanged?.Invoke(Speaker);
+            if (On(event_t.EVENT_TOPIC_CHANGED)) TopicChanged?.Invoke("General");
             return asrc.asrc_SUCCESS;
         }
 
