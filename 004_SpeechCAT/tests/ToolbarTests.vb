@@ -1,6 +1,8 @@
 ''' <summary>
 ''' The Job Manager's commands arrive through its toolbars manager: a click on a tool's item, as a
-''' user makes it, reaches the program's handler by the tool's key, and a disabled tool's does not.
+''' user makes it, reaches the program's handler by the tool's key, and a disabled tool's does not;
+''' a tool past the window's edge is reached through its toolbar's overflow. The tabs over the job
+''' list select a list only when the user or the code picks one.
 ''' </summary>
 Public Class ToolbarTests
 
@@ -9,7 +11,7 @@ Public Class ToolbarTests
     End Sub
 
     ''' <summary>The items that the manager shows for a key, in its bars and their menus.</summary>
-    Private Shared Function ItemsOf(ByVal ctl As Control, ByVal sKey As String) As List(Of ToolStripItem)
+    Friend Shared Function ItemsOf(ByVal ctl As Control, ByVal sKey As String) As List(Of ToolStripItem)
         Dim items As New List(Of ToolStripItem)
         Dim walk As Action(Of ToolStripItemCollection) = Nothing
         walk = Sub(col)
@@ -49,6 +51,60 @@ Public Class ToolbarTests
         Assert.True(iItems > 0)
         Assert.True(fOpenAfterDisabledClick)
         Assert.True(watch.Elapsed.TotalSeconds < 60)
+    End Sub
+
+    ''' <summary>The Job Manager's last tool, past its window's edge, is clicked in its toolbar's overflow and opens its window.</summary>
+    <Fact>
+    Public Sub AToolPastTheWindowsEdgeRunsFromTheOverflow()
+        Dim fOnOverflow As Boolean, fStripFits As Boolean, fOpened As Boolean, fReturned As Boolean
+        Dim run As JobRun = TranscriptJobs.RunTool(Nothing,
+            Sub(sJob, frm)
+                Dim item As ToolStripItem = ItemsOf(frm, "Scratch Pad").OfType(Of ToolStripButton).First
+                fOnOverflow = item.IsOnOverflow
+                fStripFits = item.Owner.Parent IsNot Nothing AndAlso item.Owner.Right <= item.Owner.Parent.Width
+                frm.BeginInvoke(New Action(
+                    Sub()
+                        item.PerformClick()
+                        fReturned = True
+                    End Sub))
+            End Sub,
+            Function(f)
+                fOpened = fOpened OrElse TypeOf f Is ScratchPad
+                Return True
+            End Function, done:=Function() fReturned)
+        Assert.True(fOnOverflow, run.Describe)
+        Assert.True(fStripFits)
+        Assert.True(fOpened, run.Describe)
+    End Sub
+
+    ''' <summary>
+    ''' Transcriptionist shows the History tab before the Current one, and selects Current: no
+    ''' History set-up runs, so Dictate and Copy Job stay on its toolbar.
+    ''' </summary>
+    <Fact>
+    Public Sub TheStartsTabsLeaveDictateAndCopyJobOnTheToolbar()
+        Dim asShown As New List(Of String)
+        TranscriptJobs.RunTool(Nothing,
+            Sub(sJob, frm)
+                asShown.Add(If(frm.UltraTabStripControl.SelectedTab?.Key, ""))
+                For Each sKey As String In {"Dictate", "Copy Job"}
+                    If ItemsOf(frm, sKey).OfType(Of ToolStripButton).Any(Function(i) i.Available) Then asShown.Add(sKey)
+                Next
+            End Sub, sJob:="", sEdition:="Transcriptionist")
+        Assert.Equal({"Current", "Dictate", "Copy Job"}, asShown)
+    End Sub
+
+    ''' <summary>Where the edition hides every tab, the job list, which all tabs share, still shows the jobs.</summary>
+    <Fact>
+    Public Sub TheJobListShowsWhereEveryTabIsHidden()
+        Dim fShown As Boolean, iRows As Integer
+        Dim run As JobRun = TranscriptJobs.RunTool(Nothing,
+            Sub(sJob, frm)
+                fShown = frm.grdFiles.Visible AndAlso frm.Contains(frm.grdFiles)
+                iRows = CType(frm.grdFiles, DataGridView).Rows.Count
+            End Sub, sEdition:="RemoteScopist")
+        Assert.True(fShown, run.Describe)
+        Assert.True(iRows > 0)
     End Sub
 
 End Class

@@ -1,6 +1,6 @@
 // Part of the stand-in for Infragistics' WinForms editors (not served here): the drop-down list
 // that UltraComboEditor and UltraFontNameEditor share, a framework ComboBox over a list of
-// ValueListItems.
+// ValueListItems. Items from a DataSource show its DisplayMember and hold its ValueMember.
 using System;
 using System.Collections;
 using System.ComponentModel;
@@ -35,13 +35,43 @@ namespace Infragistics.Win.UltraWinEditors
             {
                 dataSource = value;
                 ValueListItem[] items = value is IEnumerable list && !(value is string)
-                    ? list.Cast<object>().Select(o => new ValueListItem { DataValue = o }).ToArray()
+                    ? list.Cast<object>().Select(o => new ValueListItem { DataValue = Member(o, valueMember), DisplayText = Convert.ToString(Member(o, displayMember.Length > 0 ? displayMember : valueMember)) }).ToArray()
                     : new ValueListItem[0];
                 Items.Clear();
                 Items.AddRange(items);
             }
         }
         private object dataSource;
+        private string displayMember = "", valueMember = "";
+
+        /// <summary>The property of each DataSource element that its item shows (else the ValueMember, else the element itself).</summary>
+        public new string DisplayMember
+        {
+            get => displayMember;
+            set { displayMember = value ?? ""; Rebind(); }
+        }
+
+        /// <summary>The property of each DataSource element that its item holds as its DataValue (the element itself while none is named).</summary>
+        public new string ValueMember
+        {
+            get => valueMember;
+            set { valueMember = value ?? ""; Rebind(); }
+        }
+
+        private static object Member(object element, string name)
+        {
+            PropertyDescriptor property = name.Length == 0 || element == null ? null : TypeDescriptor.GetProperties(element).Find(name, true);
+            return property == null ? element : property.GetValue(element);
+        }
+
+        /// <summary>The items made again from DataSource by the new members; the item at the same place stays selected.</summary>
+        private void Rebind()
+        {
+            if (dataSource == null) return;
+            int index = SelectedIndex;
+            DataSource = dataSource;
+            if (index >= 0 && index < base.Items.Count) SelectedIndex = index;
+        }
 
         /// <summary>Fills the items anew from DataSource, which may have changed since it was set.</summary>
         public void DataBind() => DataSource = dataSource;

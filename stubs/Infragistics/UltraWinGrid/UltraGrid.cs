@@ -80,10 +80,16 @@ namespace Infragistics.Win.UltraWinGrid
             if (updateDepth == 0 && syncPending) SyncView();
         }
 
-        /// <summary>Writes a pending cell edit to the item; the cell stays in edit mode.</summary>
+        /// <summary>
+        /// Writes a pending cell edit to the item; the cell stays in edit mode. An editor that shows
+        /// other text than its cell holds an edit (Mono marks no cell dirty for one).
+        /// </summary>
         public void UpdateData()
         {
-            if (IsCurrentCellInEditMode && IsCurrentCellDirty) CommitEdit(DataGridViewDataErrorContexts.Commit);
+            if (!IsCurrentCellInEditMode) return;
+            UltraGridCell cell = CellAt(CurrentCell);
+            if (IsCurrentCellDirty || (cell != null && EditingControl != null && EditingControl.Text != cell.Format(cell.Value)))
+                CommitEdit(DataGridViewDataErrorContexts.Commit);
         }
 
         public bool PerformAction(UltraGridAction action)
@@ -270,12 +276,10 @@ namespace Infragistics.Win.UltraWinGrid
         private DataGridViewColumn MakeColumn(UltraGridColumn col, AllowColSizing sizing)
         {
             DataGridViewColumn shown;
-            if (col.EditorControl is UltraCombo combo)
+            if (col.EditorControl is UltraCombo)
             {
                 var box = new DataGridViewComboBoxColumn { DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle = FlatStyle.Flat };
-                var texts = combo.ItemTexts().ToList();
-                texts.AddRange(DisplayLayout.Rows.Select(r => r.Cells[col].Text).Where(t => !texts.Contains(t)).Distinct());
-                box.Items.AddRange(texts.ToArray());
+                box.Items.AddRange(ComboTexts(col));
                 shown = box;
             }
             else if (col.DataType == typeof(bool) || col.DataType == typeof(bool?))
@@ -293,6 +297,25 @@ namespace Infragistics.Win.UltraWinGrid
             if (col.SortIndicator == SortIndicator.Ascending) shown.HeaderCell.SortGlyphDirection = SortOrder.Ascending;
             else if (col.SortIndicator == SortIndicator.Descending) shown.HeaderCell.SortGlyphDirection = SortOrder.Descending;
             return shown;
+        }
+
+        /// <summary>What a combo column's cells list: the texts of its combo's rows as they are now, then the column's other texts.</summary>
+        private object[] ComboTexts(UltraGridColumn col)
+        {
+            var texts = ((UltraCombo)col.EditorControl).ItemTexts().ToList();
+            texts.AddRange(DisplayLayout.Rows.Select(r => r.Cells[col].Text).Where(t => !texts.Contains(t)).Distinct());
+            return texts.ToArray();
+        }
+
+        /// <summary>A combo cell about to be edited lists its combo's rows as they are now, which the program may have filled after the grid was bound.</summary>
+        protected override void OnCellBeginEdit(DataGridViewCellCancelEventArgs e)
+        {
+            if (base.Rows[e.RowIndex].Cells[e.ColumnIndex] is DataGridViewComboBoxCell box && Columns[e.ColumnIndex].Tag is UltraGridColumn col && col.EditorControl is UltraCombo)
+            {
+                box.Items.Clear();
+                box.Items.AddRange(ComboTexts(col));
+            }
+            base.OnCellBeginEdit(e);
         }
 
         /// <summary>Shows the active cell set by the program; where a click selects whole rows, the row shown as selected is selected.</summary>

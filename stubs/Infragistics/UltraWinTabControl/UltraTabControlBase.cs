@@ -1,7 +1,9 @@
 // Part of the stand-in for Infragistics' WinForms tab controls (not served here): what
 // UltraTabControl and UltraTabStripControl share, a framework TabControl that shows the visible
-// tabs, keeps the shared controls page in the selected tab's page, and raises SelectedTabChanging
-// (which may cancel) and SelectedTabChanged when the user or the code selects another tab.
+// tabs, keeps the shared controls page in the page shown (a blank one while no tab is visible),
+// and raises SelectedTabChanging (which may cancel) and SelectedTabChanged when the user or the
+// code selects another tab. A tab is selected at the start, by the user or by the code; a tab
+// made visible later is not.
 using System;
 using System.ComponentModel;
 using System.Linq;
@@ -13,6 +15,7 @@ namespace Infragistics.Win.UltraWinTabControl
     {
         private UltraTab selected;
         private UltraTabSharedControlsPage sharedControlsPage;
+        private readonly TabPage noTabPage = new TabPage();
         private bool initializing;
         private int showing;
 
@@ -55,11 +58,15 @@ namespace Infragistics.Win.UltraWinTabControl
             {
                 sharedControlsPage = value;
                 if (value != null) value.Dock = DockStyle.Fill;
-                PlaceSharedControls();
+                ShowTabs();
             }
         }
 
-        /// <summary>Brings the framework pages in line with the tabs: the visible ones, in order, with their texts.</summary>
+        /// <summary>
+        /// Brings the framework pages in line with the tabs: the visible ones, in order, with their
+        /// texts, or the blank page for the shared controls while none is visible. A hidden selected
+        /// tab gives way to the first visible one.
+        /// </summary>
         internal void ShowTabs()
         {
             UltraTab keep;
@@ -67,6 +74,7 @@ namespace Infragistics.Win.UltraWinTabControl
             try
             {
                 TabPage[] pages = Tabs.Where(t => t.Visible).Select(t => t.Page).ToArray();
+                if (pages.Length == 0 && sharedControlsPage != null) pages = new[] { noTabPage };
                 if (!TabPages.Cast<TabPage>().SequenceEqual(pages))
                 {
                     TabPages.Clear();
@@ -77,7 +85,8 @@ namespace Infragistics.Win.UltraWinTabControl
                     if (tab.Page.Text != tab.Text) tab.Page.Text = tab.Text;
                     tab.Page.Enabled = tab.Enabled;
                 }
-                keep = selected != null && selected.Visible && Tabs.Contains(selected) ? selected : Tabs.FirstOrDefault(t => t.Visible);
+                keep = selected != null && selected.Visible && Tabs.Contains(selected) ? selected
+                    : selected != null || initializing ? Tabs.FirstOrDefault(t => t.Visible) : null;
                 if (keep != null) base.SelectedTab = keep.Page;
             }
             finally
@@ -110,8 +119,9 @@ namespace Infragistics.Win.UltraWinTabControl
 
         private void PlaceSharedControls()
         {
-            if (sharedControlsPage == null || selected == null || sharedControlsPage.Parent == selected.Page) return;
-            selected.Page.Controls.Add(sharedControlsPage);
+            TabPage page = selected?.Page ?? base.SelectedTab;
+            if (sharedControlsPage == null || page == null || sharedControlsPage.Parent == page) return;
+            page.Controls.Add(sharedControlsPage);
             sharedControlsPage.SendToBack();
         }
 

@@ -1,6 +1,7 @@
 // Stand-in for Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea (Infragistics' WinForms
 // toolbars, not served here): the strip along one edge of the form where the manager shows its
-// toolbars, each as a framework ToolStrip or MenuStrip, one row of bars under the other.
+// toolbars, each as a framework ToolStrip or MenuStrip, one row of bars under the other. A bar
+// too wide for the area shows its last tools under its overflow button.
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -87,8 +88,15 @@ namespace Infragistics.Win.UltraWinToolbars
                 for (int i = 0; i < bars.Count; i++)
                 {
                     var size = bars[i].GetPreferredSize(System.Drawing.Size.Empty);
-                    int width = i == bars.Count - 1 ? Math.Max(size.Width, Width - x) : size.Width;
-                    bars[i].SetBounds(x, y, width, size.Height);
+                    if (x > 0 && x + size.Width > Width)
+                    {
+                        // A bar that doesn't fit beside the others goes on a row of its own.
+                        y += height;
+                        x = height = 0;
+                    }
+                    // The last bar takes the rest of the row; a bar wider than the area shows its overflow button.
+                    int width = i == bars.Count - 1 ? Width - x : Math.Min(size.Width, Width - x);
+                    bars[i].SetBounds(x, y, Math.Max(width, 1), size.Height);
                     x += width;
                     height = Math.Max(height, bars[i].Height);
                 }
