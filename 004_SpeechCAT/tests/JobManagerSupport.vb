@@ -49,6 +49,10 @@ Friend Module JobManagerSupport
     ''' <summary>The row of that job file alone selected in a dialog's grid, as a click on it selects it.</summary>
     Public Sub ClickRow(ByVal grd As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal sFile As String)
         For Each r As DataGridViewRow In CType(grd, DataGridView).Rows
+            ' The row clicked becomes the current one too, so the grid's own first selection can't take its place.
+            If SameFile(CType(r.Tag, Infragistics.Win.UltraWinGrid.UltraGridRow).Cells("File").Text, sFile) Then CType(grd, DataGridView).CurrentCell = r.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        Next
+        For Each r As DataGridViewRow In CType(grd, DataGridView).Rows
             r.Selected = SameFile(CType(r.Tag, Infragistics.Win.UltraWinGrid.UltraGridRow).Cells("File").Text, sFile)
         Next
     End Sub
