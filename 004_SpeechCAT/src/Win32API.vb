@@ -586,7 +586,7 @@ Module Win32API
     ''' regard to case. The parts from the first one that matches nothing on stay as given.
     ''' </summary>
     Public Function ActualPath(ByVal sPath As String) As String
-        If String.IsNullOrEmpty(sPath) Then Return sPath
+        If String.IsNullOrEmpty(sPath) OrElse Global.System.IO.File.Exists(sPath) OrElse Directory.Exists(sPath) Then Return sPath
         Dim sResult As String = ""
         Dim iStart As Integer = 0
         Dim fFound As Boolean = True

@@ -40,6 +40,16 @@ Public Class JobManagerTests
         Application.DoEvents()
     End Sub
 
+    ''' <summary>The tool clicked, with nothing logged; the kind of the window it opened, which is closed.</summary>
+    Private Function WindowOpenedBy(ByVal sKey As String) As String
+        Dim sShown As String = Nothing
+        NoFault(Click(mFrm, sKey, Sub(f)
+                                      sShown = f.GetType.Name
+                                      f.Close()
+                                  End Sub))
+        Return sShown
+    End Function
+
     Private Function TitledRows() As Integer
         Rescan(mFrm)
         Return mFrm.grdFiles.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Count(Function(r) New Job(r.Cells("File").Text).Title = msTitle)
@@ -170,12 +180,7 @@ Public Class JobManagerTests
                     Assert.Equal(fUse, .Visible AndAlso .Enabled)
                 End With
             Next
-            Dim sShown As String = Nothing
-            NoFault(Click(mFrm, "Login", Sub(f)
-                                             sShown = f.GetType.Name
-                                             f.Close()
-                                         End Sub))
-            Assert.Equal("Login", sShown)
+            Assert.Equal("Login", WindowOpenedBy("Login"))
         Finally
             Main.gOptions.UseLogin = fWas
         End Try
@@ -315,12 +320,7 @@ Public Class JobManagerTests
             mJobs.Add(sFile)
         Next
         Assert.True(SelectJob(mFrm, oJob.File))
-        Dim sShown As String = Nothing
-        NoFault(Click(mFrm, "Homework", Sub(f)
-                                            sShown = f.GetType.Name
-                                            f.Close()
-                                        End Sub))
-        Assert.Equal("Homework2", sShown)
+        Assert.Equal("Homework2", WindowOpenedBy("Homework"))
     End Sub
 
     ''' <summary>

@@ -212,10 +212,7 @@ Public Class SettingsTests
             JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Client Maintenance",
                 Sub(f)
                     If TypeOf f Is ClientMaintenance Then
-                        f.BeginInvoke(New Action(Sub()
-                                                     ClickTool(CType(f, ClientMaintenance).UltraToolbarsManager, "New")
-                                                     f.Close()
-                                                 End Sub))
+                        ClickToolAndClose(f, CType(f, ClientMaintenance).UltraToolbarsManager, "New")
                     ElseIf TypeOf f Is ClientInformation Then
                         Dim txt = JobManagerSupport.AllControls(f).OfType(Of TextBox).ToArray
                         txt(0).Text = sShort
@@ -261,10 +258,7 @@ Public Class SettingsTests
             JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Speaker Information Maintenance",
                 Sub(f)
                     If TypeOf f Is SpeakerInformationMaintenance Then
-                        f.BeginInvoke(New Action(Sub()
-                                                     ClickTool(CType(f, SpeakerInformationMaintenance).UltraToolbarsManager, "New")
-                                                     f.Close()
-                                                 End Sub))
+                        ClickToolAndClose(f, CType(f, SpeakerInformationMaintenance).UltraToolbarsManager, "New")
                     ElseIf TypeOf f Is AdditionalSpeakerInformation Then
                         Dim frm = CType(f, AdditionalSpeakerInformation)
                         f.BeginInvoke(New Action(Sub()
@@ -671,10 +665,7 @@ Public Class SettingsTests
             JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Edit Print Sets",
                 Sub(f)
                     If TypeOf f Is PrintSetMgr Then
-                        f.BeginInvoke(New Action(Sub()
-                                                     ClickTool(CType(f, PrintSetMgr).UltraToolbarsManager, "New")
-                                                     f.Close()
-                                                 End Sub))
+                        ClickToolAndClose(f, CType(f, PrintSetMgr).UltraToolbarsManager, "New")
                     ElseIf TypeOf f Is PrintSetEditor Then
                         sPrintSet = CType(f, PrintSetEditor).PrintSet.File
                         With CType(f, PrintSetEditor).cboStyle
@@ -843,6 +834,14 @@ Public Class SettingsTests
 
     Private Shared Sub ClickTool(ByVal mgr As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager, ByVal sKey As String)
         GetType(Infragistics.Win.UltraWinToolbars.UltraToolbarsManager).GetMethod("PerformClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(mgr, {mgr.Tools(sKey)})
+    End Sub
+
+    ''' <summary>The window's tool clicked once the window shows, and the window closed after.</summary>
+    Private Shared Sub ClickToolAndClose(ByVal f As Form, ByVal mgr As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager, ByVal sKey As String)
+        f.BeginInvoke(New Action(Sub()
+                                     ClickTool(mgr, sKey)
+                                     f.Close()
+                                 End Sub))
     End Sub
 
     Private Shared Function FindRow(ByVal grd As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal sShort As String) As Infragistics.Win.UltraWinGrid.UltraGridRow

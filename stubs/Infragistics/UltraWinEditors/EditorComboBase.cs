@@ -69,7 +69,7 @@ namespace Infragistics.Win.UltraWinEditors
         {
             if (dataSource == null) return;
             int index = SelectedIndex;
-            DataSource = dataSource;
+            DataBind();
             if (index >= 0 && index < base.Items.Count) SelectedIndex = index;
         }
 
