@@ -87,8 +87,8 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
-    ''' Word present, early and late binding: the transcript goes into the style's layout, Word opens
-    ''' the present file and the job is presented.
+    ''' Word present, early and late binding: the transcript's paragraphs go into the style's layout
+    ''' in order, before its text, Word opens the present file and the job is presented.
     ''' </summary>
     <Theory>
     <InlineData(True)>
@@ -97,7 +97,7 @@ Public Class OutputTests
         Dim fSaved As Boolean = Main.gOptions.WordEarlyBinding
         Main.gOptions.WordEarlyBinding = fEarlyBinding
         Try
-            NewJob("Word", "Hello Word")
+            NewJob("Word", "Hello\par Word")
             Dim sLayout As String = Path.Combine(mFolder, "layout.rtf")
             IO.File.WriteAllText(sLayout, "{\rtf1\ansi Caption\par}")
             Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
@@ -108,8 +108,7 @@ Public Class OutputTests
             Dim oJob As New Job(mJobFile)
             Assert.True(oJob.Presented)
             Dim sPresented As String = IO.File.ReadAllText(oJob.PresentFile)
-            Assert.Contains("Caption", sPresented)
-            Assert.Contains("Hello Word", sPresented)
+            Assert.Matches("(?s)Hello.*Word.*Caption", sPresented)
             Dim oWord As Microsoft.Office.Interop.Word.Application = New Microsoft.Office.Interop.Word.Document().Application
             Assert.Contains(Path.GetFileName(oJob.PresentFile), oWord.Documents.Cast(Of Microsoft.Office.Interop.Word.Document).Select(Function(d) d.Name))
         Finally
@@ -118,12 +117,12 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
-    ''' A transcript of three sections presented into a layout of three: each part of the text goes
-    ''' to its own section of the layout, with no prompt about the layout.
+    ''' A transcript of three sections presented into a layout of three: each part of the text, with
+    ''' its paragraphs in order, goes to its own section of the layout, with no prompt about the layout.
     ''' </summary>
     <Fact>
     Public Sub PresentOfSeveralSectionsFillsEachSection()
-        NewJob("Word", "Cover**SectionBreak**Body**SectionBreak**Index")
+        NewJob("Word", "Cover**SectionBreak**Body\par More**SectionBreak**Index")
         Dim sLayout As String = Path.Combine(mFolder, "layout.rtf")
         IO.File.WriteAllText(sLayout, "One" & vbFormFeed & "Two" & vbFormFeed & "Three")
         Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
@@ -137,7 +136,7 @@ Public Class OutputTests
         Dim oDoc As Microsoft.Office.Interop.Word.Document = oWord.Application.ActiveDocument
         Assert.Equal(3, oDoc.Sections.Count)
         Assert.DoesNotContain("**SectionBreak**", IO.File.ReadAllText(oJob.PresentFile))
-        Dim asParts() As String = {"Cover", "Body", "Index"}
+        Dim asParts() As String = {"Cover", "Body" & vbCr & "More", "Index"}
         For i As Integer = 1 To 3
             Assert.Single(asParts, Function(sPart) oDoc.Sections(i).Range.Text.Contains(sPart))
             Assert.Contains(asParts(i - 1), oDoc.Sections(i).Range.Text)

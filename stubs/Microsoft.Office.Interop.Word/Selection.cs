@@ -112,7 +112,7 @@ namespace Microsoft.Office.Interop.Word
             Application application = _document.Application;
             if (application.CutRtf == null) return;
             int start = Start, before = Body.TextLength - Body.PickedLength();
-            Body.SelectedRtf = application.CutRtf;
+            InsertRtf(application.CutRtf);
             int length = application.CutText.Length;
             // The RichTextBox ends pasted RTF with a paragraph mark that the cut text didn't have.
             if (Body.TextLength - before > length && Body.Text[start + length] == '\n')
@@ -127,8 +127,26 @@ namespace Microsoft.Office.Interop.Word
         public void InsertFile(object FileName)
         {
             string content = File.ReadAllText(FileName.ToString(), Encoding.Default);
-            if (content.StartsWith(@"{\rtf", StringComparison.Ordinal)) Body.SelectedRtf = content;
+            if (content.StartsWith(@"{\rtf", StringComparison.Ordinal)) InsertRtf(content);
             else Body.SelectedText = content.Replace("\r\n", "\n");
+        }
+
+        /// <summary>
+        /// Puts RTF in place of the selection, all of it in order. Mono's RichTextBox puts the first
+        /// paragraph of RTF at the caret but the others after the caret's line, so where RTF of several
+        /// paragraphs goes in before the end, the line is broken at the caret first.
+        /// </summary>
+        private void InsertRtf(string rtf)
+        {
+            int start = Start;
+            bool paragraphs;
+            using (var read = new RichTextBox { Rtf = rtf }) paragraphs = read.Text.Contains("\n");
+            if (paragraphs && End < Body.TextLength)
+            {
+                Body.SelectedText = "\n";
+                Body.Pick(start, 0);
+            }
+            Body.SelectedRtf = rtf;
         }
 
         private static bool IsExtend(object extend) => extend != null && Convert.ToInt32(extend) == Extend;
