@@ -246,6 +246,39 @@ Public Class TranscriptJobTests
     End Sub
 
     ''' <summary>
+    ''' Keys typed on the editor's text past the ends of its lines: each word that the typing moves
+    ''' onto the next line keeps its place, and the text is what was typed.
+    ''' </summary>
+    <Fact>
+    Public Sub TypedTextKeepsItsOrderWhereWordsWrap()
+        Dim fWas As Boolean
+        Dim sTyped As String = String.Concat(Enumerable.Repeat("the meeting is now open and the witness was sworn ", 3))
+        Dim sText As String = Nothing
+        Dim run As JobRun = TranscriptJobs.RunTool("Scope",
+            Sub(sJob, mgr)
+                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
+                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
+            End Sub,
+            Function(f)
+                Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
+                If f IsNot ed Then
+                    JobManagerSupport.PressButton(f, "No")
+                ElseIf sText Is Nothing AndAlso TranscriptJobs.Ready(ed) Then
+                    TranscriptJobs.PressKeys(ed.txtWords, sTyped.ToUpper.Select(Function(c) CType(AscW(c), Keys)).ToArray)
+                    sText = ""
+                ElseIf sText = "" AndAlso ed.txtWords.TextLength >= sTyped.Length Then
+                    ' The keys reach the editor through its message loop after this tick.
+                    sText = ed.txtWords.Text
+                    Return True
+                End If
+                Return False
+            End Function)
+        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
+
+        Assert.True(sText = sTyped, run.Describe & " / " & sText)
+    End Sub
+
+    ''' <summary>
     ''' Speaker Macro inserts the name that the editor's speaker list holds for the number given
     ''' (the third here: the list's own default is the two speaker configurations' names).
     ''' </summary>

@@ -92,10 +92,18 @@ namespace TXTextControl
             }
         }
 
+        /// <summary>Puts text in place of the selection; the caret follows the inserted text.</summary>
         public override string SelectedText
         {
             get { return base.SelectedText; }
-            set { base.SelectedText = ToControlText(value); }
+            set
+            {
+                string text = ToControlText(value);
+                int start = SelectionStart;
+                base.SelectedText = text;
+                // Mono's rich text box leaves the caret short where the insert moves a word onto the next line.
+                if (SelectionStart != start + text.Length) Select(start + text.Length, 0);
+            }
         }
 
         /// <summary>Characters selected, a paragraph break counting one.</summary>
