@@ -770,9 +770,6 @@ Public Class SettingsTests
                                     r.Selected = JobManagerSupport.SameFile(r.Cells("File").Text, sFile)
                                     If r.Selected Then mgr.grdFiles.ActiveRow = r
                                 Next
-                                ' The grid stand-in's UpdateData at the close commits a cell left in edit
-                                ' mode even unchanged (its title as listed, over the editor's): left first.
-                                mgr.grdFiles.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
                                 ClickTool(mgr.UltraToolbarsManager, "Open")
                                 f.Close()
                             End Sub))

@@ -22,6 +22,7 @@ namespace Infragistics.Win.UltraWinGrid
         private bool syncing, syncPending, syncPosted, binding, settingEditor;
         private int updateDepth;
         private Control editor;
+        private string editorText; // the text the editor was given
 
         public UltraGrid()
         {
@@ -80,16 +81,10 @@ namespace Infragistics.Win.UltraWinGrid
             if (updateDepth == 0 && syncPending) SyncView();
         }
 
-        /// <summary>
-        /// Writes a pending cell edit to the item; the cell stays in edit mode. An editor that shows
-        /// other text than its cell holds an edit (Mono marks no cell dirty for one).
-        /// </summary>
+        /// <summary>Writes a pending cell edit to the item; the cell stays in edit mode.</summary>
         public void UpdateData()
         {
-            if (!IsCurrentCellInEditMode) return;
-            UltraGridCell cell = CellAt(CurrentCell);
-            if (IsCurrentCellDirty || (cell != null && EditingControl != null && EditingControl.Text != cell.Format(cell.Value)))
-                CommitEdit(DataGridViewDataErrorContexts.Commit);
+            if (IsCurrentCellInEditMode) CommitEdit(DataGridViewDataErrorContexts.Commit);
         }
 
         public bool PerformAction(UltraGridAction action)
@@ -265,7 +260,7 @@ namespace Infragistics.Win.UltraWinGrid
                     StoreChecks(base.Rows[i]);
                 }
                 // Adding the rows may have begun an edit of the first cell before it had its row.
-                if (IsCurrentCellInEditMode) RefreshEdit();
+                if (IsCurrentCellInEditMode && RefreshEdit()) editorText = EditingControl?.Text;
                 ShowCurrentCore();
                 ClearSelection();
                 foreach (UltraGridRow row in selectedRows) { DataGridViewRow r = ViewRow(row); if (r != null) r.Selected = true; }
@@ -443,7 +438,10 @@ namespace Infragistics.Win.UltraWinGrid
             e.Value = Columns[e.ColumnIndex] is DataGridViewCheckBoxColumn ? (object)Checked(cell.Value) : null;
         }
 
-        /// <summary>Where the DataGridView stores an edit without raising CellParsing, the stored value is taken the same way.</summary>
+        /// <summary>
+        /// Where the DataGridView stores an edit without raising CellParsing, the stored value is taken the same way.
+        /// Mono stores the editor's text at every commit: it is an edit only where the user changed it.
+        /// </summary>
         protected override void OnCellValueChanged(DataGridViewCellEventArgs e)
         {
             base.OnCellValueChanged(e);
@@ -461,7 +459,7 @@ namespace Infragistics.Win.UltraWinGrid
             syncing = true;
             try { shown.Value = null; }
             finally { syncing = false; }
-            CommitUserValue(cell, edited);
+            if (EditingControl == null || EditingControl.Text != editorText) CommitUserValue(cell, edited);
         }
 
         private void CommitUserValue(UltraGridCell cell, object text)
@@ -524,6 +522,7 @@ namespace Infragistics.Win.UltraWinGrid
             base.OnEditingControlShowing(e);
             DetachEditor();
             editor = e.Control;
+            editorText = editor.Text;
             editor.TextChanged += OnEditorTextChanged;
             editor.KeyDown += OnEditorKeyDown;
             editor.KeyPress += OnEditorKeyPress;
