@@ -222,17 +222,17 @@ Public Class DatabaseClient
 				.DateBirthSpouse = sFields(17)
 				.SSNSpouse = sFields(18)
 
-				' Fields 19 to 28 fill DependantLegalName(0) to DependantLegalName(9).
-				.DependantLegalName(0) = sFields(19)
-				.DependantLegalName(1) = sFields(20)
-				.DependantLegalName(2) = sFields(21)
-				.DependantLegalName(3) = sFields(22)
-				.DependantLegalName(4) = sFields(23)
-				.DependantLegalName(5) = sFields(24)
-				.DependantLegalName(6) = sFields(25)
-				.DependantLegalName(7) = sFields(26)
-				.DependantLegalName(8) = sFields(27)
-				.DependantLegalName(9) = sFields(28)
+				' Fields 19 to 28 fill Discovery(0) to Discovery(9).
+				.Discovery(0) = sFields(19)
+				.Discovery(1) = sFields(20)
+				.Discovery(2) = sFields(21)
+				.Discovery(3) = sFields(22)
+				.Discovery(4) = sFields(23)
+				.Discovery(5) = sFields(24)
+				.Discovery(6) = sFields(25)
+				.Discovery(7) = sFields(26)
+				.Discovery(8) = sFields(27)
+				.Discovery(9) = sFields(28)
 
 				.LegalNeeds = sFields(29).Replace("<CR>", vbCrLf)
 				.LegalNeedsAdditional = sFields(30).Replace("<CR>", vbCrLf)
@@ -369,7 +369,7 @@ Public Class DatabaseClient
 					sLine = .ShortName + "|" + .Created + "|" + .LegalName + "|" + .DateBirth + "|" + .SSN + "|" + .PhoneCell + "|" + .PhoneHome + "|" + .PhoneWork + "|" + _
 		        .AddressPhysical.Replace(vbCrLf, "<CR>") + "|" + .AddressPostOffice.Replace(vbCrLf, "<CR>") + "|" + .City + "|" + .State + "|" + .Parish + "|" + _
 		        .MaritalStatus + "|" + .DateMarriage + "|" + .MarriagePlace + "|" + .LegalNameSpouse + "|" + .DateBirthSpouse + "|" + .SSNSpouse + "|" + _
-		        .DependantLegalName(0) + "|" + .DependantLegalName(1) + "|" + .DependantLegalName(2) + "|" + .DependantLegalName(3) + "|" + .DependantLegalName(4) + "|" + .DependantLegalName(5) + "|" + .DependantLegalName(6) + "|" + .DependantLegalName(7) + "|" + .DependantLegalName(8) + "|" + .DependantLegalName(9) + "|" + _
+		        .Discovery(0) + "|" + .Discovery(1) + "|" + .Discovery(2) + "|" + .Discovery(3) + "|" + .Discovery(4) + "|" + .Discovery(5) + "|" + .Discovery(6) + "|" + .Discovery(7) + "|" + .Discovery(8) + "|" + .Discovery(9) + "|" + _
 		        .LegalNeeds.Replace(vbCrLf, "<CR>") + "|" + .LegalNeedsAdditional.Replace(vbCrLf, "<CR>")
 				End With
 

@@ -545,15 +545,14 @@ Public Class JobInformation
                     Else
                         ReDim Preserve mCases(mCases.GetLength(0))
                     End If
-                    ' The returned path is uppercased so it can be compared with the uppercased
-                    ' row paths below.
-                    sCaseFile = Main.CreateCase(True, .Text).ToUpper()
+                    ' The returned path is kept as it is and compared uppercased below.
+                    sCaseFile = Main.CreateCase(True, .Text)
                     mCases(mCases.GetUpperBound(0)) = New MemoryTextPair(.Text, sCaseFile)
                     .DataSource = mCases
                     ' Scans the rows from last to first and stops at the first row whose path
                     ' matches.
                     For i = .Rows.Count - 1 To 0 Step -1
-                        If .Rows(i).Cells("Text2").Text.ToUpper() = sCaseFile Then
+                        If .Rows(i).Cells("Text2").Text.ToUpper() = sCaseFile.ToUpper() Then
                             .SelectedRow = .Rows(i)
                             ucCaseEditor.CaseFile = .Rows(i).Cells("Text2").Text
                             mStatus.Reset()

@@ -58,7 +58,7 @@ Public Class StyleSets
                     oCaseSet = CType(mFileSet(iCaseSetIndex), StyleSet)
                     For iCaseIndex = 0 To oCaseSet.ContainedFileCount - 1
                         If Not System.IO.Directory.Exists(oCaseSet.ContainedFiles(iCaseIndex)) Then
-                            System.IO.Directory.CreateDirectory(Path.GetDirectoryName(oCaseSet.ContainedFiles(iCaseIndex)))
+                            System.IO.Directory.CreateDirectory(Win32API.ActualPath(Path.GetDirectoryName(oCaseSet.ContainedFiles(iCaseIndex))))
                         End If
 
                     Next iCaseIndex

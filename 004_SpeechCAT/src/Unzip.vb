@@ -84,7 +84,7 @@ Public Class Unzip
       If miCount > 0 Then
         If Not fSkipFinalName Then ReDim msFileNamesFinal(miCount)
 
-        sDataCaseFolder = "C:" & "\"
+        sDataCaseFolder = System.IO.Path.GetPathRoot(Main.DataPathRoot())
         If Main.UseCustomDataDrive Then sDataCaseFolder = Main.CustomDataDrive & ":" & "\"
         For iCount = 0 To miCount - 1
           msFileNamesOriginal(iCount) = sDataCaseFolder & msFileNamesOriginal(iCount)

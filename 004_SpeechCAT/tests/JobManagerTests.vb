@@ -221,6 +221,24 @@ Public Class JobManagerTests
         If Not fGarrozoLite Then Assert.Equal("THE COURT", Reread(sFile).Speakers(0))
     End Sub
 
+    ''' <summary>New with a new case typed into the Case box makes the case and gives the job that case's file as it is named.</summary>
+    <Fact>
+    Public Sub NewJobWithATypedNewCase()
+        Dim sFile As String = Nothing
+        NoFault(Run(mFrm, AddressOf mFrm.NewFile,
+                    Sub(f)
+                        If TypeOf f IsNot NewJob Then PressButton(f, "OK") : Return
+                        With CType(f, NewJob)
+                            .txtTitle.Text = msTitle
+                            .cboCase.Text = msTitle
+                            sFile = .File
+                        End With
+                        PressButton(f, "OK")
+                    End Sub))
+        mJobs.AddRange({sFile, Reread(sFile).CaseFile})
+        Assert.True(IO.File.Exists(Reread(sFile).CaseFile), Reread(sFile).CaseFile)
+    End Sub
+
     ''' <summary>Job Information shows the job and keeps what is changed in it: a note, and its case's speakers once Case is chosen as their source.</summary>
     <Fact>
     Public Sub JobInformation()
@@ -499,7 +517,8 @@ Public Class JobManagerTests
 
     ''' <summary>
     ''' Export Styles zips a style into the destination; once the style is deleted, Import Styles
-    ''' from the Import window lists that zip and the zip helper puts the style back with its title.
+    ''' from the Import window lists that zip and the zip helper puts the style back with its title,
+    ''' making no folder outside the data root (beside the program or at the file system's root).
     ''' </summary>
     <Fact>
     Public Sub ExportAndImportStyles()
@@ -533,6 +552,7 @@ Public Class JobManagerTests
                                           End With
                                       End Sub))
         Assert.Equal(1, iSets)
+        Assert.False(Directory.Exists("C:/USR") OrElse Directory.Exists("/USR"))
         Main.gMemory.Free()
         Assert.Equal(msTitle, New Style(sFile).Title)
     End Sub
