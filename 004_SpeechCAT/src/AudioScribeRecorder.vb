@@ -59,12 +59,12 @@ Namespace Global.AudioScribeRecorder
 
     ''' <summary>
     ''' The names of the wave-in devices, numbered as the sound system numbers them. A machine
-    ''' without a sound card, or without the Windows sound system, has only the stand-in device.
+    ''' without the Windows sound system has only the stand-in device.
     ''' </summary>
     Public Class RecordingDevices
 
         ''' <summary>
-        ''' The device listed where there is no wave-in device; a Recorder of it reads SilentInput.
+        ''' The device listed where the sound system can't be read; a Recorder of it reads SilentInput.
         ''' </summary>
         Public Const SilentInputName As String = "Silent Input (no sound card)"
 
@@ -79,10 +79,10 @@ Namespace Global.AudioScribeRecorder
                     _devices.Add(WaveIn.GetCapabilities(i).ProductName)
                 Next
             Catch ex As Exception
-                ' No winmm.dll (not Windows) or no driver: there are no devices.
+                ' No winmm.dll (not Windows): the sound system can't be read, so the stand-in is listed.
                 _devices.Clear()
+                _devices.Add(SilentInputName)
             End Try
-            If _devices.Count = 0 Then _devices.Add(SilentInputName)
         End Sub
 
         ''' <summary>

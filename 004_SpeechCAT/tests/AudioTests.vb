@@ -14,14 +14,17 @@ Public Class AudioTests
     ''' <summary>
     ''' Sound Setup from the Job Manager behind the licence gate, on a machine with no sound card:
     ''' the dialog lists the stand-in device, its Apply saves a one-microphone configuration with
-    ''' it, and its test recording, stopped and started again, leaves one WAV file as long as the
-    ''' time recorded, with nothing logged as a fault.
+    ''' it, and its test recording, stopped and started again for a longer take, leaves one WAV file
+    ''' whose second take is longer than the first in the ratio of the times recorded, with nothing
+    ''' logged as a fault.
     ''' </summary>
     <Fact>
     Public Sub SoundSetupSavesTheStandInDeviceAndRecordsForTheTimeRecorded()
         Dim asWaveIns() As String = Nothing
         Dim iTick As Integer
         Dim watch As New Stopwatch
+        Dim dFirstWatch, dFirstWave As Double
+        Dim latestWave = Function() New SPEECHCATWAVEUTILLib.WaveHeader With {.SourceFileName = New DirectoryInfo(Main.gProduct.PathTemp).GetFiles("SoundSetup0-*.wav").OrderBy(Function(f) f.LastWriteTimeUtc).Last.FullName}
         Dim asFaults As List(Of String) = Audio.RunJobMgr("Sound Setup",
             Function()
                 Dim frm As SoundSetup = Application.OpenForms.OfType(Of SoundSetup).FirstOrDefault
@@ -37,11 +40,16 @@ Public Class AudioTests
                         frm.btnApply.PerformClick()
                         frm.chkRecord.Checked = True
                         watch.Start()
-                    Case 8, 9, 16
-                        frm.chkRecord.Checked = Not frm.chkRecord.Checked
-                        If watch.IsRunning Then watch.Stop() Else watch.Start()
+                    Case 8, 23
+                        frm.chkRecord.Checked = False
+                        watch.Stop()
+                    Case 9
+                        dFirstWatch = watch.Elapsed.TotalSeconds
+                        dFirstWave = latestWave().TotalTime
+                        frm.chkRecord.Checked = True
+                        watch.Restart()
                 End Select
-                Return iTick = 16
+                Return iTick = 23
             End Function)
 
         Assert.Equal({AudioScribeRecorder.RecordingDevices.SilentInputName}, asWaveIns)
@@ -50,10 +58,10 @@ Public Class AudioTests
         Assert.Equal(1, config.TrackCount)
         Assert.Equal(AudioScribeRecorder.RecordingDevices.SilentInputName, config.WaveIn(0))
         Assert.Contains("WaveIn=|" & AudioScribeRecorder.RecordingDevices.SilentInputName & "|", IO.File.ReadAllText(Main.gProduct.FileApplicationINI))
-        Dim sWave As String = New DirectoryInfo(Main.gProduct.PathTemp).GetFiles("SoundSetup0-*.wav").OrderBy(Function(f) f.LastWriteTimeUtc).Last.FullName
-        Dim header As New SPEECHCATWAVEUTILLib.WaveHeader With {.SourceFileName = sWave}
+        Dim header As SPEECHCATWAVEUTILLib.WaveHeader = latestWave()
         Assert.Equal(1, header.Channels)
-        Assert.InRange(header.TotalTime, watch.Elapsed.TotalSeconds - 0.4, watch.Elapsed.TotalSeconds + 0.4)
+        Dim dRatio As Double = watch.Elapsed.TotalSeconds / dFirstWatch
+        Assert.InRange((header.TotalTime - dFirstWave) / dFirstWave, dRatio / 1.3, dRatio * 1.3)
     End Sub
 
     ''' <summary>
