@@ -479,7 +479,13 @@ Module Utils
 #Region " Forms and controls "
     Public Sub CloseForm(ByVal frm As Form)
         Try
-            If Not frm Is Nothing AndAlso Not frm.IsDisposed Then frm.Close()
+            If Not frm Is Nothing AndAlso Not frm.IsDisposed Then
+                frm.Close()
+                ' Mono takes no close while another window is modal and active, as an editor is when it
+                ' closes the windows it opened: the close is asked again once that window's loop has
+                ' ended. A window that cancels its own close hides itself, and stays.
+                If Not frm.IsDisposed AndAlso frm.Visible Then frm.BeginInvoke(New MethodInvoker(AddressOf frm.Close))
+            End If
         Catch ex As Exception
             gLogger.WriteException(ex, "Utils", "CloseForm")
         End Try
