@@ -57,6 +57,7 @@ Partial Public Class JobEditor
                     .FindText = sSelection
                 End If
                 .SetFields()
+                .Owner = Me
                 .Show()
                 .BringToFront()
                 ' Setting TopMost on and straight off again raises the dialog above other windows
@@ -330,7 +331,7 @@ Partial Public Class JobEditor
         End If
         If mfrmFootPedalSetup Is Nothing Then
             ' this footpedal is running from the Media Controller
-            mfrmFootPedalSetup = New FootpedalSetup(Options.FootPedalOptionSrc.FromMediaController)
+            mfrmFootPedalSetup = New FootpedalSetup(Options.FootPedalOptionSrc.FromMediaController) With {.Owner = Me}
         End If
         gFootPedal.SetupOnly = True
         mfrmFootPedalSetup.Show()
@@ -347,6 +348,9 @@ Partial Public Class JobEditor
             Dim footpedaloption As Options.FootPedalOptionSrc = Options.FootPedalOptionSrc.FromMediaController
             Notes.ToggleFootPedal(footpedaloption, commFootPedal)
             Notes.ToggleFootPedal(footpedaloption, commFootPedal)
+            ' The pedal built anew stays in setup-only mode and goes to the open setup form.
+            gFootPedal.SetupOnly = True
+            mfrmFootPedalSetup.SetFootPedal()
         End If
     End Sub
     ''' <summary>

@@ -510,7 +510,7 @@ Partial Public Class JobEditor
             If mfrmKeyPadInspector Is Nothing Then
                 ' Created once, from the job's file path; later calls only show the existing
                 ' window again and bring it forward.
-                mfrmKeyPadInspector = New KeyPadInspector(mJob.File)
+                mfrmKeyPadInspector = New KeyPadInspector(mJob.File) With {.Owner = Me}
             End If
 
             mfrmKeyPadInspector.Show()

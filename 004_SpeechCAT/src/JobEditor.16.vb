@@ -585,7 +585,7 @@ Partial Public Class JobEditor
         Try
             If mfrmAddRealtimeRules Is Nothing OrElse mfrmAddRealtimeRules.IsDisposed Then
                 mfrmAddRealtimeRules = New AddRealtimeRules(mJob, Options.View.All, Me, True, Nothing, True)
-                mfrmAddRealtimeRules.Show()
+                mfrmAddRealtimeRules.Show(Me)
             End If
             mfrmAddRealtimeRules.ClearForAdd()
             mfrmAddRealtimeRules.LHS = mTranscript.SelectedText()
@@ -673,6 +673,39 @@ Partial Public Class JobEditor
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "JobEditor", "mfrmAddRealtimeRules_AddedRealtimeRule")
         End Try
+    End Sub
+
+    ' The editor's modal loop, which WndProc keeps.
+    Private mLoop As Object
+    ''' <summary>
+    ''' When the editor is made active again (a prompt has closed), Mono gives the keyboard to its
+    ''' outermost splitter, which takes no keys: it goes back to the control that had it, or to the
+    ''' nearest control holding that one which can take it (the speaker list, once the edit of its
+    ''' cell has ended). And as a dialog shown over the modal editor closes, Mono clears the editor's
+    ''' loop and from then on takes the keyboard back from each window that the editor opens
+    ''' (Find/Replace, Foot Pedal Setup): the editor keeps its loop.
+    ''' </summary>
+    Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
+        If m.Msg <> &H6 OrElse m.WParam = IntPtr.Zero Then ' all but WM_ACTIVATE making it active
+            MyBase.WndProc(m)
+            Return
+        End If
+        Dim loopField As Reflection.FieldInfo = GetType(Form).GetField("context", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If loopField IsNot Nothing AndAlso Modal Then
+            If loopField.GetValue(Me) Is Nothing Then loopField.SetValue(Me, mLoop) Else mLoop = loopField.GetValue(Me)
+        End If
+        Dim path As New List(Of Control)
+        Dim c As Control = Me
+        Do While TypeOf c Is ContainerControl AndAlso CType(c, ContainerControl).ActiveControl IsNot Nothing
+            c = CType(c, ContainerControl).ActiveControl
+        Loop
+        Do Until c Is Nothing OrElse c Is Me
+            path.Add(c)
+            c = c.Parent
+        Loop
+        MyBase.WndProc(m)
+        c = path.FirstOrDefault(Function(x) x.CanSelect)
+        If c IsNot Nothing AndAlso ContainsFocus AndAlso Not c.ContainsFocus Then c.Select()
     End Sub
 
     ''' <summary>

@@ -291,8 +291,9 @@ Public Class AudioTests
 
     ''' <summary>
     ''' Foot Pedal Setup in an editor turns the pedal on (the HDP-2 on port 8, a pseudo-terminal
-    ''' here): while it is open a press or a release only lights its pedal there; after OK the press is the
-    ''' action set for it (Question), which the editor shows.
+    ''' here): while it is open a press or a release only lights its pedal there, also after Apply,
+    ''' which opens the pedal anew; after OK the press is the action set for it (Question), which the
+    ''' editor shows.
     ''' </summary>
     <Fact>
     Public Sub FootPedalSetupInAnEditorReadsTheSerialPedal()
@@ -314,7 +315,12 @@ Public Class AudioTests
                     Return setup IsNot Nothing AndAlso Main.gFootPedal.Enabled AndAlso dev.Send(129, 0, 0, 0, 0)
                 End Function,
                 Function(ed) setup.Status.Panels("Msg").Text.EndsWith("Pedal: 1, Down.") AndAlso ed.Status.Panels("Msg").Text <> "Question" AndAlso dev.Send(135, 0, 0, 0, 3),
-                Function(ed) setup.Status.Panels("Msg").Text.EndsWith("Pedal: 2, Up."),
+                Function(ed)
+                    If Not setup.Status.Panels("Msg").Text.EndsWith("Pedal: 2, Up.") Then Return False
+                    setup.btnApply.PerformClick()
+                    Return dev.Send(129, 0, 0, 0, 0)
+                End Function,
+                Function(ed) setup.Status.Panels("Msg").Text.EndsWith("Pedal: 1, Down.") AndAlso ed.Status.Panels("Msg").Text <> "Question",
                 Function(ed)
                     setup.btnOk.PerformClick()
                     Return Main.gFootPedal.Enabled AndAlso dev.Send(129, 0, 0, 0, 0)
@@ -325,7 +331,7 @@ Public Class AudioTests
         Main.gOptions.FootPedalCommPort = CInt(old(1))
         Main.gOptions.Down1(src) = CStr(old(2))
 
-        Assert.Equal(6, iDone)
+        Assert.Equal(7, iDone)
     End Sub
 
     ''' <summary>

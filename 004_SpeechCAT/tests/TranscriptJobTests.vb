@@ -184,13 +184,15 @@ Public Class TranscriptJobTests
     ''' <summary>
     ''' The editing rules of the editor, its keys pressed on its text: a brief form typed with Brief
     ''' Forms on is expanded at the space after it, Word Swap exchanges the word at the caret for the
-    ''' next of its list, and Replace All in the Find and Replace window replaces each match. The
-    ''' brief form and the swap list are added to the program's lists for the run and taken out after.
+    ''' next of its list, and Replace All in the Find and Replace window, which the editor owns (so it
+    ''' stays above it), replaces each match. The brief form and the swap list are added to the
+    ''' program's lists for the run and taken out after.
     ''' </summary>
     <Fact>
     Public Sub EditorExpandsBriefFormsSwapsWordsAndReplaces()
         Dim fWas As Boolean
         Dim sTyped As String = Nothing, sSwapped As String = Nothing, sReplaced As String = Nothing
+        Dim fOwned As Boolean
         Dim run As JobRun = TranscriptJobs.RunTool("Scope",
             Sub(sJob, mgr)
                 fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
@@ -207,6 +209,7 @@ Public Class TranscriptJobTests
                 If TypeOf f Is FindReplace Then
                     Dim fr As FindReplace = CType(f, FindReplace)
                     If sReplaced IsNot Nothing Then Return True
+                    fOwned = fr.Owner Is ed
                     fr.cboFindWhat.Text = "patient"
                     fr.cboReplaceWith.Text = "witness"
                     fr.BeginInvoke(New Action(Sub() fr.btnReplaceAll.PerformClick()))
@@ -243,6 +246,7 @@ Public Class TranscriptJobTests
         Assert.True(sTyped IsNot Nothing AndAlso sTyped.StartsWith("patient thare"), run.Describe & " / " & sTyped)
         Assert.StartsWith("patient thear", sSwapped)
         Assert.StartsWith("witness thear", sReplaced)
+        Assert.True(fOwned)
     End Sub
 
     ''' <summary>
@@ -278,6 +282,59 @@ Public Class TranscriptJobTests
         Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
 
         Assert.True(sText IsNot Nothing AndAlso sText.Contains("THE WITNESS"), run.Describe & " / " & sText)
+    End Sub
+
+    ''' <summary>
+    ''' A name typed into a cell of the speaker list: a click on the text then gives the text the
+    ''' keyboard, and after Speaker Macro's prompt, the editor made active again, the list has it back.
+    ''' </summary>
+    <Fact>
+    Public Sub SpeakerListGivesBackTheKeyboard()
+        Dim fWas As Boolean
+        Dim iStep As Integer
+        Dim fText, fList As Boolean
+        Dim run As JobRun = TranscriptJobs.RunTool("Scope",
+            Sub(sJob, mgr)
+                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
+                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
+            End Sub,
+            Function(f)
+                Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
+                If TypeOf f Is PromptNumber Then
+                    CType(f, PromptNumber).txtPrompt.Text = "1"
+                    CType(f, PromptNumber).btnAdd.PerformClick()
+                    Return False
+                End If
+                If ed Is Nothing OrElse Not TranscriptJobs.Ready(ed) Then Return False
+                Dim grd As DataGridView = CType(ed.ucSpeakers.Controls.Find("grd", True)(0), DataGridView)
+                Select Case iStep
+                    Case 0, 3
+                        If iStep = 3 Then fText = ed.txtWords.Focused
+                        TranscriptJobs.ClickAt(grd, grd.GetCellDisplayRectangle(1, iStep \ 3, True).Location + New Drawing.Size(5, 5))
+                    Case 1, 4
+                        If Not grd.IsCurrentCellInEditMode Then Return False
+                        TranscriptJobs.PressKeys(grd.EditingControl, Keys.W, Keys.I, Keys.T)
+                    Case 2
+                        If Not grd.EditingControl.Text.Contains("wit") Then Return False
+                        TranscriptJobs.ClickAt(ed.txtWords, New Drawing.Point(5, 5))
+                    Case 5
+                        If Not grd.EditingControl.Text.Contains("wit") Then Return False
+                        ed.BeginInvoke(New Action(Sub() TranscriptJobs.ClickTool(ed, "Speaker Macro")))
+                    Case 6
+                        If ed.txtWords.TextLength = 0 Then Return False
+                        ' The window manager makes the editor active again.
+                        TranscriptJobs.Post(ed, &H6, 1, 0)
+                    Case 7
+                        fList = grd.ContainsFocus
+                        Return True
+                End Select
+                iStep += 1
+                Return False
+            End Function)
+        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
+
+        Assert.True(fText, run.Describe)
+        Assert.True(fList, run.Describe)
     End Sub
 
     ''' <summary>
@@ -602,6 +659,20 @@ Friend Module TranscriptJobs
                 post.Invoke(Nothing, New Object() {ctl.Handle, [Enum].ToObject(msg, m.Key), New IntPtr(m.Value), IntPtr.Zero})
             Next
         Next
+    End Sub
+
+    ''' <summary>A message posted to a control's window, for the program's message loop to take.</summary>
+    Public Sub Post(ByVal ctl As Control, ByVal iMsg As Integer, ByVal iWParam As Integer, ByVal iLParam As Integer)
+        Dim xplat As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim msg As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
+        xplat.GetMethod("PostMessage", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing).Invoke(Nothing,
+            New Object() {ctl.Handle, [Enum].ToObject(msg, iMsg), New IntPtr(iWParam), New IntPtr(iLParam)})
+    End Sub
+
+    ''' <summary>The left button pressed and let go at a point of a control, as the mouse does.</summary>
+    Public Sub ClickAt(ByVal ctl As Control, ByVal pt As Drawing.Point)
+        Post(ctl, &H201, 1, pt.Y << 16 Or pt.X)
+        Post(ctl, &H202, 0, pt.Y << 16 Or pt.X)
     End Sub
 
     ''' <summary>The editor's tool clicked: each of the editor's ToolClick handlers called, as its toolbar or menu does.</summary>

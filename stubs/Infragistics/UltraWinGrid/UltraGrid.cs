@@ -583,6 +583,19 @@ namespace Infragistics.Win.UltraWinGrid
             if (syncPending && IsHandleCreated) ((ILayoutHost)this).LayoutChanged();
         }
 
+        /// <summary>
+        /// The focus leaving a cell in edit for another control of the form: Mono ends the edit by taking
+        /// out the cell's editor, the active control of the grid's container, which then takes the
+        /// form's focus back into itself, so that the control clicked got no keys. That control gets it.
+        /// </summary>
+        protected override void OnLeave(EventArgs e)
+        {
+            Form form = IsCurrentCellInEditMode ? FindForm() : null;
+            Control target = form?.ActiveControl;
+            base.OnLeave(e);
+            if (target != null && !(target is ContainerControl) && form.ActiveControl != target) target.Focus();
+        }
+
         protected override void OnColumnWidthChanged(DataGridViewColumnEventArgs e)
         {
             base.OnColumnWidthChanged(e);
