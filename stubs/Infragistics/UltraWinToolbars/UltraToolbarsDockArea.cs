@@ -95,8 +95,9 @@ namespace Infragistics.Win.UltraWinToolbars
                         x = height = 0;
                     }
                     // The last bar takes the rest of the row; a bar wider than the area shows its overflow button.
+                    // It keeps its height: Mono gives a bar's own height and padding as its preferred height.
                     int width = i == bars.Count - 1 ? Width - x : Math.Min(size.Width, Width - x);
-                    bars[i].SetBounds(x, y, Math.Max(width, 1), size.Height);
+                    bars[i].SetBounds(x, y, Math.Max(width, 1), bars[i].Height);
                     x += width;
                     height = Math.Max(height, bars[i].Height);
                 }

@@ -181,7 +181,7 @@ namespace Infragistics.Win.UltraWinToolbars
         private ToolStrip BuildStrip(UltraToolbar toolbar)
         {
             bool menuBar = toolbar.IsMainMenuBar || toolbar.Tools.Count > 0 && toolbar.Tools.All(t => t.Root is PopupMenuTool);
-            ToolStrip strip = menuBar ? new MenuStrip() : new ToolStrip();
+            ToolStrip strip = menuBar ? new MenuStrip() : new Bar();
             strip.SuspendLayout();
             strip.Dock = DockStyle.None;
             strip.AutoSize = false;
@@ -192,6 +192,9 @@ namespace Infragistics.Win.UltraWinToolbars
             strip.ShowItemToolTips = !menuBar;
             bool large = UsesLargeImages(toolbar);
             strip.ImageScalingSize = large ? ImageSizeLarge : ImageSizeSmall;
+            // The overflow scales images as the bar does: Mono measures a tool where it is, and a tool
+            // narrower in the overflow than on the bar would move to and fro at each layout.
+            strip.OverflowButton.DropDown.ImageScalingSize = strip.ImageScalingSize;
             foreach (Appearance look in new[] { Appearance, ToolbarSettings.Appearance, toolbar.Settings.Appearance })
                 look?.ApplyTo(strip);
             AddItems(strip.Items, toolbar.Tools, toolbar, !menuBar, 0);
@@ -221,7 +224,12 @@ namespace Infragistics.Win.UltraWinToolbars
                 {
                     ui = onToolbar ? (ToolStripItem)new ToolStripButton() : new ToolStripMenuItem();
                     ToolBase clicked = tool;
-                    ui.Click += (s, e) => PerformClick(clicked);
+                    // A tool clicked in the overflow closes it first, as a menu closes, or it stays over the tool's window.
+                    ui.Click += (s, e) =>
+                    {
+                        if (ui.IsOnOverflow) ui.Owner.OverflowButton.HideDropDown();
+                        PerformClick(clicked);
+                    };
                 }
                 ui.Name = tool.Key;
                 ui.Tag = tool;
@@ -292,6 +300,20 @@ namespace Infragistics.Win.UltraWinToolbars
             }
             if (list.Items.Count == 0) list.Dispose();
             else list.Show(area, location);
+        }
+
+        /// <summary>
+        /// A toolbar laid out twice each time: as a tool moves from the overflow to the bar, Mono lays
+        /// out the overflow's old tools over the bar's layout, which the second layout, moving no tool,
+        /// puts right.
+        /// </summary>
+        private sealed class Bar : ToolStrip
+        {
+            protected override void OnLayout(LayoutEventArgs e)
+            {
+                base.OnLayout(e);
+                base.OnLayout(e);
+            }
         }
 
         /// <summary>One framework item that shows one tool instance.</summary>
