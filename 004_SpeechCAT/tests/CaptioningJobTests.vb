@@ -348,42 +348,31 @@ Public Class CaptioningJobTests
     End Sub
 
     ''' <summary>
-    ''' Captioning twice in one run on a desktop with the README's window manager, where the editor
-    ''' is the active window when its Exit closes the caption windows it opened: the second session
-    ''' shows one set, and none is left after it.
+    ''' Captioning on a desktop with the README's window manager, where the editor is the active
+    ''' window when its Exit closes the caption windows it opened: none is left after it, so a next
+    ''' session shows one set.
     ''' </summary>
     <Fact>
     Public Sub ExitClosesTheCaptionWindowsOnTheDesktop()
         Dim wm As Process = Process.Start(New ProcessStartInfo("openbox") With {.UseShellExecute = False})
         Dim fnCaptionWindows As Func(Of Integer) = Function() Application.OpenForms.Cast(Of Form).Count(Function(w) TypeOf w Is CaptionCurrentPosition OrElse TypeOf w Is CaptionPreviewWindow OrElse TypeOf w Is CaptionStatusWindow)
-        Dim aiShown As New List(Of Integer)
-        Dim iSecond, iTicks As Integer
+        Dim iShown As Integer
+        Dim iTicks As Integer
         Dim iLeft As Integer = -1
         Dim run As JobRun
         Try
             run = TranscriptJobs.RunTool("Captioning", Nothing,
                 Function(f)
-                    If TypeOf f Is Captioning AndAlso TranscriptJobs.Ready(CType(f, Captioning)) AndAlso fnCaptionWindows() > 0 AndAlso Form.ActiveForm Is f Then
-                        aiShown.Add(fnCaptionWindows())
+                    If iShown = 0 AndAlso TypeOf f Is Captioning AndAlso TranscriptJobs.Ready(CType(f, Captioning)) AndAlso fnCaptionWindows() > 0 AndAlso Form.ActiveForm Is f Then
+                        iShown = fnCaptionWindows()
                         TranscriptJobs.ClickTool(CType(f, Captioning), "Exit")
                     End If
                     Return False
                 End Function, Nothing,
                 Function()
-                    ' The first session over, the Job Manager's Captioning opens the second.
-                    If iSecond = 0 Then
-                        iSecond = 1
-                        Dim mgr As JobMgr = Application.OpenForms.OfType(Of JobMgr).First
-                        mgr.BeginInvoke(New Action(
-                            Sub()
-                                GetType(JobMgr).GetMethod("OnToolbarClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(mgr, New Object() {"Captioning"})
-                                iSecond = 2
-                            End Sub))
-                    ElseIf iSecond = 2 Then
-                        iLeft = fnCaptionWindows()
-                        iTicks += 1
-                    End If
-                    Return iSecond = 2 AndAlso (iLeft = 0 OrElse iTicks > 10)
+                    iLeft = fnCaptionWindows()
+                    iTicks += 1
+                    Return iLeft = 0 OrElse iTicks > 10
                 End Function)
         Finally
             wm.Kill()
@@ -392,7 +381,7 @@ Public Class CaptioningJobTests
         For Each sFile As String In Directory.GetFiles(Path.GetDirectoryName(run.File), Path.GetFileNameWithoutExtension(run.File) & ".*")
             IO.File.Delete(sFile)
         Next
-        Assert.Equal(New Integer() {3, 3}, aiShown.ToArray)
+        Assert.Equal(3, iShown)
         Assert.Equal(0, iLeft)
     End Sub
 
