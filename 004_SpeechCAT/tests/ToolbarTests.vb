@@ -59,7 +59,7 @@ Public Class ToolbarTests
     ''' </summary>
     <Fact>
     Public Sub AToolPastTheWindowsEdgeRunsFromTheOverflow()
-        Dim fOnOverflow As Boolean, fStripFits As Boolean, fOpened As Boolean, fReturned As Boolean
+        Dim fOnOverflow As Boolean, fStripFits As Boolean, fOpened As Boolean
         Dim overflow As ToolStripDropDown = Nothing
         Dim run As JobRun = TranscriptJobs.RunTool(Nothing,
             Sub(sJob, frm)
@@ -68,16 +68,18 @@ Public Class ToolbarTests
                 fStripFits = item.Owner.Parent IsNot Nothing AndAlso item.Owner.Right <= item.Owner.Parent.Width
                 overflow = item.Owner.OverflowButton.DropDown
                 item.Owner.OverflowButton.ShowDropDown()
+                ' Clicked as the mouse does, through the overflow.
+                Dim pt As Drawing.Point = item.Bounds.Location + New Drawing.Size(item.Width \ 2, item.Height \ 2)
                 frm.BeginInvoke(New Action(
                     Sub()
-                        item.PerformClick()
-                        fReturned = True
+                        TranscriptJobs.Post(overflow, &H200, 0, pt.Y << 16 Or pt.X)
+                        TranscriptJobs.ClickAt(overflow, pt)
                     End Sub))
             End Sub,
             Function(f)
                 fOpened = fOpened OrElse TypeOf f Is ScratchPad AndAlso Not overflow.Visible
                 Return True
-            End Function, done:=Function() fReturned)
+            End Function, done:=Function() fOpened AndAlso Application.OpenForms.OfType(Of JobMgr).Single.Visible)
         Assert.True(fOnOverflow, run.Describe)
         Assert.True(fStripFits)
         Assert.True(fOpened, run.Describe)
