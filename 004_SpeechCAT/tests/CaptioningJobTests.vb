@@ -363,11 +363,13 @@ Public Class CaptioningJobTests
         Try
             run = TranscriptJobs.RunTool("Captioning", Nothing,
                 Function(f)
-                    ' The window manager may leave a caption window active, where the user would click the editor.
-                    If iShown = 0 AndAlso TypeOf f Is Captioning AndAlso TranscriptJobs.Ready(CType(f, Captioning)) AndAlso fnCaptionWindows() > 0 AndAlso Form.ActiveForm IsNot f Then f.Activate()
-                    If iShown = 0 AndAlso TypeOf f Is Captioning AndAlso TranscriptJobs.Ready(CType(f, Captioning)) AndAlso fnCaptionWindows() > 0 AndAlso Form.ActiveForm Is f Then
-                        iShown = fnCaptionWindows()
-                        TranscriptJobs.ClickTool(CType(f, Captioning), "Exit")
+                    If iShown = 0 AndAlso TypeOf f Is Captioning AndAlso TranscriptJobs.Ready(CType(f, Captioning)) AndAlso fnCaptionWindows() > 0 Then
+                        ' The window manager may leave a caption window active, where the user would click the editor.
+                        If Form.ActiveForm IsNot f Then f.Activate()
+                        If Form.ActiveForm Is f Then
+                            iShown = fnCaptionWindows()
+                            TranscriptJobs.ClickTool(CType(f, Captioning), "Exit")
+                        End If
                     End If
                     Return False
                 End Function, Nothing,

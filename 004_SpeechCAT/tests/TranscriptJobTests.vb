@@ -72,13 +72,7 @@ Public Class TranscriptJobTests
     ''' </summary>
     <Fact>
     Public Sub TranscriptIsSavedReopenedAndSpellChecked()
-        Dim fWas As Boolean
-        Dim plain As Action(Of String, JobMgr) =
-            Sub(sJob, mgr)
-                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
-                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
-            End Sub
-        Dim run As JobRun = TranscriptJobs.RunTool("Scope", plain,
+        Dim run As JobRun = TranscriptJobs.RunScope(Nothing,
             Function(f)
                 Dim ed As JobEditor = TryCast(f, JobEditor)
                 If ed Is Nothing Then Return True
@@ -91,8 +85,7 @@ Public Class TranscriptJobTests
             End Function)
         Dim sText As String = Nothing, sFound As String = Nothing
         Dim fBold, fPlain As Boolean
-        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
-        Dim run2 As JobRun = TranscriptJobs.RunTool("Scope", plain,
+        Dim run2 As JobRun = TranscriptJobs.RunScope(Nothing,
             Function(f)
                 Dim ed As JobEditor = TryCast(f, JobEditor)
                 If ed Is Nothing Then
@@ -112,7 +105,6 @@ Public Class TranscriptJobTests
                 End If
                 Return sFound IsNot Nothing
             End Function, run.File)
-        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
 
         Assert.True(sText IsNot Nothing AndAlso sText.StartsWith("The witness was swron."), run2.Describe & " / " & sText)
         Assert.True(fBold AndAlso fPlain)
@@ -190,13 +182,10 @@ Public Class TranscriptJobTests
     ''' </summary>
     <Fact>
     Public Sub EditorExpandsBriefFormsSwapsWordsAndReplaces()
-        Dim fWas As Boolean
         Dim sTyped As String = Nothing, sSwapped As String = Nothing, sReplaced As String = Nothing
         Dim fOwned As Boolean
-        Dim run As JobRun = TranscriptJobs.RunTool("Scope",
+        Dim run As JobRun = TranscriptJobs.RunScope(
             Sub(sJob, mgr)
-                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
-                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
                 Dim forms As New BriefForms(BriefForm.BriefFormType.BriefBoth)
                 forms.Add("zpt", False, "patient", False)
                 forms.Persist()
@@ -236,7 +225,6 @@ Public Class TranscriptJobTests
                 End If
                 Return sReplaced IsNot Nothing AndAlso sReplaced <> ""
             End Function)
-        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
         Dim forms2 As New BriefForms(BriefForm.BriefFormType.BriefBoth)
         forms2.Delete("zpt")
         forms2.Persist()
@@ -255,14 +243,9 @@ Public Class TranscriptJobTests
     ''' </summary>
     <Fact>
     Public Sub TypedTextKeepsItsOrderWhereWordsWrap()
-        Dim fWas As Boolean
         Dim sTyped As String = String.Concat(Enumerable.Repeat("the meeting is now open and the witness was sworn ", 3))
         Dim sText As String = Nothing
-        Dim run As JobRun = TranscriptJobs.RunTool("Scope",
-            Sub(sJob, mgr)
-                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
-                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
-            End Sub,
+        Dim run As JobRun = TranscriptJobs.RunScope(Nothing,
             Function(f)
                 Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
                 If f IsNot ed Then
@@ -277,7 +260,6 @@ Public Class TranscriptJobTests
                 End If
                 Return False
             End Function)
-        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
 
         Assert.True(sText = sTyped, run.Describe & " / " & sText)
     End Sub
@@ -288,13 +270,8 @@ Public Class TranscriptJobTests
     ''' </summary>
     <Fact>
     Public Sub SpeakerMacroInsertsTheSpeakersName()
-        Dim fWas As Boolean
         Dim sText As String = Nothing
-        Dim run As JobRun = TranscriptJobs.RunTool("Scope",
-            Sub(sJob, mgr)
-                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
-                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
-            End Sub,
+        Dim run As JobRun = TranscriptJobs.RunScope(Nothing,
             Function(f)
                 Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
                 If TypeOf f Is PromptNumber Then
@@ -312,7 +289,6 @@ Public Class TranscriptJobTests
                 End If
                 Return False
             End Function)
-        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
 
         Assert.True(sText IsNot Nothing AndAlso sText.Contains("THE WITNESS"), run.Describe & " / " & sText)
     End Sub
@@ -323,14 +299,9 @@ Public Class TranscriptJobTests
     ''' </summary>
     <Fact>
     Public Sub SpeakerListGivesBackTheKeyboard()
-        Dim fWas As Boolean
         Dim iStep As Integer
         Dim fText, fList As Boolean
-        Dim run As JobRun = TranscriptJobs.RunTool("Scope",
-            Sub(sJob, mgr)
-                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
-                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
-            End Sub,
+        Dim run As JobRun = TranscriptJobs.RunScope(Nothing,
             Function(f)
                 Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
                 If TypeOf f Is PromptNumber Then
@@ -364,7 +335,6 @@ Public Class TranscriptJobTests
                 iStep += 1
                 Return False
             End Function)
-        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
 
         Assert.True(fText, run.Describe)
         Assert.True(fList, run.Describe)
@@ -683,16 +653,29 @@ Friend Module TranscriptJobs
     ''' posted to the control's window, for the program's message loop to take.
     ''' </summary>
     Public Sub PressKeys(ByVal ctl As Control, ByVal ParamArray keys() As Keys)
-        Dim xplat As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
-        Dim msg As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
-        Dim post As MethodInfo = xplat.GetMethod("PostMessage", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
         For Each k As Keys In keys
             ' WM_KEYDOWN with the key, WM_CHAR with its character (a letter in lower case), WM_KEYUP.
             For Each m As KeyValuePair(Of Integer, Integer) In {New KeyValuePair(Of Integer, Integer)(&H100, k), New KeyValuePair(Of Integer, Integer)(&H102, AscW(Char.ToLower(ChrW(k)))), New KeyValuePair(Of Integer, Integer)(&H101, k)}
-                post.Invoke(Nothing, New Object() {ctl.Handle, [Enum].ToObject(msg, m.Key), New IntPtr(m.Value), IntPtr.Zero})
+                Post(ctl, m.Key, m.Value, 0)
             Next
         Next
     End Sub
+
+    ''' <summary>
+    ''' Scope run with the engine not loaded when scoping, so that it opens the plain editor; the option
+    ''' is put back after.
+    ''' </summary>
+    Public Function RunScope(ByVal prepare As Action(Of String, JobMgr), ByVal onForm As Func(Of Form, Boolean), Optional ByVal sJob As String = Nothing) As JobRun
+        Dim fWas As Boolean
+        Dim run As JobRun = RunTool("Scope",
+            Sub(sJobFile, mgr)
+                fWas = Main.gOptions.NeverLoadSpeechEngineWhenScoping
+                Main.gOptions.NeverLoadSpeechEngineWhenScoping = True
+                If prepare IsNot Nothing Then prepare(sJobFile, mgr)
+            End Sub, onForm, sJob)
+        Main.gOptions.NeverLoadSpeechEngineWhenScoping = fWas
+        Return run
+    End Function
 
     ''' <summary>A message posted to a control's window, for the program's message loop to take.</summary>
     Public Sub Post(ByVal ctl As Control, ByVal iMsg As Integer, ByVal iWParam As Integer, ByVal iLParam As Integer)
