@@ -117,14 +117,15 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
-    ''' A transcript of three sections presented into a layout of three: each part of the text, with
-    ''' its paragraphs in order, goes to its own section of the layout, with no prompt about the layout.
+    ''' A transcript of three sections presented into an RTF layout of three: each part of the text,
+    ''' with its paragraphs in order, goes to its own section of the layout, with no prompt about the
+    ''' layout, and the file written keeps the layout's section breaks and its page break.
     ''' </summary>
     <Fact>
     Public Sub PresentOfSeveralSectionsFillsEachSection()
         NewJob("Word", "Cover**SectionBreak**Body\par More**SectionBreak**Index")
         Dim sLayout As String = Path.Combine(mFolder, "layout.rtf")
-        IO.File.WriteAllText(sLayout, "One" & vbFormFeed & "Two" & vbFormFeed & "Three")
+        IO.File.WriteAllText(sLayout, "{\rtf1\ansi One\par\sect Two\page Two on\par\sect Three\par}")
         Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
         oStyle.Layout = sLayout
 
@@ -135,7 +136,10 @@ Public Class OutputTests
         oWord.Application.Documents.Open(oJob.PresentFile)
         Dim oDoc As Microsoft.Office.Interop.Word.Document = oWord.Application.ActiveDocument
         Assert.Equal(3, oDoc.Sections.Count)
-        Assert.DoesNotContain("**SectionBreak**", IO.File.ReadAllText(oJob.PresentFile))
+        Dim sPresented As String = IO.File.ReadAllText(oJob.PresentFile)
+        Assert.DoesNotContain("**SectionBreak**", sPresented)
+        Assert.Matches("(?s)\\sect .*\\page .*\\sect ", sPresented)
+        Assert.Contains("Two" & vbFormFeed & "Two on", oDoc.Sections(2).Range.Text)
         Dim asParts() As String = {"Cover", "Body" & vbCr & "More", "Index"}
         For i As Integer = 1 To 3
             Assert.Single(asParts, Function(sPart) oDoc.Sections(i).Range.Text.Contains(sPart))

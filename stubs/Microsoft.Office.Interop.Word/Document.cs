@@ -1,12 +1,14 @@
 // Stand-in for Microsoft Word's document objects (Microsoft.Office.Interop.Word.Document and the
 // ranges, sections and selection in it). A document's content lives in a RichTextBox: an RTF file
 // is read and saved as RTF, any other file as plain text. The layout is plain: a line is a
-// paragraph (no wrapping), and a form feed ends a page and a section.
+// paragraph (no wrapping), a form feed (a page break) ends a page, and a section break (held as
+// SectionBreak) ends a page and a section. RTF's \page and \sect are read and written as these.
 using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Runtime.InteropServices;
 using System.Text;
+using System.Text.RegularExpressions;
 using System.Windows.Forms;
 using RichTextStandIn;
 
@@ -19,6 +21,9 @@ namespace Microsoft.Office.Interop.Word
         internal readonly string FullName;
         private readonly string _blankName;
         private readonly bool _rtf;
+
+        /// <summary>A section break as Body holds it; Word reads it, as a page break, as a form feed.</summary>
+        internal const char SectionBreak = '\x1c';
 
         /// <summary>A new blank document in the running Word, made the active one.</summary>
         public Document()
@@ -36,7 +41,7 @@ namespace Microsoft.Office.Interop.Word
             FullName = path;
             string content = File.ReadAllText(path, Encoding.Default);
             _rtf = content.StartsWith(@"{\rtf", StringComparison.Ordinal);
-            if (_rtf) Body.Rtf = content; else Body.Text = content.Replace("\r\n", "\n");
+            if (_rtf) Body.Rtf = BreaksIn(content); else Body.Text = content.Replace("\r\n", "\n");
             Body.Pick(0, 0);
             Selection = new Selection(this);
             Sections = new Sections(this);
@@ -54,9 +59,16 @@ namespace Microsoft.Office.Interop.Word
         public void Save()
         {
             if (FullName == null) return;
-            if (_rtf) File.WriteAllText(FullName, Body.Rtf, Encoding.Default);
+            if (_rtf) File.WriteAllText(FullName, Body.Rtf.Replace("\f", @"\page ").Replace(SectionBreak.ToString(), @"\sect "), Encoding.Default);
             else File.WriteAllText(FullName, Body.Text.Replace("\n", "\r\n"), Encoding.Default);
         }
+
+        /// <summary>
+        /// The RTF with each \page and \sect as the character Body holds for it: the RichTextBox reads
+        /// those words as paragraph marks, but keeps the characters and writes them back as they are.
+        /// </summary>
+        internal static string BreaksIn(string rtf) => Regex.Replace(rtf, @"\\\\|\\(page|sect)(?![a-z])-?\d* ?",
+            m => m.Groups[1].Value == "page" ? @"\'0c" : m.Groups[1].Value == "sect" ? @"\'1c" : m.Value);
 
         public void Close()
         {
@@ -66,23 +78,26 @@ namespace Microsoft.Office.Interop.Word
 
         internal string Text => Body.Text;
 
-        /// <summary>Where each line starts: after each paragraph mark or form feed, but not at the very end.</summary>
+        /// <summary>Where each line starts: after each paragraph mark or break, but not at the very end.</summary>
         internal List<int> LineStarts()
         {
             string text = Text;
             var starts = new List<int> { 0 };
             for (int i = 0; i < text.Length - 1; i++)
-                if (text[i] == '\n' || text[i] == '\f') starts.Add(i + 1);
+                if (text[i] == '\n' || text[i] == '\f' || text[i] == SectionBreak) starts.Add(i + 1);
             return starts;
         }
 
-        /// <summary>Where each page (and section) starts: after each form feed, so one added at the end starts an empty one.</summary>
-        internal List<int> PageStarts()
+        /// <summary>
+        /// Where each page starts (after each break) or, for sections, each section (after each section
+        /// break), so a break added at the end starts an empty one.
+        /// </summary>
+        internal List<int> PageStarts(bool sections = false)
         {
             string text = Text;
             var starts = new List<int> { 0 };
             for (int i = 0; i < text.Length; i++)
-                if (text[i] == '\f') starts.Add(i + 1);
+                if (text[i] == SectionBreak || text[i] == '\f' && !sections) starts.Add(i + 1);
             return starts;
         }
 
@@ -107,7 +122,7 @@ namespace Microsoft.Office.Interop.Word
         private readonly Document _document;
         internal Sections(Document document) { _document = document; }
 
-        public int Count => _document.PageStarts().Count;
+        public int Count => _document.PageStarts(true).Count;
 
         /// <summary>1-based, as in Word.</summary>
         public Section this[int index] => new Section(_document, index - 1);
@@ -118,7 +133,7 @@ namespace Microsoft.Office.Interop.Word
             RichTextBox body = _document.Body;
             int start = body.SelectionStart, length = body.PickedLength();
             body.Pick(body.TextLength, 0);
-            body.SelectedText = "\f";
+            body.SelectedText = Document.SectionBreak.ToString();
             body.Pick(start, length);
         }
     }
@@ -127,7 +142,7 @@ namespace Microsoft.Office.Interop.Word
     {
         internal Section(Document document, int index)
         {
-            List<int> starts = document.PageStarts();
+            List<int> starts = document.PageStarts(true);
             Range = new Range(document, starts[index], document.EndOf(starts, index));
         }
 
@@ -151,7 +166,7 @@ namespace Microsoft.Office.Interop.Word
         /// <summary>Word's paragraph marks read as "\r"; setting the text replaces the range.</summary>
         public string Text
         {
-            get => _document.Text.Substring(Start, End - Start).Replace('\n', '\r');
+            get => _document.Text.Substring(Start, End - Start).Replace('\n', '\r').Replace(Document.SectionBreak, '\f');
             set
             {
                 _document.Body.Pick(Start, End - Start);

@@ -44,7 +44,7 @@ namespace Microsoft.Office.Interop.Word
             set => SetRange(Math.Min(Start, value), value);
         }
 
-        public string Text => Body.SelectedText.Replace('\n', '\r');
+        public string Text => Body.SelectedText.Replace('\n', '\r').Replace(Document.SectionBreak, '\f');
 
         public Range Range => new Range(_document, Start, End);
 
@@ -56,7 +56,7 @@ namespace Microsoft.Office.Interop.Word
             int what = What == null ? GoToPage : Convert.ToInt32(What);
             int which = Which == null ? Absolute : Convert.ToInt32(Which);
             int count = Count == null ? 1 : Convert.ToInt32(Count);
-            List<int> starts = what == GoToLine ? _document.LineStarts() : _document.PageStarts();
+            List<int> starts = what == GoToLine ? _document.LineStarts() : _document.PageStarts(what == GoToSection);
             if (what != GoToLine && what != GoToPage && what != GoToSection)
                 throw new NotSupportedException("GoTo what " + what);
             int index = which == Next ? Document.IndexOf(starts, Start) + count : count - 1;
@@ -139,6 +139,7 @@ namespace Microsoft.Office.Interop.Word
         private void InsertRtf(string rtf)
         {
             int start = Start;
+            rtf = Document.BreaksIn(rtf);
             bool paragraphs;
             using (var read = new RichTextBox { Rtf = rtf }) paragraphs = read.Text.Contains("\n");
             if (paragraphs && End < Body.TextLength)
