@@ -123,7 +123,7 @@ Public Class OutputTests
     ''' </summary>
     <Fact>
     Public Sub PresentOfSeveralSectionsFillsEachSection()
-        NewJob("Word", "Cover**SectionBreak**Body\par More**SectionBreak**Index")
+        NewJob("Word", "Cover**SectionBreak**Body**PageBreak**More**SectionBreak**Index")
         Dim sLayout As String = Path.Combine(mFolder, "layout.rtf")
         IO.File.WriteAllText(sLayout, "{\rtf1\ansi One\par\sect Two\page Two on\par\sect Three\par}")
         Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
@@ -137,10 +137,10 @@ Public Class OutputTests
         Dim oDoc As Microsoft.Office.Interop.Word.Document = oWord.Application.ActiveDocument
         Assert.Equal(3, oDoc.Sections.Count)
         Dim sPresented As String = IO.File.ReadAllText(oJob.PresentFile)
-        Assert.DoesNotContain("**SectionBreak**", sPresented)
+        Assert.DoesNotContain("Break**", sPresented)
         Assert.Matches("(?s)\\sect .*\\page .*\\sect ", sPresented)
         Assert.Contains("Two" & vbFormFeed & "Two on", oDoc.Sections(2).Range.Text)
-        Dim asParts() As String = {"Cover", "Body" & vbCr & "More", "Index"}
+        Dim asParts() As String = {"Cover", "Body" & vbFormFeed & "More", "Index"}
         For i As Integer = 1 To 3
             Assert.Single(asParts, Function(sPart) oDoc.Sections(i).Range.Text.Contains(sPart))
             Assert.Contains(asParts(i - 1), oDoc.Sections(i).Range.Text)

@@ -86,7 +86,7 @@ namespace AxATX45Lib
             set
             {
                 if (DataType == enumDataType.atxRichText)
-                    File.WriteAllText(FileName, SelectedRtf, Encoding.Default);
+                    File.WriteAllText(FileName, RichTextSelection.BreaksOut(SelectedRtf), Encoding.Default);
                 else
                     File.WriteAllText(FileName, SelectedText.Replace("\r\n", "\n").Replace("\n", "\r\n"), Encoding.Default);
             }
@@ -175,13 +175,16 @@ namespace AxATX45Lib
         private void SetStyle(FontStyle style, bool on) =>
             SelectionFont = new Font(Style, on ? Style.Style | style : Style.Style & ~style);
 
-        /// <summary>RTF (or, failing that, plain text) in place of the selection, left selected.</summary>
+        /// <summary>RTF, a piece of RTF or, failing that, plain text in place of the selection, left selected.</summary>
         private void Insert(string text)
         {
             int start = SelectionStart;
             int rest = TextLength - SelLength;
-            if (text.TrimStart().StartsWith(@"{\rtf", StringComparison.Ordinal))
-                SelectedRtf = text;
+            string rtf = text.TrimStart();
+            if (!rtf.StartsWith(@"{\rtf", StringComparison.Ordinal) && (rtf.StartsWith(@"\") || rtf.StartsWith("{")))
+                rtf = @"{\rtf1 " + rtf + "}"; // an RTF fragment, such as a page break
+            if (rtf.StartsWith(@"{\rtf", StringComparison.Ordinal))
+                SelectedRtf = RichTextSelection.BreaksIn(rtf);
             else
                 SelectedText = text.Replace("\r\n", "\n");
             this.Pick(start, TextLength - rest);

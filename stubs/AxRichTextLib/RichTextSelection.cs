@@ -2,8 +2,11 @@
 // controls and Word's documents; AxATX45Lib and Microsoft.Office.Interop.Word link this file). On
 // Mono a RichTextBox's SelectionLength counts each line break in the selection twice, and
 // Select(start, length) over an earlier selection can select nothing. These helpers select and
-// measure by the selected text itself, which is right on Mono and on Windows alike.
+// measure by the selected text itself, which is right on Mono and on Windows alike. Mono's RichTextBox
+// also reads RTF's \page and \sect as plain paragraph marks and writes no break back: BreaksIn and
+// BreaksOut carry both breaks through reading and writing as characters that it keeps.
 using System;
+using System.Text.RegularExpressions;
 using System.Windows.Forms;
 
 namespace RichTextStandIn
@@ -21,5 +24,15 @@ namespace RichTextStandIn
 
         /// <summary>The number of characters selected.</summary>
         public static int PickedLength(this RichTextBox box) => box.SelectedText.Length;
+
+        /// <summary>A section break as a RichTextBox holds it; a page break is held as a form feed.</summary>
+        public const char SectionBreak = '\x1c';
+
+        /// <summary>The RTF with each \page as a form feed and each \sect as SectionBreak.</summary>
+        public static string BreaksIn(string rtf) => Regex.Replace(rtf, @"\\\\|\\(page|sect)(?![a-z])-?\d* ?",
+            m => m.Groups[1].Value == "page" ? @"\'0c" : m.Groups[1].Value == "sect" ? @"\'1c" : m.Value);
+
+        /// <summary>The RTF that a RichTextBox wrote, with its form feeds and SectionBreaks as \page and \sect.</summary>
+        public static string BreaksOut(string rtf) => rtf.Replace("\f", @"\page ").Replace(SectionBreak.ToString(), @"\sect ");
     }
 }

@@ -8,7 +8,6 @@ using System.Collections.Generic;
 using System.IO;
 using System.Runtime.InteropServices;
 using System.Text;
-using System.Text.RegularExpressions;
 using System.Windows.Forms;
 using RichTextStandIn;
 
@@ -21,9 +20,6 @@ namespace Microsoft.Office.Interop.Word
         internal readonly string FullName;
         private readonly string _blankName;
         private readonly bool _rtf;
-
-        /// <summary>A section break as Body holds it; Word reads it, as a page break, as a form feed.</summary>
-        internal const char SectionBreak = '\x1c';
 
         /// <summary>A new blank document in the running Word, made the active one.</summary>
         public Document()
@@ -41,7 +37,7 @@ namespace Microsoft.Office.Interop.Word
             FullName = path;
             string content = File.ReadAllText(path, Encoding.Default);
             _rtf = content.StartsWith(@"{\rtf", StringComparison.Ordinal);
-            if (_rtf) Body.Rtf = BreaksIn(content); else Body.Text = content.Replace("\r\n", "\n");
+            if (_rtf) Body.Rtf = RichTextSelection.BreaksIn(content); else Body.Text = content.Replace("\r\n", "\n");
             Body.Pick(0, 0);
             Selection = new Selection(this);
             Sections = new Sections(this);
@@ -59,16 +55,9 @@ namespace Microsoft.Office.Interop.Word
         public void Save()
         {
             if (FullName == null) return;
-            if (_rtf) File.WriteAllText(FullName, Body.Rtf.Replace("\f", @"\page ").Replace(SectionBreak.ToString(), @"\sect "), Encoding.Default);
+            if (_rtf) File.WriteAllText(FullName, RichTextSelection.BreaksOut(Body.Rtf), Encoding.Default);
             else File.WriteAllText(FullName, Body.Text.Replace("\n", "\r\n"), Encoding.Default);
         }
-
-        /// <summary>
-        /// The RTF with each \page and \sect as the character Body holds for it: the RichTextBox reads
-        /// those words as paragraph marks, but keeps the characters and writes them back as they are.
-        /// </summary>
-        internal static string BreaksIn(string rtf) => Regex.Replace(rtf, @"\\\\|\\(page|sect)(?![a-z])-?\d* ?",
-            m => m.Groups[1].Value == "page" ? @"\'0c" : m.Groups[1].Value == "sect" ? @"\'1c" : m.Value);
 
         public void Close()
         {
@@ -84,7 +73,7 @@ namespace Microsoft.Office.Interop.Word
             string text = Text;
             var starts = new List<int> { 0 };
             for (int i = 0; i < text.Length - 1; i++)
-                if (text[i] == '\n' || text[i] == '\f' || text[i] == SectionBreak) starts.Add(i + 1);
+                if (text[i] == '\n' || text[i] == '\f' || text[i] == RichTextSelection.SectionBreak) starts.Add(i + 1);
             return starts;
         }
 
@@ -97,7 +86,7 @@ namespace Microsoft.Office.Interop.Word
             string text = Text;
             var starts = new List<int> { 0 };
             for (int i = 0; i < text.Length; i++)
-                if (text[i] == SectionBreak || text[i] == '\f' && !sections) starts.Add(i + 1);
+                if (text[i] == RichTextSelection.SectionBreak || text[i] == '\f' && !sections) starts.Add(i + 1);
             return starts;
         }
 
@@ -133,7 +122,7 @@ namespace Microsoft.Office.Interop.Word
             RichTextBox body = _document.Body;
             int start = body.SelectionStart, length = body.PickedLength();
             body.Pick(body.TextLength, 0);
-            body.SelectedText = Document.SectionBreak.ToString();
+            body.SelectedText = RichTextSelection.SectionBreak.ToString();
             body.Pick(start, length);
         }
     }
@@ -166,7 +155,7 @@ namespace Microsoft.Office.Interop.Word
         /// <summary>Word's paragraph marks read as "\r"; setting the text replaces the range.</summary>
         public string Text
         {
-            get => _document.Text.Substring(Start, End - Start).Replace('\n', '\r').Replace(Document.SectionBreak, '\f');
+            get => _document.Text.Substring(Start, End - Start).Replace('\n', '\r').Replace(RichTextSelection.SectionBreak, '\f');
             set
             {
                 _document.Body.Pick(Start, End - Start);

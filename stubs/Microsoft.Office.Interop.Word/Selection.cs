@@ -44,7 +44,7 @@ namespace Microsoft.Office.Interop.Word
             set => SetRange(Math.Min(Start, value), value);
         }
 
-        public string Text => Body.SelectedText.Replace('\n', '\r').Replace(Document.SectionBreak, '\f');
+        public string Text => Body.SelectedText.Replace('\n', '\r').Replace(RichTextSelection.SectionBreak, '\f');
 
         public Range Range => new Range(_document, Start, End);
 
@@ -139,7 +139,7 @@ namespace Microsoft.Office.Interop.Word
         private void InsertRtf(string rtf)
         {
             int start = Start;
-            rtf = Document.BreaksIn(rtf);
+            rtf = RichTextSelection.BreaksIn(rtf);
             bool paragraphs;
             using (var read = new RichTextBox { Rtf = rtf }) paragraphs = read.Text.Contains("\n");
             if (paragraphs && End < Body.TextLength)
