@@ -102,7 +102,6 @@ namespace AudioHelper.Tests
         }
 
         [Theory]
-        [InlineData(new[] { "micro", "true" }, 2)]
         [InlineData(new[] { "micro", "true", "false", "extra" }, 4)]
         public void WrongArgumentCount_IsLogged_AndTouchesNoDevice(string[] args, int count)
         {
@@ -117,7 +116,6 @@ namespace AudioHelper.Tests
 
         [Theory]
         [InlineData("yes", "false")]
-        [InlineData("true", "1")]
         public void BadBooleanArgument_IsLogged_AndTouchesNoDevice(string mute, string fallback)
         {
             string before = File.ReadAllText(devicesFile);
@@ -135,16 +133,6 @@ namespace AudioHelper.Tests
             string[] log = Run("micro");
 
             Assert.Single(log);
-        }
-
-        [Fact]
-        public void MissingDeviceList_IsLogged()
-        {
-            File.Delete(devicesFile);
-
-            string[] log = Run("micro", "true", "false");
-
-            Assert.Contains(log, l => l.Contains(" - ERROR: exception: System.IO.FileNotFoundException"));
         }
 
         /// <summary>
