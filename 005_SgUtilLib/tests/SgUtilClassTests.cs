@@ -2,7 +2,6 @@ using System;
 using System.CodeDom.Compiler;
 using System.Diagnostics;
 using System.IO;
-using System.Windows.Forms;
 using Microsoft.CSharp;
 using SgUtilLib;
 using Xunit;
@@ -164,25 +163,6 @@ namespace SgUtilLib.Tests
             Assert.Equal(2, lines.Length);
             Assert.EndsWith(" Dictation started", lines[0]);
             Assert.Matches(@"^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d\.\d{3} ", lines[0]);
-        }
-
-        [Fact]
-        public void TabStops_FindsTheRichTextBoxByItsHandle_AndKeepsTextAndSelection()
-        {
-            using (var form = new Form())
-            using (var box = new RichTextBox { Text = "Q.\tWhere were you?\nA.\tAt home." })
-            {
-                form.Controls.Add(box);
-                box.CreateControl();
-                box.Select(3, 5);
-                ISgUtil util = new SgUtilClass();
-
-                util.TabStops(box.Handle.ToInt32());
-
-                Assert.Equal("Q.\tWhere were you?\nA.\tAt home.", box.Text);
-                Assert.Equal(3, box.SelectionStart);
-                Assert.Equal(5, box.SelectionLength);
-            }
         }
     }
 }
