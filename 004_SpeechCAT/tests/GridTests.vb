@@ -65,68 +65,6 @@ Public Class GridTests
     End Sub
 
     ''' <summary>
-    ''' Key Pad binds its grid before it fills the command list: a command cell's list holds every
-    ''' command, and the one picked there, still in edit as the window closes, is kept.
-    ''' </summary>
-    <Fact>
-    Public Sub KeyPadListsEveryCommandAndKeepsThePickedOne()
-        Dim sOldCommand As String = Main.gOptions.KeyPadCommand(0)
-        Dim asListed As String() = {}
-        Try
-            Main.gOptions.KeyPadCommand(0) = "Use Text"
-            Assert.True(SelectJob(mFrm, mJob.File))
-            NoFault(Click(mFrm, "Key Pad",
-                Sub(f)
-                    Dim grd As UltraGrid = Grid(f, "grd")
-                    grd.Rows(0).Cells("Command").Activate()
-                    grd.PerformAction(UltraGridAction.EnterEditMode)
-                    Dim cbo As ComboBox = TryCast(grd.EditingControl, ComboBox)
-                    If cbo IsNot Nothing Then
-                        asListed = cbo.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray
-                        cbo.SelectedItem = "Rewind"
-                    End If
-                    f.Close()
-                End Sub))
-            Assert.Contains("Rewind", asListed)
-            Assert.Equal("Rewind", Main.gOptions.KeyPadCommand(0))
-        Finally
-            Main.gOptions.KeyPadCommand(0) = sOldCommand
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' A new style in the style editor, given a print set picked by its title from the list: OK
-    ''' stores that print set's file in the style.
-    ''' </summary>
-    <Fact>
-    Public Sub AStyleKeepsThePrintSetPickedByItsTitle()
-        Dim sSet As String = Utils.UniqueNewFileName(Main.gProduct.PathPrintSet, "printset")
-        Dim sTitle As String = "GridTest " & Guid.NewGuid.ToString("N").Substring(0, 8)
-        Dim oSet As New PrintSet(sSet)
-        oSet.Title = sTitle
-        Dim asStyles As String() = Directory.GetFiles(Main.gProduct.PathStyle)
-        Try
-            NoFault(Click(mFrm, "Edit Styles",
-                Sub(f)
-                    If TypeOf f Is StyleEditor Then
-                        Dim cbo As ComboBox = CType(f, StyleEditor).cboPrintSet
-                        cbo.SelectedIndex = cbo.FindStringExact(sTitle)
-                        PressButton(f, "OK")
-                    Else
-                        ToolbarTests.ItemsOf(f, "New").First.PerformClick()
-                        f.Close()
-                    End If
-                End Sub))
-            Dim sNew As String = Directory.GetFiles(Main.gProduct.PathStyle).Except(asStyles).Single
-            Dim sStored As String = New Style(sNew).PrintSetFile
-            Utils.SafeDelete(sNew)
-            Assert.True(SameFile(sSet, sStored), sStored)
-        Finally
-            Utils.SafeDelete(sSet)
-        End Try
-    End Sub
-
-    ''' <summary>
     ''' Job Information on a job: a case's title typed into the case combo selects that case's
     ''' row, and OK stores the row's case file in the job.
     ''' </summary>

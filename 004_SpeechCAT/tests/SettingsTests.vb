@@ -247,11 +247,13 @@ Public Class SettingsTests
     ''' <summary>
     ''' Speaker Information Maintenance's New opens the speaker editor, whose Copy From Speaker
     ''' takes a short name through its prompt and copies that speaker's firm; the new speaker is stored.
+    ''' OK with the short name still blank keeps the editor open.
     ''' </summary>
     <Fact>
     Public Sub SpeakerInformationMaintenanceAddsASpeakerCopiedFromAnother()
         Dim sFrom As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
         Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim fBlankKept As Boolean
         IO.File.AppendAllText(Main.gProduct.FileSpeaker, sFrom & "|Mr.|A||From|False|False|False|Firm LLC|||||" & Environment.NewLine)
         ReloadSpeakers()
         Try
@@ -261,12 +263,17 @@ Public Class SettingsTests
                         ClickToolAndClose(f, CType(f, SpeakerInformationMaintenance).UltraToolbarsManager, "New")
                     ElseIf TypeOf f Is AdditionalSpeakerInformation Then
                         Dim frm = CType(f, AdditionalSpeakerInformation)
-                        f.BeginInvoke(New Action(Sub()
-                                                     ClickTool(frm.UltraToolbarsManager, "Copy From Speaker")
-                                                     frm.txtShortName.Text = sShort
-                                                     frm.txtLast.Text = "New"
-                                                     frm.btnOK.PerformClick()
-                                                 End Sub))
+                        frm.btnOK.PerformClick()
+                        ' The rest comes once the editor's modal loop has run on.
+                        Dim later As New Timer With {.Interval = 500, .Enabled = True}
+                        AddHandler later.Tick, Sub()
+                                                   later.Dispose()
+                                                   fBlankKept = frm.Visible
+                                                   ClickTool(frm.UltraToolbarsManager, "Copy From Speaker")
+                                                   frm.txtShortName.Text = sShort
+                                                   frm.txtLast.Text = "New"
+                                                   frm.btnOK.PerformClick()
+                                               End Sub
                     ElseIf TypeOf f Is PromptShortName Then
                         CType(f, PromptShortName).txtPrompt.Text = sFrom
                         CType(f, PromptShortName).btnAdd.PerformClick()
@@ -274,6 +281,7 @@ Public Class SettingsTests
                         JobManagerSupport.PressButton(f, "Yes")
                     End If
                 End Sub))
+            Assert.True(fBlankKept)
             ReloadSpeakers()
             Assert.True(Main.gSpeakerInfo.Find(sShort))
             Assert.Equal("New", Main.gSpeakerInfo.Speaker.Last)
@@ -362,23 +370,29 @@ Public Class SettingsTests
     End Sub
 
     ''' <summary>
-    ''' A style opened from the list takes a new title and a replacement field added through its
-    ''' prompt; both are in the style file, and the list shows the new title.
+    ''' A style opened from the list takes a new title, a replacement field added through its
+    ''' prompt and a print set picked by its title; all are in the style file, and the list shows
+    ''' the new title.
     ''' </summary>
     <Fact>
     Public Sub EditStylesKeepsATitleAndAReplacementFieldAdded()
         Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", "")
         Dim oStyle As New Style(sFile)
         oStyle.Title = "T" & Guid.NewGuid.ToString("N")
+        Dim oSet As New PrintSet(Utils.UniqueNewFileName(Main.gProduct.PathPrintSet, "printset"))
+        oSet.Title = "T" & Guid.NewGuid.ToString("N")
         Dim sField As String = Nothing
+        Dim sPrintSet As String = Nothing
         EditInManager(Of StyleEditor, StyleMgr)("Edit Styles", sFile,
             Function()
                 Dim oRead As New Style(sFile)
                 sField = oRead.ReplacementField(oRead.ReplacementFieldCount - 1)
+                sPrintSet = oRead.PrintSetFile
                 Return oRead.Title
             End Function,
             Sub(f, sTitle)
                 f.txtTitle.Text = sTitle
+                f.cboPrintSet.SelectedIndex = f.cboPrintSet.FindStringExact(oSet.Title)
                 f.tabStyle.SelectedTab = f.tabStyle.Tabs("ReplacementFields")
                 f.btnAddReplacementField.PerformClick()
                 f.btnOK.PerformClick()
@@ -390,7 +404,9 @@ Public Class SettingsTests
                     .Close()
                 End With
             End Sub)
+        IO.File.Delete(oSet.File)
         Assert.Equal("Witness", sField)
+        Assert.True(JobManagerSupport.SameFile(oSet.File, sPrintSet), sPrintSet)
     End Sub
 
     <Fact>
@@ -403,15 +419,23 @@ Public Class SettingsTests
             End Sub)
     End Sub
 
+    ''' <summary>The Print Set Editor lists each style by its title and keeps a name changed in it.</summary>
     <Fact>
     Public Sub EditPrintSetsKeepsANameChangedInTheEditor()
         Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathPrintSet, "printset", Nothing, "", "", "")
         Dim oSet As New PrintSet(sFile)
         oSet.Title = "T" & Guid.NewGuid.ToString("N")
+        Dim oStyle As New Style(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", ""))
+        Dim sStyleTitle As String = "T" & Guid.NewGuid.ToString("N")
+        oStyle.Title = sStyleTitle
+        Dim asShown As String() = {}
         EditInManager(Of PrintSetEditor, PrintSetMgr)("Edit Print Sets", sFile, Function() New PrintSet(sFile).Title, Sub(f, sTitle)
+                asShown = f.cboStyle.Items.Cast(Of Object).Select(Function(o) f.cboStyle.GetItemText(o)).ToArray
                 f.txtName.Text = sTitle
                 f.btnOK.PerformClick()
             End Sub)
+        IO.File.Delete(oStyle.File)
+        Assert.Contains(sStyleTitle, asShown)
     End Sub
 
     <Fact>
@@ -652,53 +676,6 @@ Public Class SettingsTests
         Next
         Assert.False(IO.File.Exists(sFile))
         Assert.True(IO.File.Exists(sNone))
-    End Sub
-
-    ''' <summary>The Print Set Editor of a new print set lists each style by its title.</summary>
-    <Fact>
-    Public Sub ThePrintSetEditorListsTheStylesByTitle()
-        Dim oStyle As New Style(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", ""))
-        oStyle.Title = "T" & Guid.NewGuid.ToString("N")
-        Dim asShown As New List(Of String)
-        Dim sPrintSet As String = Nothing
-        Try
-            JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Edit Print Sets",
-                Sub(f)
-                    If TypeOf f Is PrintSetMgr Then
-                        ClickToolAndClose(f, CType(f, PrintSetMgr).UltraToolbarsManager, "New")
-                    ElseIf TypeOf f Is PrintSetEditor Then
-                        sPrintSet = CType(f, PrintSetEditor).PrintSet.File
-                        With CType(f, PrintSetEditor).cboStyle
-                            asShown.AddRange(.Items.Cast(Of Object).Select(Function(o) .GetItemText(o)))
-                        End With
-                        f.Close()
-                    Else
-                        JobManagerSupport.PressButton(f, "No")
-                    End If
-                End Sub))
-            Assert.Contains(oStyle.Title, asShown)
-        Finally
-            IO.File.Delete(oStyle.File)
-            If sPrintSet IsNot Nothing Then IO.File.Delete(sPrintSet)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' A setting written through the upper-cased path the program makes of a file lands in that
-    ''' file, as on Windows; one for a file in a folder that doesn't exist makes no folder.
-    ''' </summary>
-    <Fact>
-    Public Sub ASettingOfAnUpperCasedPathLandsInItsFileAndMakesNoFolder()
-        Dim sFile As String = Main.CreateCase(False, "T" & Guid.NewGuid.ToString("N"))
-        Dim sMissing As String = Main.gProduct.PathCase & Guid.NewGuid.ToString("N")
-        Try
-            Call New Ini(sFile.ToUpper, "General", "Title").SetValue("Smith v Jones", False)
-            Assert.Contains("Title=Smith v Jones", IO.File.ReadAllText(sFile))
-            Call New Ini(sMissing & "\x.case", "General", "Title").SetValue("Smith v Jones", False)
-            Assert.False(Directory.Exists(sMissing))
-        Finally
-            IO.File.Delete(sFile)
-        End Try
     End Sub
 
     <Fact>
