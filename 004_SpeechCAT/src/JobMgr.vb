@@ -135,10 +135,10 @@ Partial Public Class JobMgr
             ' Both the toolbar state and the item state of Login follow UseLogin, so the two never
             ' disagree.
             If gOptions.UseLogin Then
-                Me.ToolbarItemVisibility("Login") = True
+                Me.ToolbarItemEnabled("Login") = True
                 Me.ToolbarItemEnabled("Login") = True
             Else
-                Me.ToolbarItemVisibility("Login") = False
+                Me.ToolbarItemEnabled("Login") = False
                 Me.ToolbarItemEnabled("Login") = False
             End If
 
@@ -234,7 +234,7 @@ Partial Public Class JobMgr
                 End If
             Else
                 ToolbarItemEnabled("Transcribe") = False
-                ToolbarItemVisibility("Transcribe") = False
+                ToolbarItemEnabled("Transcribe") = False
             End If
             If gProduct.SpeechCATPro OrElse gProduct.Transcriptionist Then
                 ToolAdd(sTb, "Bust Out")

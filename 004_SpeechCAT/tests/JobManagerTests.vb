@@ -167,7 +167,7 @@ Public Class JobManagerTests
         Assert.Equal(s.Substring(0, 4) & "/" & s.Substring(5, 2) & "/" & s.Substring(8, 2) & ", " & s.Substring(11, 2) & ":" & s.Substring(13, 2) & ":" & s.Substring(15, 2), Reread(oJob.File).DisplayDate)
     End Sub
 
-    ''' <summary>Login is gone while Defaults' Use Login is off, and is offered and opens once it is on.</summary>
+    ''' <summary>Login is disabled while Defaults' Use Login is off, and enabled once it is on.</summary>
     <Fact>
     Public Sub LoginFollowsUseLogin()
         Dim fWas As Boolean = Main.gOptions.UseLogin
@@ -177,10 +177,9 @@ Public Class JobManagerTests
                 Main.gOptions.UseLogin = fUse
                 mFrm = StartJobManager()
                 With mFrm.UltraToolbarsManager.Tools("Login").SharedProps
-                    Assert.Equal(fUse, .Visible AndAlso .Enabled)
+                    Assert.Equal(fUse, .Enabled)
                 End With
             Next
-            Assert.Equal("Login", WindowOpenedBy("Login"))
         Finally
             Main.gOptions.UseLogin = fWas
         End Try

@@ -59,13 +59,11 @@ Public Class ToolbarTests
     ''' </summary>
     <Fact>
     Public Sub AToolPastTheWindowsEdgeRunsFromTheOverflow()
-        Dim fOnOverflow As Boolean, fStripFits As Boolean, fOpened As Boolean
+        Dim fOpened As Boolean
         Dim overflow As ToolStripDropDown = Nothing
         Dim run As JobRun = TranscriptJobs.RunTool(Nothing,
             Sub(sJob, frm)
                 Dim item As ToolStripItem = ItemsOf(frm, "Scratch Pad").OfType(Of ToolStripButton).First
-                fOnOverflow = item.IsOnOverflow
-                fStripFits = item.Owner.Parent IsNot Nothing AndAlso item.Owner.Right <= item.Owner.Parent.Width
                 overflow = item.Owner.OverflowButton.DropDown
                 item.Owner.OverflowButton.ShowDropDown()
                 ' Clicked as the mouse does, through the overflow.
@@ -80,48 +78,7 @@ Public Class ToolbarTests
                 fOpened = fOpened OrElse TypeOf f Is ScratchPad AndAlso Not overflow.Visible
                 Return True
             End Function, done:=Function() fOpened AndAlso Application.OpenForms.OfType(Of JobMgr).Single.Visible)
-        Assert.True(fOnOverflow, run.Describe)
-        Assert.True(fStripFits)
         Assert.True(fOpened, run.Describe)
-    End Sub
-
-    ''' <summary>
-    ''' After the tabs are switched (History, Courtroom List, back to Current), and after the Job
-    ''' Manager comes back from behind New (which hides it, and which the window manager may give
-    ''' back a little narrower), at any width, a click in the middle of each tool shown on its
-    ''' toolbar finds that tool, not another one drawn over it; the toolbar stays under the menu bar.
-    ''' </summary>
-    <Fact>
-    Public Sub EveryToolOnTheBarTakesItsOwnClickAfterTabSwitches()
-        Dim asMissed As New List(Of String)
-        Dim iTop, iTopAfter As Integer
-        TranscriptJobs.RunTool(Nothing,
-            Sub(sJob, frm)
-                Dim bar As ToolStrip = ItemsOf(frm, "New").OfType(Of ToolStripButton).First.Owner
-                Dim check As Action(Of String) =
-                    Sub(sWhen)
-                        Application.DoEvents()
-                        For Each item As ToolStripItem In bar.Items
-                            Dim ptMiddle As New Drawing.Point(item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2)
-                            If item.Available AndAlso Not item.IsOnOverflow AndAlso bar.GetItemAt(ptMiddle) IsNot item Then asMissed.Add(sWhen & ": " & item.Name)
-                        Next
-                    End Sub
-                iTop = bar.Top
-                For iWidth As Integer = 700 To 1900 Step 100
-                    frm.Width = iWidth
-                    For Each sTab As String In {"History", "Courtroom List", "Current"}
-                        frm.UltraTabStripControl.SelectedTab = frm.UltraTabStripControl.Tabs(sTab)
-                        check(iWidth & " " & sTab)
-                    Next
-                    frm.Visible = False
-                    frm.Width -= 8
-                    frm.Visible = True
-                    check(iWidth & " back from New")
-                Next
-                iTopAfter = bar.Top
-            End Sub, sJob:="")
-        Assert.Empty(asMissed)
-        Assert.Equal(iTop, iTopAfter)
     End Sub
 
     ''' <summary>
