@@ -445,7 +445,7 @@ Partial Public Class Dictation
         Try
             If mfrmPhoneBook Is Nothing OrElse mfrmPhoneBook.IsDisposed Then
                 mfrmPhoneBook = New PhoneBook
-                mfrmPhoneBook.Show()
+                mfrmPhoneBook.Show(Me)
             Else
                 mfrmPhoneBook.BringToFront()
             End If

@@ -599,7 +599,7 @@ Partial Public Class JobEditor
             If Me.mfrmTestRealtimeFeedSender Is Nothing Then
                 Me.mfrmTestRealtimeFeedSender = New TestRealtimeFeedSender(Me.mStyle.File)
             End If
-            Me.mfrmTestRealtimeFeedSender.Show()
+            Me.mfrmTestRealtimeFeedSender.Show(Me)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             gLogger.WriteException(ex, "JobEditor", "TestConnection")
@@ -633,7 +633,7 @@ Partial Public Class JobEditor
                 Me.Cursor = Cursors.WaitCursor
                 Me.mfrmRealtimeSettings = New RealtimeSettings(True, Me.mStyle.File)
                 Me.Cursor = Cursors.Default
-                Me.mfrmRealtimeSettings.Show()
+                Me.mfrmRealtimeSettings.Show(Me)
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "JobEditor", "RealtimeSettings")

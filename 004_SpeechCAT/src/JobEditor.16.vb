@@ -683,29 +683,33 @@ Partial Public Class JobEditor
     ''' nearest control holding that one which can take it (the speaker list, once the edit of its
     ''' cell has ended). And as a dialog shown over the modal editor closes, Mono clears the editor's
     ''' loop and from then on takes the keyboard back from each window that the editor opens
-    ''' (Find/Replace, Foot Pedal Setup): the editor keeps its loop.
+    ''' (Find/Replace, Foot Pedal Setup): the editor keeps its loop. It is put back only while the
+    ''' editor is enabled, that is while no dialog is open over it: Mono doesn't enable again the
+    ''' window of a form that holds a loop, so a loop put back under a message box that followed a
+    ''' prompt left the editor's window disabled, deaf to the mouse, once the box had closed.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
-        If m.Msg <> &H6 OrElse m.WParam = IntPtr.Zero Then ' all but WM_ACTIVATE making it active
+        Const WM_ACTIVATE As Integer = &H6
+        If m.Msg <> WM_ACTIVATE OrElse m.WParam = IntPtr.Zero Then ' all but the editor made active
             MyBase.WndProc(m)
             Return
         End If
-        Dim loopField As Reflection.FieldInfo = GetType(Form).GetField("context", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If loopField IsNot Nothing AndAlso Modal Then
-            If loopField.GetValue(Me) Is Nothing Then loopField.SetValue(Me, mLoop) Else mLoop = loopField.GetValue(Me)
+        Dim oLoopField As Reflection.FieldInfo = GetType(Form).GetField("context", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If oLoopField IsNot Nothing AndAlso Modal AndAlso Enabled Then
+            If oLoopField.GetValue(Me) Is Nothing Then oLoopField.SetValue(Me, mLoop) Else mLoop = oLoopField.GetValue(Me)
         End If
-        Dim path As New List(Of Control)
-        Dim c As Control = Me
-        Do While TypeOf c Is ContainerControl AndAlso CType(c, ContainerControl).ActiveControl IsNot Nothing
-            c = CType(c, ContainerControl).ActiveControl
+        Dim lPath As New List(Of Control)
+        Dim ctl As Control = Me
+        Do While TypeOf ctl Is ContainerControl AndAlso CType(ctl, ContainerControl).ActiveControl IsNot Nothing
+            ctl = CType(ctl, ContainerControl).ActiveControl
         Loop
-        Do Until c Is Nothing OrElse c Is Me
-            path.Add(c)
-            c = c.Parent
+        Do Until ctl Is Nothing OrElse ctl Is Me
+            lPath.Add(ctl)
+            ctl = ctl.Parent
         Loop
         MyBase.WndProc(m)
-        c = path.FirstOrDefault(Function(x) x.CanSelect)
-        If c IsNot Nothing AndAlso ContainsFocus AndAlso Not c.ContainsFocus Then c.Select()
+        ctl = lPath.FirstOrDefault(Function(x) x.CanSelect)
+        If ctl IsNot Nothing AndAlso ContainsFocus AndAlso Not ctl.ContainsFocus Then ctl.Select()
     End Sub
 
     ''' <summary>

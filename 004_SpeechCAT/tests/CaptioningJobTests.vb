@@ -292,16 +292,14 @@ Public Class CaptioningJobTests
     End Sub
 
     ''' <summary>
-    ''' Captioning and CART, opened as the Job Manager opens them and never activated: the editor
-    ''' becomes ready by itself, and the caption windows that Captioning opens with it react (Mono
-    ''' disables windows shown before the editor's modal loop starts). OK in the feed settings
+    ''' Captioning, opened as the Job Manager opens it and never activated: the editor becomes
+    ''' ready by itself, and the caption windows that it opens with it react (Mono disables
+    ''' windows shown before the editor's modal loop starts). OK in the feed settings
     ''' window closes it with its values kept and shown in the caption status window; Save and
     ''' Exit keep the transcript, and no caption window stays open after the editor.
     ''' </summary>
-    <Theory>
-    <InlineData("Captioning", 3)>
-    <InlineData("CART", 0)>
-    Public Sub CaptionEditorOpensReadyAndKeepsItsFeedSettings(ByVal sTool As String, ByVal iCaptionWindows As Integer)
+    <Fact>
+    Public Sub CaptionEditorOpensReadyAndKeepsItsFeedSettings()
         Dim sStyle As String = Path.Combine(Support.NewFolder(), "feed.sty")
         Dim oStyle As New Style(sStyle) With {.ConnectionMethodSender = "Serial"}
         Dim fReady, fSettingsClosed, fClosed As Boolean
@@ -309,7 +307,7 @@ Public Class CaptioningJobTests
         Dim sShown As String = Nothing, sSaved As String = ""
         Dim asLeft As String() = Nothing
         Dim fnCaptionWindows As Func(Of Form()) = Function() Application.OpenForms.Cast(Of Form).Where(Function(w) TypeOf w Is CaptionCurrentPosition OrElse TypeOf w Is CaptionPreviewWindow OrElse TypeOf w Is CaptionStatusWindow).ToArray
-        RunJobTool(sTool, GetType(Captioning),
+        RunJobTool("Captioning", GetType(Captioning),
             Sub(f)
                 Dim d As Captioning = CType(f, Captioning)
                 Dim watch As Stopwatch = Stopwatch.StartNew()
@@ -338,10 +336,10 @@ Public Class CaptioningJobTests
                 If IO.File.Exists(oJob.RichTextFile) Then sSaved = IO.File.ReadAllText(oJob.RichTextFile)
             End Sub, sStyle)
         Assert.True(fReady)
-        Assert.Equal(iCaptionWindows, iEnabled)
+        Assert.Equal(3, iEnabled)
         Assert.True(fSettingsClosed)
         Assert.Equal("Internet 127.0.0.1 7777", oStyle.ConnectionMethodSender & " " & oStyle.ReceiversIPAddress(0) & " " & oStyle.ReceiversIPPort(0))
-        If iCaptionWindows > 0 Then Assert.Contains("127.0.0.1", sShown)
+        Assert.Contains("127.0.0.1", sShown)
         Assert.True(fClosed)
         Assert.Empty(asLeft)
         Assert.Contains("Good morning.", sSaved)

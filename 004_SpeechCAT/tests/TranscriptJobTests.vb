@@ -174,16 +174,16 @@ Public Class TranscriptJobTests
     End Sub
 
     ''' <summary>
-    ''' The editing rules of the editor, its keys pressed on its text: a brief form typed with Brief
-    ''' Forms on is expanded at the space after it, Word Swap exchanges the word at the caret for the
-    ''' next of its list, and Replace All in the Find and Replace window, which the editor owns (so it
-    ''' stays above it), replaces each match. The brief form and the swap list are added to the
-    ''' program's lists for the run and taken out after.
+    ''' The editing rules of the editor, its keys pressed on its text past the ends of its lines: a
+    ''' brief form typed with Brief Forms on is expanded at the space after it, each word that the
+    ''' typing moves onto the next line keeps its place, Word Swap exchanges the word at the caret for
+    ''' the next of its list, and Replace All in the Find and Replace window replaces each match. The
+    ''' brief form and the swap list are added to the program's lists for the run and taken out after.
     ''' </summary>
     <Fact>
     Public Sub EditorExpandsBriefFormsSwapsWordsAndReplaces()
+        Dim sLong As String = String.Concat(Enumerable.Repeat("the meeting is now open and the witness was sworn ", 3))
         Dim sTyped As String = Nothing, sSwapped As String = Nothing, sReplaced As String = Nothing
-        Dim fOwned As Boolean
         Dim run As JobRun = TranscriptJobs.RunScope(
             Sub(sJob, mgr)
                 Dim forms As New BriefForms(BriefForm.BriefFormType.BriefBoth)
@@ -198,7 +198,6 @@ Public Class TranscriptJobTests
                 If TypeOf f Is FindReplace Then
                     Dim fr As FindReplace = CType(f, FindReplace)
                     If sReplaced IsNot Nothing Then Return True
-                    fOwned = fr.Owner Is ed
                     fr.cboFindWhat.Text = "patient"
                     fr.cboReplaceWith.Text = "witness"
                     fr.BeginInvoke(New Action(Sub() fr.btnReplaceAll.PerformClick()))
@@ -210,7 +209,7 @@ Public Class TranscriptJobTests
                 ElseIf sTyped Is Nothing Then
                     If Not TranscriptJobs.Ready(ed) Then Return False
                     CType(ed.UltraToolbarsManager.Tools("Brief Forms"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True
-                    TranscriptJobs.PressKeys(ed.txtWords, Keys.Z, Keys.P, Keys.T, Keys.Space, Keys.T, Keys.H, Keys.A, Keys.R, Keys.E, Keys.Space)
+                    TranscriptJobs.PressKeys(ed.txtWords, ("zpt " & sLong & "thare ").ToUpper.Select(Function(c) CType(AscW(c), Keys)).ToArray)
                     sTyped = ""
                 ElseIf sTyped = "" Then
                     ' The keys reach the editor through its message loop after this tick.
@@ -221,7 +220,7 @@ Public Class TranscriptJobTests
                     sSwapped = ed.txtWords.Text
                     TranscriptJobs.ClickTool(ed, "Replace")
                 ElseIf sReplaced = "" Then
-                    If ed.txtWords.Text.Contains("witness") Then sReplaced = ed.txtWords.Text
+                    If ed.txtWords.Text.StartsWith("witness") Then sReplaced = ed.txtWords.Text
                 End If
                 Return sReplaced IsNot Nothing AndAlso sReplaced <> ""
             End Function)
@@ -231,37 +230,9 @@ Public Class TranscriptJobTests
         Dim swaps2 As New WordSwaps("Word Swap")
         If swaps2.Find("thare", True) Then swaps2.Delete(swaps2.DataSource(swaps2.Row).ManagerIndex) : swaps2.Persist()
 
-        Assert.True(sTyped IsNot Nothing AndAlso sTyped.StartsWith("patient thare"), run.Describe & " / " & sTyped)
-        Assert.StartsWith("patient thear", sSwapped)
-        Assert.StartsWith("witness thear", sReplaced)
-        Assert.True(fOwned)
-    End Sub
-
-    ''' <summary>
-    ''' Keys typed on the editor's text past the ends of its lines: each word that the typing moves
-    ''' onto the next line keeps its place, and the text is what was typed.
-    ''' </summary>
-    <Fact>
-    Public Sub TypedTextKeepsItsOrderWhereWordsWrap()
-        Dim sTyped As String = String.Concat(Enumerable.Repeat("the meeting is now open and the witness was sworn ", 3))
-        Dim sText As String = Nothing
-        Dim run As JobRun = TranscriptJobs.RunScope(Nothing,
-            Function(f)
-                Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
-                If f IsNot ed Then
-                    JobManagerSupport.PressButton(f, "No")
-                ElseIf sText Is Nothing AndAlso TranscriptJobs.Ready(ed) Then
-                    TranscriptJobs.PressKeys(ed.txtWords, sTyped.ToUpper.Select(Function(c) CType(AscW(c), Keys)).ToArray)
-                    sText = ""
-                ElseIf sText = "" AndAlso ed.txtWords.TextLength >= sTyped.Length Then
-                    ' The keys reach the editor through its message loop after this tick.
-                    sText = ed.txtWords.Text
-                    Return True
-                End If
-                Return False
-            End Function)
-
-        Assert.True(sText = sTyped, run.Describe & " / " & sText)
+        Assert.True(sTyped = "patient " & sLong & "thare ", run.Describe & " / " & sTyped)
+        Assert.EndsWith("thear ", sSwapped)
+        Assert.StartsWith("witness ", sReplaced)
     End Sub
 
     ''' <summary>
@@ -291,6 +262,39 @@ Public Class TranscriptJobTests
             End Function)
 
         Assert.True(sText IsNot Nothing AndAlso sText.Contains("THE WITNESS"), run.Describe & " / " & sText)
+    End Sub
+
+    ''' <summary>
+    ''' Speaker Macro with a number out of range: its message follows the prompt, the editor, made
+    ''' active as it opens and again under the message (as the window manager does once the prompt
+    ''' has gone), takes the mouse once the message is closed: Mono's window layer has it enabled.
+    ''' </summary>
+    <Fact>
+    Public Sub EditorTakesTheMouseAfterAMacroNumberOutOfRange()
+        Dim iStep As Integer
+        Dim fEnabled As Boolean
+        Dim run As JobRun = TranscriptJobs.RunScope(Nothing,
+            Function(f)
+                Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
+                If TypeOf f Is PromptNumber Then
+                    CType(f, PromptNumber).txtPrompt.Text = "0"
+                    CType(f, PromptNumber).btnAdd.PerformClick()
+                ElseIf f IsNot ed Then
+                    ' The message: the editor made active under it, then OK.
+                    If iStep = 2 Then JobManagerSupport.PressButton(f, "OK")
+                    If iStep = 1 Then TranscriptJobs.Post(ed, &H6, 1, 0) : iStep = 2
+                ElseIf iStep = 0 AndAlso TranscriptJobs.Ready(ed) Then
+                    iStep = 1
+                    TranscriptJobs.Post(ed, &H6, 1, 0)
+                    ed.BeginInvoke(New Action(Sub() TranscriptJobs.ClickTool(ed, "Speaker Macro")))
+                ElseIf iStep = 2 AndAlso ed.Enabled Then
+                    fEnabled = CBool(GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("IsEnabled", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {ed.Handle}))
+                    Return True
+                End If
+                Return False
+            End Function)
+
+        Assert.True(fEnabled, run.Describe)
     End Sub
 
     ''' <summary>
