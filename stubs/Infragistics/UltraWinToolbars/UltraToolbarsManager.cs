@@ -265,8 +265,9 @@ namespace Infragistics.Win.UltraWinToolbars
                     : ToolbarSettings.ToolDisplayStyle;
                 bool text = image == null || style == ToolDisplayStyle.TextOnlyAlways || style == ToolDisplayStyle.ImageAndText
                     || style == ToolDisplayStyle.ImageAndTextVertical || style == ToolDisplayStyle.ImageAndTextOnRightAllLevels;
+                // An image that shows nothing (the placeholder of a missing one) leaves the caption to be shown, as no image does.
                 ui.DisplayStyle = image == null || style == ToolDisplayStyle.TextOnlyAlways ? ToolStripItemDisplayStyle.Text
-                    : text ? ToolStripItemDisplayStyle.ImageAndText : ToolStripItemDisplayStyle.Image;
+                    : text ? ToolStripItemDisplayStyle.ImageAndText : IsBlank(image) ? ToolStripItemDisplayStyle.Text : ToolStripItemDisplayStyle.Image;
                 ui.TextImageRelation = style == ToolDisplayStyle.ImageAndTextVertical ? TextImageRelation.ImageAboveText : TextImageRelation.ImageBeforeText;
             }
 
@@ -279,6 +280,9 @@ namespace Infragistics.Win.UltraWinToolbars
             string tip = caption.Replace("&&", "\u0001").Replace("&", "").Replace("\u0001", "&");
             ui.ToolTipText = ShowShortcutsInToolTips && keys != null ? tip + " (" + keys + ")" : tip;
         }
+
+        private static bool IsBlank(Image image) => image is Bitmap bitmap
+            && Enumerable.Range(0, bitmap.Width * bitmap.Height).All(i => bitmap.GetPixel(i % bitmap.Width, i / bitmap.Width).A == 0);
 
         private bool UsesLargeImages(UltraToolbar toolbar) =>
             toolbar.Settings.UseLargeImages.Resolve(ToolbarSettings.UseLargeImages.Resolve(UseLargeImagesOnToolbar));
