@@ -196,7 +196,7 @@ Public Class JobManagerTests
         Dim oCase As New ASCase(Main.CreateCase(False, msTitle))
         oCase.StyleFile = oStyle.File
         mJobs.AddRange({oStyle.File, oCase.File})
-        Dim sFile As String = Nothing
+        Dim sFile As String = Nothing, rOkWithNoCase As DialogResult = DialogResult.None
         NoFault(Run(mFrm, AddressOf mFrm.NewFile,
                     Sub(f)
                         If fGarrozoLite Then
@@ -206,6 +206,10 @@ Public Class JobManagerTests
                             With CType(f, NewJob)
                                 .txtTitle.Text = msTitle
                                 .ucSpeakers.Item(0) = "THE COURT"
+                                ' OK with no case keeps the dialog open, with no result for the list to add the job on.
+                                .cboCase.Text = ""
+                                PressButton(f, "OK")
+                                rOkWithNoCase = f.DialogResult
                                 .cboCase.SelectedRow = .cboCase.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) r.Cells("Text1").Text = msTitle)
                                 sFile = .File
                             End With
@@ -213,6 +217,7 @@ Public Class JobManagerTests
                         PressButton(f, "OK")
                     End Sub))
         mJobs.Add(sFile)
+        Assert.Equal(DialogResult.None, rOkWithNoCase)
         Assert.True(Listed(mFrm, sFile))
         ' Closed as the program closes: the list's row of the job, begun to be edited as the list
         ' took it, keeps the job's title.
