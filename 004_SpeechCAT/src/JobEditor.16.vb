@@ -686,7 +686,10 @@ Partial Public Class JobEditor
     ''' (Find/Replace, Foot Pedal Setup): the editor keeps its loop. It is put back only while the
     ''' editor is enabled, that is while no dialog is open over it: Mono doesn't enable again the
     ''' window of a form that holds a loop, so a loop put back under a message box that followed a
-    ''' prompt left the editor's window disabled, deaf to the mouse, once the box had closed.
+    ''' prompt left the editor's window disabled, deaf to the mouse, once the box had closed. While the
+    ''' loop is cleared, Mono also makes the editor active again when the window that the closing
+    ''' dialog hands back to (Feed Settings after Port Test's message) becomes active: once the loop is
+    ''' back, that window, the one that was active when the dialog disabled the editor, is made active.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         Const WM_ACTIVATE As Integer = &H6
@@ -694,9 +697,10 @@ Partial Public Class JobEditor
             MyBase.WndProc(m)
             Return
         End If
+        Dim frmBack As Form = Nothing
         Dim oLoopField As Reflection.FieldInfo = GetType(Form).GetField("context", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         If oLoopField IsNot Nothing AndAlso Modal AndAlso Enabled Then
-            If oLoopField.GetValue(Me) Is Nothing Then oLoopField.SetValue(Me, mLoop) Else mLoop = oLoopField.GetValue(Me)
+            If oLoopField.GetValue(Me) Is Nothing Then oLoopField.SetValue(Me, mLoop) : frmBack = mfrmActiveAtDialog Else mLoop = oLoopField.GetValue(Me)
         End If
         Dim lPath As New List(Of Control)
         Dim ctl As Control = Me
@@ -710,6 +714,14 @@ Partial Public Class JobEditor
         MyBase.WndProc(m)
         ctl = lPath.FirstOrDefault(Function(x) x.CanSelect)
         If ctl IsNot Nothing AndAlso ContainsFocus AndAlso Not ctl.ContainsFocus Then ctl.Select()
+        If frmBack IsNot Nothing AndAlso frmBack IsNot Me AndAlso frmBack.Visible Then frmBack.Activate()
+    End Sub
+
+    ' The window that was active when a dialog disabled the editor.
+    Private mfrmActiveAtDialog As Form
+    Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
+        If Not Enabled Then mfrmActiveAtDialog = ActiveForm
+        MyBase.OnEnabledChanged(e)
     End Sub
 
     ''' <summary>
