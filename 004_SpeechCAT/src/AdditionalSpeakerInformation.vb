@@ -78,8 +78,8 @@ Public Class AdditionalSpeakerInformation
         Try
             mStatus.Reset()
 
-            ' btnOK has no DialogResult: OK closes the form only once the speaker is written back,
-            ' as Mono goes on closing a modal form whose DialogResult was set, even back to None.
+            ' btnOK has no DialogResult (the button would hand it to the form after this click,
+            ' whatever the click set): OK closes the form only once the speaker is written back.
             ' Only an empty string is rejected, so a short name of spaces passes this check.
             If txtShortName.Text.Length = 0 Then
                 mStatus.ErrorMsg("The Short Name can not be blank!")
