@@ -181,7 +181,7 @@ namespace AxATX45Lib
             int start = SelectionStart;
             int rest = TextLength - SelLength;
             string rtf = text.TrimStart();
-            if (!rtf.StartsWith(@"{\rtf", StringComparison.Ordinal) && (rtf.StartsWith(@"\") || rtf.StartsWith("{")))
+            if (!rtf.StartsWith(@"{\rtf", StringComparison.Ordinal) && rtf.StartsWith(@"\"))
                 rtf = @"{\rtf1 " + rtf + "}"; // an RTF fragment, such as a page break
             if (rtf.StartsWith(@"{\rtf", StringComparison.Ordinal))
                 SelectedRtf = RichTextSelection.BreaksIn(rtf);

@@ -51,11 +51,19 @@ namespace Microsoft.Office.Interop.Word
 
         public void Select() => Body.SelectAll();
 
-        /// <summary>Writes the document back to its file, in the form it was read in.</summary>
+        /// <summary>
+        /// Writes the document back to its file, in the form it was read in. Mono's RichTextBox ends
+        /// its RTF with one \par more than the text holds; that one is dropped, so that the file opens
+        /// again with the same paragraphs.
+        /// </summary>
         public void Save()
         {
             if (FullName == null) return;
-            if (_rtf) File.WriteAllText(FullName, RichTextSelection.BreaksOut(Body.Rtf), Encoding.Default);
+            if (_rtf)
+            {
+                string rtf = Body.Rtf;
+                File.WriteAllText(FullName, RichTextSelection.BreaksOut(rtf.Remove(rtf.LastIndexOf(@"\par", StringComparison.Ordinal), 4)), Encoding.Default);
+            }
             else File.WriteAllText(FullName, Body.Text.Replace("\n", "\r\n"), Encoding.Default);
         }
 
@@ -66,6 +74,9 @@ namespace Microsoft.Office.Interop.Word
         }
 
         internal string Text => Body.Text;
+
+        /// <summary>Text as Word gives it: paragraph marks as "\r", section breaks as page breaks ("\f").</summary>
+        internal static string WordText(string text) => text.Replace('\n', '\r').Replace(RichTextSelection.SectionBreak, '\f');
 
         /// <summary>Where each line starts: after each paragraph mark or break, but not at the very end.</summary>
         internal List<int> LineStarts()
@@ -155,7 +166,7 @@ namespace Microsoft.Office.Interop.Word
         /// <summary>Word's paragraph marks read as "\r"; setting the text replaces the range.</summary>
         public string Text
         {
-            get => _document.Text.Substring(Start, End - Start).Replace('\n', '\r').Replace(RichTextSelection.SectionBreak, '\f');
+            get => Document.WordText(_document.Text.Substring(Start, End - Start));
             set
             {
                 _document.Body.Pick(Start, End - Start);

@@ -44,7 +44,7 @@ namespace Microsoft.Office.Interop.Word
             set => SetRange(Math.Min(Start, value), value);
         }
 
-        public string Text => Body.SelectedText.Replace('\n', '\r').Replace(RichTextSelection.SectionBreak, '\f');
+        public string Text => Document.WordText(Body.SelectedText);
 
         public Range Range => new Range(_document, Start, End);
 
