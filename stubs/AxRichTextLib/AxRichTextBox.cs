@@ -5,6 +5,8 @@
 using System;
 using System.ComponentModel;
 using System.Drawing;
+using System.IO;
+using System.Text;
 using System.Windows.Forms;
 using RichTextStandIn;
 
@@ -92,6 +94,13 @@ namespace AxRichTextLib
         }
 
         /// <summary>The selection's font, or the control's own where the selection mixes fonts.</summary>
+        /// <summary>Rich text is written with the same paragraphs that it reads back as.</summary>
+        public new void SaveFile(string path, RichTextBoxStreamType fileType)
+        {
+            if (fileType == RichTextBoxStreamType.RichText) File.WriteAllText(path, RichTextSelection.LastParOut(Rtf), Encoding.Default);
+            else base.SaveFile(path, fileType);
+        }
+
         private Font CurrentFont => SelectionFont ?? Font;
 
         private object StyleOf(FontStyle style) =>

@@ -4,7 +4,9 @@
 // Select(start, length) over an earlier selection can select nothing. These helpers select and
 // measure by the selected text itself, which is right on Mono and on Windows alike. Mono's RichTextBox
 // also reads RTF's \page and \sect as plain paragraph marks and writes no break back: BreaksIn and
-// BreaksOut carry both breaks through reading and writing as characters that it keeps.
+// BreaksOut carry both breaks through reading and writing as characters that it keeps. It ends the
+// RTF it writes with one \par more than the text holds, which it reads back as one more paragraph;
+// LastParOut drops that one.
 using System;
 using System.Text.RegularExpressions;
 using System.Windows.Forms;
@@ -34,5 +36,8 @@ namespace RichTextStandIn
 
         /// <summary>The RTF that a RichTextBox wrote, with its form feeds and SectionBreaks as \page and \sect.</summary>
         public static string BreaksOut(string rtf) => rtf.Replace("\f", @"\page ").Replace(SectionBreak.ToString(), @"\sect ");
+
+        /// <summary>The RTF that a RichTextBox wrote, less its last \par, so that it reads back with the same paragraphs.</summary>
+        public static string LastParOut(string rtf) => rtf.Remove(rtf.LastIndexOf(@"\par", StringComparison.Ordinal), 4);
     }
 }

@@ -51,19 +51,11 @@ namespace Microsoft.Office.Interop.Word
 
         public void Select() => Body.SelectAll();
 
-        /// <summary>
-        /// Writes the document back to its file, in the form it was read in. Mono's RichTextBox ends
-        /// its RTF with one \par more than the text holds; that one is dropped, so that the file opens
-        /// again with the same paragraphs.
-        /// </summary>
+        /// <summary>Writes the document back to its file, in the form it was read in, with the same paragraphs.</summary>
         public void Save()
         {
             if (FullName == null) return;
-            if (_rtf)
-            {
-                string rtf = Body.Rtf;
-                File.WriteAllText(FullName, RichTextSelection.BreaksOut(rtf.Remove(rtf.LastIndexOf(@"\par", StringComparison.Ordinal), 4)), Encoding.Default);
-            }
+            if (_rtf) File.WriteAllText(FullName, RichTextSelection.BreaksOut(RichTextSelection.LastParOut(Body.Rtf)), Encoding.Default);
             else File.WriteAllText(FullName, Body.Text.Replace("\n", "\r\n"), Encoding.Default);
         }
 
