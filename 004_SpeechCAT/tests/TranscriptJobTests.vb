@@ -177,13 +177,14 @@ Public Class TranscriptJobTests
     ''' The editing rules of the editor, its keys pressed on its text past the ends of its lines: a
     ''' brief form typed with Brief Forms on is expanded at the space after it, each word that the
     ''' typing moves onto the next line keeps its place, Word Swap exchanges the word at the caret for
-    ''' the next of its list, and Replace All in the Find and Replace window replaces each match. The
-    ''' brief form and the swap list are added to the program's lists for the run and taken out after.
+    ''' the next of its list, Replace All in the Find and Replace window replaces each match, and Undo
+    ''' (OK on its warning) gives back the text as it stood before the replacement. The brief form and
+    ''' the swap list are added to the program's lists for the run and taken out after.
     ''' </summary>
     <Fact>
     Public Sub EditorExpandsBriefFormsSwapsWordsAndReplaces()
         Dim sLong As String = String.Concat(Enumerable.Repeat("the meeting is now open and the witness was sworn ", 3))
-        Dim sTyped As String = Nothing, sSwapped As String = Nothing, sReplaced As String = Nothing
+        Dim sTyped As String = Nothing, sSwapped As String = Nothing, sReplaced As String = Nothing, sUndone As String = Nothing
         Dim run As JobRun = TranscriptJobs.RunScope(
             Sub(sJob, mgr)
                 Dim forms As New BriefForms(BriefForm.BriefFormType.BriefBoth)
@@ -204,7 +205,7 @@ Public Class TranscriptJobTests
                     sReplaced = ""
                     Return False
                 ElseIf f IsNot ed Then
-                    JobManagerSupport.PressButton(f, "No")
+                    JobManagerSupport.PressButton(f, If(f.Text = "Undo Will Disallow SRE Correction", "OK", "No"))
                     Return False
                 ElseIf sTyped Is Nothing Then
                     If Not TranscriptJobs.Ready(ed) Then Return False
@@ -219,10 +220,14 @@ Public Class TranscriptJobTests
                     TranscriptJobs.ClickTool(ed, "Word Swap")
                     sSwapped = ed.txtWords.Text
                     TranscriptJobs.ClickTool(ed, "Replace")
-                ElseIf sReplaced = "" Then
-                    If ed.txtWords.Text.StartsWith("witness") Then sReplaced = ed.txtWords.Text
+                ElseIf sReplaced = "" AndAlso ed.txtWords.Text.StartsWith("witness") Then
+                    sReplaced = ed.txtWords.Text
+                    ed.BeginInvoke(New Action(Sub()
+                                                  TranscriptJobs.ClickTool(ed, "Undo")
+                                                  sUndone = ed.txtWords.Text
+                                              End Sub))
                 End If
-                Return sReplaced IsNot Nothing AndAlso sReplaced <> ""
+                Return sUndone IsNot Nothing
             End Function)
         Dim forms2 As New BriefForms(BriefForm.BriefFormType.BriefBoth)
         forms2.Delete("zpt")
@@ -233,6 +238,7 @@ Public Class TranscriptJobTests
         Assert.True(sTyped = "patient " & sLong & "thare ", run.Describe & " / " & sTyped)
         Assert.EndsWith("thear ", sSwapped)
         Assert.StartsWith("witness ", sReplaced)
+        Assert.Equal(sSwapped, sUndone)
     End Sub
 
     ''' <summary>

@@ -4,6 +4,7 @@
 // line bounds, indents, line spacing) are twips, 1440 to the inch; page size and margins are
 // hundredths of an inch; font sizes are twentieths of a point; the zoom factor is a percentage.
 using System;
+using System.Collections.Generic;
 using System.Drawing;
 using System.Drawing.Printing;
 using System.IO;
@@ -27,6 +28,9 @@ namespace TXTextControl
         private readonly ParagraphList mParagraphs;
         private string mLastText = "";
         private int mPrintLine;
+        private readonly Stack<Change> mChanges = new Stack<Change>();
+        private int mChangeDepth;
+        private string mChangeBefore;
 
         /// <summary>Raised whenever the text changes.</summary>
         public event EventHandler Changed;
@@ -49,6 +53,7 @@ namespace TXTextControl
             {
                 string text = Text;
                 mParagraphs.Update(mLastText, text);
+                if (mChangeDepth == 0) Record(mLastText, text, int.MaxValue);
                 mLastText = text;
             }
             base.OnTextChanged(e);
@@ -88,7 +93,9 @@ namespace TXTextControl
             {
                 // Mono's rich text box can fail when the old selection outlives the old text.
                 if (IsHandleCreated) base.Select(0, 0);
-                base.Text = ToControlText(value);
+                BeginChange();
+                try { base.Text = ToControlText(value); }
+                finally { EndChange(int.MaxValue); }
             }
         }
 
@@ -100,7 +107,9 @@ namespace TXTextControl
             {
                 string text = ToControlText(value);
                 int start = SelectionStart;
-                base.SelectedText = text;
+                BeginChange();
+                try { base.SelectedText = text; }
+                finally { EndChange(start); }
                 // Mono's rich text box leaves the caret short where the insert moves a word onto the next line.
                 if (SelectionStart != start + text.Length) Select(start + text.Length, 0);
             }
@@ -299,6 +308,7 @@ namespace TXTextControl
             Clear();
             mParagraphFormat.CopyFrom(new ParagraphFormat());
             mParagraphs.Reset(1);
+            mChanges.Clear();
         }
 
         public void Load(string path, StreamType type)
@@ -314,6 +324,7 @@ namespace TXTextControl
             else
                 Text = ToControlText(File.ReadAllText(path, Encoding.Default));
             Select(0, 0);
+            mChanges.Clear();
         }
 
         public void Save(string path, StreamType type)
@@ -346,6 +357,13 @@ namespace TXTextControl
         {
             int start = SelectionStart, end = start + SelectionLength;
             int paragraph = ParagraphList.Breaks(Text, 0, start);
+            BeginChange();
+            try { InsertRtf(rtf, start, end, paragraph); }
+            finally { EndChange(start); }
+        }
+
+        private void InsertRtf(string rtf, int start, int end, int paragraph)
+        {
             string tail = null;
             if (end < TextLength)
             {
@@ -400,6 +418,25 @@ namespace TXTextControl
             else if (Clipboard.ContainsText()) SelectedText = Clipboard.GetText();
         }
 
+        /// <summary>
+        /// Gives back the text as it stood before the last change: the word typed last (the characters
+        /// typed one after another up to the spaces after a word), or the last replacement, deletion
+        /// or insertion. Each call takes back one more; loading a document forgets them all.
+        /// </summary>
+        public new void Undo()
+        {
+            if (mChanges.Count == 0) return;
+            Change change = mChanges.Pop();
+            mChangeDepth++;
+            try
+            {
+                Select(change.Start, change.Inserted.Length);
+                SelectedText = change.Removed;
+            }
+            finally { mChangeDepth--; }
+            ScrollToCaret();
+        }
+
         /// <summary>Finds and selects text from a position; returns its start, or -1.</summary>
         public int Find(string text, int start, FindOptions options)
         {
@@ -445,6 +482,64 @@ namespace TXTextControl
                 }
             }
             finally { UnhookPrinting(document); }
+        }
+
+        #endregion
+
+        #region Changes
+
+        /// <summary>A change Undo can take back: at Start, Removed gave way to Inserted.</summary>
+        private struct Change
+        {
+            public int Start;
+            public string Removed, Inserted;
+            public bool Typed;
+        }
+
+        /// <summary>Starts an edit of one or more steps, which Undo takes back as one change.</summary>
+        private void BeginChange()
+        {
+            if (mChangeDepth++ == 0) mChangeBefore = mLastText;
+        }
+
+        /// <summary>Ends an edit begun at a position, or anywhere at int.MaxValue, and notes its change.</summary>
+        private void EndChange(int start)
+        {
+            if (--mChangeDepth == 0) Record(mChangeBefore, mLastText, start);
+        }
+
+        /// <summary>
+        /// Notes what changed from one text to the next, from no further than a position on. A
+        /// character typed where the last typed ones end joins them, unless it begins a word after
+        /// spaces.
+        /// </summary>
+        private void Record(string before, string after, int start)
+        {
+            int prefix = 0, max = Math.Min(Math.Min(before.Length, after.Length), start);
+            while (prefix < max && before[prefix] == after[prefix]) prefix++;
+            int suffix = 0;
+            max = Math.Min(before.Length, after.Length) - prefix;
+            while (suffix < max && before[before.Length - 1 - suffix] == after[after.Length - 1 - suffix]) suffix++;
+            var change = new Change
+            {
+                Start = prefix,
+                Removed = before.Substring(prefix, before.Length - suffix - prefix),
+                Inserted = after.Substring(prefix, after.Length - suffix - prefix)
+            };
+            if (change.Removed.Length == 0 && change.Inserted.Length == 0) return;
+            change.Typed = change.Removed.Length == 0 && change.Inserted.Length == 1;
+            if (change.Typed && mChanges.Count > 0)
+            {
+                Change last = mChanges.Peek();
+                if (last.Typed && last.Start + last.Inserted.Length == change.Start
+                    && !(char.IsWhiteSpace(last.Inserted[last.Inserted.Length - 1]) && !char.IsWhiteSpace(change.Inserted[0])))
+                {
+                    mChanges.Pop();
+                    last.Inserted += change.Inserted;
+                    change = last;
+                }
+            }
+            mChanges.Push(change);
         }
 
         #endregion
