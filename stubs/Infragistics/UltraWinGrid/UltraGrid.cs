@@ -595,6 +595,19 @@ namespace Infragistics.Win.UltraWinGrid
             if (target != null && !(target is ContainerControl) && form.ActiveControl != target) target.Focus();
         }
 
+        /// <summary>
+        /// Escape in a cell in edit: Mono cancels the edit by taking out the cell's editor, which had the
+        /// focus, and leaves the focus on nothing, so that the control clicked next got no keys. The grid
+        /// keeps it, as when an edit ends.
+        /// </summary>
+        protected override bool ProcessDataGridViewKey(KeyEventArgs e)
+        {
+            bool editing = IsCurrentCellInEditMode;
+            bool done = base.ProcessDataGridViewKey(e);
+            if (editing && e.KeyCode == Keys.Escape && !IsCurrentCellInEditMode) Focus();
+            return done;
+        }
+
         protected override void OnColumnWidthChanged(DataGridViewColumnEventArgs e)
         {
             base.OnColumnWidthChanged(e);
