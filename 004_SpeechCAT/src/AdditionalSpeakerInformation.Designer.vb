@@ -378,6 +378,7 @@ Partial Class AdditionalSpeakerInformation
         'btnOK
         '
         Me.btnOK.ButtonStyle = Infragistics.Win.UIElementButtonStyle.Button
+        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOK.Location = New System.Drawing.Point(228, 506)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(75, 23)

@@ -78,11 +78,12 @@ Public Class AdditionalSpeakerInformation
         Try
             mStatus.Reset()
 
-            ' btnOK has no DialogResult (the button would hand it to the form after this click,
-            ' whatever the click set): OK closes the form only once the speaker is written back.
-            ' Only an empty string is rejected, so a short name of spaces passes this check.
+            ' btnOK has DialogResult OK, so clicking it would close the form; setting None here
+            ' keeps the dialog open. Only an empty string is rejected, so a short name of spaces
+            ' passes this check.
             If txtShortName.Text.Length = 0 Then
                 mStatus.ErrorMsg("The Short Name can not be blank!")
+                Me.DialogResult = Windows.Forms.DialogResult.None
                 Exit Sub
             End If
 
@@ -101,10 +102,10 @@ Public Class AdditionalSpeakerInformation
                 .Copy = chkCopy.Checked
                 .DateField = txtDate.Text
             End With
-            Me.DialogResult = Windows.Forms.DialogResult.OK
         Catch ex As Exception
             gLogger.WriteException(ex, "AdditionalSpeakerInformation", "Click")
             mStatus.ErrorMsg("There was a problem saving that speaker.")
+            Me.DialogResult = Windows.Forms.DialogResult.None
         End Try
     End Sub
 

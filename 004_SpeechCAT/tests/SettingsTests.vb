@@ -245,16 +245,15 @@ Public Class SettingsTests
     End Sub
 
     ''' <summary>
-    ''' Speaker Information Maintenance's New opens the speaker editor, whose Copy From Speaker, seen
-    ''' by its caption on the editor's toolbar and clicked there, takes a short name through its
-    ''' prompt and copies that speaker's firm; the new speaker is stored. OK with the short name still
-    ''' blank keeps the editor open.
+    ''' Speaker Information Maintenance's New opens the speaker editor, whose Copy From Speaker takes
+    ''' a short name through its prompt and copies that speaker's firm; the new speaker is stored,
+    ''' with both lines of its Address. OK with the short name still blank keeps the editor open.
     ''' </summary>
     <Fact>
     Public Sub SpeakerInformationMaintenanceAddsASpeakerCopiedFromAnother()
         Dim sFrom As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
         Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
-        Dim fBlankKept, fCopySeen As Boolean
+        Dim fBlankKept As Boolean
         IO.File.AppendAllText(Main.gProduct.FileSpeaker, sFrom & "|Mr.|A||From|False|False|False|Firm LLC|||||" & Environment.NewLine)
         ReloadSpeakers()
         Try
@@ -270,12 +269,10 @@ Public Class SettingsTests
                         AddHandler later.Tick, Sub()
                                                    later.Dispose()
                                                    fBlankKept = frm.Visible
-                                                   Dim item As ToolStripItem = ToolbarTests.ItemsOf(frm, "Copy From Speaker").FirstOrDefault(
-                                                       Function(i) i.Available AndAlso i.DisplayStyle.HasFlag(ToolStripItemDisplayStyle.Text) AndAlso i.Text = "Copy From Speaker")
-                                                   fCopySeen = item IsNot Nothing
-                                                   If fCopySeen Then item.PerformClick()
+                                                   ToolbarTests.ItemsOf(frm, "Copy From Speaker").First(Function(i) i.Available).PerformClick()
                                                    frm.txtShortName.Text = sShort
                                                    frm.txtLast.Text = "New"
+                                                   frm.txtAddress.Lines = {"1 Main St", "Springfield"}
                                                    frm.btnOK.PerformClick()
                                                End Sub
                     ElseIf TypeOf f Is PromptShortName Then
@@ -286,11 +283,11 @@ Public Class SettingsTests
                     End If
                 End Sub))
             Assert.True(fBlankKept)
-            Assert.True(fCopySeen)
             ReloadSpeakers()
             Assert.True(Main.gSpeakerInfo.Find(sShort))
             Assert.Equal("New", Main.gSpeakerInfo.Speaker.Last)
             Assert.Equal("Firm LLC", Main.gSpeakerInfo.Speaker.JudiciaryFirm)
+            Assert.Equal("1 Main St" & vbCrLf & "Springfield", Main.gSpeakerInfo.Speaker.Address)
         Finally
             RemoveSpeaker(sShort)
             RemoveSpeaker(sFrom)

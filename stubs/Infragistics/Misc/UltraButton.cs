@@ -1,8 +1,9 @@
 // Stand-in for Infragistics.Win.Misc.UltraButton (Infragistics' WinForms controls, not served
-// here): a framework Button that shows its Appearance and button style, and gives its form the
-// DialogResult that its Click handlers leave on it.
+// here): a framework Button that shows its Appearance and button style, and gives its form its
+// DialogResult before Click as on Windows, where a Click handler may still change it.
 using System;
 using System.Drawing;
+using System.Reflection;
 using System.Windows.Forms;
 
 namespace Infragistics.Win.Misc
@@ -30,15 +31,29 @@ namespace Infragistics.Win.Misc
             set { appearance = value; look.Apply(); }
         }
 
-        /// <summary>Kept here, not in the framework Button, which gives it to the form before Click.</summary>
+        /// <summary>Mono's form field for its DialogResult: its setter closes a modal form at once,
+        /// where Windows closes it only after the click.</summary>
+        private static readonly FieldInfo formResult =
+            typeof(Form).GetField("dialog_result", BindingFlags.Instance | BindingFlags.NonPublic);
+
+        /// <summary>Kept here, not in the framework Button, which would set the form's before Click.</summary>
         public override DialogResult DialogResult { get => dialogResult; set => dialogResult = value; }
 
-        /// <summary>The Click handlers run first; the form then gets the result they left.</summary>
+        /// <summary>The form holds the button's result while the Click handlers run, without
+        /// closing. The form keeps a result a handler set on it (None keeps it open), or a close
+        /// a handler began; else it gets the button's result as the handlers left it.</summary>
         protected override void OnClick(EventArgs e)
         {
-            base.OnClick(e);
             Form form = FindForm();
-            if (dialogResult != DialogResult.None && form != null) form.DialogResult = dialogResult;
+            if (form == null) { base.OnClick(e); return; }
+            DialogResult given = dialogResult;
+            bool closing = false;
+            FormClosingEventHandler seen = (s, a) => closing = true;
+            formResult.SetValue(form, given);
+            form.FormClosing += seen;
+            try { base.OnClick(e); }
+            finally { form.FormClosing -= seen; }
+            if (!closing && form.DialogResult == given) form.DialogResult = dialogResult;
         }
 
         public Color BackColorInternal { get => BackColor; set => BackColor = value; }

@@ -1,7 +1,9 @@
 // Stand-in for Infragistics.Win.UltraWinEditors.UltraTextEditor (Infragistics' WinForms controls,
-// not served here): a framework TextBox that raises ValueChanged when its text changes.
+// not served here): a framework TextBox that raises ValueChanged when its text changes, and whose
+// lines are joined with CR LF when it is multi-line.
 using System;
 using System.ComponentModel;
+using System.Text.RegularExpressions;
 using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinEditors
@@ -26,6 +28,14 @@ namespace Infragistics.Win.UltraWinEditors
                 useFlatMode = value;
                 BorderStyle = value == DefaultableBoolean.True ? BorderStyle.FixedSingle : BorderStyle.Fixed3D;
             }
+        }
+
+        /// <summary>A multi-line editor gives CR LF between its lines, as on Windows; Mono's text box
+        /// gives a bare LF for a line typed in it.</summary>
+        public override string Text
+        {
+            get => Multiline ? Regex.Replace(base.Text, "\r?\n", "\r\n") : base.Text;
+            set => base.Text = value;
         }
 
         protected override void OnTextChanged(EventArgs e)
