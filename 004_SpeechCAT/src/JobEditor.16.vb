@@ -700,7 +700,12 @@ Partial Public Class JobEditor
         Dim frmBack As Form = Nothing
         Dim oLoopField As Reflection.FieldInfo = GetType(Form).GetField("context", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         If oLoopField IsNot Nothing AndAlso Modal AndAlso Enabled Then
-            If oLoopField.GetValue(Me) Is Nothing Then oLoopField.SetValue(Me, mLoop) : frmBack = mfrmActiveAtDialog Else mLoop = oLoopField.GetValue(Me)
+            If oLoopField.GetValue(Me) Is Nothing Then
+                oLoopField.SetValue(Me, mLoop)
+                frmBack = mfrmActiveAtDialog
+            Else
+                mLoop = oLoopField.GetValue(Me)
+            End If
         End If
         Dim lPath As New List(Of Control)
         Dim ctl As Control = Me

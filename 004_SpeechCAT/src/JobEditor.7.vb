@@ -125,6 +125,7 @@ Partial Public Class JobEditor
                 CloseForm(mfrmCaptionStatusWindow)
                 CloseForm(mfrmCaptionCurrentPosition)
                 CloseForm(mfrmRealtimeSettings)
+                CloseForm(mfrmTestRealtimeFeedSender)
                 CloseForm(mfrmFindReplace)
                 CloseForm(mfrmFootPedalSetup)
                 ' The keypad inspector must be allowed to close and have its port closed before

@@ -310,7 +310,9 @@ Partial Public Class JobMgr
                 Me.ToolbarItemEnabled(_tg, "100% Realtime") = False
 
             End If
-            Me.ToolbarItemVisibility(_tg, "Dictate", False) = Main.gProduct.Transcriptionist
+            ' The designer hides Dictate everywhere, so its shared visibility is set as well as this bar's.
+            Me.ToolbarItemVisibility("Dictate") = Main.gProduct.Transcriptionist
+            Me.ToolbarItemVisibility(_tg, "Dictate", True) = Main.gProduct.Transcriptionist
             If (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True)) OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.GarrozoLite Then
                 Me.ToolbarItemVisibility(_tg, "Record", True) = True
                 Me.ToolbarItemEnabled(_tg, "Record") = True
@@ -354,7 +356,7 @@ Partial Public Class JobMgr
             Else
                 Me.ToolbarItemVisibility(_tg, "Present", True) = True
             End If
-            Me.ToolbarItemVisibility("Copy Job") = (Not Main.gProduct.SpeechCATPro) OrElse Main.gOptions.ViewIs(Options.View.CourtReporting, True)
+            Me.ToolbarItemVisibility(_tg, "Copy Job", True) = (Not Main.gProduct.SpeechCATPro) OrElse Main.gOptions.ViewIs(Options.View.CourtReporting, True)
             Me.ToolbarSetDockedRow(_tg, 1)
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "JobMgr", "SwitchToCurrent")

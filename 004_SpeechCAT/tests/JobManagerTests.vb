@@ -71,6 +71,7 @@ Public Class JobManagerTests
         Assert.True(IO.File.Exists(oJob.File))
         Assert.False(IO.File.Exists(Main.gProduct.PathHistory & sName))
         ShowTab("Current")
+        Assert.True(ToolbarTests.ItemsOf(mFrm, "Copy Job").OfType(Of ToolStripButton).Any(Function(i) i.Available))
         Assert.True(Listed(mFrm, oJob.File))
         Assert.Equal(msTitle, New Job(oJob.File).Title)
     End Sub

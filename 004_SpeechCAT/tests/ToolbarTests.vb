@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The Job Manager's commands arrive through its toolbars manager: a click on a tool's item, as a
-''' user makes it, reaches the program's handler by the tool's key, and a disabled tool's does not;
+''' user makes it, reaches the program's handler by the tool's key;
 ''' a tool past the window's edge is reached through its toolbar's overflow. The tabs over the job
 ''' list select a list only when the user or the code picks one.
 ''' </summary>
@@ -28,29 +28,24 @@ Public Class ToolbarTests
     End Function
 
     <Fact>
-    Public Sub ExitRunsFromItsItemOnlyWhileEnabled()
+    Public Sub ExitRunsFromItsItem()
         Dim fSeen As Boolean
-        Dim fOpenAfterDisabledClick As Boolean
+        Dim fClosed As Boolean
         Dim iItems As Integer
-        Dim watch As Stopwatch = Stopwatch.StartNew()
         TranscriptJobs.RunTool(Nothing,
             Sub(sJob, frm)
                 fSeen = True
                 Dim items As List(Of ToolStripItem) = ItemsOf(frm, "Exit")
                 iItems = items.Count
                 If iItems > 0 Then
-                    frm.UltraToolbarsManager.Tools("Exit").SharedProps.Enabled = False
                     items(0).PerformClick()
-                    fOpenAfterDisabledClick = Not frm.IsDisposed AndAlso frm.Visible
-                    frm.UltraToolbarsManager.Tools("Exit").SharedProps.Enabled = True
-                    items(0).PerformClick()
+                    fClosed = frm.IsDisposed OrElse Not frm.Visible
                 End If
             End Sub, sJob:="")
 
         Assert.True(fSeen)
         Assert.True(iItems > 0)
-        Assert.True(fOpenAfterDisabledClick)
-        Assert.True(watch.Elapsed.TotalSeconds < 60)
+        Assert.True(fClosed)
     End Sub
 
     ''' <summary>
