@@ -310,8 +310,6 @@ Partial Public Class JobMgr
                 Me.ToolbarItemEnabled(_tg, "100% Realtime") = False
 
             End If
-            ' The designer hides Dictate everywhere, so its shared visibility is set as well as this bar's.
-            Me.ToolbarItemVisibility("Dictate") = Main.gProduct.Transcriptionist
             Me.ToolbarItemVisibility(_tg, "Dictate", True) = Main.gProduct.Transcriptionist
             If (Main.gProduct.SpeechCATPro AndAlso Main.gOptions.ViewIs(Options.View.CourtReporting, True)) OrElse Main.gProduct.GarrozoPro OrElse Main.gProduct.GarrozoLite Then
                 Me.ToolbarItemVisibility(_tg, "Record", True) = True

@@ -198,7 +198,7 @@ namespace Infragistics.Win.UltraWinToolbars
             set { isFirstInGroup = value; tool.OnStateChanged(); }
         }
 
-        /// <summary>False hides this instance only; Default and True leave it to SharedProps.Visible.</summary>
+        /// <summary>True shows and False hides this instance only; Default leaves it to SharedProps.Visible.</summary>
         public DefaultableBoolean Visible
         {
             get => visible;

@@ -247,7 +247,7 @@ namespace Infragistics.Win.UltraWinToolbars
             ToolBase tool = item.Tool;
             SharedProps shared = tool.SharedProps;
             ToolStripItem ui = item.Item;
-            bool visible = shared.Visible && tool.InstanceProps.Visible != DefaultableBoolean.False;
+            bool visible = tool.InstanceProps.Visible == DefaultableBoolean.Default ? shared.Visible : tool.InstanceProps.Visible == DefaultableBoolean.True;
             string caption = tool.CaptionResolved;
             ui.Text = caption;
             ui.Enabled = shared.Enabled;
