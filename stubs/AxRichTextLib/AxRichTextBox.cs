@@ -93,7 +93,6 @@ namespace AxRichTextLib
             set => SetStyle(FontStyle.Underline, Convert.ToBoolean(value));
         }
 
-        /// <summary>The selection's font, or the control's own where the selection mixes fonts.</summary>
         /// <summary>Rich text is written with the same paragraphs that it reads back as.</summary>
         public new void SaveFile(string path, RichTextBoxStreamType fileType)
         {
@@ -101,6 +100,7 @@ namespace AxRichTextLib
             else base.SaveFile(path, fileType);
         }
 
+        /// <summary>The selection's font, or the control's own where the selection mixes fonts.</summary>
         private Font CurrentFont => SelectionFont ?? Font;
 
         private object StyleOf(FontStyle style) =>

@@ -37,10 +37,7 @@ namespace TXTextControl
         /// </summary>
         internal void Update(string before, string after)
         {
-            int prefix = 0, max = Math.Min(before.Length, after.Length);
-            while (prefix < max && before[prefix] == after[prefix]) prefix++;
-            int suffix = 0;
-            while (suffix < max - prefix && before[before.Length - 1 - suffix] == after[after.Length - 1 - suffix]) suffix++;
+            Shared(before, after, int.MaxValue, out int prefix, out int suffix);
             int first = Breaks(before, 0, prefix);
             int removed = Breaks(before, prefix, before.Length - suffix);
             int added = Breaks(after, prefix, after.Length - suffix);
@@ -49,6 +46,19 @@ namespace TXTextControl
             ParagraphFormat kept = this[first + removed];
             mFormats.RemoveRange(first, Math.Min(removed + 1, mFormats.Count - first));
             for (int i = 0; i <= added; i++) mFormats.Insert(first + i, Copy(kept));
+        }
+
+        /// <summary>
+        /// How many characters two texts share at their start, no more than limit, and then at their
+        /// end: what lies between is what changed.
+        /// </summary>
+        internal static void Shared(string before, string after, int limit, out int prefix, out int suffix)
+        {
+            int max = Math.Min(before.Length, after.Length);
+            prefix = 0;
+            while (prefix < Math.Min(max, limit) && before[prefix] == after[prefix]) prefix++;
+            suffix = 0;
+            while (suffix < max - prefix && before[before.Length - 1 - suffix] == after[after.Length - 1 - suffix]) suffix++;
         }
 
         /// <summary>Puts formats read from rich text on paragraphs from an index on.</summary>

@@ -515,11 +515,7 @@ namespace TXTextControl
         /// </summary>
         private void Record(string before, string after, int start)
         {
-            int prefix = 0, max = Math.Min(Math.Min(before.Length, after.Length), start);
-            while (prefix < max && before[prefix] == after[prefix]) prefix++;
-            int suffix = 0;
-            max = Math.Min(before.Length, after.Length) - prefix;
-            while (suffix < max && before[before.Length - 1 - suffix] == after[after.Length - 1 - suffix]) suffix++;
+            ParagraphList.Shared(before, after, start, out int prefix, out int suffix);
             var change = new Change
             {
                 Start = prefix,
