@@ -178,15 +178,19 @@ Public Class TranscriptJobTests
     ''' brief form typed with Brief Forms on is expanded at the space after it, each word that the
     ''' typing moves onto the next line keeps its place, Word Swap exchanges the word at the caret for
     ''' the next of its list, Replace All in the Find and Replace window replaces each match, and Undo
-    ''' (OK on its warning) gives back the text as it stood before the replacement. The brief form and
-    ''' the swap list are added to the program's lists for the run and taken out after.
+    ''' (OK on its warning) gives back the text as it stood before the replacement, and Undo until
+    ''' nothing changes gives back the transcript that the job held, saved without a final break. The
+    ''' brief form and the swap list are added to the program's lists for the run and taken out after.
     ''' </summary>
     <Fact>
     Public Sub EditorExpandsBriefFormsSwapsWordsAndReplaces()
         Dim sLong As String = String.Concat(Enumerable.Repeat("the meeting is now open and the witness was sworn ", 3))
-        Dim sTyped As String = Nothing, sSwapped As String = Nothing, sReplaced As String = Nothing, sUndone As String = Nothing
+        Dim sHeld As String = "Good morning." & vbLf & "We are on the record."
+        Dim sTyped As String = Nothing, sSwapped As String = Nothing, sReplaced As String = Nothing, sUndone As String = Nothing, sFirst As String = Nothing
         Dim run As JobRun = TranscriptJobs.RunScope(
             Sub(sJob, mgr)
+                Dim oJob As New Job(sJob) With {.RichTextFile = Path.ChangeExtension(sJob, "rtf")}
+                IO.File.WriteAllText(oJob.RichTextFile, "{\rtf1\ansi Good morning.\par We are on the record.}")
                 Dim forms As New BriefForms(BriefForm.BriefFormType.BriefBoth)
                 forms.Add("zpt", False, "patient", False)
                 forms.Persist()
@@ -214,7 +218,7 @@ Public Class TranscriptJobTests
                     sTyped = ""
                 ElseIf sTyped = "" Then
                     ' The keys reach the editor through its message loop after this tick.
-                    If Not ed.txtWords.Text.EndsWith("thare ") Then Return False
+                    If Not ed.txtWords.Text.Contains("thare ") Then Return False
                     sTyped = ed.txtWords.Text
                     ed.txtWords.Select(sTyped.IndexOf("thare") + 2, 0)
                     TranscriptJobs.ClickTool(ed, "Word Swap")
@@ -225,9 +229,15 @@ Public Class TranscriptJobTests
                     ed.BeginInvoke(New Action(Sub()
                                                   TranscriptJobs.ClickTool(ed, "Undo")
                                                   sUndone = ed.txtWords.Text
+                                                  Dim sWas As String
+                                                  Do
+                                                      sWas = ed.txtWords.Text
+                                                      TranscriptJobs.ClickTool(ed, "Undo")
+                                                  Loop Until ed.txtWords.Text = sWas
+                                                  sFirst = sWas
                                               End Sub))
                 End If
-                Return sUndone IsNot Nothing
+                Return sFirst IsNot Nothing
             End Function)
         Dim forms2 As New BriefForms(BriefForm.BriefFormType.BriefBoth)
         forms2.Delete("zpt")
@@ -235,10 +245,11 @@ Public Class TranscriptJobTests
         Dim swaps2 As New WordSwaps("Word Swap")
         If swaps2.Find("thare", True) Then swaps2.Delete(swaps2.DataSource(swaps2.Row).ManagerIndex) : swaps2.Persist()
 
-        Assert.True(sTyped = "patient " & sLong & "thare ", run.Describe & " / " & sTyped)
-        Assert.EndsWith("thear ", sSwapped)
+        Assert.True(sTyped = "patient " & sLong & "thare " & sHeld, run.Describe & " / " & sTyped)
+        Assert.EndsWith("thear " & sHeld, sSwapped)
         Assert.StartsWith("witness ", sReplaced)
         Assert.Equal(sSwapped, sUndone)
+        Assert.Equal(sHeld, sFirst)
     End Sub
 
     ''' <summary>

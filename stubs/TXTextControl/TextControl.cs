@@ -93,9 +93,7 @@ namespace TXTextControl
             {
                 // Mono's rich text box can fail when the old selection outlives the old text.
                 if (IsHandleCreated) base.Select(0, 0);
-                BeginChange();
-                try { base.Text = ToControlText(value); }
-                finally { EndChange(int.MaxValue); }
+                base.Text = ToControlText(value);
             }
         }
 
@@ -317,6 +315,8 @@ namespace TXTextControl
             {
                 string rtf = File.ReadAllText(path, Encoding.Default);
                 Rtf = rtf;
+                // Setting Rtf raises no TextChanged in some rich text boxes, so the text is noted here.
+                mLastText = Text;
                 if (AddsFinalBreak && TextLength > 0 && Text[TextLength - 1] == '\n') RemoveAt(TextLength - 1);
                 mParagraphs.Set(0, RtfParagraphs.Parse(rtf), mParagraphs.Count);
                 ShowParagraphs(0, mParagraphs.Count);
