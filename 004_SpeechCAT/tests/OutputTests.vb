@@ -88,7 +88,9 @@ Public Class OutputTests
 
     ''' <summary>
     ''' Word present, early and late binding: the transcript's paragraphs go into the style's layout
-    ''' in order, before its text, Word opens the present file and the job is presented.
+    ''' in order, before its text, Word opens the present file and the job is presented. The
+    ''' transcript ends without a \par, as the editor saves it: its last paragraph still ends before
+    ''' the layout's first.
     ''' </summary>
     <Theory>
     <InlineData(True)>
@@ -97,7 +99,7 @@ Public Class OutputTests
         Dim fSaved As Boolean = Main.gOptions.WordEarlyBinding
         Main.gOptions.WordEarlyBinding = fEarlyBinding
         Try
-            NewJob("Word", "Hello\par Word")
+            IO.File.WriteAllText(NewJob("Word", "").RichTextFile, "{\rtf1\ansi Hello\par Word}")
             Dim sLayout As String = Path.Combine(mFolder, "layout.rtf")
             IO.File.WriteAllText(sLayout, "{\rtf1\ansi Caption\par}")
             Dim oStyle As New Style(Path.Combine(mFolder, "output.sty"))
@@ -107,10 +109,9 @@ Public Class OutputTests
 
             Dim oJob As New Job(mJobFile)
             Assert.True(oJob.Presented)
-            Dim sPresented As String = IO.File.ReadAllText(oJob.PresentFile)
-            Assert.Matches("(?s)Hello.*Word.*Caption", sPresented)
             Dim oWord As Microsoft.Office.Interop.Word.Application = New Microsoft.Office.Interop.Word.Document().Application
             Assert.Contains(Path.GetFileName(oJob.PresentFile), oWord.Documents.Cast(Of Microsoft.Office.Interop.Word.Document).Select(Function(d) d.Name))
+            Assert.Contains("Hello" & vbCr & "Word" & vbCr & "Caption", oWord.Documents.Open(oJob.PresentFile).Sections(1).Range.Text)
         Finally
             Main.gOptions.WordEarlyBinding = fSaved
         End Try

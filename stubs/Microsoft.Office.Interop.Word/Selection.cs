@@ -132,16 +132,21 @@ namespace Microsoft.Office.Interop.Word
         }
 
         /// <summary>
-        /// Puts RTF in place of the selection, all of it in order. Mono's RichTextBox puts the first
-        /// paragraph of RTF at the caret but the others after the caret's line, so where RTF of several
-        /// paragraphs goes in before the end, the line is broken at the caret first.
+        /// Puts RTF in place of the selection, all of it in order, its last paragraph ended where the RTF
+        /// ends, with a \par or without (a RichTextBox writes it back ending in one). Mono's RichTextBox
+        /// puts the first paragraph of RTF at the caret but the others after the caret's line, so where
+        /// RTF goes in before the end, the line is broken at the caret first.
         /// </summary>
         private void InsertRtf(string rtf)
         {
             int start = Start;
             rtf = RichTextSelection.BreaksIn(rtf);
             bool paragraphs;
-            using (var read = new RichTextBox { Rtf = rtf }) paragraphs = read.Text.Contains("\n");
+            using (var read = new RichTextBox { Rtf = rtf })
+            {
+                if (read.TextLength > 0 && !read.Text.EndsWith("\n", StringComparison.Ordinal)) rtf = read.Rtf;
+                paragraphs = read.TextLength > 0;
+            }
             if (paragraphs && End < Body.TextLength)
             {
                 Body.SelectedText = "\n";
