@@ -76,7 +76,7 @@ Public Class FileSets
             ' first check disk collision
             ' that is when file exists but is not listed in other tabs
             ' so it would be a collision to ADD it
-            If System.IO.File.Exists(sFile) Then
+            If System.IO.File.Exists(Win32API.ActualPath(sFile)) Then
                 FindCollision = True
                 Return FindCollision
             End If

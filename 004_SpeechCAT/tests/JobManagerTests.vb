@@ -470,7 +470,9 @@ Public Class JobManagerTests
     ''' <summary>
     ''' Export zips the chosen job into the destination. Once the job is deleted, Import lists that
     ''' export as a set, the job is shown and accepted, and the maker's zip helper beside the program
-    ''' (BririZoZipper.exe) puts its files back: the job is listed again with its text.
+    ''' (BririZoZipper.exe) puts its files back: the job is listed again with its text. Imported
+    ''' again over the job, the export's files that are on the drive are listed before anything is
+    ''' replaced.
     ''' </summary>
     <Fact>
     Public Sub ExportAndImport()
@@ -498,11 +500,12 @@ Public Class JobManagerTests
         NoFault(Click(mFrm, "Delete"))
         Assert.False(Listed(mFrm, oJob.File) OrElse IO.File.Exists(oJob.RichTextFile) OrElse IO.File.Exists(oJob(0)))
 
-        Dim iSets As Integer = -1, sShown As String = ""
+        Dim iSets As Integer = -1, sShown As String = "", sReplaced As String = Nothing
         Dim lStart As Long = LogLength()
-        NoFault(Click(mFrm, "Import", Sub(f)
+        Dim import As Action = Sub() NoFault(Click(mFrm, "Import", Sub(f)
                                           If TypeOf f Is LinksImport Then FollowLink(f, "Import Jobs") : f.Close() : Return
                                           If TypeOf f Is ViewImport Then sShown = CType(f, ViewImport).lblTitle.Text
+                                          If TypeOf f Is FilesDisplay Then sReplaced = f.Text : PressButton(f, "Cancel") : Return
                                           If TypeOf f IsNot ImportJobsExported Then PressButton(f, If(TypeOf f Is ViewImport, "Yes", "OK")) : Return
                                           With CType(f, ImportJobsExported)
                                               .txtSource.Text = sDest
@@ -512,12 +515,21 @@ Public Class JobManagerTests
                                               .Close()
                                           End With
                                       End Sub))
+        import()
         Assert.Equal(1, iSets)
         Assert.Equal(msTitle, sShown)
         Assert.Empty(LogSince(lStart, "Unzip"))
         Assert.True(Listed(mFrm, oJob.File))
-        Assert.Equal(sText, IO.File.ReadAllText(Reread(oJob.File).RichTextFile))
+        Dim sTextFile As String = Reread(oJob.File).RichTextFile
+        Assert.Equal(sText, IO.File.ReadAllText(sTextFile))
         Assert.Equal({1, 2, 3}, IO.File.ReadAllBytes(Reread(oJob.File)(0)))
+
+        ' Imported once more over the job itself, the files it would replace are listed, and
+        ' Cancel leaves the local text as it was.
+        IO.File.WriteAllText(sTextFile, "{\rtf1 edited}")
+        import()
+        Assert.Equal("Files Found On Hard Drive With Same Name As Import Files", sReplaced)
+        Assert.Equal("{\rtf1 edited}", IO.File.ReadAllText(sTextFile))
     End Sub
 
     ''' <summary>
