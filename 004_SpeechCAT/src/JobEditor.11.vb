@@ -586,7 +586,7 @@ Partial Public Class JobEditor
     End Sub
     ''' <summary>
     ''' Opens the test-sender window for a "SpeechCAT" receiver only. It unchecks the Connect toggle
-    ''' first, and the same test window is reused on later calls.
+    ''' first, and the test window is reused while it is open; a closed one is made anew.
     ''' </summary>
     Overridable Sub TestConnection()
         Try
@@ -596,7 +596,7 @@ Partial Public Class JobEditor
             End If
             Me.Cursor = Cursors.WaitCursor
             CType(Me.UltraToolbarsManager.Tools.Item("Connect"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
-            If Me.mfrmTestRealtimeFeedSender Is Nothing Then
+            If Me.mfrmTestRealtimeFeedSender Is Nothing OrElse Me.mfrmTestRealtimeFeedSender.IsDisposed Then
                 Me.mfrmTestRealtimeFeedSender = New TestRealtimeFeedSender(Me.mStyle.File)
             End If
             Me.mfrmTestRealtimeFeedSender.Show(Me)

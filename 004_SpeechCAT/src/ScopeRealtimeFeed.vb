@@ -71,19 +71,19 @@ Public Class ScopeRealtimeFeed
     End Sub
 
     ''' <summary>
-    ''' The settings window is created once and reused on later calls; the wait cursor covers only
-    ''' its construction.
+    ''' The settings window is reused while it is open and made anew once closed; the wait cursor
+    ''' covers only its construction.
     ''' </summary>
     Public Overrides Sub RealtimeSettings()
 
         Me.Cursor = Cursors.WaitCursor
 
-        If mfrmRealtimeSettings Is Nothing Then
+        If mfrmRealtimeSettings Is Nothing OrElse mfrmRealtimeSettings.IsDisposed Then
             mfrmRealtimeSettings = New RealtimeSettings(False, mStyle.File)
         End If
 
         Me.Cursor = Cursors.Default
-        mfrmRealtimeSettings.Show()
+        mfrmRealtimeSettings.Show(Me)
 
     End Sub
 

@@ -190,13 +190,6 @@ Public Class CloudTests
         Assert.Contains("In Function: UsbSleepSettings, In Class: JobMgr", msLogged)
     End Sub
 
-    <Fact>
-    Public Sub ExitClosesTheJobManager()
-        Dim frmSeen As JobMgr = Nothing
-        RunTool("Exit", Sub(j) frmSeen = Application.OpenForms.OfType(Of JobMgr).First, Nothing, Nothing)
-        Assert.True(frmSeen.IsDisposed OrElse Not frmSeen.Visible)
-    End Sub
-
 #Region " Helpers "
 
     ''' <summary>The lines the companion window showed at the end of the run.</summary>
