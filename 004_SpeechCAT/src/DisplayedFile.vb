@@ -231,7 +231,7 @@ Public Class DisplayedFile
 		Try
 			' For a missing file, only the name is set, to the uppercased file name. For example,
 			' "C:\jobs\notes.rtf" gives "NOTES.RTF".
-			If System.IO.File.Exists(sFile) = False Then
+			If System.IO.File.Exists(Win32API.ActualPath(sFile)) = False Then
 				msDisplayName = System.IO.Path.GetFileName(sFile).ToUpper
 			Else
 				' The extension is uppercased, so ".job" and ".JOB" take the same branch.

@@ -471,8 +471,8 @@ Public Class JobManagerTests
     ''' Export zips the chosen job into the destination. Once the job is deleted, Import lists that
     ''' export as a set, the job is shown and accepted, and the maker's zip helper beside the program
     ''' (BririZoZipper.exe) puts its files back: the job is listed again with its text. Imported
-    ''' again over the job, the export's files that are on the drive are listed before anything is
-    ''' replaced.
+    ''' again over the job, the export's files that are on the drive are listed, by their titles, before
+    ''' anything is replaced.
     ''' </summary>
     <Fact>
     Public Sub ExportAndImport()
@@ -505,7 +505,7 @@ Public Class JobManagerTests
         Dim import As Action = Sub() NoFault(Click(mFrm, "Import", Sub(f)
                                           If TypeOf f Is LinksImport Then FollowLink(f, "Import Jobs") : f.Close() : Return
                                           If TypeOf f Is ViewImport Then sShown = CType(f, ViewImport).lblTitle.Text
-                                          If TypeOf f Is FilesDisplay Then sReplaced = f.Text : PressButton(f, "Cancel") : Return
+                                          If TypeOf f Is FilesDisplay Then sReplaced = f.Text & ": " & String.Join(", ", CType(CType(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid).DataSource, DisplayedFile()).Select(Function(d) d.DisplayName)) : PressButton(f, "Cancel") : Return
                                           If TypeOf f IsNot ImportJobsExported Then PressButton(f, If(TypeOf f Is ViewImport, "Yes", "OK")) : Return
                                           With CType(f, ImportJobsExported)
                                               .txtSource.Text = sDest
@@ -528,7 +528,8 @@ Public Class JobManagerTests
         ' Cancel leaves the local text as it was.
         IO.File.WriteAllText(sTextFile, "{\rtf1 edited}")
         import()
-        Assert.Equal("Files Found On Hard Drive With Same Name As Import Files", sReplaced)
+        Assert.StartsWith("Files Found On Hard Drive With Same Name As Import Files: ", sReplaced)
+        Assert.Contains(msTitle, sReplaced)
         Assert.Equal("{\rtf1 edited}", IO.File.ReadAllText(sTextFile))
     End Sub
 
