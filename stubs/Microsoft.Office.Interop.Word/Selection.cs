@@ -141,13 +141,13 @@ namespace Microsoft.Office.Interop.Word
         {
             int start = Start;
             rtf = RichTextSelection.BreaksIn(rtf);
-            bool paragraphs;
+            bool any;
             using (var read = new RichTextBox { Rtf = rtf })
             {
-                if (read.TextLength > 0 && !read.Text.EndsWith("\n", StringComparison.Ordinal)) rtf = read.Rtf;
-                paragraphs = read.TextLength > 0;
+                any = read.TextLength > 0;
+                if (any && !read.Text.EndsWith("\n", StringComparison.Ordinal)) rtf = read.Rtf;
             }
-            if (paragraphs && End < Body.TextLength)
+            if (any && End < Body.TextLength)
             {
                 Body.SelectedText = "\n";
                 Body.Pick(start, 0);

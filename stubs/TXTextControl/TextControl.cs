@@ -315,7 +315,7 @@ namespace TXTextControl
             {
                 string rtf = File.ReadAllText(path, Encoding.Default);
                 Rtf = rtf;
-                // Setting Rtf raises no TextChanged in some rich text boxes, so the text is noted here.
+                // Mono's rich text box raises no TextChanged when Rtf is set, so the text is noted here.
                 mLastText = Text;
                 if (AddsFinalBreak && TextLength > 0 && Text[TextLength - 1] == '\n') RemoveAt(TextLength - 1);
                 mParagraphs.Set(0, RtfParagraphs.Parse(rtf), mParagraphs.Count);
