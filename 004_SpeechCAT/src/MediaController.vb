@@ -551,10 +551,10 @@ Public Class MediaController
         Try
 
             ' Volumes are read before the players are stopped and are stored per playback index,
-            ' the index LocalReadyToGo reads them back from (none for a job without audio). The step
-            ' is saved to the options and the speed into the job.
+            ' the index LocalReadyToGo reads them back from. The step is saved to the options and
+            ' the speed into the job.
             If gOptions IsNot Nothing Then
-                For i As Integer = 0 To If(mPlayback Is Nothing, -1, mPlayback.GetUpperBound(0))
+                For i As Integer = 0 To mPlayback.GetUpperBound(0)
                     gOptions.MediaVolume(i) = CType(mPlayback(i), PlaybackWMP).Volume
                 Next
 

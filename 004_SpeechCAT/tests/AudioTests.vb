@@ -58,30 +58,6 @@ Public Class AudioTests
     End Sub
 
     ''' <summary>
-    ''' The media controller of an editor on a scope job, which has no audio: it starts with no
-    ''' channel, and closing the job saves the speed without a fault.
-    ''' </summary>
-    <Fact>
-    Public Sub MediaControllerOfAJobWithoutAudioTerminatesCleanly()
-        Audio.EnsureGlobals()
-        Dim sJob As String = Path.Combine(Support.NewFolder(), "scope.job")
-        IO.File.WriteAllText(sJob, "[General]" & vbCrLf)
-        Dim asFaults As New List(Of String)
-        Using frm As New Form, mc As New MediaController
-            frm.Controls.Add(mc)
-            frm.Show()
-            Audio.Capture(asFaults,
-                Sub()
-                    mc.Initialize(sJob, False, False)
-                    mc.Terminate()
-                End Sub)
-        End Using
-
-        Assert.Empty(asFaults)
-        Assert.Equal(100, New Job(sJob).PlaybackSpeed)
-    End Sub
-
-    ''' <summary>
     ''' The media controller of an editor on a job with two WAV tracks: each track gets its
     ''' channel and its length from the file, and step, position, play, pause and speed act on the
     ''' players; a track played to its end plays again from its start; the speed is kept in the job

@@ -187,8 +187,11 @@ Public Class TranscriptJobTests
         Dim sLong As String = String.Concat(Enumerable.Repeat("the meeting is now open and the witness was sworn ", 3))
         Dim sHeld As String = "Good morning." & vbLf & "We are on the record."
         Dim sTyped As String = Nothing, sSwapped As String = Nothing, sReplaced As String = Nothing, sUndone As String = Nothing, sFirst As String = Nothing
+        Dim fWas As Boolean
         Dim run As JobRun = TranscriptJobs.RunScope(
             Sub(sJob, mgr)
+                fWas = Main.gOptions.HideSpeakersAndUntranslates
+                Main.gOptions.HideSpeakersAndUntranslates = False
                 Dim oJob As New Job(sJob) With {.RichTextFile = Path.ChangeExtension(sJob, "rtf")}
                 IO.File.WriteAllText(oJob.RichTextFile, "{\rtf1\ansi Good morning.\par We are on the record.}")
                 Dim forms As New BriefForms(BriefForm.BriefFormType.BriefBoth)
@@ -239,6 +242,7 @@ Public Class TranscriptJobTests
                 End If
                 Return sFirst IsNot Nothing
             End Function)
+        Main.gOptions.HideSpeakersAndUntranslates = fWas
         Dim forms2 As New BriefForms(BriefForm.BriefFormType.BriefBoth)
         forms2.Delete("zpt")
         forms2.Persist()
