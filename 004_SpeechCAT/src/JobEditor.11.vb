@@ -586,7 +586,8 @@ Partial Public Class JobEditor
     End Sub
     ''' <summary>
     ''' Opens the test-sender window for a "SpeechCAT" receiver only. It unchecks the Connect toggle
-    ''' first, and the test window is reused while it is open; a closed one is made anew.
+    ''' first, and the test window is reused while it is open; a closed one is made anew, owned by the
+    ''' editor so that it comes up over it.
     ''' </summary>
     Overridable Sub TestConnection()
         Try
@@ -598,8 +599,9 @@ Partial Public Class JobEditor
             CType(Me.UltraToolbarsManager.Tools.Item("Connect"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
             If Me.mfrmTestRealtimeFeedSender Is Nothing OrElse Me.mfrmTestRealtimeFeedSender.IsDisposed Then
                 Me.mfrmTestRealtimeFeedSender = New TestRealtimeFeedSender(Me.mStyle.File)
+                Me.mfrmTestRealtimeFeedSender.Owner = Me
             End If
-            Me.mfrmTestRealtimeFeedSender.Show(Me)
+            Me.mfrmTestRealtimeFeedSender.Show()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             gLogger.WriteException(ex, "JobEditor", "TestConnection")

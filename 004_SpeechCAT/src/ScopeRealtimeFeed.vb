@@ -71,8 +71,8 @@ Public Class ScopeRealtimeFeed
     End Sub
 
     ''' <summary>
-    ''' The settings window is reused while it is open and made anew once closed; the wait cursor
-    ''' covers only its construction.
+    ''' The settings window is reused while it is open; once closed it is made anew, owned by the
+    ''' editor so that it comes up over it. The wait cursor covers only its construction.
     ''' </summary>
     Public Overrides Sub RealtimeSettings()
 
@@ -80,10 +80,11 @@ Public Class ScopeRealtimeFeed
 
         If mfrmRealtimeSettings Is Nothing OrElse mfrmRealtimeSettings.IsDisposed Then
             mfrmRealtimeSettings = New RealtimeSettings(False, mStyle.File)
+            mfrmRealtimeSettings.Owner = Me
         End If
 
         Me.Cursor = Cursors.Default
-        mfrmRealtimeSettings.Show(Me)
+        mfrmRealtimeSettings.Show()
 
     End Sub
 
