@@ -144,7 +144,7 @@ Public Class FileSets
                                     ' All four arrays grow together, which keeps index k aligned
                                     ' across them.
                                     ReDim Preserve msOriginalName(miRenamedCount), msFinalName(miRenamedCount), miJobSetIndex(miRenamedCount), miContainedFileIndex(miRenamedCount)
-                                    msOriginalName(miRenamedCount) = sOriginalName
+                                    msOriginalName(miRenamedCount) = sOriginalName.Replace("/", "\")
                                     msFinalName(miRenamedCount) = mFileSet(i).ContainedFiles(j)
                                     miJobSetIndex(miRenamedCount) = i
                                     miContainedFileIndex(miRenamedCount) = j
@@ -195,7 +195,7 @@ Public Class FileSets
             For i = 0 To mFileSet(iFileSet).ContainedFileCount - 1
                 ' Only files already present on disk are opened, and paths that don't exist are
                 ' skipped without error.
-                If System.IO.File.Exists(mFileSet(iFileSet).ContainedFiles(i)) Then
+                If System.IO.File.Exists(Win32API.ActualPath(mFileSet(iFileSet).ContainedFiles(i))) Then
                     Select Case System.IO.Path.GetExtension(mFileSet(iFileSet).ContainedFiles(i)).ToUpper
                         Case ".JOB"
                             oJob = New Job(mFileSet(iFileSet).ContainedFiles(i))
@@ -206,14 +206,14 @@ Public Class FileSets
                                 For iFileType = Job.SCATFileType.CaseFile To Job.SCATFileType.OtherAcquired
                                     ' case file and wave files are handled separetely so that the attributes of the controls can be set
                                     If .Paths(iFileType) IsNot Nothing AndAlso .Paths(iFileType).Length > 0 Then
-                                        ' Each path is upper-cased before it is compared with the
-                                        ' recorded original names, and the loop does not stop at
+                                        ' Each path is upper-cased, with \ for /, before it is compared
+                                        ' with the recorded original names, and the loop does not stop at
                                         ' the first match, so a later matching entry overwrites an
                                         ' earlier one.
-                                        sFilePath = .Paths(iFileType).ToUpper
+                                        sFilePath = .Paths(iFileType).ToUpper.Replace("/", "\")
                                         For j = 0 To miRenamedCount - 1
                                             If sFilePath = msOriginalName(j) Then
-                                                .Paths(iFileType) = msFinalName(j)
+                                                .Paths(iFileType) = Win32API.ActualPath(msFinalName(j))
                                             End If
                                         Next j
                                     End If
@@ -237,10 +237,10 @@ Public Class FileSets
                                     End Select
                                     For k = 0 To iCount - 1
                                         If .Paths(iFileType, k) IsNot Nothing AndAlso .Paths(iFileType, k).Length > 0 Then
-                                            sFilePath = .Paths(iFileType, k).ToUpper
+                                            sFilePath = .Paths(iFileType, k).ToUpper.Replace("/", "\")
                                             For j = 0 To miRenamedCount - 1
                                                 If sFilePath = msOriginalName(j) Then
-                                                    .Paths(iFileType, k) = msFinalName(j)
+                                                    .Paths(iFileType, k) = Win32API.ActualPath(msFinalName(j))
                                                 End If
                                             Next j
                                         End If
@@ -250,26 +250,26 @@ Public Class FileSets
                         Case ".CASE"
                             oCase = New ASCase(mFileSet(iFileSet).ContainedFiles(i))
                             ' A case holds only one reference to check, its style file.
-                            sFilePath = oCase.StyleFile.ToUpper
+                            sFilePath = oCase.StyleFile.ToUpper.Replace("/", "\")
                             For j = 0 To miRenamedCount - 1
                                 If sFilePath = msOriginalName(j) Then
-                                    oCase.StyleFile = msFinalName(j)
+                                    oCase.StyleFile = Win32API.ActualPath(msFinalName(j))
                                 End If
                             Next j
                         Case ".STYLE"
                             oStyle = New Style(mFileSet(iFileSet).ContainedFiles(i))
-                            sCert = oStyle.Cert.ToUpper
-                            sCover = oStyle.Cover.ToUpper
-                            sLayout = oStyle.Layout.ToUpper
+                            sCert = oStyle.Cert.ToUpper.Replace("/", "\")
+                            sCover = oStyle.Cover.ToUpper.Replace("/", "\")
+                            sLayout = oStyle.Layout.ToUpper.Replace("/", "\")
                             ' The ElseIf chain updates at most one of Cert, Cover or Layout per
                             ' table entry, checked in that order.
                             For j = 0 To miRenamedCount - 1
                                 If sCert = msOriginalName(j) Then
-                                    oStyle.Cert = msFinalName(j)
+                                    oStyle.Cert = Win32API.ActualPath(msFinalName(j))
                                 ElseIf sCover = msOriginalName(j) Then
-                                    oStyle.Cover = msFinalName(j)
+                                    oStyle.Cover = Win32API.ActualPath(msFinalName(j))
                                 ElseIf sLayout = msOriginalName(j) Then
-                                    oStyle.Layout = msFinalName(j)
+                                    oStyle.Layout = Win32API.ActualPath(msFinalName(j))
                                 End If
                             Next j
                     End Select

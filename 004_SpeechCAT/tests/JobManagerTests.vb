@@ -472,7 +472,7 @@ Public Class JobManagerTests
     ''' export as a set, the job is shown and accepted, and the maker's zip helper beside the program
     ''' (BririZoZipper.exe) puts its files back: the job is listed again with its text. Imported
     ''' again over the job, the export's files that are on the drive are listed, by their titles, before
-    ''' anything is replaced.
+    ''' anything is replaced; answered No, they come in renamed, and the renamed job names its own files.
     ''' </summary>
     <Fact>
     Public Sub ExportAndImport()
@@ -500,12 +500,12 @@ Public Class JobManagerTests
         NoFault(Click(mFrm, "Delete"))
         Assert.False(Listed(mFrm, oJob.File) OrElse IO.File.Exists(oJob.RichTextFile) OrElse IO.File.Exists(oJob(0)))
 
-        Dim iSets As Integer = -1, sShown As String = "", sReplaced As String = Nothing
+        Dim iSets As Integer = -1, sShown As String = "", sReplaced As String = Nothing, sAnswer As String = "Cancel"
         Dim lStart As Long = LogLength()
         Dim import As Action = Sub() NoFault(Click(mFrm, "Import", Sub(f)
                                           If TypeOf f Is LinksImport Then FollowLink(f, "Import Jobs") : f.Close() : Return
                                           If TypeOf f Is ViewImport Then sShown = CType(f, ViewImport).lblTitle.Text
-                                          If TypeOf f Is FilesDisplay Then sReplaced = f.Text & ": " & String.Join(", ", CType(CType(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid).DataSource, DisplayedFile()).Select(Function(d) d.DisplayName)) : PressButton(f, "Cancel") : Return
+                                          If TypeOf f Is FilesDisplay Then sReplaced = f.Text & ": " & String.Join(", ", CType(CType(f.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid).DataSource, DisplayedFile()).Select(Function(d) d.DisplayName)) : PressButton(f, sAnswer) : Return
                                           If TypeOf f IsNot ImportJobsExported Then PressButton(f, If(TypeOf f Is ViewImport, "Yes", "OK")) : Return
                                           With CType(f, ImportJobsExported)
                                               .txtSource.Text = sDest
@@ -530,6 +530,16 @@ Public Class JobManagerTests
         import()
         Assert.StartsWith("Files Found On Hard Drive With Same Name As Import Files: ", sReplaced)
         Assert.Contains(msTitle, sReplaced)
+        Assert.Equal("{\rtf1 edited}", IO.File.ReadAllText(sTextFile))
+
+        ' Answered No, the export's files come in renamed: the renamed job names its own renamed
+        ' transcript, which holds the imported text, and the local text stays as it was.
+        sAnswer = "No"
+        import()
+        Dim oCopy As Job = Reread(Win32API.ActualPath(Path.ChangeExtension(oJob.File, Nothing) & "-1.JOB"))
+        mJobs.AddRange({oCopy.File, oCopy.RichTextFile, oCopy(0)})
+        Assert.EndsWith("-1.RTF", oCopy.RichTextFile, StringComparison.OrdinalIgnoreCase)
+        Assert.Equal(sText, IO.File.ReadAllText(oCopy.RichTextFile))
         Assert.Equal("{\rtf1 edited}", IO.File.ReadAllText(sTextFile))
     End Sub
 
