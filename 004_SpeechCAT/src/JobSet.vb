@@ -51,18 +51,20 @@ Public MustInherit Class JobSet
   End Function
 
   ''' <summary>
-  ''' The path is uppercased before the existence checks; a folder takes precedence over a file, and
-  ''' if neither exists msCreated stays Nothing, so Created returns Nothing.
+  ''' The path is uppercased, and the existence checks look for it where it really is; a folder
+  ''' takes precedence over a file, and if neither exists msCreated stays Nothing, so Created
+  ''' returns Nothing.
   ''' </summary>
   Public Sub New(ByVal sFile As String, ByVal SetType As SetType, ByVal oStatus As UltraStatusBar)
 
     mStatus = oStatus
     msFile = sFile.ToUpper
     mSetType = SetType
-    If Directory.Exists(msFile) Then
-      msCreated = Format(Directory.GetCreationTime(msFile), Main.gsFormatString)
-    ElseIf IO.File.Exists(msFile) Then
-      msCreated = Format(IO.File.GetCreationTime(msFile), Main.gsFormatString)
+    Dim sActual As String = Win32API.ActualPath(msFile)
+    If Directory.Exists(sActual) Then
+      msCreated = Format(Directory.GetCreationTime(sActual), Main.gsFormatString)
+    ElseIf IO.File.Exists(sActual) Then
+      msCreated = Format(IO.File.GetCreationTime(sActual), Main.gsFormatString)
     End If
 
   End Sub

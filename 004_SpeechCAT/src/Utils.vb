@@ -184,11 +184,13 @@ Module Utils
     End Function
 
     ''' <summary>
-    ''' Copies the file, creating the destination folder. With fOverwrite False an existing
-    ''' destination is kept and False returned. A source that equals the destination is left alone.
+    ''' Copies the file, found where it really is whatever the case it is named in, creating the
+    ''' destination folder. With fOverwrite False an existing destination is kept and False
+    ''' returned. A source that equals the destination is left alone.
     ''' </summary>
     Public Function SafeCopyFile(ByVal sSource As String, ByVal sDestination As String, Optional ByVal fOverwrite As Boolean = False) As Boolean
         Try
+            sSource = Win32API.ActualPath(sSource)
             If Not Global.System.IO.File.Exists(sSource) Then Return False
             If String.Compare(Path.GetFullPath(sSource), Path.GetFullPath(sDestination), True) = 0 Then Return True
             If Global.System.IO.File.Exists(sDestination) Then

@@ -575,4 +575,44 @@ Public Class JobManagerTests
         Assert.Equal(msTitle, New Style(sFile).Title)
     End Sub
 
+    ''' <summary>
+    ''' Backup System zips the data folder into the destination; once a file it holds is changed,
+    ''' Restore System lists that backup with its created time and puts the file back, and what it
+    ''' replaced is kept in its own Backup folder.
+    ''' </summary>
+    <Fact>
+    Public Sub BackupAndRestoreSystem()
+        Dim sIni As String = Main.gProduct.FileApplicationINI
+        Dim sDest As String = Support.NewFolder() & "/"
+        NoFault(Click(mFrm, "Export", Sub(f)
+                                          If TypeOf f Is LinksExport Then FollowLink(f, "Backup System") : f.Close() : Return
+                                          If TypeOf f IsNot Backup Then PressButton(f, "OK") : Return
+                                          With CType(f, Backup)
+                                              .txtDestination.Text = sDest
+                                              .btnBackup.PerformClick()
+                                              WaitFor(Function() .btnBackup.Enabled)
+                                              .Close()
+                                          End With
+                                      End Sub))
+        Assert.StartsWith("BACKUP.", Path.GetFileName(Directory.GetFiles(sDest).Single))
+
+        IO.File.AppendAllText(sIni, "; changed" & vbCrLf)
+        Dim sCreated As String = Nothing
+        NoFault(Click(mFrm, "Import", Sub(f)
+                                          If TypeOf f Is LinksImport Then FollowLink(f, "Restore System") : f.Close() : Return
+                                          If TypeOf f IsNot ImportJobsSystemBackup Then PressButton(f, "OK") : Return
+                                          With CType(f, ImportJobsSystemBackup)
+                                              .txtSource.Text = sDest
+                                              sCreated = .grd.Rows(0).Cells("Created").Text
+                                              .grd.Rows(0).Selected = True
+                                              .btnImport.PerformClick()
+                                              .Close()
+                                          End With
+                                      End Sub))
+        Assert.False(String.IsNullOrEmpty(sCreated))
+        Assert.DoesNotContain("; changed", IO.File.ReadAllText(sIni))
+        Dim sKept As String = Directory.GetDirectories(Main.gProduct.PathBackup).Max() & "/" & Path.GetFileName(sIni).ToUpper
+        Assert.Contains("; changed", IO.File.ReadAllText(sKept))
+    End Sub
+
 End Class
