@@ -259,16 +259,14 @@ Public MustInherit Class ExportArchive
 
     ''' <summary>
     ''' Each Exit Function returns the Boolean default, False, so any failed check stops the
-    ''' operation. The checks run in this order: trailing backslash, a selection exists, the set
+    ''' operation. The checks run in this order: trailing slash, a selection exists, the set
     ''' name is valid, media sizes are readable, the selection has files, the burner destination is
     ''' a bare drive, and finally a name-collision check.
     ''' </summary>
     Private Function SetBurnerAndErrorCheck(ByRef fUsingBurner As Boolean) As Boolean
-        ' The trailing backslash matters because GetDestinationDir and Go append the set folder
+        ' The trailing slash matters because GetDestinationDir and Go append the set folder
         ' name directly to this text.
-        If Strings.Right(txtDestination.Text, 1) <> "\" Then
-            txtDestination.Text = txtDestination.Text & "\"
-        End If
+        Utils.AddTrailingSlash(txtDestination.Text)
 
         If grd.Selected.Rows.Count = 0 Then
             mStatus.ErrorMsg("You should select at least one job.")
