@@ -76,7 +76,8 @@ Public Class OldZip
                 For iEach = 0 To sFiles.GetUpperBound(0)
                     ' The excluded file is compared with the upper-cased full path, so it must be
                     ' passed as a full path in upper case; the default empty string never matches.
-                    If (sExcludedFile = sFiles(iEach).ToUpper()) Then
+                    ' Under Mono, "/srv/Data\" lists its files as "/srv/Data\/AS.LOG": "\/" is one "\".
+                    If (sExcludedFile = sFiles(iEach).ToUpper().Replace("\/", "\")) Then
                         'Just skip it
                     Else
                         AddFile(sFiles(iEach))
@@ -99,8 +100,9 @@ Public Class OldZip
                 For iEach = 0 To sFiles.GetUpperBound(0)
                     fInclude = True
                     ' A subfolder matches an exclusion only as a full path ending in a backslash:
-                    ' "C:\Data\Temp\" excludes the subfolder C:\Data\Temp, whatever its case.
-                    sPathThis = sFiles(iEach).ToUpper() + "\"
+                    ' "C:\Data\Temp\" excludes the subfolder C:\Data\Temp, whatever its case, and
+                    ' under Mono "/srv/Data\Temp\" excludes the subfolder it lists as "/srv/Data\/Temp".
+                    sPathThis = sFiles(iEach).ToUpper().Replace("\/", "\") + "\"
                     If (sExcludedPaths IsNot Nothing) Then
                         For iExcluded = 0 To sExcludedPaths.GetUpperBound(0)
                             If (sPathThis = sExcludedPaths(iExcluded)) Then

@@ -586,14 +586,15 @@ Public Class JobManagerTests
     End Sub
 
     ''' <summary>
-    ''' Backup System zips the data folder into the destination; once a file it holds is changed,
-    ''' Restore System lists that backup with its created time and puts the file back, and what it
-    ''' replaced is kept in its own Backup folder.
+    ''' Backup System zips the data folder into the destination, but for its log and its Temp and
+    ''' Backup folders; once a file it holds is changed, Restore System lists that backup with its
+    ''' created time and puts the file back, and what it replaced is kept in its own Backup folder.
     ''' </summary>
     <Fact>
     Public Sub BackupAndRestoreSystem()
         Dim sIni As String = Main.gProduct.FileApplicationINI
         Dim sDest As String = Support.NewFolder() & "/"
+        IO.File.WriteAllText(Main.gProduct.PathBackup & "Left.out", "")
         NoFault(Click(mFrm, "Export", Sub(f)
                                           If TypeOf f Is LinksExport Then FollowLink(f, "Backup System") : f.Close() : Return
                                           If TypeOf f IsNot Backup Then PressButton(f, "OK") : Return
@@ -604,7 +605,12 @@ Public Class JobManagerTests
                                               .Close()
                                           End With
                                       End Sub))
-        Assert.StartsWith("BACKUP.", Path.GetFileName(Directory.GetFiles(sDest).Single))
+        Dim sZip As String = Directory.GetFiles(sDest).Single
+        Assert.StartsWith("BACKUP.", Path.GetFileName(sZip))
+        Using zip As IO.Compression.ZipArchive = IO.Compression.ZipFile.OpenRead(sZip)
+            Assert.DoesNotContain(zip.Entries, Function(e) e.FullName.ToUpper.EndsWith("/AS.LOG") OrElse
+                                      e.FullName.ToUpper.Contains("/TEMP/") OrElse e.FullName.ToUpper.Contains("/BACKUP/"))
+        End Using
 
         IO.File.AppendAllText(sIni, "; changed" & vbCrLf)
         Dim sCreated As String = Nothing
