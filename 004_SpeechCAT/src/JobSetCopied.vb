@@ -40,7 +40,7 @@ Public Class JobSetCopied
             If iIndex < miCount Then ContainedFiles = msFileNamesFinal(iIndex).ToUpper() Else ContainedFiles = Nothing
         End Get
         Set(ByVal Value As String)
-            If iIndex < miCount Then msFileNamesFinal(iIndex) = Value
+            If iIndex < miCount Then msFileNamesFinal(iIndex) = Win32API.ActualPath(Value)
         End Set
     End Property
     Public Overrides ReadOnly Property ContainedFileCount() As Integer
@@ -63,7 +63,7 @@ Public Class JobSetCopied
         ' In addition to the source path, a destination path must be built in the data directory.
         ' The subdirectory is part of the file name.
 
-        sDirs = System.IO.Directory.GetDirectories(msFile)
+        sDirs = System.IO.Directory.GetDirectories(Win32API.ActualPath(msFile))
 
         miCount = 0
 
@@ -76,12 +76,12 @@ Public Class JobSetCopied
                         ReDim Preserve msFileNamesSource(miCount)
                         ReDim Preserve msFileNamesFinal(miCount)
                         msFileNamesSource(miCount) = sFiles(j)
-                        k = InStrRev(sFiles(j), "\")
-                        ' The second search finds the backslash before the file's parent folder.
+                        k = InStrRev(sFiles(j).Replace("/", "\"), "\")
+                        ' The second search finds the separator before the file's parent folder.
                         ' So "D:\Copy\Case1\A.JOB" keeps "Case1\A.JOB", which is appended to
-                        ' PathData as is.
-                        k = InStrRev(sFiles(j), "\", k - 1)
-                        msFileNamesFinal(miCount) = gProduct.PathData & Mid(sFiles(j), k + 1)
+                        ' PathData and found where it really is.
+                        k = InStrRev(sFiles(j).Replace("/", "\"), "\", k - 1)
+                        msFileNamesFinal(miCount) = Win32API.ActualPath(gProduct.PathData & Mid(sFiles(j), k + 1))
                         miCount += 1
                     Next j
                 End If
