@@ -501,11 +501,11 @@ Public MustInherit Class ExportArchive
                 For i = 0 To .FileCount - 1
                     If IO.File.Exists(.Files(i)) Then
                         ' The folder and name in the set are upper-cased both here and for the burner
-                        ' entry; the destination chosen keeps its case, as a path does off Windows.
-                        ' DoArchive also compares names in upper case.
+                        ' entry; the destination chosen, set folder included, keeps its case, as a path
+                        ' does off Windows. DoArchive also compares names in upper case.
                         sDestination = sDestinationRoot & (.FileDestinationFolder(i) & "\" & IO.Path.GetFileName(.Files(i))).ToUpper
                         SafeCopyFile(.Files(i), sDestination, True)
-                        mBurner.Add(sDestination, (GetLastFolder(sDestinationRoot) & "\" & .FileDestinationFolder(i) & "\" & IO.Path.GetFileName(.Files(i))).ToUpper)
+                        mBurner.Add(sDestination, GetLastFolder(sDestinationRoot) & "\" & (.FileDestinationFolder(i) & "\" & IO.Path.GetFileName(.Files(i))).ToUpper)
 
                         Try
                             'set the file source proporcionate to the file size.  Larger files cause

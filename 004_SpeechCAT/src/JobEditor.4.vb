@@ -201,9 +201,9 @@ Partial Public Class JobEditor
             ' Cleared first, so a job whose RTF file is missing opens as an empty document.
             mTranscript.ClearAll()
 
-            If IO.File.Exists(mJob.RichTextFile) Then
+            If IO.File.Exists(Win32API.ActualPath(mJob.RichTextFile)) Then
                 gLogger.Write("Loading file: " & mJob.RichTextFile)
-                mTranscript.LoadFile(mJob.RichTextFile)
+                mTranscript.LoadFile(Win32API.ActualPath(mJob.RichTextFile))
 
                 If mfIsCaptioning Then
                     If gOptions.SizeDocumentToScreen Then

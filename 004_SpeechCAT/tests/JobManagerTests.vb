@@ -361,6 +361,7 @@ Public Class JobManagerTests
                                                If TypeOf f IsNot ExportArchiveJob Then PressButton(f, "Yes") : Return
                                                With CType(f, ExportArchiveJob)
                                                    .txtDestination.Text = sDest
+                                                   .txtName.Text = "Set-of-" & .txtName.Text
                                                    ClickRow(.grd, sFile)
                                                    .btnArchive.PerformClick()
                                                    .Close()
