@@ -544,6 +544,41 @@ Public Class JobManagerTests
     End Sub
 
     ''' <summary>
+    ''' The set that Job Archive writes, taken as Import Jobs takes a set from its folder, puts the
+    ''' job and its case back into a data root that lacks them, in its own History and Case folders,
+    ''' and makes no ARCHIVE folder there.
+    ''' </summary>
+    <Fact>
+    Public Sub JobArchiveImported()
+        Dim oJob As Job = NewJobWithText()
+        Dim oCase As New ASCase(Main.CreateCase(False, msTitle))
+        oJob.CaseFile = oCase.File
+        mJobs.Add(oCase.File)
+        Dim sFile As String = Main.gProduct.PathHistory & Path.GetFileName(oJob.File)
+        IO.File.Move(oJob.File, sFile)
+        Dim sDest As String = Support.NewFolder() & "/"
+        NoFault(Click(mFrm, "Job Archive", Sub(f)
+                                               If TypeOf f Is Message Then Return
+                                               If TypeOf f IsNot ExportArchiveJob Then PressButton(f, "Yes") : Return
+                                               With CType(f, ExportArchiveJob)
+                                                   .txtDestination.Text = sDest
+                                                   ClickRow(.grd, sFile)
+                                                   .btnArchive.PerformClick()
+                                                   .Close()
+                                               End With
+                                           End Sub))
+        IO.File.Delete(sFile)
+        IO.File.Delete(oCase.File)
+        Using frm As New ImportJobsExported
+            Dim oSet As New JobSetCopied(Directory.GetDirectories(sDest).Single, JobSet.SetType.Archive, frm.Status)
+            oSet.Extract(False, False, False, False)
+        End Using
+        Assert.Empty(Directory.GetDirectories(Main.gProduct.PathData, "ARCHIVE.*", SearchOption.AllDirectories))
+        Assert.True(IO.File.Exists(sFile), sFile)
+        Assert.True(IO.File.Exists(oCase.File), oCase.File)
+    End Sub
+
+    ''' <summary>
     ''' Export Styles zips a style into the destination; once the style is deleted, Import Styles
     ''' from the Import window lists that zip and the zip helper puts the style back with its title,
     ''' making no folder outside the data root (beside the program or at the file system's root).
