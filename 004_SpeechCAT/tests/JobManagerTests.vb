@@ -575,8 +575,8 @@ Public Class JobManagerTests
             oSet.Extract(False, False, False, False)
         End Using
         Assert.Empty(Directory.GetDirectories(Main.gProduct.PathData, "ARCHIVE.*", SearchOption.AllDirectories))
-        Assert.True(IO.File.Exists(sFile), sFile)
-        Assert.True(IO.File.Exists(oCase.File), oCase.File)
+        Assert.True(IO.File.Exists(Win32API.ActualPath(sFile)), sFile)
+        Assert.True(IO.File.Exists(Win32API.ActualPath(oCase.File)), oCase.File)
     End Sub
 
     ''' <summary>
