@@ -347,6 +347,26 @@ Public Class JobManagerTests
     End Sub
 
     ''' <summary>
+    ''' Job Archive of the history job sFile into a new folder, with sPrefix before the set's
+    ''' default name; returns the folder.
+    ''' </summary>
+    Private Function JobArchive(ByVal sFile As String, ByVal sPrefix As String) As String
+        Dim sDest As String = Support.NewFolder() & "/"
+        NoFault(Click(mFrm, "Job Archive", Sub(f)
+                                               If TypeOf f Is Message Then Return
+                                               If TypeOf f IsNot ExportArchiveJob Then PressButton(f, "Yes") : Return
+                                               With CType(f, ExportArchiveJob)
+                                                   .txtDestination.Text = sDest
+                                                   .txtName.Text = sPrefix & .txtName.Text
+                                                   ClickRow(.grd, sFile)
+                                                   .btnArchive.PerformClick()
+                                                   .Close()
+                                               End With
+                                           End Sub))
+        Return sDest
+    End Function
+
+    ''' <summary>
     ''' Job Archive moves a history job's files into the archive set and leaves the job pointing
     ''' there; Reopen copies them back and moves the job to the current list.
     ''' </summary>
@@ -355,18 +375,7 @@ Public Class JobManagerTests
         Dim oJob As Job = NewJobWithText()
         Dim sText As String = oJob.RichTextFile, sFile As String = Main.gProduct.PathHistory & Path.GetFileName(oJob.File)
         IO.File.Move(oJob.File, sFile)
-        Dim sDest As String = Support.NewFolder() & "/"
-        NoFault(Click(mFrm, "Job Archive", Sub(f)
-                                               If TypeOf f Is Message Then Return
-                                               If TypeOf f IsNot ExportArchiveJob Then PressButton(f, "Yes") : Return
-                                               With CType(f, ExportArchiveJob)
-                                                   .txtDestination.Text = sDest
-                                                   .txtName.Text = "Set-of-" & .txtName.Text
-                                                   ClickRow(.grd, sFile)
-                                                   .btnArchive.PerformClick()
-                                                   .Close()
-                                               End With
-                                           End Sub))
+        Dim sDest As String = JobArchive(sFile, "Set-of-")
         oJob = Reread(sFile)
         Assert.True(oJob.ArchivedJob)
         Assert.False(IO.File.Exists(sText))
@@ -557,17 +566,7 @@ Public Class JobManagerTests
         mJobs.Add(oCase.File)
         Dim sFile As String = Main.gProduct.PathHistory & Path.GetFileName(oJob.File)
         IO.File.Move(oJob.File, sFile)
-        Dim sDest As String = Support.NewFolder() & "/"
-        NoFault(Click(mFrm, "Job Archive", Sub(f)
-                                               If TypeOf f Is Message Then Return
-                                               If TypeOf f IsNot ExportArchiveJob Then PressButton(f, "Yes") : Return
-                                               With CType(f, ExportArchiveJob)
-                                                   .txtDestination.Text = sDest
-                                                   ClickRow(.grd, sFile)
-                                                   .btnArchive.PerformClick()
-                                                   .Close()
-                                               End With
-                                           End Sub))
+        Dim sDest As String = JobArchive(sFile, "")
         IO.File.Delete(sFile)
         IO.File.Delete(oCase.File)
         Using frm As New ImportJobsExported
