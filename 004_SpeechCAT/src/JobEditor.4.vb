@@ -201,9 +201,10 @@ Partial Public Class JobEditor
             ' Cleared first, so a job whose RTF file is missing opens as an empty document.
             mTranscript.ClearAll()
 
-            If IO.File.Exists(Win32API.ActualPath(mJob.RichTextFile)) Then
+            Dim sRichTextFile As String = Win32API.ActualPath(mJob.RichTextFile)
+            If IO.File.Exists(sRichTextFile) Then
                 gLogger.Write("Loading file: " & mJob.RichTextFile)
-                mTranscript.LoadFile(Win32API.ActualPath(mJob.RichTextFile))
+                mTranscript.LoadFile(sRichTextFile)
 
                 If mfIsCaptioning Then
                     If gOptions.SizeDocumentToScreen Then
