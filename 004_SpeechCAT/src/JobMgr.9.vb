@@ -387,9 +387,9 @@ Partial Public Class JobMgr
                     Dim Substitute As String = gOptions.SecureCaseDrive & ":\" + aSubs(i) + "\" 'make substitute path
                     s = Replace(s, Target, Substitute, , , CompareMethod.Text) 'replace the target with the substitute
                 Next : Utils.StringToTextFile(s, sFile)
-                ' The rewritten file is reloaded under its upper-cased path, so gMemory no
-                ' longer holds the old text for it.
-                gMemory.ReloadFile(sFile.ToUpper)
+                ' The rewritten file is reloaded under its path as given, the name gMemory caches
+                ' it by, so gMemory no longer holds the old text for it.
+                gMemory.ReloadFile(sFile)
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "JobMgr", "HandleSecureCase")
