@@ -266,7 +266,9 @@ Public MustInherit Class ExportArchive
     Private Function SetBurnerAndErrorCheck(ByRef fUsingBurner As Boolean) As Boolean
         ' The trailing slash matters because GetDestinationDir and Go append the set folder
         ' name directly to this text.
-        Utils.AddTrailingSlash(txtDestination.Text)
+        If Strings.Right(txtDestination.Text, 1) <> "\" AndAlso Strings.Right(txtDestination.Text, 1) <> "/" Then
+            txtDestination.Text = txtDestination.Text & "\"
+        End If
 
         If grd.Selected.Rows.Count = 0 Then
             mStatus.ErrorMsg("You should select at least one job.")
@@ -375,7 +377,7 @@ Public MustInherit Class ExportArchive
             End If
 
             gLogger.Write("Making Directories.")
-            ' Both branches end up with a base path that has a trailing backslash, so the set
+            ' Both branches end up with a base path that has a trailing slash, so the set
             ' folder is appended here the same way GetDestinationDir builds it.
             sDestination = sDestination & JobSet.Prefix(JobSet.SetType.Archive) & "." & txtName.Text & "\"
             MakeDirs(sDestination)
