@@ -500,12 +500,12 @@ Public MustInherit Class ExportArchive
             With oJob
                 For i = 0 To .FileCount - 1
                     If IO.File.Exists(.Files(i)) Then
-                        ' The folder and name in the set are upper-cased both here and for the burner
-                        ' entry; the destination chosen, set folder included, keeps its case, as a path
-                        ' does off Windows. DoArchive also compares names in upper case.
-                        sDestination = sDestinationRoot & (.FileDestinationFolder(i) & "\" & IO.Path.GetFileName(.Files(i))).ToUpper
+                        ' The folder in the set is upper-cased both here and for the burner entry; the
+                        ' destination chosen, set folder included, and the file's name keep their case, as
+                        ' the set's job and case files name them. DoArchive compares names in upper case.
+                        sDestination = sDestinationRoot & .FileDestinationFolder(i).ToUpper & "\" & IO.Path.GetFileName(.Files(i))
                         SafeCopyFile(.Files(i), sDestination, True)
-                        mBurner.Add(sDestination, GetLastFolder(sDestinationRoot) & "\" & (.FileDestinationFolder(i) & "\" & IO.Path.GetFileName(.Files(i))).ToUpper)
+                        mBurner.Add(sDestination, GetLastFolder(sDestinationRoot) & "\" & .FileDestinationFolder(i).ToUpper & "\" & IO.Path.GetFileName(.Files(i)))
 
                         Try
                             'set the file source proporcionate to the file size.  Larger files cause

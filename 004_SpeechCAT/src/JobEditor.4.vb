@@ -201,10 +201,9 @@ Partial Public Class JobEditor
             ' Cleared first, so a job whose RTF file is missing opens as an empty document.
             mTranscript.ClearAll()
 
-            Dim sRichTextFile As String = Win32API.ActualPath(mJob.RichTextFile)
-            If IO.File.Exists(sRichTextFile) Then
+            If IO.File.Exists(mJob.RichTextFile) Then
                 gLogger.Write("Loading file: " & mJob.RichTextFile)
-                mTranscript.LoadFile(sRichTextFile)
+                mTranscript.LoadFile(mJob.RichTextFile)
 
                 If mfIsCaptioning Then
                     If gOptions.SizeDocumentToScreen Then

@@ -556,14 +556,16 @@ Public Class JobManagerTests
     ''' <summary>
     ''' The set that Job Archive writes, taken as Import Jobs takes a set from its folder, puts the
     ''' job and its case back into a data root that lacks them, in its own History and Case folders,
-    ''' and makes no ARCHIVE folder there.
+    ''' with the transcript and the stream that the job names, and makes no ARCHIVE folder there.
     ''' </summary>
     <Fact>
     Public Sub JobArchiveImported()
         Dim oJob As Job = NewJobWithText()
         Dim oCase As New ASCase(Main.CreateCase(False, msTitle))
         oJob.CaseFile = oCase.File
-        mJobs.Add(oCase.File)
+        oJob.StreamFile = Path.ChangeExtension(oJob.File, "stream")
+        IO.File.WriteAllText(oJob.StreamFile, "stream")
+        mJobs.AddRange({oCase.File, oJob.StreamFile})
         Dim sFile As String = Main.gProduct.PathHistory & Path.GetFileName(oJob.File)
         IO.File.Move(oJob.File, sFile)
         Dim sDest As String = JobArchive(sFile, "")
@@ -574,8 +576,11 @@ Public Class JobManagerTests
             oSet.Extract(False, False, False, False)
         End Using
         Assert.Empty(Directory.GetDirectories(Main.gProduct.PathData, "ARCHIVE.*", SearchOption.AllDirectories))
-        Assert.True(IO.File.Exists(Win32API.ActualPath(sFile)), sFile)
-        Assert.True(IO.File.Exists(Win32API.ActualPath(oCase.File)), oCase.File)
+        Assert.True(IO.File.Exists(sFile), sFile)
+        Assert.True(IO.File.Exists(oCase.File), oCase.File)
+        oJob = Reread(sFile)
+        Assert.True(IO.File.Exists(oJob.RichTextFile), oJob.RichTextFile)
+        Assert.True(IO.File.Exists(oJob.StreamFile), oJob.StreamFile)
     End Sub
 
     ''' <summary>
