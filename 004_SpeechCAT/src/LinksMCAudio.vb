@@ -106,7 +106,7 @@ Public Class LinksMCAudio
                         ' ACQUIRE and NOTES folders are found next to that folder. Any other
                         ' location ends the whole selection, and files already gathered are
                         ' dropped.
-                        If Microsoft.VisualBasic.Right(sJobPath.ToUpper, 8) <> "\HISTORY" Then
+                        If Microsoft.VisualBasic.Right(sJobPath.ToUpper.Replace("/", "\"), 8) <> "\HISTORY" Then
                             MsgBox("The job file was not in a history folder.")
                             Exit Sub
                         End If
