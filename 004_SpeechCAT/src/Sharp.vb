@@ -18,6 +18,7 @@ Namespace Global.Sharp
         ''' </summary>
         Public Shared Function GetFileList(ByVal sPath As String, ByVal sExtension As String, ByRef asFiles() As String, ByVal iLimit As Integer) As Boolean
             asFiles = New String() {}
+            sPath = Global.SpeechCAT.Win32API.ActualPath(sPath)
             If String.IsNullOrEmpty(sPath) OrElse Not Directory.Exists(sPath) Then Return False
             Dim sWanted As String = "." & sExtension.TrimStart("."c)
             Dim files As New List(Of FileInfo)
@@ -26,7 +27,8 @@ Namespace Global.Sharp
             Next
             files.Sort(Function(f1, f2) f2.LastWriteTime.CompareTo(f1.LastWriteTime))
             If iLimit > 0 AndAlso files.Count > iLimit Then files.RemoveRange(iLimit, files.Count - iLimit)
-            ' Named under the folder as the caller spells it, as the program builds its own paths.
+            ' Named under the folder as the caller spells it, as the program builds its own paths, or as
+            ' it is spelled on disk where the caller's spelling names no folder.
             Dim sFolder As String = If(sPath.EndsWith("\") OrElse sPath.EndsWith("/"), sPath, sPath & "\")
             asFiles = (From f In files Select sFolder & f.Name).ToArray
             Return asFiles.Length > 0
