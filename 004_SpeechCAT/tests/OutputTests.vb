@@ -442,46 +442,105 @@ Public Class OutputJobTests
     End Sub
 
     ''' <summary>
+    ''' Media Controller Audio Browse's choice that starts with sChoice, its dialog answered with
+    ''' sPath as a user answers it: typed into the file dialog's name box, and Open; or, in the folder
+    ''' dialog, My Computer's tree opened down to the folder, the folder clicked, and OK. What the
+    ''' Media Controller then shows comes back: its caption, its channel count, the channel label it
+    ''' shows and each audio channel's label (its button's tooltip); else the caption of the message
+    ''' shown instead.
+    ''' </summary>
+    Private Function BrowseAudio(ByVal sChoice As String, ByVal sPath As String) As String()
+        ' The file dialog starts in the folder it last used, the desktop here, which may be gone.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
+        Dim asShown() As String = {}
+        NoFault(Click(mFrm, "Media Controller Audio Browse",
+            Sub(f)
+                If TypeOf f Is LinksMCAudio Then
+                    FollowLink(f, sChoice)
+                ElseIf TypeOf f Is OnlyMediaController Then
+                    Dim mc As MediaController = CType(f, OnlyMediaController).MediaController
+                    asShown = {f.Text, mc.ChannelCount.ToString, mc.lblChannel.Text}.Concat(
+                        {mc.chk1, mc.chk2}.Take(mc.ChannelCount - 1).Select(Function(c) mc.ToolTip.GetToolTip(c))).ToArray
+                    f.Close()
+                Else
+                    Dim cbo As ComboBox = Nothing, tv As TreeView = Nothing
+                    ' Its controls may come a little after the dialog shows.
+                    WaitFor(Function()
+                                Dim lbl As Label = AllControls(f).OfType(Of Label).FirstOrDefault(Function(l) l.Text = "File name:")
+                                cbo = AllControls(f).OfType(Of ComboBox).FirstOrDefault(Function(c) lbl IsNot Nothing AndAlso Math.Abs(c.Top - lbl.Top) < 10)
+                                tv = AllControls(f).OfType(Of TreeView).FirstOrDefault
+                                Return cbo IsNot Nothing OrElse tv IsNot Nothing
+                            End Function)
+                    If cbo IsNot Nothing Then
+                        cbo.Text = sPath
+                        PressButton(f, "Open")
+                    ElseIf tv IsNot Nothing Then
+                        ' Under Desktop, My Computer holds the file system's root, whose node is tagged "/".
+                        Dim node As TreeNode = tv.Nodes(0)
+                        For Each sName As String In {"My Computer", "/"}.Concat(sPath.Split({"/"c}, StringSplitOptions.RemoveEmptyEntries))
+                            node.Expand()
+                            node = node.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = sName OrElse sName.Equals(n.Tag))
+                        Next
+                        tv.SelectedNode = node
+                        PressButton(f, "OK")
+                    Else
+                        ' A message (a remembered folder that is gone, or no audio found) is answered OK.
+                        asShown = {f.Text}
+                        PressButton(f, "OK")
+                    End If
+                End If
+            End Sub))
+        Return asShown
+    End Function
+
+    ''' <summary>
     ''' Media Controller Audio Browse: a WAV file chosen in the file dialog plays in the media controller.
     ''' </summary>
     <Fact>
     Public Sub AudioBrowseOpensAChosenWaveInTheMediaController()
         Dim sWave As String = Path.Combine(mFolder, "witness.wav")
         Audio.WriteWave(sWave, 8000, 1, 2, False)
-        ' The file dialog starts in the folder it last used, the desktop here, which may be gone.
-        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
-        Dim iChannels As Integer = -1
-        Dim sCaption As String = Nothing, sChannel As String = Nothing
-        NoFault(Click(mFrm, "Media Controller Audio Browse",
-            Sub(f)
-                If TypeOf f Is LinksMCAudio Then
-                    FollowLink(f, "Use Audio From File")
-                ElseIf TypeOf f Is OnlyMediaController Then
-                    sCaption = f.Text
-                    iChannels = CType(f, OnlyMediaController).MediaController.ChannelCount
-                    sChannel = f.Controls.Find("lblChannel", True)(0).Text
-                    f.Close()
-                Else
-                    ' The file dialog: the file's path typed into its name box, and Open.
-                    Dim cbo As ComboBox = Nothing
-                    ' Its controls may come a little after the dialog shows.
-                    WaitFor(Function()
-                                Dim lbl As Label = AllControls(f).OfType(Of Label).FirstOrDefault(Function(l) l.Text = "File name:")
-                                cbo = AllControls(f).OfType(Of ComboBox).FirstOrDefault(Function(c) lbl IsNot Nothing AndAlso Math.Abs(c.Top - lbl.Top) < 10)
-                                Return cbo IsNot Nothing
-                            End Function)
-                    ' A message of the dialog's (a remembered folder that is gone) is answered OK.
-                    If cbo Is Nothing Then PressButton(f, "OK") : Return
-                    cbo.Text = sWave
-                    AllControls(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
-                End If
-            End Sub))
-        Assert.Equal("Media Controller", sCaption)
         ' The voice track's channel, and the file's.
-        Assert.Equal(2, iChannels)
-        Assert.Equal("File 1 (WITNESS.WAV)", sChannel)
+        Assert.Equal({"Media Controller", "2", "File 1 (WITNESS.WAV)", "File 1 (WITNESS.WAV)"}, BrowseAudio("Use Audio From File", sWave))
     End Sub
 
+    ''' <summary>
+    ''' The set that Audio Archive writes of the job's two acquired WAVs, laid out as
+    ''' ExportArchive.CopyFiles lays it: ARCHIVE.&lt;name&gt;/ACQUIRE/ with each file in its own
+    ''' name's case; the job names them where they were before. Returns the set's folder.
+    ''' </summary>
+    Private Function AudioArchiveSet() As String
+        Dim sSet As String = Path.Combine(mFolder, "ARCHIVE.Output")
+        Directory.CreateDirectory(Path.Combine(sSet, "ACQUIRE"))
+        Dim asNames() As String = {"Witness.wav", "Judge.wav"}
+        mJob.AcquiredFileCount = 2
+        For i As Integer = 0 To 1
+            mJob.AcquiredFile(i) = Path.Combine(mFolder, asNames(i))
+            Dim sWave As String = Path.Combine(sSet, "ACQUIRE", asNames(i))
+            Audio.WriteWave(sWave, 8000, 1, 1, False)
+            ' An archive folder is listed newest first: the witness first, as in the job.
+            IO.File.SetLastWriteTime(sWave, Date.Now.AddMinutes(-i))
+        Next
+        Return sSet
+    End Function
+
+    ''' <summary>
+    ''' Use Audio From File with the .job in a Job Archive set's HISTORY folder: the job's acquired
+    ''' WAVs are opened from the set's ACQUIRE folder.
+    ''' </summary>
+    <Fact>
+    Public Sub AudioBrowseOpensAnArchivedJobsWaves()
+        Dim sJob As String = Path.Combine(AudioArchiveSet(), "HISTORY", Path.GetFileName(mJob.File))
+        Directory.CreateDirectory(Path.GetDirectoryName(sJob))
+        IO.File.Copy(mJob.File, sJob)
+        Assert.Equal({"Media Controller", "3", "File 1 (WITNESS.WAV)", "File 1 (WITNESS.WAV)", "File 2 (JUDGE.WAV)"}, BrowseAudio("Use Audio From File", sJob))
+    End Sub
+
+    ''' <summary>Use Audio From SC 7 Archive with an Audio Archive set's folder opens the set's WAVs.</summary>
+    <Fact>
+    Public Sub AudioBrowseOpensTheWavesOfAnArchiveSet()
+        Assert.Equal({"Media Controller", "3", "File 1 (WITNESS.WAV)", "File 1 (WITNESS.WAV)", "File 2 (JUDGE.WAV)"}, BrowseAudio("Use Audio From SC 7 Archive", AudioArchiveSet()))
+    End Sub
     ''' <summary>
     ''' Each indexing job writes the configuration for the outside program (here a script that keeps
     ''' what it is handed) with the present file and the job's own output file, and starts it.
