@@ -541,6 +541,7 @@ Public Class OutputJobTests
     Public Sub AudioBrowseOpensTheWavesOfAnArchiveSet()
         Assert.Equal({"Media Controller", "3", "File 1 (WITNESS.WAV)", "File 1 (WITNESS.WAV)", "File 2 (JUDGE.WAV)"}, BrowseAudio("Use Audio From SC 7 Archive", AudioArchiveSet()))
     End Sub
+
     ''' <summary>
     ''' Each indexing job writes the configuration for the outside program (here a script that keeps
     ''' what it is handed) with the present file and the job's own output file, and starts it.
