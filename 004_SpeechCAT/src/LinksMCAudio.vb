@@ -121,12 +121,12 @@ Public Class LinksMCAudio
                             ' Only file names are taken from the job. The folders stored in the
                             ' job are replaced by this archive's own folders, so an archive found
                             ' at a new location still resolves.
-                            Utils.AddArrayElement(sAudioFiles, sJobPath & "AUDIO\" & System.IO.Path.GetFileName(oJob.WaveFile(iJobFile)))
+                            Utils.AddArrayElement(sAudioFiles, Win32API.ActualPath(sJobPath & "AUDIO\" & System.IO.Path.GetFileName(oJob.WaveFile(iJobFile))))
                         Next
                         For iJobFile As Int32 = 0 To oJob.AcquiredFileCount - 1
-                            Utils.AddArrayElement(sAudioFiles, sJobPath & "ACQUIRE\" & System.IO.Path.GetFileName(oJob.AcquiredFile(iJobFile)))
+                            Utils.AddArrayElement(sAudioFiles, Win32API.ActualPath(sJobPath & "ACQUIRE\" & System.IO.Path.GetFileName(oJob.AcquiredFile(iJobFile))))
                         Next
-                        sTagFile = sJobPath & "NOTES\" & System.IO.Path.GetFileName(oJob.TagFile)
+                        sTagFile = Win32API.ActualPath(sJobPath & "NOTES\" & System.IO.Path.GetFileName(oJob.TagFile))
                     End If
                 Next iFile
 

@@ -505,35 +505,48 @@ Public Class OutputJobTests
     End Sub
 
     ''' <summary>
-    ''' The set that Audio Archive writes of the job's two acquired WAVs, laid out as
-    ''' ExportArchive.CopyFiles lays it: ARCHIVE.&lt;name&gt;/ACQUIRE/ with each file in its own
-    ''' name's case; the job names them where they were before. Returns the set's folder.
+    ''' The job's two acquired WAVs written into the folder, each in its own name's case; the job
+    ''' names them where they were before. Returns the files written.
     ''' </summary>
-    Private Function AudioArchiveSet() As String
-        Dim sSet As String = Path.Combine(mFolder, "ARCHIVE.Output")
-        Directory.CreateDirectory(Path.Combine(sSet, "ACQUIRE"))
+    Private Function AcquiredWaves(ByVal sFolder As String) As String()
+        Directory.CreateDirectory(sFolder)
         Dim asNames() As String = {"Witness.wav", "Judge.wav"}
         mJob.AcquiredFileCount = 2
         For i As Integer = 0 To 1
             mJob.AcquiredFile(i) = Path.Combine(mFolder, asNames(i))
-            Dim sWave As String = Path.Combine(sSet, "ACQUIRE", asNames(i))
+            Dim sWave As String = Path.Combine(sFolder, asNames(i))
             Audio.WriteWave(sWave, 8000, 1, 1, False)
-            ' An archive folder is listed newest first: the witness first, as in the job.
+            ' A folder is listed newest first: the witness first, as in the job.
             IO.File.SetLastWriteTime(sWave, Date.Now.AddMinutes(-i))
         Next
+        Return asNames.Select(Function(s) Path.Combine(sFolder, s)).ToArray
+    End Function
+
+    ''' <summary>
+    ''' The set that Audio Archive writes of the job's two acquired WAVs, laid out as
+    ''' ExportArchive.CopyFiles lays it: ARCHIVE.&lt;name&gt;/ACQUIRE/. Returns the set's folder.
+    ''' </summary>
+    Private Function AudioArchiveSet() As String
+        Dim sSet As String = Path.Combine(mFolder, "ARCHIVE.Output")
+        AcquiredWaves(Path.Combine(sSet, "ACQUIRE"))
         Return sSet
     End Function
 
     ''' <summary>
-    ''' Use Audio From File with the .job in a Job Archive set's HISTORY folder: the job's acquired
-    ''' WAVs are opened from the set's ACQUIRE folder.
+    ''' Use Audio From File with the .job of a job moved to History, in the data root's History
+    ''' folder: the job's acquired WAVs are opened from the data root's Acquire folder.
     ''' </summary>
     <Fact>
-    Public Sub AudioBrowseOpensAnArchivedJobsWaves()
-        Dim sJob As String = Path.Combine(AudioArchiveSet(), "HISTORY", Path.GetFileName(mJob.File))
-        Directory.CreateDirectory(Path.GetDirectoryName(sJob))
-        IO.File.Copy(mJob.File, sJob)
-        Assert.Equal({"Media Controller", "3", "File 1 (WITNESS.WAV)", "File 1 (WITNESS.WAV)", "File 2 (JUDGE.WAV)"}, BrowseAudio("Use Audio From File", sJob))
+    Public Sub AudioBrowseOpensAHistoryJobsAcquiredWaves()
+        Dim asFiles() As String = AcquiredWaves(Main.gProduct.PathAcquire).Concat({Path.Combine(Main.gProduct.PathHistory, Path.GetFileName(mJob.File))}).ToArray
+        IO.File.Copy(mJob.File, asFiles(2))
+        Try
+            Assert.Equal({"Media Controller", "3", "File 1 (WITNESS.WAV)", "File 1 (WITNESS.WAV)", "File 2 (JUDGE.WAV)"}, BrowseAudio("Use Audio From File", asFiles(2)))
+        Finally
+            For Each sFile As String In asFiles
+                Utils.SafeDelete(sFile)
+            Next
+        End Try
     End Sub
 
     ''' <summary>Use Audio From SC 7 Archive with an Audio Archive set's folder opens the set's WAVs.</summary>
