@@ -511,15 +511,15 @@ Public Class OutputJobTests
     Private Function AcquiredWaves(ByVal sFolder As String) As String()
         Directory.CreateDirectory(sFolder)
         Dim asNames() As String = {"Witness.wav", "Judge.wav"}
+        Dim asWaves() As String = asNames.Select(Function(s) Path.Combine(sFolder, s)).ToArray
         mJob.AcquiredFileCount = 2
         For i As Integer = 0 To 1
             mJob.AcquiredFile(i) = Path.Combine(mFolder, asNames(i))
-            Dim sWave As String = Path.Combine(sFolder, asNames(i))
-            Audio.WriteWave(sWave, 8000, 1, 1, False)
+            Audio.WriteWave(asWaves(i), 8000, 1, 1, False)
             ' A folder is listed newest first: the witness first, as in the job.
-            IO.File.SetLastWriteTime(sWave, Date.Now.AddMinutes(-i))
+            IO.File.SetLastWriteTime(asWaves(i), Date.Now.AddMinutes(-i))
         Next
-        Return asNames.Select(Function(s) Path.Combine(sFolder, s)).ToArray
+        Return asWaves
     End Function
 
     ''' <summary>
@@ -538,12 +538,13 @@ Public Class OutputJobTests
     ''' </summary>
     <Fact>
     Public Sub AudioBrowseOpensAHistoryJobsAcquiredWaves()
-        Dim asFiles() As String = AcquiredWaves(Main.gProduct.PathAcquire).Concat({Path.Combine(Main.gProduct.PathHistory, Path.GetFileName(mJob.File))}).ToArray
-        IO.File.Copy(mJob.File, asFiles(2))
+        Dim sJob As String = Path.Combine(Main.gProduct.PathHistory, Path.GetFileName(mJob.File))
+        Dim asWaves() As String = AcquiredWaves(Main.gProduct.PathAcquire)
+        IO.File.Copy(mJob.File, sJob)
         Try
-            Assert.Equal({"Media Controller", "3", "File 1 (WITNESS.WAV)", "File 1 (WITNESS.WAV)", "File 2 (JUDGE.WAV)"}, BrowseAudio("Use Audio From File", asFiles(2)))
+            Assert.Equal({"Media Controller", "3", "File 1 (WITNESS.WAV)", "File 1 (WITNESS.WAV)", "File 2 (JUDGE.WAV)"}, BrowseAudio("Use Audio From File", sJob))
         Finally
-            For Each sFile As String In asFiles
+            For Each sFile As String In asWaves.Concat({sJob})
                 Utils.SafeDelete(sFile)
             Next
         End Try
