@@ -59,7 +59,9 @@ namespace EVDARIA.DocumentConfiguration
                 // application as one argument.
                 string argument = @"""" + documentConfigurationFilePath + @"""";
                 ProcessStartInfo info = new ProcessStartInfo(applicationExecutableLocation, argument);
-                Process p = Process.Start(info);
+                using (Process p = Process.Start(info))
+                {
+                }
             }
             else
             {
