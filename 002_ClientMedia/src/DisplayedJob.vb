@@ -25,8 +25,8 @@ Public Class DisplayedJob
     '
     Protected mCase As ASCase
     ''' <summary>
-    ''' Style in effect for the job, assigned only by CaseOrJobStyleFileChanged; it is Nothing until
-    ''' a case with a title has been loaded.
+    ''' Style in effect for the job, chosen only by CaseOrJobStyleFileChanged; it is Nothing until
+    ''' a case with a title has been loaded, and again once the case path is cleared.
     ''' </summary>
     Protected mStyle As Style
 
@@ -51,7 +51,7 @@ Public Class DisplayedJob
 
         If TypeOf obj Is DisplayedJob Then
 
-            Return CInt(Me.File.ToUpper = CType(obj, DisplayedJob).File.ToUpper)
+            Return String.Compare(Me.File.ToUpper, CType(obj, DisplayedJob).File.ToUpper, StringComparison.Ordinal)
 
         Else
 
@@ -352,15 +352,18 @@ Public Class DisplayedJob
                 .SetValue(Value, False)
             End With
 
-            ' The stored value is read back here. An empty path leaves any existing mCase in
-            ' place. A case is rebuilt only when the path differs from the loaded one ignoring
-            ' case, so setting the same path again keeps the current object.
+            ' The stored value is read back here. An empty path drops the case and its style, as
+            ' for a job that never had a case. A case is rebuilt only when the path differs from
+            ' the loaded one ignoring case, so setting the same path again keeps the current object.
             If CaseFile.Length > 0 Then
 
                 If mCase Is Nothing OrElse mCase.File.ToUpper <> CaseFile.ToUpper Then
                     mCase = New ASCase(CaseFile)
                 End If
 
+            Else
+                mCase = Nothing
+                mStyle = Nothing
             End If
 
             ' The style is recomputed after every case change, since the case's title and style
@@ -439,6 +442,7 @@ Public Class DisplayedJob
                 JobStyleFile = sStyleFile
             Else
                 mCase.StyleFile = sStyleFile
+                CaseOrJobStyleFileChanged()
             End If
 
         End Set
