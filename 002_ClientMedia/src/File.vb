@@ -28,8 +28,9 @@ Public Class File
         Get
 
             Try
-                ' Produces text in the pattern "yyyy/MM/dd, HH:mm:ss"; any error from the path
-                ' gives "". Modified works the same way with the last write time.
+                ' Produces text in the pattern "yyyy/MM/dd, HH:mm:ss"; a missing file or any error
+                ' from the path gives "". Modified works the same way with the last write time.
+                If Not IO.File.Exists(msFile) Then Return ""
                 Return Format(IO.File.GetCreationTime(msFile), "yyyy/MM/dd, HH:mm:ss")
             Catch ex As Exception
                 Return ""
@@ -42,6 +43,7 @@ Public Class File
         Get
 
             Try
+                If Not IO.File.Exists(msFile) Then Return ""
                 Return Format(IO.File.GetLastWriteTime(msFile), "yyyy/MM/dd, HH:mm:ss")
             Catch ex As Exception
                 Return ""
