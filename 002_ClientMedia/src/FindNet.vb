@@ -64,7 +64,11 @@ Public Class FindNet
             End If
             ' Find returns the index of the first character of the match, or -1 when there is
             ' none.
-            lngPos = mtxt.Find(cboFind.Text, mtxt.SelectionStart, eFinds)
+            If optDirection.Value = "Down" Then
+                lngPos = mtxt.Find(cboFind.Text, mtxt.SelectionStart, eFinds)
+            Else
+                lngPos = mtxt.Find(cboFind.Text, 0, mtxt.SelectionStart, eFinds)
+            End If
 
             'alert if there is no more of the string to be found
             If lngPos < 0 Then
