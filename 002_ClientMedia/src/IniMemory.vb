@@ -314,9 +314,10 @@ Public Class IniMemory
         ' WriteAndClearBlockedFile writes the whole file.
         If msBlockedWritesFile <> msFile Then Win32API.WritePrivateProfileString(msSection, msKey, sNew, msFile)
 
-        ' Only a file already in the cache is updated; otherwise the next read loads it from disk,
-        ' where the value was just written.
+        ' Only a file already in the cache is updated, except the blocked file, which is loaded
+        ' first; otherwise the next read loads it from disk, where the value was just written.
         Dim i As IniFile = FindFile()
+        If i Is Nothing AndAlso msBlockedWritesFile = msFile Then i = LoadFile()
         If i Is Nothing Then Exit Sub
         i.SetValue(msSection, msKey, sNew)
 
@@ -383,10 +384,10 @@ Public Class IniMemory
 
                 If Not System.IO.File.Exists(sTemp) Then Exit Sub
 
-                ' The current file is kept as a backup under the .Back name before the temporary
-                ' file is moved into its place.
+                ' The current file, if there is one, is kept as a backup under the .Back name before
+                ' the temporary file is moved into its place.
                 SafeDelete(sBlocked & ".Back")
-                System.IO.File.Move(sBlocked, sBlocked & ".Back")
+                If System.IO.File.Exists(sBlocked) Then System.IO.File.Move(sBlocked, sBlocked & ".Back")
                 SafeDelete(sBlocked)
                 System.IO.File.Move(sTemp, sBlocked)
 
