@@ -685,7 +685,7 @@ Public Class Job
             With mIni
                 .Section = "General"
                 ' PopulateFileLists adds this file when all files are wanted.
-                ' PopulateTotalSizeKb's all-files branch does not read it.
+                ' PopulateTotalSizeKb's all-files branch also counts its size.
                 .Key = "DisplaySetFile"
                 .GetValue(sFile, "", False)
             End With
@@ -770,7 +770,7 @@ Public Class Job
 
         If mfUseAllFiles = True Then
             ' When all files are wanted, the job's own settings file and the text, stream, case,
-            ' style and tag files are summed in bytes before the audio is added below.
+            ' style, tag and display-set files are summed in bytes before the audio is added below.
             lTotalSize = lTotalSize + Utils.FileSize(File)
             lTotalSize = lTotalSize + Utils.FileSize(PresentFile)
             lTotalSize = lTotalSize + Utils.FileSize(StreamFile)
@@ -778,6 +778,7 @@ Public Class Job
             lTotalSize = lTotalSize + Utils.FileSize(CaseFile)
             lTotalSize = lTotalSize + Utils.FileSize(StyleFile)
             lTotalSize = lTotalSize + Utils.FileSize(TagFile)
+            lTotalSize = lTotalSize + Utils.FileSize(DisplaySetFile)
 
             ' Add Other Files, if any.
             For i = 0 To OtherFileCount - 1
