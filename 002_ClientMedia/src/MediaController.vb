@@ -365,6 +365,11 @@ Public Class MediaController
         mfIgnoreSelectChanged = True
         mchkSelect(miChannel).Checked = True
       End If
+      For iSel As Integer = 0 To miChannelCount - 1
+        If iSel <> miChannel AndAlso mchkSelect(iSel).Checked Then
+          mchkSelect(iSel).Checked = False
+        End If
+      Next
       If fPlaying Then
         timerUpdateTimes.Enabled = False
         StopChannels(iPlaybackIndexs)
@@ -807,7 +812,7 @@ Public Class MediaController
   Public ReadOnly Property TotalSeconds() As Double
     Get
       Try
-        If Not mfInitialized OrElse miChannel = 0 Then
+        If Not mfInitialized OrElse miChannelCount = 0 Then
           Return 0
         Else
           Return mPlayback(miChannel).TotalSeconds
@@ -964,6 +969,8 @@ Public Class MediaController
     ' VolumeChanged.
     AddHandler vl.VolumeChange, AddressOf VolumeChanged
     vl.ShowDialog(Me)
+    RemoveHandler vl.VolumeChange, AddressOf VolumeChanged
+    vl.Dispose()
 
   End Sub
 
