@@ -499,7 +499,7 @@ Public Class MediaViewer
 
     Private Sub StartFile(ByVal sFile As String)
         Try
-            Dim Proc As New System.Diagnostics.Process
+            Using Proc As New System.Diagnostics.Process
             Dim StartInfo As New System.Diagnostics.ProcessStartInfo(sFile)
 
             ' Shell execution makes the operating system open the file with the program associated
@@ -508,11 +508,12 @@ Public Class MediaViewer
             StartInfo.WindowStyle = ProcessWindowStyle.Normal
             Proc.StartInfo = StartInfo
             Proc.Start()
+            End Using
         Catch oEx As Exception
             CMMain.gLogger.WriteException(oEx, "MediaViewer", "StartFile(" & sFile & ")")
-            ' The message is matched by its exact text, so only that failure prompts the user; any
-            ' other failure is only logged.
-            If oEx.Message = "No application is associated with the specified file for this operation" Then
+            ' The error is matched by its system error code (no associated program), so only that
+            ' failure prompts the user; any other failure is only logged.
+            If TypeOf oEx Is System.ComponentModel.Win32Exception AndAlso CType(oEx, System.ComponentModel.Win32Exception).NativeErrorCode = 1155 Then
                 MsgBox("Please associate an application with this file: " & sFile & ".")
             End If
         End Try
