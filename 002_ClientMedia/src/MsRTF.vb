@@ -2152,7 +2152,7 @@ Public Class MsRTF
                 If TypeOf .SelBold Is System.DBNull OrElse .SelBold = True Then pFontStyle = pFontStyle Or FontStyle.Bold
                 If TypeOf .SelItalic Is System.DBNull OrElse .SelItalic = True Then pFontStyle = pFontStyle Or FontStyle.Italic
 
-                Return New Font(Convert.ToString(.SelFontName), Convert.ToSingle(.SelFontSize), pFontStyle)
+                Return New Font(Convert.ToString(.SelFontName), If(.SelFontSize Is Nothing OrElse TypeOf .SelFontSize Is System.DBNull, .Font.SizeInPoints, Convert.ToSingle(.SelFontSize)), pFontStyle)
 
             End With
 
