@@ -180,15 +180,15 @@ Public MustInherit Class Rtf
 
             Dim iDir As Integer
             Dim ft As Win32API.STRUCT_FINDTEXTEX
-            ' Example: selection start 10, length 3 searches 13 to TextLength - 1 downward, or 0
-            ' to 11 upward, where leaving FR_DOWN out makes the search run backward.
+            ' Example: selection start 10, length 3 searches 13 to the end of the text downward, or
+            ' 10 back to 0 upward, where leaving FR_DOWN out makes the search run backward.
             If fDown Then
                 iDir = Win32API.FR_DOWN
                 ft.chrg.cpMin = iStart + iLen
-                ft.chrg.cpMax = TextLength - 1
+                ft.chrg.cpMax = TextLength
             Else
-                ft.chrg.cpMin = 0
-                ft.chrg.cpMax = iStart + 1
+                ft.chrg.cpMin = iStart
+                ft.chrg.cpMax = 0
             End If
             If fMatchCase Then iDir = iDir Or Win32API.FR_MATCHCASE
 
