@@ -55,6 +55,8 @@ Public Class AWLFaker
         Dim i As Long
         Dim j As Long
 
+        msTokens = Nothing
+
         iLen = Len(sText)
 
         ' Examine each "word"
@@ -109,7 +111,7 @@ Public Class AWLFaker
         Dim k As Long
         Dim iTime As Long
 
-        Dim iFile As System.IO.StreamWriter
+        Dim iFile As System.IO.StreamWriter = Nothing
         Try
             iFile = New System.IO.StreamWriter(msFileName, False)
 
@@ -144,6 +146,7 @@ Public Class AWLFaker
 
         Catch ex As Exception
             gLogger.WriteException(ex, "AWL", "Create")
+            If Not iFile Is Nothing Then iFile.Close()
 
             Return False
 
