@@ -85,6 +85,7 @@ Public Class AddRealtimeRules
 
                 'Store the Currents Job passed from the Editor
                 mJob = job
+                mView = view
 
                 ' Case and style are only built when a job is given, so mCase and mStyle stay
                 ' Nothing otherwise and AddToLocation then passes no file for those locations.
@@ -100,6 +101,8 @@ Public Class AddRealtimeRules
                 mfSimpleMode = fSimpleMode
                 msFolder = sFolder
                 mfReturnAfterAdd = fReturnAfterAdd
+
+                GetCurrentRealtimeRulesForComparison()
 
                 ' chkReturn is forced on here, but Load runs after the constructor and turns it
                 ' off again when there is no job.
@@ -212,8 +215,8 @@ Public Class AddRealtimeRules
 
 #Region " Text Tests "
     ''' <summary>
-    ''' Checks the new left side against TranslationArray and PhraseArray, which stay Nothing until
-    ''' the first Add Rule click fills them, so before that only the self-conflict test runs. For
+    ''' Checks the new left side against TranslationArray and PhraseArray, which the constructor
+    ''' fills and each Add Rule click loads again. For
     ''' each entry, a longer rule that starts with this text gives an overlap warning and an exact
     ''' match gives a duplicate error. For example, typing "the" warns about a rule for "there" and
     ''' errors on a rule for "the".
