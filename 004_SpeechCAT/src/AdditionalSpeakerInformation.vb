@@ -149,7 +149,7 @@ Public Class AdditionalSpeakerInformation
                 ' The current position in gSpeakerInfo is saved here and put back after the
                 ' prompt, whether or not a match was found.
                 Dim nSpeaker As Integer = gSpeakerInfo.Index
-                Dim PromptShortNameTemp As New PromptShortName
+                Using PromptShortNameTemp As New PromptShortName
                 If PromptShortNameTemp.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     gSpeakerInfo.MatchComplete = True
                     fReturn = gSpeakerInfo.Find(PromptShortNameTemp.LastNewText, "")
@@ -169,6 +169,7 @@ Public Class AdditionalSpeakerInformation
                         mStatus.AttentionMsg("Copied from speaker.")
                     End If
                 End If
+                End Using
                 gSpeakerInfo.Index = nSpeaker
             End If
         Catch ex As Exception
