@@ -692,6 +692,7 @@ MoveDone:
                         If Left(EncloseWord, 1) <> "," Then
                             If Right(EncloseWord, 1) = "," Then
                                 .SelStart -= 2
+                                .SelLength = iSelLength + 2
                                 ' SelStart is stepped back and the new selection is compared with
                                 ' the separator plus the word; if they differ, the original start
                                 ' and length are put back.
@@ -703,6 +704,7 @@ MoveDone:
                                 End If
                             Else
                                 .SelStart -= 1
+                                .SelLength = iSelLength + 1
                                 If .SelText <> " " & EncloseWord Then
                                     .SelStart = iSelStart
                                     .SelLength = iSelLength
@@ -953,6 +955,8 @@ MoveDone:
                     .SelLength = 1
                     If Not TextUtils.IsWhiteSpace(.SelText) Then
                         SelectWord()
+                        ReceiveCursorChange = fReceiveChanges
+                        mtxt.WriteProtect = iWriteProtectState
                         Exit Sub
                     End If
                 Else
@@ -984,6 +988,8 @@ MoveDone:
                 .SelLength = 1
                 If Not TextUtils.IsWhiteSpace(.SelText) Then
                     SelectWord()
+                    ReceiveCursorChange = fReceiveChanges
+                    mtxt.WriteProtect = iWriteProtectState
                     Exit Sub
                 End If
             End While
@@ -1165,7 +1171,7 @@ LineMarked:
             .SelLength = 0
             .SelStart = .TextLength - 1
 
-            .FindNTag(iTag, 0)
+            FindNTag = .FindNTag(iTag, 0)
         End With
     End Function
 
