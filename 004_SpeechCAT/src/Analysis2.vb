@@ -18,6 +18,7 @@ Public Class Analysis2
 	Dim msFile As String
 	Dim msTitle As String
 	Dim mfDrawAccuracyGraph As Boolean
+	Dim miPrintOffset As Integer
 
 	Public Sub New(ByVal sFile As String, ByVal fDrawAccuracyGraph As Boolean)
 		MyBase.New()
@@ -141,6 +142,7 @@ Public Class Analysis2
 
 			'---show the Print dialog box---
 			If PrintDlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+				miPrintOffset = 0
 				PrintDlg.Document.Print()
 			End If
 			PrintDlg = Nothing
@@ -151,13 +153,21 @@ Public Class Analysis2
 	End Sub
 
 	''' <summary>
-	''' Draws all of the text box text from the page origin. HasMorePages is never set, so the
-	''' output is a single page.
+	''' Draws the text box text from the page origin, as much as fits on each page, and sets
+	''' HasMorePages while text remains.
 	''' </summary>
 	Public Sub PrintPageHandler(ByVal sender As Object, ByVal e As PrintPageEventArgs)
 		'---print the content of the textbox from the
 		'   upper left-hand corner of the page---
-		e.Graphics.DrawString(txtHistogram.Text, txtHistogram.Font, Brushes.Black, 0, 0)
+		Dim sRest As String = txtHistogram.Text.Substring(miPrintOffset)
+		Dim iChars As Integer
+		Dim iLines As Integer
+		Dim Area As New RectangleF(0, 0, e.MarginBounds.Width, e.MarginBounds.Height)
+		e.Graphics.MeasureString(sRest, txtHistogram.Font, Area.Size, StringFormat.GenericDefault, iChars, iLines)
+		e.Graphics.DrawString(sRest.Substring(0, iChars), txtHistogram.Font, Brushes.Black, Area, StringFormat.GenericDefault)
+		miPrintOffset += iChars
+		e.HasMorePages = iChars > 0 AndAlso miPrintOffset < txtHistogram.Text.Length
+		If Not e.HasMorePages Then miPrintOffset = 0
 	End Sub
 
 End Class
