@@ -535,6 +535,7 @@ Partial Public Class ApplicationOptions
 
             sFile = gProduct.PathHardCodedData & "carlin.txt"
             p = New Process
+            Using p
             With p
                 With .StartInfo
                     .FileName = sFile
@@ -542,6 +543,7 @@ Partial Public Class ApplicationOptions
                 .Start()
                 .WaitForExit()
             End With
+            End Using
 
             ' gCarlin is rebuilt only after WaitForExit, so it is read from the file after the
             ' user has closed the editor and the edits take effect at once.
