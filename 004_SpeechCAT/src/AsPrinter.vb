@@ -103,6 +103,7 @@ Public Class AsPrinter
             Win32API.WritePrivateProfileString("PDF Printer", "StatusFileEncoding", "unicode", sTemp)
         Catch ex As Exception
             gLogger.WriteException(ex, "AsPrinter", "setBulzipSettings")
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -130,7 +131,7 @@ Public Class AsPrinter
             ' treats this job as the PDF destination.
             mpd.PrinterSettings.PrinterName = "Bullzip PDF Printer"
             ' If writing the settings fails, the error is logged inside setBulzipSettings and
-            ' printing still goes ahead.
+            ' passed on, so nothing is printed.
             Me.setBulzipSettings(sFile)
             'make sure the margins are set(bad printer settings can change them)
             If Not mPrintSet Is Nothing Then
@@ -141,10 +142,12 @@ Public Class AsPrinter
             End If
             ' The editor gets the same hundredth-of-an-inch margin values as the PrintDocument, so
             ' the text layout matches the page set up above.
-            mtxtPrint.PageMargins.Top = CInt(mPrintSet.TopMarginInches * 100)
-            mtxtPrint.PageMargins.Bottom = CInt(mPrintSet.BottomMarginInches * 100)
-            mtxtPrint.PageMargins.Left = CInt(mPrintSet.LeftMarginInches * 100)
-            mtxtPrint.PageMargins.Right = CInt(mPrintSet.RightMarginInches * 100)
+            If Not mPrintSet Is Nothing Then
+                mtxtPrint.PageMargins.Top = CInt(mPrintSet.TopMarginInches * 100)
+                mtxtPrint.PageMargins.Bottom = CInt(mPrintSet.BottomMarginInches * 100)
+                mtxtPrint.PageMargins.Left = CInt(mPrintSet.LeftMarginInches * 100)
+                mtxtPrint.PageMargins.Right = CInt(mPrintSet.RightMarginInches * 100)
+            End If
             mtxtPrint.FormattingPrinter = "Display"
 
             ' Print returns after the editor has raised BeginPrint and every PrintPage event, so
@@ -445,8 +448,8 @@ Public Class AsPrinter
                 Return
             ElseIf bsLeft = FormatSection.BorderStyle.DoubleLine AndAlso bsRight = FormatSection.BorderStyle.DoubleLine Then
                 'Double sides
-                Dim fLongAtStart As Boolean = bsTop = FormatSection.BorderStyle.SingleLine Or bsLeft = FormatSection.BorderStyle.None
-                Dim fLongAtEnd As Boolean = bsBottom = FormatSection.BorderStyle.SingleLine Or bsRight = FormatSection.BorderStyle.None
+                Dim fLongAtStart As Boolean = bsTop = FormatSection.BorderStyle.SingleLine Or bsTop = FormatSection.BorderStyle.None
+                Dim fLongAtEnd As Boolean = bsBottom = FormatSection.BorderStyle.SingleLine Or bsBottom = FormatSection.BorderStyle.None
                 DrawDoubleLine(g, rect, BoxSide.Left, fLongAtStart, fLongAtEnd, False)
                 DrawDoubleLine(g, rect, BoxSide.Right, fLongAtStart, fLongAtEnd, False)
                 If bsTop <> FormatSection.BorderStyle.None Then
@@ -481,8 +484,8 @@ Public Class AsPrinter
             ' when it is present, and the top and bottom lines meet the right side's inner line.
             If bsLeft = FormatSection.BorderStyle.SingleLine OrElse bsLeft = FormatSection.BorderStyle.None Then
                 If bsRight = FormatSection.BorderStyle.DoubleLine Then
-                    Dim fLongAtStart As Boolean = bsTop = FormatSection.BorderStyle.SingleLine Or bsLeft = FormatSection.BorderStyle.None
-                    Dim fLongAtEnd As Boolean = bsBottom = FormatSection.BorderStyle.SingleLine Or bsRight = FormatSection.BorderStyle.None
+                    Dim fLongAtStart As Boolean = bsTop = FormatSection.BorderStyle.SingleLine Or bsTop = FormatSection.BorderStyle.None
+                    Dim fLongAtEnd As Boolean = bsBottom = FormatSection.BorderStyle.SingleLine Or bsBottom = FormatSection.BorderStyle.None
                     If bsLeft <> FormatSection.BorderStyle.None Then
                         DrawDoubleLine(g, rect, BoxSide.Left, fLongAtStart, fLongAtEnd, True)
                     End If
@@ -519,11 +522,11 @@ Public Class AsPrinter
             End If
 
             ' A double left side. Its inner line is long at the top or bottom only where that edge
-            ' is single, and a right side, when present, is drawn single.
+            ' is not double, and a right side, when present, is drawn single.
             If bsLeft = FormatSection.BorderStyle.DoubleLine Then
-                If bsRight = FormatSection.BorderStyle.SingleLine OrElse bsLeft = FormatSection.BorderStyle.None Then
-                    Dim fLongAtStart As Boolean = bsTop = FormatSection.BorderStyle.SingleLine Or bsLeft = FormatSection.BorderStyle.None
-                    Dim fLongAtEnd As Boolean = bsBottom = FormatSection.BorderStyle.SingleLine Or bsRight = FormatSection.BorderStyle.None
+                If bsRight = FormatSection.BorderStyle.SingleLine OrElse bsRight = FormatSection.BorderStyle.None Then
+                    Dim fLongAtStart As Boolean = bsTop = FormatSection.BorderStyle.SingleLine Or bsTop = FormatSection.BorderStyle.None
+                    Dim fLongAtEnd As Boolean = bsBottom = FormatSection.BorderStyle.SingleLine Or bsBottom = FormatSection.BorderStyle.None
                     DrawDoubleLine(g, rect, BoxSide.Left, fLongAtStart, fLongAtEnd, False)
                     If bsRight <> FormatSection.BorderStyle.None Then
                         DrawDoubleLine(g, rect, BoxSide.Right, fLongAtStart, fLongAtEnd, True)
@@ -554,10 +557,10 @@ Public Class AsPrinter
                 If Not IsInRange(fsPageNumbers(i), miPageIndex + 1) Then Continue For
 
                 Dim pt As PointF = New PointF(InchesToDocument(fsPageNumbers(i).Left), InchesToDocument(fsPageNumbers(i).Top))
-                ' The printed number is StartNumber + miPageIndex - 1. With StartNumber 5, page
-                ' index 3 prints 7. For the Roman styles, the digit string is converted by
+                ' The printed number is StartNumber + miPageIndex. With StartNumber 5, page
+                ' index 3 prints 8. For the Roman styles, the digit string is converted by
                 ' NumberToRoman and then lower-cased or upper-cased.
-                Dim sNumber As String = (fsPageNumbers(i).StartNumber + miPageIndex - 1).ToString
+                Dim sNumber As String = (fsPageNumbers(i).StartNumber + miPageIndex).ToString
                 If fsPageNumbers(i).Numbers = FormatSectionPageNumbering.NumberType.BabyRomans Then
                     sNumber = mRomans.NumberToRoman(sNumber).ToLower
                 ElseIf fsPageNumbers(i).Numbers = FormatSectionPageNumbering.NumberType.BigRomans Then
@@ -591,6 +594,7 @@ Public Class AsPrinter
                 End If
                 fnt = New Font(fsPageNumbers(i).FontName, fsPageNumbers(i).FontSize, FontStyle.Regular, GraphicsUnit.Point)
                 g.DrawString(sText, fnt, mPrintSet.BrushPageNumbers, pt)
+                fnt.Dispose()
             Next
         Catch ex As Exception
             gLogger.WriteException(ex, "AsPrinter", "DrawPageNumber")
@@ -669,6 +673,8 @@ Public Class AsPrinter
                     ' Text blocks always use a black brush, and DrawString wraps and clips the
                     ' text within the block's rectangle.
                     g.DrawString(sText, fnt, Brushes.Black, rect, sf)
+                    fnt.Dispose()
+                    sf.Dispose()
                 End With
             Next
         Catch ex As Exception
@@ -695,6 +701,7 @@ Public Class AsPrinter
                     pt.Width = 0
                     pt.Height = 0
                     g.DrawImageUnscaled(bm, pt)
+                    bm.Dispose()
                 Catch ex As Exception
                     gLogger.WriteException(ex, "AsPrinter", "DrawImages2")
                 End Try
