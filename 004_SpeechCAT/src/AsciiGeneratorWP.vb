@@ -56,7 +56,8 @@ Public Class AsciiGeneratorWP
         Dim iLine As Integer
         Dim iPage As Integer
         Dim iLineCount As Integer
-        Dim swOut As System.IO.StreamWriter
+        Dim swOut As System.IO.StreamWriter = Nothing
+        Dim fWpOpen As Boolean
         Dim iLastPage As Integer
         Dim iCount As Integer
         Dim sPageBreak As String
@@ -65,6 +66,7 @@ Public Class AsciiGeneratorWP
             mWp.Display(0)
 
             mWp.FileOpen(sFileSrc)
+            fWpOpen = True
             mWp.SetSelEx(0, 0)
 
             ' Each pass selects one line down and reads the cursor's line number. When that number
@@ -103,6 +105,7 @@ Public Class AsciiGeneratorWP
             Loop
             RaiseStatus("Finished reading the present file.")
             mWp.Close(0)
+            fWpOpen = False
 
             ' False overwrites any existing destination file.
             swOut = New System.IO.StreamWriter(sFileDest, False)
@@ -145,8 +148,21 @@ Public Class AsciiGeneratorWP
             Next
             swOut.Close()
             RaiseStatus("Finished generating the ASCII file.")
+            Return True
         Catch exExcp As Exception
             gLogger.WriteException(exExcp, "AsciiGeneratorWP", "Generate")
+        Finally
+            Try
+                If fWpOpen Then mWp.Close(0)
+                mWp = Nothing
+            Catch exClose As Exception
+                gLogger.WriteException(exClose, "AsciiGeneratorWP", "Generate")
+            End Try
+            Try
+                If swOut IsNot Nothing Then swOut.Close()
+            Catch exClose As Exception
+                gLogger.WriteException(exClose, "AsciiGeneratorWP", "Generate")
+            End Try
         End Try
     End Function
 
@@ -187,7 +203,7 @@ Public Class AsciiGeneratorWP
             ' A 12-character time is cut to hh:mm:ss. For example, "14:05:09" gives iHr 14 and
             ' becomes "02:05:09 PM", while hour 12 only gets " PM" appended.
             If timestampFormat = 0 Then
-                For lineNumber As Integer = 1 To mtxtWords.Lines.Count - 1
+                For lineNumber As Integer = 1 To mtxtWords.Lines.Count
                     sTime = us2.PositionToTimeOfDayString(mtxtWords.Lines(lineNumber).Start - 1)
                     If sTime.Length = 12 Then
                         sTime = sTime.Substring(0, 8)
@@ -216,7 +232,7 @@ Public Class AsciiGeneratorWP
                     msLineTimes(lineNumber) = sTime
                 Next
             ElseIf timestampFormat = 1 Then
-                For ii3 As Integer = 1 To mtxtWords.Lines.Count - 1
+                For ii3 As Integer = 1 To mtxtWords.Lines.Count
                     sTime = us2.PositionToTimeOfDayString(mtxtWords.Lines(ii3).Start - 1)
                     ' Keeps the first 8 characters unchanged, which is the 24-hour hh:mm:ss part.
                     sTime = sTime.Substring(0, 8)
@@ -226,7 +242,7 @@ Public Class AsciiGeneratorWP
                 Dim elapsedStart As System.TimeSpan = TimeSpan.Zero
                 Dim elapsedTime As System.TimeSpan = TimeSpan.Zero
                 Dim totalTime As System.TimeSpan = TimeSpan.Zero
-                For ii4 As Integer = 1 To mtxtWords.Lines.Count - 1
+                For ii4 As Integer = 1 To mtxtWords.Lines.Count
                     ' The string is split at colons into at most four parts, and any fourth part
                     ' is ignored.
                     Dim parts() As String = Split(us2.PositionToTimeOfDayString(mtxtWords.Lines(ii4).Start - 1), ":", 4, CompareMethod.Text)
