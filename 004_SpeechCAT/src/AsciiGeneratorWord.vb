@@ -120,9 +120,10 @@ Partial Public Class AsciiGeneratorWord
                                        ByVal fRightOrLeft As Boolean, ByVal exportSRT As Boolean, ByVal timestampFormat As Integer, ByVal exportSCC As Boolean, _
                                        ByVal PageNumAlignRight As Boolean, ByVal IsAmericanSRT As Boolean, _
                                        ByVal TimestampIncludesMilliseconds As Boolean) As Boolean
+        Dim oWordApp As Object = Nothing
+        Dim oSrcDoc As Object = Nothing
         Try
 
-            Dim oWordApp As Object
             Dim iAllPages As Integer
 
             mfLineNumbers = fLineNumbers
@@ -134,7 +135,10 @@ Partial Public Class AsciiGeneratorWord
             ' Late binding creates a Word document object, then its Application opens the source
             ' file. The Selection used below belongs to that Word instance.
             oWordApp = CreateObject("Word.Document")
-            oWordApp.Application.Documents.Open(sFileSrc)
+            Dim iOpenDocuments As Integer = oWordApp.Application.Documents.Count
+            oSrcDoc = oWordApp.Application.Documents.Open(sFileSrc)
+            ' A source that was open in Word already, such as the present file being edited, stays open.
+            If oWordApp.Application.Documents.Count = iOpenDocuments Then oSrcDoc = Nothing
             oWordApp.Application.Visible = False
 
             ' The calls must run in this order. SetLineStarts fills the line arrays and
@@ -152,12 +156,23 @@ Partial Public Class AsciiGeneratorWord
              fNoLineOrPageNumbers, fRightOrLeft, fTimeStamps)
 
 
-            ' Reached only if nothing above throws. On an exception the handler logs it and this
-            ' Close is skipped.
-            oWordApp.Close()
+            ' Reached only if nothing above throws. On an exception the handler logs it and
+            ' False is returned.
+            Return True
 
         Catch exc As Exception
             gLogger.WriteException(exc, "AsciiGeneratorWord", "Generate")
+        Finally
+            Try
+                If oWordApp IsNot Nothing Then
+                    Dim oApp As Object = oWordApp.Application
+                    If oSrcDoc IsNot Nothing Then oSrcDoc.Close()
+                    oWordApp.Close()
+                    If oApp.Documents.Count = 0 Then oApp.Quit()
+                End If
+            Catch excClose As Exception
+                gLogger.WriteException(excClose, "AsciiGeneratorWord", "Generate")
+            End Try
         End Try
 
     End Function
@@ -281,6 +296,7 @@ Partial Public Class AsciiGeneratorWord
 
         Catch exc As Exception
             gLogger.WriteException(exc, "AsciiGeneratorWord", "SetLineStarts")
+            Throw
         End Try
 
     End Sub
@@ -301,8 +317,8 @@ Partial Public Class AsciiGeneratorWord
                            ByVal fUseTimestamps As Boolean)
 
         ' The writer is created outside the Try, so a failure to open the destination goes up to
-        ' Generate's handler. Once it is open, Close below runs even when the loop throws, because
-        ' the Catch absorbs the error.
+        ' Generate's handler. Once it is open, a failure in the loop closes and deletes the partial
+        ' file before the error goes up to Generate.
         Dim swFileDest As New IO.StreamWriter(sFileDest)
         Dim sLine As String 'Line text
         Dim sFlushLeft As String 'Flushleft line text
@@ -572,10 +588,12 @@ Partial Public Class AsciiGeneratorWord
 
         Catch excp As Exception
             gLogger.WriteException(excp, "AsciiGeneratorWord", "WriteLines")
+            swFileDest.Close()
+            IO.File.Delete(sFileDest)
+            Throw
         End Try
 
-        ' Close flushes the writer. The status is raised even when writing stopped early on an
-        ' exception.
+        ' Close flushes the writer. The status is raised only when every line was written.
         swFileDest.Close()
         RaiseStatus("Finished writing ASCII text file.")
 
@@ -614,7 +632,7 @@ Partial Public Class AsciiGeneratorWord
                    (lAscii > 151 AndAlso lAscii <> 233 AndAlso lAscii <> 232 AndAlso lAscii <> 224 AndAlso lAscii <> 188 AndAlso lAscii <> 189 AndAlso lAscii <> 190 AndAlso lAscii <> 241 AndAlso lAscii <> 209 AndAlso lAscii <> 160 AndAlso lAscii <> 201) Then
                     ' Away from the end, Left plus the one-based Mid starting at i + 2 drops just
                     ' the character at i. Otherwise the text is cut at i.
-                    If i < sText.Length() - 2 Then
+                    If i < sText.Length() - 1 Then
                         sText = Left(sText, i) & Mid(sText, i + 2)
                     Else
                         sText = Left(sText, i)
