@@ -225,7 +225,7 @@ Public Class AutomationSenderVideo
 
     Sub PreviewStop()
         ' set command
-        Send(":PreviewStart;")
+        Send(":PreviewStop;")
 
     End Sub
 
