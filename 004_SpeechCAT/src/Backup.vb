@@ -263,8 +263,10 @@ Public Class Backup
     End Sub
     Private Sub AfterZip(ByVal fError As Boolean)
         Try
-            ' On failure mfZipping is left as it is and the method returns before the burn logic.
+            ' On failure mfZipping is cleared, the cursor restored, and the method returns before the burn logic.
             If fError Then
+                mfZipping = False
+                Me.Cursor = Cursors.Default
                 'Change the Cancel button back to Close, allow him to retry if he likes.
                 ResetButtons()
                 mStatus.ErrorMsg("There was a problem zipping the system.")
@@ -614,9 +616,8 @@ Public Class Backup
                 Call UtilitiesWithDependencies.GetMediaSize(mlTotalSize, mlAvailableSize, mlSelectedSize, mBurner, mStatus, txtDestination.Text, (mlSelectedSize <> 0), cboCDDVD, False, False)
                 Me.Cursor = Cursors.Default
 
-            ' Only these two toggles discard the estimate and the cached archive. Video and Mirror
-            ' fall to Case Else and leave both unchanged.
-            Case "Include Audio", "Include Voice Data"
+            ' These toggles discard the estimate and the cached archive.
+            Case "Include Audio", "Include Voice Data", "Include Video", "Include Mirror"
                 'Get rid of any selected size.  This is only an estimate
                 mlSelectedSize = 0
                 If Not msZipFile Is Nothing AndAlso IO.File.Exists(msZipFile) Then
