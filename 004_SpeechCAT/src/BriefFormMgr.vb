@@ -39,6 +39,7 @@ Public Class BriefFormMgr
             ' open; clearing it afterwards detaches the handler.
             mfrmBriefFormAdd = New BriefFormAdd
             mfrmBriefFormAdd.ShowDialog(Me)
+            mfrmBriefFormAdd.Dispose()
             mfrmBriefFormAdd = Nothing
         Catch exErr As Exception
             gLogger.WriteException(exErr, "BriefFormMgr", "btnAddBriefForm_Click")
@@ -124,6 +125,7 @@ Public Class BriefFormMgr
                 ' The form is stored back under the key read before editing, even if the dialog
                 ' closed without OK or its short form text was changed.
                 mBriefForms(sShortForm) = frmEdit.BriefForm
+                frmEdit.Dispose()
                 frmEdit = Nothing
             End If
         Catch exErr As Exception
@@ -202,6 +204,7 @@ Public Class BriefFormMgr
                                             "Please enter the word to search for.", _
                                             "Find")
             mfrmPromptFind.ShowDialog(Me)
+            mfrmPromptFind.Dispose()
         Catch exErr As Exception
             gLogger.WriteException(exErr, "BriefFormMgr", "btnFind_Click")
         End Try
