@@ -350,7 +350,7 @@ Public Class BriefForms
 		Dim sLower As String = sText.ToLower
 
 		' First search for a brief form in the last row found, as it is likely another one will be found there.
-		If mBriefForm(miLastRow).Find(sLower) Then Return True
+		If miLastRow <= mBriefForm.GetUpperBound(0) AndAlso mBriefForm(miLastRow).Find(sLower) Then Return True
 
 		' If one is found in the last row, we have exited. If not, lets look in all rows, starting from zero
 		For iCount = 0 To mBriefForm.GetUpperBound(0)
