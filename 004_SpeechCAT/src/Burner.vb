@@ -149,6 +149,7 @@ Public MustInherit Class Burner
          ' The file is counted only after the pair is stored, so a failure above leaves FileCount
          ' unchanged; the exception is logged and not rethrown.
          miFileCount += 1
+         Return True
       Catch ex As Exception
          Main.gLogger.WriteException(ex, "Burner", "Add")
       End Try
