@@ -43,7 +43,8 @@ Public Class BurnerXPBurn
                     .Arguments = "/C subst Z: """ & Utils.RemoveLastSlash(gProduct.PathTemp) & """"
                     .WindowStyle = ProcessWindowStyle.Hidden
                 End With
-                System.Diagnostics.Process.Start(subst_Z)
+                Using pSubst As System.Diagnostics.Process = System.Diagnostics.Process.Start(subst_Z)
+                End Using
             End If
 
         Catch ex As Exception
@@ -90,7 +91,7 @@ Public Class BurnerXPBurn
         End Try
     End Function
     Public Overrides Sub Cancel()
-        If mBurner.IsBurning Then
+        If Not (mBurner Is Nothing) AndAlso mBurner.IsBurning Then
             mBurner.Cancel = True
         End If
     End Sub
