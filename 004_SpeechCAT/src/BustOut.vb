@@ -591,7 +591,11 @@ Public Class BustOut
                     SafeCopyFile((mJobSrc.TagFile), (mJobDest.TagFile), False)
                 Else
                     gLogger.Write("Busting Out Notes File: " & mJobSrc.TagFile)
-                    BustOutTagFile((mJobDest.TagFile), (mJobSrc.TagFile), dBustOutSecondsStart, dBustOutSecondsEnd, iCharacterStart)
+                    If Not BustOutTagFile((mJobDest.TagFile), (mJobSrc.TagFile), dBustOutSecondsStart, dBustOutSecondsEnd, iCharacterStart) Then
+                        Cursor = Cursors.Default
+                        SafeDelete(mJobDest.File)
+                        Exit Sub
+                    End If
                 End If
             End If
 
@@ -614,8 +618,8 @@ Public Class BustOut
     ''' character 200. Returns False on a line that does not parse or on an error.
     ''' </summary>
     Private Function BustOutTagFile(ByVal sTagFileDest As String, ByVal sTagFileSrc As String, ByVal dBustOutSecondsStart As Double, ByVal dBustOutSecondsEnd As Double, ByVal iCharacterStart As Integer) As Boolean
-        Dim sr As StreamReader
-        Dim sw As StreamWriter
+        Dim sr As StreamReader = Nothing
+        Dim sw As StreamWriter = Nothing
         Dim iCharacterLocation As Integer
 
         Try
@@ -656,6 +660,8 @@ Public Class BustOut
             sw.Close()
             Return True
         Catch ex As Exception
+            If Not sr Is Nothing Then sr.Close()
+            If Not sw Is Nothing Then sw.Close()
             gLogger.WriteException(ex, "BustOut", "BustOutTagFile")
             mStatus.WarningMsg("There was a problem busting out the notes.")
             Return False
