@@ -136,6 +136,8 @@ Public Class CaptionCurrentPosition
             Next
         Catch exc As Exception
             gLogger.WriteException(exc, "CaptionGraphicalPosition", "DrawCaption")
+        Finally
+            If font IsNot Nothing Then font.Dispose()
         End Try
     End Sub
 
@@ -174,6 +176,10 @@ Public Class CaptionCurrentPosition
             Next
         Catch exc As Exception
             gLogger.WriteException(exc, "CaptionGraphicalPosition", "DrawRows")
+        Finally
+            If pen IsNot Nothing Then pen.Dispose()
+            If font IsNot Nothing Then font.Dispose()
+            If brush IsNot Nothing Then brush.Dispose()
         End Try
     End Sub
 
@@ -182,6 +188,7 @@ Public Class CaptionCurrentPosition
         Try
             ' Assigning 32 raises TextChanged again; that pass sees 32 and only repaints.
             If Utils.SafeCInt(txtCharactersPerLine.Text, False) > 32 Then txtCharactersPerLine.Text = 32
+            If Utils.SafeCInt(txtCharactersPerLine.Text, False) < 0 Then txtCharactersPerLine.Text = 0
             pnlDraw.Invalidate()
             SetUpdateMe(True)
         Catch exc As Exception
