@@ -148,6 +148,8 @@ Public Class CaptionGraphicalPosition
 
         Catch ex As Exception
             gLogger.WriteException(ex, "CaptionGraphicalPosition", "DrawCaption")
+        Finally
+            If oFont IsNot Nothing Then oFont.Dispose()
         End Try
     End Sub
 
@@ -183,6 +185,9 @@ Public Class CaptionGraphicalPosition
 
         Catch ex As Exception
             gLogger.WriteException(ex, "CaptionGraphicalPosition", "DrawRows")
+        Finally
+            If oFont IsNot Nothing Then oFont.Dispose()
+            If oPen IsNot Nothing Then oPen.Dispose()
         End Try
     End Sub
 
@@ -194,6 +199,7 @@ Public Class CaptionGraphicalPosition
                 ' it stops.
                 txtCharactersPerLine.Text = 32
             End If
+            If Utils.SafeCInt(txtCharactersPerLine.Text, False) < 0 Then txtCharactersPerLine.Text = 0
             Me.Invalidate()
         Catch ex As Exception
             gLogger.WriteException(ex, "CaptionGraphicalPosition", "txtCharactersPerLine_TextChanged")
