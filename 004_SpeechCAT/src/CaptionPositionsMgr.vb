@@ -222,7 +222,7 @@ Partial Public Class CaptionPositionsMgr
 
     ''' <summary>
     ''' Saves the list in its displayed order. The designer gives this button DialogResult OK, so
-    ''' the dialog closes with OK after this handler runs.
+    ''' the dialog closes with OK after this handler runs, unless the save fails.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
@@ -242,6 +242,8 @@ Partial Public Class CaptionPositionsMgr
 
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "CaptionPositionsManager", "btnOK_Click")
+            Me.DialogResult = DialogResult.None
+            mStatus.WarningMsg("Could not save the Caption Positions.")
         End Try
 
     End Sub
