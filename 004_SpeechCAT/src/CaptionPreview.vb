@@ -100,7 +100,7 @@ Public Class CaptionPreview
         ' Double buffering with user paint avoids flicker on the frequent Invalidate calls, and
         ' ResizeRedraw repaints the whole control on every resize.
         Me.SetStyle(Windows.Forms.ControlStyles.DoubleBuffer, True)
-        Me.SetStyle(Windows.Forms.ControlStyles.AllPaintingInWmPaint, False)
+        Me.SetStyle(Windows.Forms.ControlStyles.AllPaintingInWmPaint, True)
         Me.SetStyle(Windows.Forms.ControlStyles.ResizeRedraw, True)
         Me.SetStyle(Windows.Forms.ControlStyles.UserPaint, True)
 
@@ -234,16 +234,16 @@ Public Class CaptionPreview
                 'If there is already a line, add fitting text to it
 
                 msg = "Before Add"
-                'First character in caption window should be music note if music mode is active
-                If mfMusicMode AndAlso msLine(miLastLine).Length = 0 Then
-                    sPartOfLine = "♩ " & sPartOfLine
-                End If
                 'If current line is full, then go to next line first
                 If Not mfIsEncoder AndAlso msLine(miLastLine).Length >= (miCharactersPerLine - miMusicModeOffset) AndAlso miLastLine + 1 < miLineCount Then
                     ' Advancing happens only while a visible row remains below. On the last row
                     ' the text is appended anyway, and the reflow below wraps the overflow into a
                     ' spare slot that AddText then scrolls up.
                     miLastLine += 1
+                End If
+                'First character in caption window should be music note if music mode is active
+                If mfMusicMode AndAlso msLine(miLastLine).Length = 0 Then
+                    sPartOfLine = "♩ " & sPartOfLine
                 End If
                 'Add the new text to the caption line, and set music mode for this line
                 msLine(miLastLine) = msLine(miLastLine) & sPartOfLine
@@ -330,7 +330,7 @@ Public Class CaptionPreview
             Dim iIndex As Integer
             For iIndex = iLine To msLine.GetUpperBound(0)
                 If msLine(iIndex).Length <= (miCharactersPerLine - miMusicModeOffset) Then
-                    Exit For
+                    Continue For
                 End If
 
                 Dim sCharacter As String
@@ -460,6 +460,7 @@ Public Class CaptionPreview
             RectText.Height = FontSize.Height
             g.FillRectangle(Brushes.Black, RectText)
             g.DrawString(sText, fCaptionFont, oCaptionBrush, RectText.X, dY)
+            fCaptionFont.Dispose()
 
         Catch ex As Exception
             gLogger.WriteException(ex, "CaptionPreviewWindow", "DrawCaption")
