@@ -79,7 +79,7 @@ Public Class CaptionStatusWindow
     Public Sub SetInternetConnection(sReceiversIP As String, sReceiversPort As String)
         Try
             lblConnectionType.ForeColor = System.Drawing.Color.Black
-            lblConnectionType.Text = "Internet, Receiver's IP: " & sReceiversIP & ", Receiver's Port: " & sReceiversPort & ")"
+            lblConnectionType.Text = "Internet, Receiver's IP: " & sReceiversIP & ", Receiver's Port: " & sReceiversPort
             lblPhoneNumber.Text = "N / A"
         Catch ex As Exception
             gLogger.WriteException(ex, "CaptionStatusWindow", "SetInternetConnection")
