@@ -250,6 +250,7 @@ Public Class CaptioningBuffer
                     Loop While TextUtils.IsWhiteSpace(sChar) = False
 
                     ' read white space
+                    fInWhiteSpace = False
                     Do
                         sChar = Mid(sBuffer, iStartNewText + 1, 1)
                         If sChar.Length = 0 Then
