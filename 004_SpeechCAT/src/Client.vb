@@ -45,11 +45,11 @@ Public Class Client
     Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
         Try
             If TypeOf obj Is Client Then
-                CompareTo = msShortName.CompareTo(CType(obj, Client).ShortName)
+                CompareTo = String.Compare(msShortName, CType(obj, Client).ShortName)
             ElseIf TypeOf obj Is String Then
                 Dim s As String = CType(obj, String)
                 If gClients.MatchComplete Then
-                    CompareTo = msShortName.CompareTo(s)
+                    CompareTo = String.Compare(msShortName, s)
                 Else
                     ' Prefix match: "Smi" against "Smith" compares "Smi" with "Smi" and returns 0.
                     ' If the short name is shorter than s, Left returns it whole, so "Al" against
@@ -61,6 +61,7 @@ Public Class Client
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "SpeakerInformation", "CompareTo")
+            Throw
         End Try
     End Function
 
