@@ -86,10 +86,9 @@ Public Class ClientMediaCreator
             mJob = New Job(sFile)
             ' Check if job is presented.
             If Not (mJob.Presented) Then
-                ' An unpresented job has no transcript to package. The form closes from the
-                ' constructor and exits before mStyle, mStatus, mBurner and mfLoaded are set.
+                ' An unpresented job has no transcript to package. The constructor exits before
+                ' mStyle, mStatus, mBurner and mfLoaded are set, and Load then closes the form.
                 MsgBox("Present this job before creating Client Media.", MsgBoxStyle.Information)
-                Me.Close()
                 Exit Sub
             End If
 
@@ -135,9 +134,13 @@ Public Class ClientMediaCreator
             ' Sets up the CD/DVD choice from whether the burner reports DVD support.
             Utils.PrepareComboCDDVD(mBurner.SupportsDVD(), msCDDVD, cboCDDVD, lblCDDVD)
 
+            ' From here on, SetSelectedSize will run when asked.
+            mfLoaded = True
+
         Catch oEx As Exception
-            ' Errors here are only logged. The form still opens and mfLoaded is still set below.
+            ' Errors here are logged and leave mfLoaded False, so Load closes the form.
             gLogger.WriteException(oEx, "ClientMediaCreator", "New")
+            MsgBox("There was a problem loading Create Client Media.", MsgBoxStyle.Exclamation)
         End Try
 
         ' The wait window is closed after the Try, so it also closes when loading failed partway.
@@ -145,8 +148,6 @@ Public Class ClientMediaCreator
             mMessage.Close()
         End If
 
-        ' From here on, SetSelectedSize will run when asked.
-        mfLoaded = True
     End Sub
 
     ''' <summary>
@@ -268,6 +269,10 @@ Public Class ClientMediaCreator
     ''' GetMediaSize then shows required against available space.
     ''' </summary>
     Private Sub ClientMediaCreator_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        If Not (mfLoaded) Then
+            Me.Close()
+            Exit Sub
+        End If
         Try
             ' Load the title (using job title by default).
             txtTitle.Text = mJob.Title
@@ -386,10 +391,9 @@ Public Class ClientMediaCreator
                 mStatus.ErrorMsg("There was a problem with that burn.")
                 MsgBox("There was a problem with that burn.", MsgBoxStyle.Exclamation, "Problem With Burn")
             Else
-                ' Reached when fError is False but mBurner.IsError or mfError is True. It still
-                ' reports success.
-                mStatus.AttentionMsg("Burn Complete.")
-                MsgBox("The burn was successful.", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, "Burn Successful")
+                ' Reached when fError is False but mBurner.IsError or mfError is True.
+                mStatus.ErrorMsg("There was a problem with that burn.")
+                MsgBox("There was a problem with that burn.", MsgBoxStyle.Exclamation, "Problem With Burn")
             End If
 
         Catch ex As Exception
@@ -692,6 +696,7 @@ Public Class ClientMediaCreator
 
             ' Cleared before each run so a failure from a previous attempt does not carry over.
             mfError = False
+            mfCancel = False
             If (GenerateTextPdf()) Then
                 If (CopyEverything()) Then
 
@@ -871,16 +876,17 @@ Public Class ClientMediaCreator
             mBurner.SelectDrive(txtDestination.Text)
             ' True when the combo reads exactly "CD"; any other choice is passed as False.
             mBurner.SetCDDVD(cboCDDVD.Text = "CD")
-            ' mfError takes the value Burn returns, and CreateMedia and mBurner_BurnComplete read
+            ' mfError is set when Burn returns False, and CreateMedia and mBurner_BurnComplete read
             ' it afterwards.
-            mfError = mBurner.Burn()
-            If Not mfError Then
+            mfError = Not mBurner.Burn()
+            If mfError Then
                 mStatus.WarningMsg("There was a problem with that burn.")
             End If
 
 
         Catch ex As Exception
             gLogger.WriteException(ex, "ClientMediaCreator", "Burn")
+            mfError = True
             mStatus.ErrorMsg("There was a problem burning the media.")
         End Try
     End Sub
