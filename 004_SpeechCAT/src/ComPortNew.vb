@@ -94,6 +94,18 @@ Public Class ComPortNew
                     Me.mSerialPort.StopBits = System.IO.Ports.StopBits.Two
             End Select
 
+            ' A value other than 0, 1, 2 or 3 leaves the handshake as it was set before.
+            Select Case iHandshaking
+                Case 0
+                    Me.mSerialPort.Handshake = System.IO.Ports.Handshake.None
+                Case 1
+                    Me.mSerialPort.Handshake = System.IO.Ports.Handshake.XOnXOff
+                Case 2
+                    Me.mSerialPort.Handshake = System.IO.Ports.Handshake.RequestToSend
+                Case 3
+                    Me.mSerialPort.Handshake = System.IO.Ports.Handshake.RequestToSendXOnXOff
+            End Select
+
             Me.mSerialPort.Open()
 
             Return Me.mSerialPort.IsOpen
