@@ -26,6 +26,9 @@ Public Class ComPortOld
     ''' </summary>
     Public Function Open(ByVal iCommPort As Integer, ByVal iLineSpeed As Integer, ByVal sParity As String, ByVal iDataBit As Integer, ByVal iStopBit As Integer, ByVal iHandshaking As Integer, Optional ByRef Comm As AxMSCommLib.AxMSComm = Nothing) As Boolean
         Try
+            If Not mfrmTemp Is Nothing Then
+                Close()
+            End If
             If Comm Is Nothing Then
                 mfrmTemp = New TempComm
                 mComm = mfrmTemp.Comm
