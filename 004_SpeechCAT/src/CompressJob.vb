@@ -106,10 +106,15 @@ Public Class CompressJob
         lProcessInfo.WindowStyle = ProcessWindowStyle.Hidden
         lCmd = New System.Diagnostics.Process
         lCmd.StartInfo = lProcessInfo
-        lCmd.Start()
-        ' Blocks the worker thread until the encoder exits, so tracks are encoded one at a time,
-        ' in order.
-        lCmd.WaitForExit()
+        Try
+            lCmd.Start()
+            ' Blocks the worker thread until the encoder exits, so tracks are encoded one at a time,
+            ' in order.
+            lCmd.WaitForExit()
+            Return lCmd.ExitCode = 0 AndAlso IO.File.Exists(lsOutFile)
+        Finally
+            lCmd.Dispose()
+        End Try
     End Function
 
     Private Sub bw_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
@@ -128,7 +133,9 @@ Public Class CompressJob
             End If
 
             ' Create the mp3
-            CreateMP3(i)
+            If Not CreateMP3(i) Then
+                Throw New Exception("The wave file could not be compressed: " & IO.Path.GetFileName(msInputFile(i)))
+            End If
         Next i
 
         ' It took 100%
@@ -170,6 +177,7 @@ Public Class CompressJob
 
     Private Sub bw_ProgressChanged(sender As System.Object, e As System.ComponentModel.ProgressChangedEventArgs)
         Status.Panels("Progress").ProgressBarInfo.Value = e.ProgressPercentage
+        If e.UserState Is Nothing Then Return
         Status.Panels("File").Text = IO.Path.GetFileName(msOutputFile(CInt(e.UserState)))
         Status.Panels("Msg").Text = msDescription(CInt(e.UserState))
     End Sub
