@@ -109,6 +109,7 @@ Public Class CtrlKCorrectionBuilder
         End With
       End While
       r.Close()
+      If mWords Is Nothing Then ReDim mWords(-1)
       ' Every word gets trailing spacing. When a word is a lone punctuation mark, the previous
       ' word's trailing space is removed. For example, "end" and "." become "end" and ".  ", which
       ' join into "end.  ".
@@ -135,11 +136,12 @@ Public Class CtrlKCorrectionBuilder
 
       ' The text file is the plain concatenation of every entry, the synthetic breaks included, so
       ' its character positions match the text fed to the stream.
-      Dim w As New StreamWriter(msFileRTF, False, System.Text.ENCODING.Default)
-      For i = 0 To mWords.GetUpperBound(0)
-        w.Write(mWords(i).sText)
-      Next i
-      w.Close()
+      Using w As New StreamWriter(msFileRTF, False, System.Text.ENCODING.Default)
+        For i = 0 To mWords.GetUpperBound(0)
+          w.Write(mWords(i).sText)
+        Next i
+        w.Close()
+      End Using
 
       'Save Pad - no RTF file, the .cack file does not exist, could be new job from worklist
       If Not mWords Is Nothing Then GenerateStreamData() ' This function requires that mWords exist
