@@ -293,11 +293,11 @@ Public NotInheritable Class CustomRulesFolders
     ''' <summary>
     ''' Appends a phrase together with the name of its source folder. PhraseFolderArray grows in
     ''' step with phraseArray, so index i in both arrays describes the same rule. The method returns
-    ''' early when Array.BinarySearch finds a match already in the array.
+    ''' early when a match is already in the array.
     ''' </summary>
     Private Sub Add(ByVal Phrase As Phrase, ByRef phraseArray() As Phrase, ByVal originalFile As String)
         Try
-            If phraseArray IsNot Nothing AndAlso Array.BinarySearch(Of Phrase)(phraseArray, Phrase) >= 0 Then Exit Sub
+            If phraseArray IsNot Nothing AndAlso Array.Exists(phraseArray, Function(p) p.CompareTo(Phrase) = 0) Then Exit Sub
 
             If phraseArray Is Nothing Then
                 ' On the first add, both arrays are created with one slot. A folder list left over
@@ -322,7 +322,7 @@ Public NotInheritable Class CustomRulesFolders
     ''' </summary>
     Private Sub Add(ByVal Translation As Translation, ByRef mTranslations() As Translation, ByVal OriginalFolder As String)
         Try
-            If mTranslations IsNot Nothing AndAlso Array.BinarySearch(Of Translation)(mTranslations, Translation) >= 0 Then Exit Sub
+            If mTranslations IsNot Nothing AndAlso Array.Exists(mTranslations, Function(t) t.CompareTo(Translation) = 0) Then Exit Sub
 
             If mTranslations Is Nothing Then
                 ReDim mTranslations(0)
