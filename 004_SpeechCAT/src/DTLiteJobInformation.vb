@@ -45,9 +45,9 @@ Public Class DTLiteJobInformation
         mStatus = New StatusWrapper(Status)
         If sFile Is Nothing = False Then
             mJob = New Job(sFile)
+            txtTitle.Text = mJob.Title
+            txtNote.Text = mJob.Note
         End If
-        txtTitle.Text = mJob.Title
-        txtNote.Text = mJob.Note
         ' The designer hides Record; it appears only when the caller passes fAllowOpen.
         btnRecord.Visible = fAllowOpen
         ' This must run before any Apply, because Apply copies msNoneCaseFile into the job.
