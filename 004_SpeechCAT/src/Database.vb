@@ -70,6 +70,8 @@ Public MustInherit Class Database
 
         Catch ex As Exception
             gLogger.WriteException(ex, "Database", "Load")
+        Finally
+            If lsr IsNot Nothing Then lsr.Close()
         End Try
     End Sub
 
@@ -100,6 +102,8 @@ Public MustInherit Class Database
 
         Catch ex As Exception
             gLogger.WriteException(ex, "Database", "Append")
+        Finally
+            If lsr IsNot Nothing Then lsr.Close()
         End Try
     End Sub
 
