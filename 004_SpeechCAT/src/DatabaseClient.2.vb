@@ -61,9 +61,9 @@ Public Class DatabaseClient
 			If (Selected) Then
 				mClients(miIndex) = Value
 
-				' Re-sorts after the replacement; miIndex is not updated and can then refer to
-				' another client.
+				' Re-sorts after the replacement; miIndex then follows the replaced client.
 				Array.Sort(mClients)
+				miIndex = Array.IndexOf(mClients, Value)
 
 			End If
 
@@ -352,9 +352,10 @@ Public Class DatabaseClient
 
 		Try
 
-			' With no clients, the method returns before opening the file, so the existing file is
-			' left unchanged.
+			' With no clients, the file is emptied and the method returns.
 			If (mClients Is Nothing) Then
+				srWriter = New StreamWriter(sFile, False)
+				srWriter.Close()
 				Exit Try
 			End If
 
