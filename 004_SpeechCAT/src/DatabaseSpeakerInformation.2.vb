@@ -45,9 +45,10 @@ Public Class DatabaseSpeakerInformation
 
       If Selected Then
         mSpeakers(miIndex) = Value
-        ' Re-sorting after the assignment means miIndex may no longer point at the speaker just
-        ' stored.
+        ' Re-sorting after the assignment may move the speaker just stored, so miIndex is located
+        ' again.
         Array.Sort(mSpeakers)
+        miIndex = Array.IndexOf(mSpeakers, Value)
       End If
 
       '! UnitTestEnd
@@ -287,6 +288,8 @@ Public Class DatabaseSpeakerInformation
       swOutput.Close()
     Catch ex As System.Exception
       gLogger.WriteException(ex, "DatabaseSpeakerInformation", "WriteData")
+    Finally
+      If Not swOutput Is Nothing Then swOutput.Close()
     End Try
   End Sub
 
