@@ -62,10 +62,11 @@ Public Class DatabaseSpeakerInformation
         Set(ByVal Value As SpeakerInformation)
             ' Replacing the selected entry re-sorts the whole array, which keeps LocalFind's
             ' binary search working if the short name changed. After the sort the replaced speaker
-            ' may sit at a different position than miIndex.
+            ' may sit at a different position, so miIndex is moved to follow it.
             If Selected = True Then
                 mSpeakers(miIndex) = Value
                 Array.Sort(mSpeakers)
+                miIndex = Array.FindIndex(mSpeakers, Function(s) s Is Value)
             End If
         End Set
     End Property
@@ -143,8 +144,10 @@ Public Class DatabaseSpeakerInformation
                 ' miIndexRangeFirst. Choosing the second entry (1) with miIndexRangeFirst 5
                 ' selects index 6.
                 miIndex = miIndexRangeFirst + dlg.SpeakerIndex
+                dlg.Dispose()
                 Return True
             End If
+            dlg.Dispose()
             dlg = Nothing
         Catch ex As Exception
             gLogger.WriteException(ex, "DatabaseSpeakerInformation", _
@@ -165,10 +168,10 @@ Public Class DatabaseSpeakerInformation
         Try
             ' Puts the incoming speaker first and the existing one second, then opens the dialog
             ' with no owner window, a number of -1 and True as its last argument.
-            Dim rgSpeaker(2) As SpeakerInformation
+            Dim rgSpeaker(1) As SpeakerInformation
             rgSpeaker(0) = newSpeaker
             rgSpeaker(1) = originalSpeaker
-            Dim dlg As New PromptDuplicateSpeakers(rgSpeaker, newSpeaker.ShortName, -1, True)
+            Using dlg As New PromptDuplicateSpeakers(rgSpeaker, newSpeaker.ShortName, -1, True)
             ' Only the dialog result is reported and the speaker list is not changed here, so the
             ' caller decides what to do when True comes back.
             If dlg.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
@@ -176,6 +179,7 @@ Public Class DatabaseSpeakerInformation
             Else
                 Return True
             End If
+            End Using
         Catch ex As Exception
             gLogger.WriteException(ex, "DatabaseSpeakerInformation", "ChooseFromDuplicatesNoParent")
             Return False
@@ -485,6 +489,7 @@ Public Class DatabaseSpeakerInformation
     ''' <param name="sFile">File to write to.</param>
     ''' <remarks></remarks>
     Public Overrides Sub WriteData(ByVal sFile As String)
+        Dim sw As StreamWriter = Nothing
         Try
             ' An empty list leaves the file empty, so Load doesn't take the backup Save has just
             ' made and bring the deleted speakers back.
@@ -495,7 +500,7 @@ Public Class DatabaseSpeakerInformation
 
             ' The file is opened with append set to False and is rewritten from the start. Fields
             ' are joined with "|" in the order ProcessLine reads them.
-            Dim sw As New StreamWriter(sFile, False)
+            sw = New StreamWriter(sFile, False)
             Dim sRecord As String
             Dim sp As SpeakerInformation
             For i As Integer = 0 To mSpeakers.GetUpperBound(0)
@@ -517,6 +522,8 @@ Public Class DatabaseSpeakerInformation
 
         Catch ex As Exception
             gLogger.WriteException(ex, "DatabaseSpeakerInformation", "WriteData")
+        Finally
+            If sw IsNot Nothing Then sw.Close()
         End Try
     End Sub
 
