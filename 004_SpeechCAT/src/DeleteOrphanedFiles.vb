@@ -69,13 +69,14 @@ Public Class DeleteOrphanedFiles
                 End If
             Next
 
-            ' An exception earlier in Load is only logged, so this binding is skipped and the grid
-            ' opens empty.
+            ' An exception earlier in Load is logged and reported in the status bar, so this binding
+            ' is skipped and the grid opens empty.
             grd.DataSource = mFiles
             grd.DataBind()
             SetNullable(grd)
         Catch ex As Exception
             gLogger.WriteException(ex, "DeleteOrphanedFiles", "Load")
+            mStatus.ErrorMsg("There was a problem searching for orphaned files.")
         End Try
 
     End Sub
