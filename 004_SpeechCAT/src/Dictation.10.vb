@@ -38,7 +38,7 @@ Partial Public Class Dictation
 		
 		
 		Try
-			Dim frm As New SpeechCAT.PromptTime
+			Using frm As New SpeechCAT.PromptTime
 			frm.Text = "Jump To SRE Time"
 			
 			' The dialog is prefilled with the last time jumped to, which is kept on the job, so
@@ -69,6 +69,7 @@ Partial Public Class Dictation
 				mJob.SRESeconds = System.Convert.ToInt32(frm.nudSeconds.Value)
 				
 			End If  
+			End Using
 		Catch excProblem As System.Exception
 			Main.gLogger.WriteException(excProblem, "Dictation", "JumpToSRETime")
 			mStatus.ErrorMsg("There was a Problem moving to that time.")
