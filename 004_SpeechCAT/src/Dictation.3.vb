@@ -224,7 +224,8 @@ Partial Class Dictation
     ''' the first field. The engine itself is opened later, in Dictation_Activated.
     ''' </summary>
     Public Overrides Function LoadJob() As Boolean
-        MyBase.LoadJob()
+        Try
+        If Not MyBase.LoadJob() Then Return False
 
         mCaptionPosition = CaptionPosition.Load(Me.mCase.File)
         If mCaptionPosition IsNot Nothing AndAlso mfrmCaptionCurrentPosition IsNot Nothing Then mfrmCaptionCurrentPosition.CaptionPosition = mCaptionPosition(miCurrentPosition)
@@ -235,7 +236,6 @@ Partial Class Dictation
         ' set this back to True so the user is not locked out.
         mfReadyForEditing = False
 
-        Try
             Return True
         Catch ex As Exception
             gLogger.WriteException(ex, "Dictation", "LoadJob")
@@ -451,6 +451,14 @@ Partial Class Dictation
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "Dictation", "Dictation_Activated")
+            Me.Cursor = Cursors.Default
+            mfReadyForEditing = True
+            mfLoadingSession = False
+            If Not mfReportedClosingError Then
+                mfReportedClosingError = True
+                MsgBox("There was a problem opening the engine.  Closing this application " & _
+                    "and re-opening may fix the problem.", MsgBoxStyle.Critical, "Problem Opening Engine")
+            End If
         End Try
     End Sub
 
@@ -641,6 +649,7 @@ Partial Class Dictation
 
                                 iAppliedCount += 1
                                 mStream.State(.CorrectionStart) = state_t.ST_GOTO_EDITING
+                                If mfCancel Then Exit For
 
                             Else
                                 gLogger.Write("Error: Correct Async retured " & iError.ToString & ".")
@@ -775,6 +784,7 @@ Partial Class Dictation
     ''' </summary>
     Private Sub SaveSpeechFilesCompleted() Handles mbwSpeechFiles.RunWorkerCompleted
         gLogger.Write("Save Speech Files Completed")
+        Me.Cursor = Cursors.Default
         mStatus.GoodMsg("Saved Speech Files.", "Msg")
         Status.Refresh()
     End Sub
