@@ -212,7 +212,7 @@ Partial Public Class Dictation
             For i As Integer = iSpot - 1 To 0 Step -1
                 sResult = CStr(sNumber(i)) & sResult
                 iDigitCount += 1
-                If iDigitCount = 3 AndAlso i <> 0 Then
+                If iDigitCount = 3 AndAlso i <> 0 AndAlso Char.IsDigit(sNumber(i - 1)) Then
                     iDigitCount = 0
                     sResult = "," & sResult
                 End If
@@ -757,6 +757,9 @@ Partial Public Class Dictation
                 If gfLogState Then gLogger.Write("SendTextToFeed using start: " & miTextLengthNewArrayStart.ToString & ", text length: " & mTranscript.TextLength.ToString)
                 Dim iStartSend As Integer = miTextLengthNewArrayStart
                 Dim iLengthSend As Integer = mTranscript.TextLength - miTextLengthNewArrayStart
+                If mfUseDictationCursor AndAlso mfInDrawWordArray AndAlso miStreamStart < miTextLengthNewArrayStart Then
+                    iStartSend = miStreamStart
+                End If
                 mTranscript.SelectText(iStartSend, iLengthSend)
                 ' If the control did not select exactly the requested range, the send is dropped
                 ' rather than sending partial or wrong text.
@@ -877,7 +880,7 @@ Partial Public Class Dictation
             Next
 
             ' The unfinished last line is sent without a line ending. The next call continues it.
-            If iSaveStart < iEnd Then
+            If iSaveStart <= iEnd Then
                 mTranscript.SelectText(iSaveStart, iEnd - iSaveStart + 1)
 
                 If mTranscript.SelectionLength > 0 Then
@@ -920,7 +923,7 @@ Partial Public Class Dictation
                     .Replace("[", "{[}") _
                     .Replace("]", "{]}") _
                     .Replace(vbCrLf, vbCr) _
-                    .Replace(Microsoft.VisualBasic.vbBack, "{BACKS}")
+                    .Replace(Microsoft.VisualBasic.vbBack, "{BS}")
 
                 ' Send the word out to passthrough
                 System.Windows.Forms.SendKeys.Send(sSendText)
