@@ -50,6 +50,7 @@ Partial Public Class Dictation
                                 ' leave the transcript unchanged.
                                 ReplaceSelection(frmChoices.ReplacementText, True, False, Nothing)
                             End If
+                            frmChoices.Dispose()
                             frmChoices = Nothing
                             ' Clears the stored utterance highlight so the next HighlightUtterance
                             ' call realigns it to the changed text.
@@ -743,10 +744,11 @@ Partial Public Class Dictation
 
             ' save the text, too--checked again 11-16-04
             gOptions.LastIgnoredText = sText
-            mTranscript.RestoreSelection(-1)
-            mTranscript.EndUpdate()
         Catch ex As Exception
             gLogger.WriteException(ex, "Dictation", "IgnoredPunct")
+        Finally
+            mTranscript.RestoreSelection(-1)
+            mTranscript.EndUpdate()
         End Try
     End Sub
 
