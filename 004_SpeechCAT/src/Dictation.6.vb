@@ -347,6 +347,7 @@ Partial Public Class Dictation
 
         sm = New StreamReader(sVocabFile)
         Me.Cursor = Cursors.WaitCursor
+        Try
 
         mStatus.GoodMsg("Adding words to vocabulary, please wait...", "Msg")
 
@@ -359,6 +360,7 @@ Partial Public Class Dictation
             ' Cleared before each request so that the completion of the previous word cannot end
             ' the wait for this one.
             mfAddWord = False
+            k = 0
             ' The whole line is passed as both arguments of AddWordAsync.
             mSpchGate.AddWordAsync(0, sLine, sLine)
 
@@ -379,6 +381,10 @@ Partial Public Class Dictation
           sm = Nothing
           Me.Cursor = Cursors.Default
         End With 'sm
+        Finally
+          If sm IsNot Nothing Then sm.Close()
+          Me.Cursor = Cursors.Default
+        End Try
 
       Catch ex As System.Exception
         Main.gLogger.WriteException(ex, "Dictation", "AddVocabularyTextFileToVocabulary")
