@@ -495,9 +495,8 @@ Partial Public Class Dictation
 							iStart = i
 						End If
 					Next
-					' The tail is sent only when iStart is at least two characters before
-					' iStartInside.
-					If iStart < iStartInside - 1 Then
+					' The tail is sent only when iStart is before iStartInside.
+					If iStart < iStartInside Then
 						mTranscript.SelectText(iStart, iStartInside - iStart)
 						If mTranscript.SelectionLength > 0 Then
 							If Not mfBlockPrimaryFeed Then
