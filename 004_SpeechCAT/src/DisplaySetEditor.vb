@@ -57,10 +57,9 @@ Public Class DisplaySetEditor
             End With
 
             With Me.udFontSize
-                ' A NumericUpDown throws when given a value outside its Minimum and Maximum. The
-                ' throw jumps to the Catch, which skips every later assignment, so those controls
-                ' keep their designer defaults.
-                .Value = mDisplaySet.FontSize
+                ' A NumericUpDown throws when given a value outside its Minimum and Maximum, so the
+                ' size is held within that range and the later assignments still run.
+                .Value = Math.Max(.Minimum, Math.Min(.Maximum, CDec(mDisplaySet.FontSize)))
             End With
 
             ' Matches the drop-down to the combo's width; cboLineSpacing_InitializeLayout then
