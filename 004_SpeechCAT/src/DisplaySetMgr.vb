@@ -146,9 +146,9 @@ Public Class DisplaySetMgr
 
             ' The editor's DialogResult is not checked, so the list below is gathered again
             ' whether the user saved or cancelled.
-            With New DisplaySetEditor(sFile)
-                .ShowDialog(Me)
-            End With
+            Using editor As New DisplaySetEditor(sFile)
+                editor.ShowDialog(Me)
+            End Using
 
             ' Reloads the list so that a title changed in the editor shows in the grid.
             Gather()
