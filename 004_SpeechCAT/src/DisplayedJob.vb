@@ -41,12 +41,12 @@ Public Class DisplayedJob
     End Sub
 
     ''' <summary>
-    ''' Only tests equality: CInt of a Boolean gives -1 when the two file paths match ignoring case
-    ''' and 0 when they differ, so it never reports an ordering and never returns 1.
+    ''' Orders jobs by their file paths ignoring case: 0 when the paths match, and a negative or
+    ''' positive value when this job's path sorts before or after the other one.
     ''' </summary>
     Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
         If TypeOf obj Is DisplayedJob Then
-            Return CInt(Me.File.ToUpper = CType(obj, DisplayedJob).File.ToUpper)
+            Return String.Compare(Me.File.ToUpper, CType(obj, DisplayedJob).File.ToUpper, StringComparison.Ordinal)
         End If
         ' Any other argument, Nothing included, since TypeOf Nothing Is DisplayedJob is False, is
         ' logged and then rejected with the same exception.
@@ -330,14 +330,17 @@ Public Class DisplayedJob
             ' The setter writes the path and then rereads it through the getter, so the checks
             ' below see what the settings file now holds.
             ini.SetValue(Value, False)
-            ' Clearing the path does not clear mCase, so the previous case object stays in use
-            ' after an empty value is stored.
+            ' Clearing the path drops the case object and its style, as for a job that never had
+            ' a case.
             If (Me.CaseFile.Length > 0) Then
                 ' A new case object is built only when the stored path differs from the loaded one
                 ' ignoring case, so writing the same path again keeps the existing object.
                 If (mCase Is Nothing) OrElse (Me.mCase.File.ToUpper <> Me.CaseFile.ToUpper) Then
                     mCase = New ASCase(CaseFile)
                 End If
+            Else
+                mCase = Nothing
+                mStyle = Nothing
             End If
             ' Runs after every write, even an unchanged one, so the style is chosen again from the
             ' current case.
@@ -449,6 +452,7 @@ Public Class DisplayedJob
                 JobStyleFile = Value
             Else
                 mCase.StyleFile = Value
+                CaseOrJobStyleFileChanged()
             End If
         End Set
     End Property
