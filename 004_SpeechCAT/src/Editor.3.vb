@@ -90,6 +90,7 @@ Partial Public Class Editor
                     mDisplaySet.LastLineSpacing = oPrompt.LineSpacing
                 End If
             End If
+            oPrompt.Dispose()
             oPrompt = Nothing
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "Editor", "SetLineSpacing")
@@ -238,6 +239,7 @@ Partial Public Class Editor
             mStyle.IndentRight = oDlgInt.IndentRight
             mStyle.IndentHanging = oDlgInt.IndentHanging
         End If
+        oDlg.Dispose()
         oDlgInt = Nothing
     End Sub
 
