@@ -320,7 +320,7 @@ Partial Class EncodersConnectionDetails
         Me.cboEncoder3COMPort.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboEncoder3COMPort.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.cboEncoder3COMPort.FormattingEnabled = True
-        Me.cboEncoder3COMPort.Items.AddRange(New Object() {"COM 1", "COM 2", "COM 3", "COM 4", "COM 5", "COM 6", "COM 7", "COM 8", "COM 9", "COM 10", "COM 11", "COM 12", "COM 13", "COM 14", "COM 17", "COM 18", "COM 19", "COM 20", "COM 21", "COM 22", "COM 23", "COM 24", "COM 25", "COM 26", "COM 27", "COM 28", "COM 29", "COM 30", "COM 31", "COM 32"})
+        Me.cboEncoder3COMPort.Items.AddRange(New Object() {"COM 1", "COM 2", "COM 3", "COM 4", "COM 5", "COM 6", "COM 7", "COM 8", "COM 9", "COM 10", "COM 11", "COM 12", "COM 13", "COM 14", "COM 15", "COM 16", "COM 17", "COM 18", "COM 19", "COM 20", "COM 21", "COM 22", "COM 23", "COM 24", "COM 25", "COM 26", "COM 27", "COM 28", "COM 29", "COM 30", "COM 31", "COM 32"})
         Me.cboEncoder3COMPort.Location = New System.Drawing.Point(168, 50)
         Me.cboEncoder3COMPort.Name = "cboEncoder3COMPort"
         Me.cboEncoder3COMPort.Size = New System.Drawing.Size(106, 28)
