@@ -281,6 +281,7 @@ Partial Public MustInherit Class Export
 
         Catch e As Exception
             gLogger.WriteException(e, "Export", "RecalculateFreeSpace")
+            Me.Cursor = Cursors.Default
 
         End Try
 
@@ -714,6 +715,7 @@ Partial Public MustInherit Class Export
 
         ' Makes sure a wait cursor left by the cancel-and-close path does not outlast the form.
         Me.Cursor = Cursors.Default
+        RemoveHandler Application.ThreadException, New System.Threading.ThreadExceptionEventHandler(AddressOf Handler)
 
     End Sub
 
