@@ -553,6 +553,7 @@ Public MustInherit Class ExportArchive
         Dim iAcquiredIndex As Integer
         Dim iOtherAcquiredIndex As Integer
         Dim iHiddenIndex As Integer
+        Dim iMirroredIndex As Integer
         Dim iTypeIndex As Integer
         Dim iFileIndex As Integer
         Dim i As Integer
@@ -658,6 +659,7 @@ Public MustInherit Class ExportArchive
                                     iAcquiredIndex = 0
                                     iOtherAcquiredIndex = 0
                                     iHiddenIndex = 0
+                                    iMirroredIndex = 0
                                     For iFileIndex = 0 To .FileCount - 1
                                         Select Case .FileTypes(iFileIndex)
                                             Case Job.SCATFileType.Wave
@@ -668,6 +670,8 @@ Public MustInherit Class ExportArchive
                                                 iTypeIndex = iOtherAcquiredIndex
                                             Case Job.SCATFileType.HiddenPresent
                                                 iTypeIndex = iHiddenIndex
+                                            Case Job.SCATFileType.MirroredWave
+                                                iTypeIndex = iMirroredIndex
                                         End Select
 
                                         ' Matching uses only the file name, ignoring case, and the
@@ -705,6 +709,8 @@ Public MustInherit Class ExportArchive
                                                 iOtherAcquiredIndex += 1
                                             Case Job.SCATFileType.HiddenPresent
                                                 iHiddenIndex += 1
+                                            Case Job.SCATFileType.MirroredWave
+                                                iMirroredIndex += 1
                                         End Select
 
                                     Next
