@@ -231,7 +231,11 @@ Public Class ExportExportJob
                                 'Do nothing
 
                             Case Job.SCATFileType.JobStyleFile, Job.SCATFileType.Style, Job.SCATFileType.Tag
-                                Utils.StringToTextFile(Replace(Utils.TextFileToString(sTextFile), CustomDataDrive & ":\PROGRAMDATA\AudioScribe\", DataPathRoot, 1, -1, CompareMethod.Text), sTextFile)
+                                Try
+                                    Utils.StringToTextFile(Replace(Utils.TextFileToString(sTextFile), CustomDataDrive & ":\PROGRAMDATA\AudioScribe\", DataPathRoot, 1, -1, CompareMethod.Text), sTextFile)
+                                Catch ex As Exception
+                                    gLogger.WriteException(ex, "ExportExportJob", "CopyFiles")
+                                End Try
 
                         End Select
                     End If
