@@ -138,16 +138,20 @@ Public Class FSTextBlocksEditor
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Try
+            Dim newLeft As Double = Convert.ToDouble(Me.txtLeft.Text)
+            Dim newTop As Double = Convert.ToDouble(Me.txtTop.Text)
+            Dim newWidth As Double = Convert.ToDouble(Me.txtWidth.Text)
+            Dim newHeight As Double = Convert.ToDouble(Me.txtHeight.Text)
             With Me.mfs
                 .Name = Me.txtName.Text
                 .FirstPage = Utils.SafeCInt(Me.txtFirstPage.Text, False)
                 .LastPage = Utils.SafeCInt(Me.txtLastPage.Text, False)
                 .CountLastPageFromEnd = Me.chkLastPageFromEnd.Checked
                 .NumberTillEnd = Me.chkNumberTillEnd.Checked
-                .Left = Convert.ToDouble(Me.txtLeft.Text)
-                .Top = Convert.ToDouble(Me.txtTop.Text)
-                .Width = Convert.ToDouble(Me.txtWidth.Text)
-                .Height = Convert.ToDouble(Me.txtHeight.Text)
+                .Left = newLeft
+                .Top = newTop
+                .Width = newWidth
+                .Height = newHeight
                 .BorderTop = Me.cboBorderTop.SelectedIndex
                 .BorderLeft = Me.cboBorderLeft.SelectedIndex
                 .BorderRight = Me.cboBorderRight.SelectedIndex
@@ -214,19 +218,21 @@ Public Class FSTextBlocksEditor
             Dim st As String = sender.ToString
 
             If st = "Speaker Info" Then
-                Dim num As New PromptText("1", "Speaker Number", "", True, "Enter The Speaker Number To Insert", "Insert")
-                If num.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                    ' Non-numeric input goes through SafeCInt, so the number used is whatever that
-                    ' method returns.
-                    Dim speakerNumber As Int32 = Utils.SafeCInt(num.LastNewText, False)
-                    Me.txtText.SelectedText = "*SPEAKER(" & speakerNumber.ToString & ")*"
-                End If
+                Using num As New PromptText("1", "Speaker Number", "", True, "Enter The Speaker Number To Insert", "Insert")
+                    If num.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                        ' Non-numeric input goes through SafeCInt, so the number used is whatever that
+                        ' method returns.
+                        Dim speakerNumber As Int32 = Utils.SafeCInt(num.LastNewText, False)
+                        Me.txtText.SelectedText = "*SPEAKER(" & speakerNumber.ToString & ")*"
+                    End If
+                End Using
             ElseIf st = "Speaker Short" Then
-                Dim num As New PromptText("1", "Speaker Number", "", True, "Enter The Speaker Number To Insert", "Insert")
-                If num.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                    Dim speakerNumber As Int32 = Utils.SafeCInt(num.LastNewText, False)
-                    Me.txtText.SelectedText = "*CASE(Speaker " & speakerNumber.ToString & ")*"
-                End If
+                Using num As New PromptText("1", "Speaker Number", "", True, "Enter The Speaker Number To Insert", "Insert")
+                    If num.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                        Dim speakerNumber As Int32 = Utils.SafeCInt(num.LastNewText, False)
+                        Me.txtText.SelectedText = "*CASE(Speaker " & speakerNumber.ToString & ")*"
+                    End If
+                End Using
             ElseIf Microsoft.VisualBasic.Left(st, 12) = "Speaker Info" Then
                 Dim speakerNumber As Int32 = Utils.SafeCInt(Mid(st, 14), False)
                 Me.txtText.SelectedText = "*SPEAKER(" & speakerNumber.ToString & ")*"
