@@ -83,7 +83,7 @@ Public Class FileManagement
 			If Value = 0 Then
 				msJobsWithUselessFiles = Nothing
 			Else
-				ReDim Preserve msJobsWithUselessFiles(Value)
+				ReDim Preserve msJobsWithUselessFiles(Value - 1)
 			End If
 		End Set
 	End Property
@@ -181,6 +181,7 @@ Public Class FileManagement
 			Sharp.FileUtils.GetFileList(sPath, "JOB", asFile, 0)
 			If (Not asFile Is Nothing) Then
 				For iFile = 0 To asFile.GetUpperBound(0)
+					Try
 					oJob = New Job(asFile(iFile))
 					If fAudio Then
 						' Remove the files in the job from the hashtable
@@ -201,10 +202,13 @@ Public Class FileManagement
 						mhashFiles.Remove(oJob.VoiceDataFile.ToUpper)
 						mhashFiles.Remove(oJob.ASWordListFile.ToUpper)
 					End If
+					Catch exJob As Exception
+						gLogger.WriteException(exJob, "FileManagement", "RemoveFilesFromHash")
+					End Try
 				Next 
 			End If
 		Catch ex As Exception
-			' Any error, such as from one unreadable job, ends the scan of the remaining jobs in
+			' An error outside a single job, such as from listing the folder, ends the scan of
 			' this folder.
 			gLogger.WriteException(ex, "FileManagement", "RemoveFilesFromHash")
 		End Try
