@@ -409,6 +409,10 @@ Partial Public MustInherit Class FileMgr
         End Try
     End Sub
 
+    Private Sub FileMgr_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        RemoveHandler Application.ThreadException, AddressOf Handler
+    End Sub
+
     Private Sub FileMgr_FormClosing(ByVal sender As Object, ByVal e As Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Try
             ' UpdateData commits any cell still in edit mode to the bound source before the form
