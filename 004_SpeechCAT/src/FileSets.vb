@@ -46,6 +46,9 @@ Public Class FileSets
     ''' </summary>
     Public Function CollisionsExist(ByRef fError As Boolean, ByRef sFiles() As String) As Boolean
         Dim i, j, iCount As Integer
+        Dim iStart As Integer
+        If sFiles IsNot Nothing Then iStart = sFiles.Length
+        iCount = iStart
 
         For i = 0 To miCount - 1
             For j = 0 To mFileSet(i).ContainedFileCount - 1
@@ -61,7 +64,7 @@ Public Class FileSets
             Next j
         Next i
 
-        CollisionsExist = (iCount > 0)
+        CollisionsExist = (iCount > iStart)
 
     End Function
 
@@ -144,7 +147,7 @@ Public Class FileSets
                                     ' All four arrays grow together, which keeps index k aligned
                                     ' across them.
                                     ReDim Preserve msOriginalName(miRenamedCount), msFinalName(miRenamedCount), miJobSetIndex(miRenamedCount), miContainedFileIndex(miRenamedCount)
-                                    msOriginalName(miRenamedCount) = sOriginalName.Replace("/", "\")
+                                    msOriginalName(miRenamedCount) = sOriginalName.ToUpper.Replace("/", "\")
                                     msFinalName(miRenamedCount) = mFileSet(i).ContainedFiles(j)
                                     miJobSetIndex(miRenamedCount) = i
                                     miContainedFileIndex(miRenamedCount) = j
