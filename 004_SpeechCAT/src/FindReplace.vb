@@ -427,7 +427,7 @@ Public Class FindReplace
                     ' True when the replacement contains the find text, ignoring case, for example
                     ' find "cat" and replace with "Cats". The loop then never wraps, since a
                     ' second pass would find the inserted text again.
-                    fReplaceBeg = InStr(mFindReplacer.ReplaceText, mFindReplacer.FindText, CompareMethod.Text) > 0
+                    fReplaceBeg = InStr(mFindReplacer.ReplaceText, Me.cboFindWhat.Text.Replace("<nl>", ControlChars.CrLf).Replace("<t>", ControlChars.Tab), CompareMethod.Text) > 0
 
                     Do
                         ' Replaces until no match is left. Exit Try leaves the inner Try, which
