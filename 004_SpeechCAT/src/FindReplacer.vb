@@ -444,7 +444,7 @@ Public Class FindReplacer
   End Sub
 
   ''' <summary>
-  ''' Finds the highest empty slot, because the loop keeps the last empty index it sees. It shifts
+  ''' Finds the lowest empty slot, because the loop stops at the first empty index it sees. It shifts
   ''' entries down into that slot and then stores the find text at index 0. When the history is
   ''' full, iInsert is 150 and the oldest entry falls off. If ManageChoices blanked index 5, only
   ''' slots 1 to 5 shift and the later order is kept.
@@ -458,6 +458,7 @@ Public Class FindReplacer
       For i = 0 To mkiChoicesCount - 1
         If Len(msChoices(i)) = 0 Then
           iInsert = i
+          Exit For
         End If
       Next i
       If iInsert = -1 Then
