@@ -45,9 +45,11 @@ Public Class FootpedalSetup
     End Sub
     Private Sub FootpedalSetup_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         cboCommPort.DataSource = ComPortOld.CommPorts
-        ' The stored port is one-based and rows are zero-based, so port 3 selects row 2; the
-        ' stored value must lie between 1 and the number of listed ports.
-        cboCommPort.SelectedRow = cboCommPort.Rows(gOptions.FootPedalCommPort - 1)
+        ' The stored port is one-based and rows are zero-based, so port 3 selects row 2; a
+        ' stored value outside 1 to the number of listed ports selects no row.
+        If gOptions.FootPedalCommPort >= 1 AndAlso gOptions.FootPedalCommPort <= cboCommPort.Rows.Count Then
+            cboCommPort.SelectedRow = cboCommPort.Rows(gOptions.FootPedalCommPort - 1)
+        End If
 
         cboType.DataSource = msTypes
         ' Setting the text raises ValueChanged, which reads cboCommPort, so the port combo is
@@ -96,7 +98,9 @@ Public Class FootpedalSetup
                 .Down2(mSrc) = cboDown2.Text
                 .Down3(mSrc) = cboDown3.Text
                 ' Inverse of the load mapping: row 2 saves port 3.
-                .FootPedalCommPort = cboCommPort.SelectedRow.Index + 1
+                If cboCommPort.SelectedRow IsNot Nothing Then
+                    .FootPedalCommPort = cboCommPort.SelectedRow.Index + 1
+                End If
             End With
             RaiseEvent Reset()
         Catch ex As Exception
@@ -114,7 +118,7 @@ Public Class FootpedalSetup
         Apply()
         Hide()
         mStatus.Reset()
-        gFootPedal.SetupOnly = False
+        If gFootPedal IsNot Nothing Then gFootPedal.SetupOnly = False
     End Sub
     Private Sub mFootPedal_PedalAction(ByVal sAction As String, ByVal iPedal As Integer, ByVal fUp As Boolean) Handles mFootPedal.PedalAction
         ' Shows the UP label on release and DOWN on press, each hiding the other.
@@ -128,7 +132,7 @@ Public Class FootpedalSetup
         ' Edits not yet applied are discarded; anything already saved by Apply stays.
         Hide()
         mStatus.Reset()
-        gFootPedal.SetupOnly = False
+        If gFootPedal IsNot Nothing Then gFootPedal.SetupOnly = False
     End Sub
     Private Sub mFootPedal_Connected() Handles mFootPedal.Connected
         mStatus.AttentionMsg("Foot pedal is on.  While Footpedal Setup is open, the footpedal will ONLY affect this screen.")
