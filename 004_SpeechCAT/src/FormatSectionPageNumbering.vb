@@ -95,8 +95,8 @@ Public Class FormatSectionPageNumbering
     ''' <summary>
     ''' The base fields are copied first, then this type's fields. fs must really be a
     ''' FormatSectionPageNumbering, or the cast throws; that exception is logged and swallowed,
-    ''' leaving only the base fields copied. FontName and FontSize are not copied, so the target
-    ''' keeps its own font.
+    ''' leaving only the base fields copied. FontName and FontSize are copied as well, so the target
+    ''' takes the source's font.
     ''' </summary>
     Public Overrides Sub Copy(ByVal fs As FormatSection)
         Try
@@ -107,6 +107,8 @@ Public Class FormatSectionPageNumbering
                 mntNumbers = .Numbers
                 msPageNumberFormat = .PageNumberFormat
                 miStartNumber = .StartNumber
+                msFontName = .FontName
+                miFontSize = .FontSize
             End With
         Catch ex As Exception
             gLogger.WriteException(ex, "FormatSectionPageNumbering", "Copy")
