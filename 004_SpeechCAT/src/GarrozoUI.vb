@@ -138,9 +138,9 @@ Public Class GarrozoUI
             ' Elapsed time since the last mic click, built from the difference of the two tick
             ' counts.
             Dim timeDifference As TimeSpan = New TimeSpan(System.DateTime.Now.Ticks - mlLastMicClickTicks)
-            ' Uses the seconds component of the difference; for 1.4 seconds it is 1, so the
-            ' warning asks the user to wait 2 second(s).
-            If timeDifference.Seconds < 3 Then
+            ' Compares the total elapsed seconds; the warning uses the seconds component, so for
+            ' 1.4 seconds it asks the user to wait 2 second(s).
+            If timeDifference.TotalSeconds < 3 Then
                 If mRecorder.Recording Then
                     RaiseEvent WarningMessage("You have just started recording.  Please wait " + (timeDifference.Seconds + 1).ToString + " second(s), and try again.")
                 Else
@@ -486,6 +486,7 @@ Public Class GarrozoUI
                                 MsgBox("There was a problem starting recording!  Please exit this job, make sure your devices are connected and sound setup is correct, and start a new job!  Do not use or add audio to this job as the audio may need to be repaired first!", MsgBoxStyle.Critical, "Problem Starting Recording")
                                 Exit Sub
                             End If
+                            mlLastMicClickTicks = System.DateTime.Now.Ticks
                             RaiseEvent StartingRecording(msg, fProcessed)
                             ' Runs after recording has already started; when the owner did not
                             ' confirm with fProcessed the user is told to abandon the job.
@@ -508,6 +509,7 @@ Public Class GarrozoUI
                             MsgBox("There was a problem stopping recording!  Please exit this job, make sure your devices are connected and sound setup is correct, and start a new job!  Do not use or add audio to this job as the audio may need to be repaired first!", MsgBoxStyle.Critical, "Problem Stopping Recording")
                             Exit Sub
                         End If
+                        mlLastMicClickTicks = System.DateTime.Now.Ticks
                         If Not mAutomationSenderVideo Is Nothing Then
                             mAutomationSenderVideo.CaptureStop()
                         End If
@@ -582,6 +584,7 @@ Public Class GarrozoUI
             If fChecked Then gLogger.Write("Mic chain to Garrozo")
             Me.mfIgnoreChain = True
             Me.ToggleMic(fChecked)
+            Me.mfIgnoreChain = False
         Else
             Me.mfIgnoreChain = False
         End If
@@ -832,6 +835,7 @@ Public Class GarrozoUI
             Dim fChecked As Boolean
             With Me.chkSreMic
                 fChecked = .Checked
+                mfIgnoreSREMicCheckEvent = True
                 .Checked = Not .Checked
             End With
             RaiseEvent ToggleSREMic(fChecked)
@@ -872,12 +876,12 @@ Public Class GarrozoUI
         Try
             If Me.mfInitialized Then
                 tb = DirectCast(sender, TrackBar)
-                Me.mRecorder.Volume(tb.Tag) = tb.Value 'set the volume on the current track bar
+                Me.mRecorder.Volume(tb.Tag - Me.miUIChannelStart) = tb.Value 'set the volume on the current track bar
                 ' A hidden next slider marks the second half of a stereo pair, which receives the
                 ' same volume.
                 If (tb.Tag + 1) < Me.mtbVolume.Count Then
                     If Me.mtbVolume.Item(tb.Tag + 1).Visible = False Then 'this is a user set channel
-                        Me.mRecorder.Volume(tb.Tag + 1) = tb.Value
+                        Me.mRecorder.Volume(tb.Tag + 1 - Me.miUIChannelStart) = tb.Value
                     End If
                 End If
                 If gfLogState Then gLogger.Write("Volume Track Bar for Channel: " & Convert.ToString(tb.Tag + 1) & " is " + tb.Value.ToString)
