@@ -47,6 +47,7 @@ Partial Class GenerateASCIIFile
         Dim Appearance48 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance49 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim Appearance50 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim ButtonTool12 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("Open Subtitle Edit")
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(GenerateASCIIFile))
         Me.btnGo = New Infragistics.Win.Misc.UltraButton
         Me.lblPrompt = New Infragistics.Win.Misc.UltraLabel
@@ -537,7 +538,9 @@ Partial Class GenerateASCIIFile
         ButtonTool11.SharedProps.AppearancesSmall.Appearance = Appearance49
         ButtonTool11.SharedProps.Caption = "Create From Alternate RTF"
         Appearance50.Image = CType(resources.GetObject("Appearance16.Image"), Object)
-        Me.UltraToolbarsManager.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool1, ButtonTool9, ButtonTool8, ButtonTool10, ButtonTool11})
+        ButtonTool12.SharedProps.AppearancesLarge.Appearance = Appearance50
+        ButtonTool12.SharedProps.Caption = "Open Subtitle Edit"
+        Me.UltraToolbarsManager.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool1, ButtonTool9, ButtonTool8, ButtonTool10, ButtonTool11, ButtonTool12})
         '
         '_GenerateASCIIFile_Toolbars_Dock_Area_Right
         '
