@@ -121,9 +121,9 @@ Public MustInherit Class Import
             ' folder, with the desktop still set as the path.
             gLogger.WriteException(ex, "Import", "Import_Load")
 
-            mStatus.AttentionMsg("Unable to determine import drive on this computer.  Please select the location of the file(s) to import.")
-
             txtSource.Text = AddTrailingSlash(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
+
+            mStatus.AttentionMsg("Unable to determine import drive on this computer.  Please select the location of the file(s) to import.")
         End Try
     End Sub
 #End Region
