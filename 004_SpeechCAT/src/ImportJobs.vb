@@ -247,6 +247,9 @@ Public MustInherit Class ImportJobs
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "ImportJobs", "Go")
+            Status.Panels("ProgressMajor").Visible = False
+            btnImport.Enabled = True
+            btnCancel.Enabled = True
             mStatus.ErrorMsg("There was a problem importing jobs.")
         End Try
     End Sub
