@@ -61,6 +61,7 @@ Public Class ImportStyle
 
         ' Cleared before the folder check, so a missing folder shows an empty grid.
         mStyleSet = Nothing  ' No exchange jobs.
+        grd.DataSource = Nothing
 
         ' Safety measure in case user deletes files from the drive in question
         Try
