@@ -149,6 +149,10 @@ Public Class IncludeDirectorySetup
     End Sub
 
     Private Sub Copy()
+        If grd.ActiveRow Is Nothing Then
+            MsgBox("Select a file to copy.", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         Dim sNewFile As String
         sNewFile = Utils.UniqueNewFileName(SpeechCAT.gProduct.PathInclude, "rtf", Nothing, "", "", "")
         mfrmPromptFileNameCopy = New PromptText(Path.GetFileNameWithoutExtension(sNewFile), "Destination File Name", "", True, "When entering the filename, paths and extensions are not required.", "Copy")
@@ -189,15 +193,18 @@ Public Class IncludeDirectorySetup
                 Me.Cursor = System.Windows.Forms.Cursors.Default
                 If frm.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then
                     ' Cancel leaves without saving, so the remembered style stays as it was.
+                    frm.Dispose()
                     Exit Sub
                 Else
                     sStyleFile = frm.StyleFile
+                    frm.Dispose()
                 End If
             End If
             ' Stored even when unchanged, so the next Open offers this same style.
             gOptions.IncludeFileStyleFile(sFile) = sStyleFile
             Dim e As Editor = New Editor(sFile, sStyleFile)
             e.ShowDialog(Me)
+            e.Dispose()
         End If
     End Sub
 
