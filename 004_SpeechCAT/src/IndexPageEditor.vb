@@ -137,7 +137,7 @@ Public Class IndexPageEditor
             If MsgBox("Are you sure you want to delete the entry: " & Storage & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Delete " & Storage & "?") = MsgBoxResult.No Then Exit Sub
 
             Dim i As Integer
-            ' From the first match on, each entry takes the next one's name and page. With A, B, C
+            ' From the first match on, each entry takes the next one's name, page and line. With A, B, C
             ' and B deleted, slot 1 becomes C and the count drops to 2. If the match is the last
             ' entry, the decrement alone drops it.
             For i = 0 To mJob.IndexCount(miListNumber) - 2
@@ -147,9 +147,12 @@ Public Class IndexPageEditor
                 If Flag Then
                     mJob.IndexName(miListNumber, i) = mJob.IndexName(miListNumber, i + 1)
                     mJob.IndexPage(miListNumber, i) = mJob.IndexPage(miListNumber, i + 1)
+                    mJob.IndexLine(miListNumber, i) = mJob.IndexLine(miListNumber, i + 1)
                 End If
             Next
-            mJob.IndexCount(miListNumber) = mJob.IndexCount(miListNumber) - 1
+            If Flag OrElse mJob.IndexName(miListNumber, mJob.IndexCount(miListNumber) - 1) = Storage Then
+                mJob.IndexCount(miListNumber) = mJob.IndexCount(miListNumber) - 1
+            End If
         End If
         Gather()
 
