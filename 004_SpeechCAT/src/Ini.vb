@@ -164,10 +164,11 @@ Public NotInheritable Class Ini
     'Method : DeleteSection(ByVal sFile As String, ByVal sSection As String) As Boolean
     '------------------------------------------------------------------------------
     Public Shared Function DeleteSection(ByVal sFile As String, ByVal sSection As String) As Boolean
+        Dim sTempFile As String = Nothing
         Try
             ' The filtered copy is built in a new uniquely named file under the product temp
             ' folder. The original is replaced only after the copy is complete.
-            Dim sTempFile As String = Utils.UniqueNewFileName(gProduct.PathTemp(), "job", Nothing, "", "", "")
+            sTempFile = Utils.UniqueNewFileName(gProduct.PathTemp(), "job", Nothing, "", "", "")
             Dim sRead As String = Utils.TextFileToString(sFile)
             ' An empty or unreadable file is reported as "nothing deleted".
             If sRead Is Nothing OrElse sRead.Length = 0 Then
@@ -213,6 +214,8 @@ Public NotInheritable Class Ini
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "Ini", "DeleteSection")
+        Finally
+            Utils.SafeDelete(sTempFile)
         End Try
         Return False
     End Function
