@@ -134,9 +134,10 @@ Public Class IniMemory
 				Call Win32API.WritePrivateProfileString(msSection, msKey, sNew, msFile)
 			End If
 
-			' Only a file that is already cached is updated; an uncached file picks up the disk
-			' value on its next read.
+			' Only a file that is already cached is updated, except the blocked file, which is
+			' loaded first; any other uncached file picks up the disk value on its next read.
 			Dim oFile As IniFile = FindFile()
+			If oFile Is Nothing AndAlso msBlockedWritesFile = msFile Then oFile = LoadFile()
 			If Not oFile Is Nothing Then
 				Call oFile.SetValue(msSection, msKey, sNew)
 			End If
@@ -148,13 +149,14 @@ Public Class IniMemory
 	''' </summary>
 	Public Sub ReloadFile(ByVal sFile As String)
 		Try
-			Dim iFile As Integer = Array.BinarySearch(mFiles, sFile)
+			Dim iFile As Integer = -1
+			If Not mFiles Is Nothing Then iFile = Array.BinarySearch(mFiles, sFile)
 			If iFile >= 0 Then
 				' Same path, so the sorted order is kept without sorting again.
 				mFiles(iFile) = New IniFile(sFile)
 			Else
 				If System.IO.File.Exists(sFile) = True Then
-					ReDim Preserve mFiles(mFiles.Length)
+					If mFiles Is Nothing Then ReDim mFiles(0) Else ReDim Preserve mFiles(mFiles.Length)
 					mFiles(mFiles.GetUpperBound(0)) = New IniFile(sFile)
 					' Appended at the end, so the array must be sorted again before the next
 					' binary search.
