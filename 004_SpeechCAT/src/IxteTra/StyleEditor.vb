@@ -269,9 +269,9 @@ Partial Public Class StyleEditor
         iRow = grd.Selected.Rows(0).Index
         fEnable = CType(grd.Selected.Rows(0).Cells("Enabled").Value, Boolean)
 
-        ' The replaced entry is created enabled and given Count iRow + 1, so it keeps its 1-based
+        ' The replaced entry keeps its Enabled flag and is given Count iRow + 1, so it keeps its 1-based
         ' position. For example, editing row index 2 stores Count 3.
-        oReplacementField(iRow) = New ReplacementFieldName(sText, True, iRow + 1)
+        oReplacementField(iRow) = New ReplacementFieldName(sText, fEnable, iRow + 1)
 
         Try
             ' Rebinding to the array and refreshing the selected row makes the grid show the new
@@ -280,7 +280,7 @@ Partial Public Class StyleEditor
             grd.Selected.Rows(0).Refresh()
         Catch ex As Exception
             grd.DataSource = Nothing
-            grd.DataSource = Me.Text
+            grd.DataSource = oReplacementField
             gLogger.WriteException(ex, "StyleEditor", "AddToDataSrc")
         End Try
     End Sub
@@ -393,7 +393,8 @@ Partial Public Class StyleEditor
                 grd.DataBind()
                 Utils.SetNullable(grd)
 
-                For i = 0 To iItemCount.GetUpperBound(0)
+                Array.Sort(iItemCount)
+                For i = iItemCount.GetUpperBound(0) To 0 Step -1
                     ' Each removal renumbers the entries after it. A stored Count therefore refers
                     ' to the position that item held before any row was removed.
                     RemoveFromDataSrc(iItemCount(i), oReplacmentFields)
@@ -407,7 +408,7 @@ Partial Public Class StyleEditor
                 Catch ex As Exception
                     gLogger.WriteException(ex, "DeleteRow", "StyleEditor")
                     grd.DataSource = Nothing
-                    grd.DataSource = Me.Text
+                    grd.DataSource = oReplacmentFields
                 End Try
             End If
         End With
