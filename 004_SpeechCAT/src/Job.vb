@@ -822,8 +822,8 @@ Public Class Job
         Dim i As Integer
         Dim d As Double
 
-        ' Only in all-files mode are the job, present, stream, rich text, case, style and tag
-        ' files counted. In audio-only mode the total is just the audio part.
+        ' Only in all-files mode are the job, present, stream, rich text, case, style, tag and
+        ' display-set files counted. In audio-only mode the total is just the audio part.
         If mfUseAllFiles Then
             d += FileSize(File)
             d += FileSize(PresentFile)
@@ -832,6 +832,7 @@ Public Class Job
             d += FileSize(CaseFile)
             d += FileSize(StyleFile)
             d += FileSize(TagFile)
+            d += FileSize(DisplaySetFile)
 
             ' Re-reads OtherFileCount from the settings file each time round the loop, as the
             ' other count-bounded loops do.
@@ -1064,7 +1065,8 @@ Public Class Job
 
             ' Walks the type array built by PopulateFileLists. Wave, mirrored wave, other acquired
             ' and the hidden types are not returned.
-            For Each Type As SCATFileType In mFileTypes
+            For iType As Integer = 0 To miFileCount - 1
+                Dim Type As SCATFileType = mFileTypes(iType)
                 If Type = Job.SCATFileType.HiddenPresent OrElse _
                     Type = Job.SCATFileType.HiddenWave OrElse _
                     Type = Job.SCATFileType.MirroredWave OrElse _
@@ -2870,6 +2872,7 @@ Public Class Job
         Get
             Dim MyInifile = mIni
             With MyInifile
+                .Section = "General"
                 .Key = "HideLineNumbers"
                 Dim b As Boolean
                 ' Defaults to True, so line numbers read as hidden when the key is missing.
@@ -2881,6 +2884,7 @@ Public Class Job
         Set(ByVal Value As Boolean)
             Dim MyInifile = mIni
             With MyInifile
+                .Section = "General"
                 .Key = "HideLineNumbers"
                 .SetValue(Value)
             End With
