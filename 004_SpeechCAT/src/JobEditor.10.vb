@@ -48,13 +48,13 @@ Partial Public Class JobEditor
             iPosition = InStrRev(sWord, "*")
 
             ' Include-file words always pass through. While markers are shown, no other word is
-            ' expanded. Otherwise the word must start with "*" and contain another "*" after the
-            ' first character.
+            ' expanded. Otherwise the word must start with "*" or "www.*" and contain another "*"
+            ' after the first character.
             If sWord.StartsWith("ASINCLUDEFILE:", StringComparison.CurrentCultureIgnoreCase) Then
                 'We are always going to insert a file. So don't exit this block.
             ElseIf mfShowMarkers Then
                 Exit Sub
-            ElseIf (Strings.Left(sWord, 1) <> "*") OrElse iPosition <= 1 Then
+            ElseIf (Strings.Left(sWord, 1) <> "*" AndAlso Strings.Left(sWord, 5).ToUpper <> "WWW.*") OrElse iPosition <= 1 Then
                 'sWord doesn't start with *, doesn't end with *, or starts with * which is also the end *
                 Exit Sub
             Else
@@ -705,6 +705,7 @@ Partial Public Class JobEditor
                         InsertRichTextFile(fin.Cover, 0, 0, False, False, rt, "Cover")
                         InsertRichTextFile(fin.Cert, mTranscript.TextLength, 0, False, False, rt, "Cert")
                         mStatus.GoodMsg("Finalized.", "Msg")
+                        mJob.IsFinalized = True
                     Else
                         mStatus.WarningMsg("Could not finalize.  Please check the Cover and Cert files to make sure they exist, and then try again.")
                     End If
@@ -720,7 +721,6 @@ Partial Public Class JobEditor
         Catch ex As Exception
             gLogger.WriteException(ex,"JobEditor","DoFinalize")
         End Try
-        mJob.IsFinalized = True
     End Sub
 
 End Class
