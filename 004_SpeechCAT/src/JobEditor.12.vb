@@ -175,6 +175,9 @@ Partial Public Class JobEditor
                 Me.Cursor = Cursors.Default
             Catch ex As Exception
                 gLogger.WriteException(ex, "Job Editor", "MatchToStream")
+                mTranscript.RestoreSelection(-1)
+                mTranscript.EndUpdate()
+                Me.Cursor = Cursors.Default
                 TurnOffStream()
                 If Not fSuppressStatus Then
                     mStatus.ErrorMsg("There was a problem found.  Real Time / Scope Voice Correction is disabled for this job.")
@@ -562,6 +565,8 @@ Partial Public Class JobEditor
             txtTemp.Visible = False
         Catch ex As Exception
             gLogger.WriteException(ex, "JobEditor", "CreateTempRTF")
+            txtTemp.Visible = False
+            Throw
         End Try
     End Sub
 
