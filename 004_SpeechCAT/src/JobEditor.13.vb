@@ -791,8 +791,8 @@ Partial Public Class JobEditor
                 paraformat.Alignment = txtWords.Selection.ParagraphFormat.Alignment
                 paraformat.AbsoluteLineSpacing = txtWords.Selection.ParagraphFormat.AbsoluteLineSpacing
             Else
-                ' With no selection format to copy, alignment falls back to right alignment.
-                paraformat.Alignment = TXTextControl.HorizontalAlignment.Right
+                ' With no selection format to copy, alignment falls back to left alignment.
+                paraformat.Alignment = TXTextControl.HorizontalAlignment.Left
             End If
             ' *******************************************************************************
             With paraformat
