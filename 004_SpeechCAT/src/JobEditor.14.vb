@@ -140,9 +140,13 @@ Partial Public Class JobEditor
                 sText = mTranscript.SelectedText
             End If
 
-            ' Trimming removes the trailing space that a word selection can include. The result is
-            ' written even if it is empty.
+            ' Trimming removes the trailing space that a word selection can include. An empty
+            ' result is not written.
             sText = sText.Trim
+            If sText.Length = 0 Then
+                mStatus.WarningMsg("There is nothing selected to add to the vocabulary.")
+                Exit Sub
+            End If
 
             'Add to vocabulary file
             Utils.AppendToTextFile(sText, gProduct.PathVocabulary)
