@@ -383,9 +383,9 @@ Partial Public Class JobEditor
             With mTranscript
                 ' Deal with cases where you are in correction mode and in an utterance.
                 Try
-                    ' Large deletions are checked here even when DisallowKey already passed, so a
-                    ' selection can reach the large-deletion test twice on this path.
-                    If DisallowKey(mTranscript.SelectionStart, mTranscript.SelectionLength) OrElse Not IsLargeDeletionOK(mTranscript.SelectionLength) Then Exit Sub
+                    ' DisallowKey also runs the large-deletion check, so a selection reaches
+                    ' the large-deletion test once on this path.
+                    If DisallowKey(mTranscript.SelectionStart, mTranscript.SelectionLength) Then Exit Sub
 
                     If mfUseStream AndAlso mfTypingCorrection Then
 
@@ -688,8 +688,8 @@ Partial Public Class JobEditor
     ''' <summary>
     ''' Renumbers question lines through the stream. The count must be reset first, because
     ''' mStream_Q increments it for each question it rewrites. Exceptions from the stream pass are
-    ''' swallowed, so the "Done" message appears even when the pass stops part way, and the Q's
-    ''' already rewritten keep their new numbers.
+    ''' logged and reported instead of the "Done" message, and the Q's already rewritten keep
+    ''' their new numbers.
     ''' </summary>
     Private Sub RenumberQs()
         Try
@@ -706,6 +706,10 @@ Partial Public Class JobEditor
             Try ' Because this sometimes gets a Q position out of order error.
                 mStream.RenumberQs()
             Catch ex As Exception
+                gLogger.WriteException(ex, "JobEditor", "Renumber Q's")
+                mTranscript.RestoreSelection(-1)
+                mStatus.ErrorMsg("There was a problem renumbering the Q's")
+                Exit Sub
             End Try
             mTranscript.RestoreSelection(-1)
             mStatus.GoodMsg("Done renumbering Q's.", "Msg")
