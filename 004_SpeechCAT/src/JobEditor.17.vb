@@ -284,29 +284,26 @@ Partial Public Class JobEditor
     End Sub
 
     ''' <summary>
-    ''' Records that a SplitterMoved event has fired; the next SplitterMoving event then saves the
-    ''' position.
+    ''' Saves the final splitter distance once a user drag (flagged by SplitterMoving) has ended.
     ''' </summary>
     Private Sub SplitContainer1_SplitterMoved() Handles SplitContainer1.SplitterMoved
-        SplitterManuallyMoved = True
-    End Sub
-
-    ''' <summary>
-    ''' Handles SplitterMoving, where e.SplitX and e.SplitY are the proposed splitter coordinates.
-    ''' Only one of them is saved, chosen by orientation, and only while the flag is set. The flag
-    ''' is cleared afterwards, so each SplitterMoved allows one save.
-    ''' </summary>
-    Private Sub SplitContainer1_SplitterMoved(sender As Object, e As SplitterCancelEventArgs) Handles SplitContainer1.SplitterMoving
         If SplitterManuallyMoved = True Then
             ' only save the location if the splitter was manually moved by the user (and not via program)
-            ' get the last moved location of the splitter
             If Me.SplitContainer1.Orientation = Orientation.Vertical Then
-                gOptions.splitSpeakerUntransVert = e.SplitX
+                gOptions.splitSpeakerUntransVert = Me.SplitContainer1.SplitterDistance
             Else
-                gOptions.splitSpeakerAndUntrans = e.SplitY
+                gOptions.splitSpeakerAndUntrans = Me.SplitContainer1.SplitterDistance
             End If
             SplitterManuallyMoved = False
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Handles SplitterMoving, which only fires while the user drags the splitter. It sets the
+    ''' flag so that the following SplitterMoved saves the final position.
+    ''' </summary>
+    Private Sub SplitContainer1_SplitterMoved(sender As Object, e As SplitterCancelEventArgs) Handles SplitContainer1.SplitterMoving
+        SplitterManuallyMoved = True
     End Sub
 
     ''' <summary>
@@ -507,6 +504,7 @@ Partial Public Class JobEditor
             Else
                 ' note that this is based on the assumption that the lines per page is the number of 
                 ' lines on the page, and the number of lines on the page is the same for all pages.
+                If miLinesPerPage <= 0 Then Exit Sub
                 Dim iLine As Integer = ((miLinesPerPage) * (iNum - 1)) + 1
                 txtWords.InputPosition = New TXTextControl.InputPosition(0, iLine, 0)
             End If
