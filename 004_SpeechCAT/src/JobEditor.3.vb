@@ -128,7 +128,7 @@ Partial Public Class JobEditor
             ' this form as well.
             Main.gfLogState = Main.gOptions.LogState
             mfUseBriefFormsInCorrectionMode = Main.gOptions.UseBriefFormsInCorrectionMode
-            mfColonActsLikePeriod = Main.gOptions.ColonActsLikePeriod Or True
+            mfColonActsLikePeriod = Main.gOptions.ColonActsLikePeriod
             ' Case sensitivity is applied to both the text and the RTF brief-form sets so that
             ' they match on the same terms.
             mTextBriefForms.BriefFormsAreCaseSensitive = Main.gOptions.BriefFormsAreCaseSensitive
