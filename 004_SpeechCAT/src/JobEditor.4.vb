@@ -343,14 +343,15 @@ Partial Public Class JobEditor
     End Function
 
     ''' <summary>
-    ''' Brings the form to the front, then sends a synthetic left button down and up using the
-    ''' form's Left and Top with the absolute-coordinates flag.
+    ''' Brings the form to the front, moves the cursor to the form's Left and Top, then sends a
+    ''' synthetic left button down and up at that cursor position.
     ''' </summary>
     Protected Overridable Sub ClickOnWindow(ByVal frm As Form)
         Try
             frm.BringToFront()
-            Win32API.mouse_event(Win32API.MOUSEEVENTF_ABSOLUTE Or Win32API.MOUSEEVENTF_LEFTDOWN, frm.Left, frm.Top, 0, 0)
-            Win32API.mouse_event(Win32API.MOUSEEVENTF_ABSOLUTE Or Win32API.MOUSEEVENTF_LEFTUP, frm.Left, frm.Top, 0, 0)
+            System.Windows.Forms.Cursor.Position = frm.Location
+            Win32API.mouse_event(Win32API.MOUSEEVENTF_LEFTDOWN, frm.Left, frm.Top, 0, 0)
+            Win32API.mouse_event(Win32API.MOUSEEVENTF_LEFTUP, frm.Left, frm.Top, 0, 0)
         Catch ex As Exception
             gLogger.WriteException(ex, "JobEditor", "ClickOnWindow")
             mStatus.ErrorMsg("There was a problem setting the focus.")
