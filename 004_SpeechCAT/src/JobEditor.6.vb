@@ -402,6 +402,7 @@ Partial Public Class JobEditor
         'Show all files
         Dim SF As New ShowFiles(mJob.File)
         SF.ShowDialog(Me)
+        SF.Dispose()
     End Sub
 
     ''' <summary>
@@ -414,6 +415,7 @@ Partial Public Class JobEditor
         Try
             RRF = New CustomRulesFolders
             RRF.ShowDialog(Me)
+            RRF.Dispose()
             ReloadRealtimeRules()
         Catch oEx As Exception
             Main.gLogger.WriteException(oEx, "Dictation", "RealtimeRulesFolders")
@@ -560,6 +562,11 @@ Partial Public Class JobEditor
             'rtf codes when speaker is hotkeyed
             mfNewLineBeforeQ = oStyle.QANewLineBeforeQ
 
+            If oStyle.SpeakerCodeStart Is Nothing Then
+                ClearLocalStyleFields()
+                Return
+            End If
+
             ' String.Replace swaps every \par for CRLF. For example, \b \par becomes \b followed
             ' by a line break.
             msSpeakerCodeStart = oStyle.SpeakerCodeStart.Replace("\par", vbCrLf)
@@ -580,11 +587,6 @@ Partial Public Class JobEditor
 
             msCustomCodeStart3 = oStyle.CustomCodeStart3.Replace("\par", vbCrLf)
             msCustomCodeStop3 = oStyle.CustomCodeStop3.Replace("\par", vbCrLf)
-
-            If msSpeakerCodeStart Is Nothing Then
-                ClearLocalStyleFields()
-                Return
-            End If
 
             mfQACapitalize = oStyle.QACapitalize
             miQACharacterCount = oStyle.QACharacterCount
