@@ -59,6 +59,7 @@ Partial Public Class JobEditor
                     ' through and the job closes without the voice data.
                     If MsgBox("The SRE mic is on.  Please turn off the SRE mic so that the Voice Data (Speech Engine Audio) can be properly saved." & vbCrLf & vbCrLf & "Select OK, Turn off the SRE Mic and try again.  It is NOT recommened that you select Cancel.  If you select Cancel, you will exit out of this job, and the Speech Engine Audio will NOT BE SAVED!", MsgBoxStyle.OkCancel, "SRE Mic Is Still On--Select OK, And Turn Off The SRE Mic") = MsgBoxResult.Ok Then
                         e.Cancel = True
+                        mfClosing = False
                         Exit Sub
                     End If
                 End If
@@ -816,6 +817,7 @@ Partial Public Class JobEditor
             RTF.ShowDialog(Me)
             'Immediatly refresh the rtfcode propterties
             GetRtfCodes()
+            RTF.Dispose()
         Catch ex As Exception
             gLogger.WriteException(ex, "JobEditor", "Formatting")
         End Try
