@@ -652,11 +652,11 @@ Partial Public Class JobEditor
                                                 If Not (mStream.Remove(iBeginSel, msLastToken.Length, True, False, longform)) Then
                                                     gLogger.Write("Error: Remove failed for: " & iBeginSel.ToString() & ", " & msLastToken.Length.ToString() & "'" & longform.ToString() & "'")
                                                 End If
+                                            End If
 
-                                                If Not mFeed Is Nothing Then
-                                                    If mFeed.Connected Then
-                                                        mFeed.SendKey(Keys.Delete, True, iBeginSel, msLastToken.Length)
-                                                    End If
+                                            If Not mFeed Is Nothing Then
+                                                If mFeed.Connected Then
+                                                    mFeed.SendKey(Keys.Delete, True, iBeginSel, msLastToken.Length)
                                                 End If
                                             End If
                                         Catch ex As Exception
