@@ -410,7 +410,7 @@ Partial Public Class JobEditor
                         sMacroName = "Roman Numeral"
                     End If
 
-                    Dim frmPromptNumber As New PromptNumber(sMacroName, "Insert", Nothing)
+                    Using frmPromptNumber As New PromptNumber(sMacroName, "Insert", Nothing)
                     ' Cancelling the prompt inserts nothing.
                     If frmPromptNumber.ShowDialog = DialogResult.Cancel Then Exit Sub
 
@@ -434,7 +434,7 @@ Partial Public Class JobEditor
                             Exit Sub
                         End If
                     End If
-                    frmPromptNumber = Nothing
+                    End Using
 
                 Case Else
                     'Allow keystrokes with the index specified in the keystroke (e.g. Speaker23, Untranslate7)
