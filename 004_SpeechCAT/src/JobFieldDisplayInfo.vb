@@ -363,10 +363,10 @@ Public Class MySortComparer
         Try
 
 
-            ' en-US with the pattern M/d/yyyy h:mm:ss tt is the fallback used when the current
-            ' culture cannot parse both values.
+            ' en-US with the patterns M/d/yyyy h:mm:ss tt and M/d/yyyy h:mm tt is the fallback used
+            ' when the current culture cannot parse both values.
             Dim DateTimeFormater As New CultureInfo("en-US")
-            Dim dateFormat As String = ("M/d/yyyy h:mm:ss tt")
+            Dim dateFormat As String() = {"M/d/yyyy h:mm:ss tt", "M/d/yyyy h:mm tt"}
 
             ' The grid passes UltraGridCell objects. Anything else fails the cast and goes to the
             ' outer catch.
@@ -382,7 +382,7 @@ Public Class MySortComparer
                 Dim d2 As DateTime
 
                 ' This branch needs both values to parse under the current culture. If either
-                ' fails, both are parsed again with the exact en-US pattern, which allows leading
+                ' fails, both are parsed again with the exact en-US patterns, which allow leading
                 ' white space.
                 If DateTime.TryParse(d1Text, d1) AndAlso DateTime.TryParse(d2Text, d2) Then
                     ' they are strings and can be parsed
