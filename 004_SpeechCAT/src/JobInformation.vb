@@ -894,8 +894,8 @@ Public Class JobInformation
 
     ''' <summary>
     ''' When the editor's style changes, slots 0 and 1 take the new config names and
-    ''' UseSpeakerConfig follows the style. Both lists reload only when the speaker radio rdbStyle
-    ''' is checked.
+    ''' UseSpeakerConfig follows the style. Each list reloads only when its own Style radio
+    ''' (rdbStyle or rdbUnStyle) is checked.
     ''' </summary>
     Private Sub ucCaseEditor_StyleChanged() Handles ucCaseEditor.StyleChanged
         Try
@@ -905,6 +905,8 @@ Public Class JobInformation
                 ucSpeakers.UseSpeakerConfig = ucCaseEditor.thisStyle.UseSpeaker2Configuration
                 If rdbStyle.Checked Then
                     RadioSpeakers_checkedChanged()
+                End If
+                If rdbUnStyle.Checked Then
                     RadioUntrans_checkedChanged()
                 End If
             End If
