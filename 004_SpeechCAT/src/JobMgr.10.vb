@@ -265,8 +265,9 @@ Partial Public Class JobMgr
   Private Sub SpeakerAndUntransSources()
     Try
       Me.Visible = False
-      Dim p As New DefaultSources
-      p.ShowDialog()
+      Using p As New DefaultSources
+        p.ShowDialog()
+      End Using
     Catch ex As Exception
       Main.gLogger.WriteException(ex, "JobMgr", "SpeakerAndUntransSources")
     Finally
