@@ -75,6 +75,7 @@ Partial Public Class JobMgr
 
                 gfPresent = (DialogResult.Yes = dlgResult)
             End If
+            frmNew.Dispose()
 
             ' The opener is chosen by product flags in a fixed order: SpeechCATPro first, then
             ' Transcriptionist, then GarrozoPro or GarrozoLite, and otherwise Scope.
@@ -243,6 +244,7 @@ Partial Public Class JobMgr
                     ' The two-track form is refused while the process checked by
                     ' IsProcessRunning is running.
                     If gSGUtil.IsProcessRunning("garrozo.exe") Then
+                        Me.Cursor = Cursors.Default
                         MsgBox("Garrozo is already running.  To use Realtime, close Garrozo first." & vbCrLf & vbCrLf & "Garrozo may be closed by selecting the Garrozo window and then selecting Job -> Exit from the menu." & vbCrLf & vbCrLf & "Alternatively, Garrozo may be closed by using the task bar.  Look on the task bar for Garrozo's green icon.  Right-click that icon and select Close window.", MsgBoxStyle.Information, "Close Garrozo First")
                         Exit Sub
                     End If
@@ -321,9 +323,9 @@ Partial Public Class JobMgr
 
                 grdFiles.Refresh()
                 mStatus.Reset()
-                ' An empty name makes OpenForScope read the grid's current selection rather
-                ' than reuse sFile.
-                OpenForScope("", False)
+                ' Passing sFile makes OpenForScope open the job checked above rather than the
+                ' grid's current selection.
+                OpenForScope(sFile, False)
             End If
 
             ' Runs after either branch. The realtime path has no other call, and when
@@ -412,6 +414,7 @@ Partial Public Class JobMgr
                             ' Sets the value of to checkbox to the reverse of what the option is set to
                             frmPromptLoadSRE.ScopeLoadsTheSpeechEngine = Not gOptions.NeverLoadSpeechEngineWhenScoping
                             If frmPromptLoadSRE.ShowDialog(Me) = DialogResult.Cancel Then
+                                frmPromptLoadSRE.Dispose()
                                 Exit Sub
                             End If
                             'Updates the option with the value of the checkbox
@@ -597,6 +600,7 @@ Partial Public Class JobMgr
             End Try
 
             Me.Visible = True
+            frm.Dispose()
 
             gMemory.Free()
         Catch ex As Exception
@@ -692,6 +696,7 @@ Partial Public Class JobMgr
                 gLogger.WriteException(ex, "JobMgr", "EditCases2")
             End Try
             Me.Visible = True
+            frm.Dispose()
 
         Catch ex As Exception
             gLogger.WriteException(ex, "JobMgr", "EditCases")
