@@ -107,6 +107,7 @@ Partial Public Class JobMgr
             SpeechGATEDisconnect()
             CheckRunSpeechGate()
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Main.gLogger.WriteException(ex, "JobMgr", "OpenScratchPad")
             mStatus.ErrorMsg("There was a problem running Scratch Pad.")
         End Try
