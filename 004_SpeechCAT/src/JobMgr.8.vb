@@ -292,7 +292,8 @@ Partial Public Class JobMgr
                     Next
                     grdFiles.Refresh()
                 Catch oEx As System.Exception
-
+                    Main.gLogger.WriteException(oEx, "JobMgr", "ReassignDatesFromJobFileName")
+                    mStatus.ErrorMsg("There was a problem reassigning the job dates.")
                 End Try
 
                 Me.Cursor = Cursors.Default
