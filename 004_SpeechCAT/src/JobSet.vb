@@ -130,6 +130,7 @@ Public MustInherit Class JobSet
     frmParent.Cursor = Cursors.Default
 
     res = V.ShowDialog(frmParent)
+    V.Dispose()
 
     If res = DialogResult.Cancel Then
       fCancel = True
