@@ -105,8 +105,8 @@ Public Class JobSetZipped
                                 gLogger.Write("New File path: " & sFilePath)
                                 For Each sDrive In sDrives
                                     If IO.Directory.Exists(sDrive) Then
-                                        If IO.File.Exists(sDrive & sFilePath) Then
-                                            oJob.Paths(FileType, 0) = sDrive & sFilePath
+                                        If IO.File.Exists(sDrive & Mid(sFilePath, 4)) Then
+                                            oJob.Paths(FileType, 0) = sDrive & Mid(sFilePath, 4)
                                             Exit For
                                         End If
                                     End If
@@ -130,7 +130,7 @@ Public Class JobSetZipped
                                                         For Each sFile In AcquireToImport
                                                             If sFile.ToUpper().IndexOf(AcquireFilesToImport(iVideoX).ToUpper()) > -1 Then
                                                                 Dim iMatch As Integer = iVideoX
-                                                                Dim sMirrorPath As String = AcquireToImport.FirstOrDefault(Function(m) m.ToUpper.Contains(AcquireFilesToImport(iMatch)))
+                                                                Dim sMirrorPath As String = AcquireToImport.FirstOrDefault(Function(m) m.ToUpper.Contains(AcquireFilesToImport(iMatch).ToUpper()))
                                                                 Utils.SafeCopyFile(sMirrorPath, oJob.AcquiredFile(iXAcq), True)
                                                                 gLogger.Write("File written to: " & oJob.AcquiredFile(iXAcq))
                                                                 AcquireToImport.Remove(sMirrorPath)
@@ -232,11 +232,11 @@ Public Class JobSetZipped
                                                     IO.Directory.CreateDirectory(sNewPath)
 
                                                     For iMirror = 0 To NewMirrorList.Count - 1
-                                                        If oJob.WaveFileMirror(iX).ToUpper().IndexOf(NewMirrorList(iMirror).ToUpper()) > -1 Then
+                                                        If NewMirrorList(iMirror) <> "" AndAlso oJob.WaveFileMirror(iX).ToUpper().IndexOf(NewMirrorList(iMirror).ToUpper()) > -1 Then
                                                             For Each sMirrorFile In MirrorToImport
                                                                 If sMirrorFile.ToUpper().IndexOf(NewMirrorList(iMirror).ToUpper()) > -1 Then
                                                                     Dim iMatch As Integer = iMirror
-                                                                    Dim sMirrorPath As String = MirrorToImport.FirstOrDefault(Function(m) m.ToUpper.Contains(NewMirrorList(iMatch)))
+                                                                    Dim sMirrorPath As String = MirrorToImport.FirstOrDefault(Function(m) m.ToUpper.Contains(NewMirrorList(iMatch).ToUpper()))
                                                                     Utils.SafeCopyFile(sMirrorPath, oJob.WaveFileMirror(iX), True)
                                                                     gLogger.Write("File written to: " & oJob.WaveFileMirror(iX))
                                                                     MirrorToImport.Remove(sMirrorPath)
@@ -250,7 +250,7 @@ Public Class JobSetZipped
                                                 End If
                                             Else
                                                 For iMirror = 0 To NewMirrorList.Count - 1
-                                                    If oJob.WaveFileMirror(iX).ToUpper().IndexOf(NewMirrorList(iMirror).ToUpper()) > -1 Then
+                                                    If NewMirrorList(iMirror) <> "" AndAlso oJob.WaveFileMirror(iX).ToUpper().IndexOf(NewMirrorList(iMirror).ToUpper()) > -1 Then
                                                         For Each sMirrorFile In MirrorToImport
                                                             If sMirrorFile.ToUpper().IndexOf(NewMirrorList(iMirror).ToUpper()) > -1 Then
                                                                 Dim sPreferredPath As String = ""
@@ -282,7 +282,7 @@ Public Class JobSetZipped
                                             For Each DriveLetter In sDrives
                                                 If IO.Directory.Exists(DriveLetter & sFilePathBit.Substring(3)) Then
                                                     For iMirror = 0 To NewMirrorList.Count - 1
-                                                        If oJob.WaveFileMirror(iX).IndexOf(NewMirrorList(iMirror)) > -1 Then
+                                                        If NewMirrorList(iMirror) <> "" AndAlso oJob.WaveFileMirror(iX).IndexOf(NewMirrorList(iMirror)) > -1 Then
                                                             For Each sMirrorFile In MirrorToImport
                                                                 If sMirrorFile.IndexOf(NewMirrorList(iMirror)) > -1 Then
                                                                     Dim sNewMirrorPath As String = DriveLetter & oJob.WaveFileMirror(iX).Substring(3)
@@ -307,7 +307,7 @@ Public Class JobSetZipped
                                             End If
 
                                             For iMirror = 0 To NewMirrorList.Count - 1 'Search on only the current file name
-                                                If oJob.WaveFileMirror(iX).IndexOf(NewMirrorList(iMirror)) > -1 Then
+                                                If NewMirrorList(iMirror) <> "" AndAlso oJob.WaveFileMirror(iX).IndexOf(NewMirrorList(iMirror)) > -1 Then
                                                     For Each sMirrorFile In MirrorToImport
                                                         If sMirrorFile.IndexOf(NewMirrorList(iMirror)) > -1 Then
                                                             Dim sPreferredPath As String = ""
