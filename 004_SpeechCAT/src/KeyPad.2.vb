@@ -76,10 +76,9 @@ Public MustInherit Class KeyPad
         sLetter = sData
         sLetter = sData
         msBuffer &= sLetter
-        ' Only one code is taken per call. For example, if 4 characters arrive at once with
-        ' KeyLength 2, the first pair is parsed and the second pair stays in msBuffer until the
-        ' next call.
-        If msBuffer.Length >= KeyLength() Then
+        ' Every complete code is taken per call. For example, if 4 characters arrive at once with
+        ' KeyLength 2, both pairs are parsed in order and nothing stays in msBuffer.
+        Do While msBuffer.Length >= KeyLength()
             sLetter = Left(msBuffer, KeyLength())
             ' Keeps everything after the consumed code. For example, "PQR" leaves "R" buffered.
             msBuffer = Mid(msBuffer, KeyLength() + 1)
@@ -87,7 +86,7 @@ Public MustInherit Class KeyPad
             If sDecoded.Length > 0 Then
                 FireKeyEvents(sDecoded)
             End If
-        End If
+        Loop
     End Sub
 
     Private Sub mComm_ReceivedData(ByVal sData As String) Handles mComm.ReceivedData
