@@ -318,11 +318,11 @@ Public Class KeyPadNumlock
 
     Private Sub grd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles grd.KeyPress
 
-        ' Enter is swallowed and sent as Tab, or as Shift+Tab on row index 249, so editing moves
+        ' Enter is swallowed and sent as Tab, or as Shift+Tab on the last key row, so editing moves
         ' between cells.
         If CStr(e.KeyChar) = vbCr Then
             e.Handled = True
-            If grd.ActiveCell.Row.Index = 249 Then
+            If grd.ActiveCell.Row.Index = mKeyAssignments.GetUpperBound(0) Then
                 SendKeys.SendWait("+{TAB}")
             Else
                 SendKeys.SendWait("{TAB}")
