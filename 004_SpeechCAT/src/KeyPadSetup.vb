@@ -27,7 +27,9 @@ Partial Public Class KeyPadSetup
 			cboCommPort.DataSource = ComPortOld.CommPorts
 			' KeypadCommPort is 1-based while rows are 0-based, so a stored port 3 selects
 			' Rows(2); Apply reverses this with Index + 1.
-			cboCommPort.SelectedRow = cboCommPort.Rows(gOptions.KeypadCommPort - 1)
+			If gOptions.KeypadCommPort >= 1 AndAlso gOptions.KeypadCommPort <= cboCommPort.Rows.Count Then
+				cboCommPort.SelectedRow = cboCommPort.Rows(gOptions.KeypadCommPort - 1)
+			End If
 
 			cboType.DataSource = msTypes
 			cboType.Text = gOptions.KeypadType
@@ -47,7 +49,9 @@ Partial Public Class KeyPadSetup
 	Private Sub Apply()
 		With gOptions
 			.KeypadType = cboType.Text
-			.KeypadCommPort = cboCommPort.SelectedRow.Index + 1
+			If cboCommPort.SelectedRow IsNot Nothing Then
+				.KeypadCommPort = cboCommPort.SelectedRow.Index + 1
+			End If
 		End With
 		' Raised only after both options are stored, so handlers read the new values.
 		RaiseEvent Reset()
