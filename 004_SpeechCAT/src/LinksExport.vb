@@ -99,8 +99,9 @@ Public Class LinksExport
   Private Sub ExportSpeakerUntrans()
     Try
       ' Unlike the other dialogs, this one is shown without an owner and without hiding this menu.
-      Dim oTemp As SpeakerUntransImportExport = New SpeakerUntransImportExport(mJob, False)
-      oTemp.ShowDialog()
+      Using oTemp As SpeakerUntransImportExport = New SpeakerUntransImportExport(mJob, False)
+        oTemp.ShowDialog()
+      End Using
     Catch eError As Exception
       gLogger.WriteException(eError, "LinksExport", "ExportSpeakerUntrans")
     End Try
