@@ -235,10 +235,10 @@ Public Class LinksImport
                     mJob.Presented = True
                     mJob.PresentFile = sNewFile
                     mJob.Status = Product.StatusPresented
+                    MsgBox("The new present file was imported by copying it to a new file within your data folder, and the renamed file is now this job's presented document.", MsgBoxStyle.Information, "Import Complete")
                 End If
             End If
 
-            MsgBox("The new present file was imported by copying it to a new file within your data folder, and the renamed file is now this job's presented document.", MsgBoxStyle.Information, "Import Complete")
         Catch ex As Exception
             gLogger.WriteException(ex, "LinksImport", "ImportPresentFile")
             MsgBox("There was a problem importing the scope file.", MsgBoxStyle.Exclamation, "Problem Importing Scope File")
@@ -249,9 +249,9 @@ Public Class LinksImport
         Try
             ' The job and True are passed to the speaker/untrans form. It is shown without an
             ' owner, unlike the other dialogs here, and this menu stays visible behind it.
-            Dim frmSUIE As New SpeakerUntransImportExport(mJob, True)
-
-            frmSUIE.ShowDialog()
+            Using frmSUIE As New SpeakerUntransImportExport(mJob, True)
+                frmSUIE.ShowDialog()
+            End Using
 
         Catch ex As Exception
             gLogger.WriteException(ex, "LinksImport", "ImportSpeakerUntrans")
@@ -275,7 +275,9 @@ Public Class LinksImport
             End If
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             gLogger.WriteException(ex, "LinksImport", "ImportPrintSets")
+            MsgBox("There was a problem importing the print set.", MsgBoxStyle.Exclamation, "Problem Importing Print Set")
         End Try
     End Sub
 
@@ -312,16 +314,17 @@ Public Class LinksImport
                 Me.Cursor = Cursors.WaitCursor
                 Dim oSettingsBackup As New SettingsBackup
                 oSettingsBackup.Restore()
+                Me.Cursor = Cursors.Default
+                MsgBox("Completed Option Restore.  SpeechCAT will now exit.")
+                End
             End If
 
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "LinksImport", "RestoreOptions")
         End Try
-        ' Reached after the prompt whatever the answer, and also after a failed restore. The bare
-        ' End below stops the application at once, so FormClosing and mSizeSaver.Save do not run.
+        ' Reached after a No answer or a failed restore. After a completed restore the bare
+        ' End above stops the application at once, so FormClosing and mSizeSaver.Save do not run.
         Me.Cursor = Cursors.Default
-        MsgBox("Completed Option Restore.  SpeechCAT will now exit.")
-        End
     End Sub
 
 End Class
