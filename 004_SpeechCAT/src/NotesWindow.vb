@@ -269,14 +269,19 @@ next_Line:
             mJob = New Job(sFile)
             mfReadOnly = fReadOnly
             mfIgnoreDuplicateNotes = fIgnoreDuplicateNotes
+            If Not mfShowingNotes Then
+                mfShowingNotes = True
+                Me.Visible = True
+            End If
 
             ' Streams from a previous job are closed before LoadTagFile reads, for the same
             ' sharing reason as in the property setters.
             If mioNotesFile IsNot Nothing Then mioNotesFile.Close()
-            If mioNotesMirror IsNot Nothing Then mioNotesMirror.Close()
+            If mioNotesMirror IsNot Nothing Then mioNotesMirror.Close() : mioNotesMirror = Nothing
 
             LoadTagFile()
             If Not mfReadOnly Then
+                txtNote.Visible = True
                 ' FileMode.Append creates the file when missing and positions every write at the
                 ' end, so new notes never overwrite loaded ones. FileShare.ReadWrite still lets
                 ' LoadTagFile read it while it is open.
