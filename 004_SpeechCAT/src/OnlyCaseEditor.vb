@@ -131,6 +131,7 @@ Public Class OnlyCaseEditor
             End Try
             Me.Visible = True
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Main.gLogger.WriteException(ex, "OnlyCaseEditor", "btnCaptions_Click")
         End Try
     End Sub
