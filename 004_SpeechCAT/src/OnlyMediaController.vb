@@ -367,6 +367,7 @@ Partial Public Class OnlyMediaController
             End If
 
             frm.ShowDialog(Me)
+            frm.Dispose()
             gfLogState = gOptions.LogState
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "OnlyMediaController", "Options")
