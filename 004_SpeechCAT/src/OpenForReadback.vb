@@ -20,13 +20,13 @@ Public Class OpenForReadback
 
         UltraToolbarsManager.Tools("New").SharedProps.Visible = False
 
+        msFileToSkip = sFileToSkip.ToUpper
+
         ' Gather is only run from SelectedTabChanged, so the grid's contents follow whichever tab
         ' ends up selected.
         If UltraTabStripControl.SelectedTab IsNot Nothing Then
             UltraTabStripControl.SelectedTab = UltraTabStripControl.Tabs("Current")
         End If
-
-        msFileToSkip = sFileToSkip.ToUpper
     End Sub
 #End Region
 
@@ -275,6 +275,7 @@ Public Class OpenForReadback
                 Dim lo As New ReadbackJob(sValue)
                 Cursor = Cursors.Default
                 lo.ShowDialog(Me)
+                lo.Dispose()
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "OpenForReadback", "Open")
