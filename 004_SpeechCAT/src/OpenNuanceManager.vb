@@ -114,8 +114,10 @@ Public Class OpenNuanceManager
             If userFolderPath.Any Then
                 For Each usr As String In Directory.GetDirectories(userFolderPath)
                     ' The key is the folder name. A name already added from the first location
-                    ' makes Add throw ArgumentException, and the catch then shows an empty list.
-                    userFolders.Add(Path.GetFileName(usr), usr)
+                    ' keeps that folder, and this one is skipped.
+                    If Not userFolders.ContainsKey(Path.GetFileName(usr)) Then
+                        userFolders.Add(Path.GetFileName(usr), usr)
+                    End If
                 Next
             End If
             ' userFolders now maps each user name to that user's folder.
@@ -184,8 +186,10 @@ Public Class OpenNuanceManager
                 Dim userFolder As String = userFolders(CStr(lstUsers.SelectedValue))
                 Dim backupFolder As String = userFolder + "\backup"
                 Dim currentFolder As String = userFolder + "\current"
-                ' Overwrite True replaces same-named files in backup. Files that exist only in
-                ' backup stay, so each backup is merged into the previous one.
+                ' The previous backup is removed first, so backup holds only the latest copy.
+                If Directory.Exists(currentFolder) AndAlso Directory.Exists(backupFolder) Then
+                    Directory.Delete(backupFolder, True)
+                End If
                 My.Computer.FileSystem.CopyDirectory(currentFolder, backupFolder, True)
                 btnRestore.Enabled = True
                 MsgBox(lblUserName.Text & " backed up.")
@@ -203,8 +207,10 @@ Public Class OpenNuanceManager
                 Dim userFolder As String = userFolders(CStr(lstUsers.SelectedValue))
                 Dim backupFolder As String = userFolder + "\backup"
                 Dim currentFolder As String = userFolder + "\current"
-                ' Copies backup over current the same way. Files that exist only in current are
-                ' kept.
+                ' Current is removed first, so it ends up matching the backup exactly.
+                If Directory.Exists(backupFolder) AndAlso Directory.Exists(currentFolder) Then
+                    Directory.Delete(currentFolder, True)
+                End If
                 My.Computer.FileSystem.CopyDirectory(backupFolder, currentFolder, True)
                 MsgBox(lblUserName.Text & " restored.")
             End If
