@@ -1151,13 +1151,12 @@ Public Class Options
 
     Public Property MediaVolume(ByVal iChannel As Integer) As Integer
         Get
-            ' Starts at zero, which is also the default used below.
+            ' Starts at zero before GetValue fills it.
             Dim iReturn As Integer
 
             mIni.Key = "MediaVolume" & iChannel.ToString
-            ' A missing key yields 0, which lies inside the accepted range, so an unsaved
-            ' channel reads as 0 and not 100.
-            mIni.GetValue(iReturn, 0)
+            ' A missing key yields 100, so an unsaved channel reads as full volume.
+            mIni.GetValue(iReturn, 100)
             ' Only values from 0 to 100 inclusive pass through. For example, a stored 150 or
             ' -5 reads as 100, while a stored 100 reads as 100 and 0 reads as 0.
             If iReturn >= 0 AndAlso iReturn <= 100 Then
