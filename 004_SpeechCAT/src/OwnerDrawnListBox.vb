@@ -227,6 +227,7 @@ Public Class OwnerDrawnListBox
 
             ' When items overflow, the bitmap is narrowed by the scroll bar width; otherwise
             ' LargeChange equals the item count, so DrawCount covers every item.
+            Dim oldBitmap As System.Drawing.Bitmap = offScreenBitmap
             If itemsAList.Count > lc Then
                 vs.Visible = True
                 vs.LargeChange = lc
@@ -235,6 +236,9 @@ Public Class OwnerDrawnListBox
                 vs.Visible = False
                 vs.LargeChange = itemsAList.Count
                 offScreenBitmap = New System.Drawing.Bitmap(ClientSize.Width - 1, ClientSize.Height - 2)
+            End If
+            If oldBitmap IsNot Nothing AndAlso oldBitmap IsNot offScreenBitmap Then
+                oldBitmap.Dispose()
             End If
 
             ' An empty list gives Maximum -1; Minimum is set to 0 only when there is at least one
