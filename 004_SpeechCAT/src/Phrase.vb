@@ -137,6 +137,8 @@ SkipAttributes1:
                         ' two-space test fails rather than throwing.
                         lintChar = lintChar + 2
 
+                    Else
+                        lastrTemp = lastrTemp + lchrChar
                     End If
 
                 ElseIf lchrChar = " " Then
