@@ -37,7 +37,7 @@ Public Class PlaybackVLC
     End Property
 
     ''' <summary>
-    ''' Caches the first nonzero value read from the input's Time. While the cache is 0 or there is
+    ''' Caches the first nonzero media length, in seconds, read from the input. While the cache is 0 or there is
     ''' no input, it returns 0 and tries again on the next call; once the cache is set, it is
     ''' returned without querying VLC.
     ''' </summary>
@@ -51,7 +51,7 @@ Public Class PlaybackVLC
                     Return _totalSecondsSaved
                 End If
                 If _totalSecondsSaved = 0 Then
-                    _totalSecondsSaved = _VLC.input.Time
+                    _totalSecondsSaved = _VLC.input.length / 1000
                 End If
                 Return _totalSecondsSaved
             Catch ex As Exception

@@ -63,6 +63,9 @@ namespace AxAXVLC
             set => _clock.Position = value / 1000;
         }
 
+        /// <summary>The media's length, in milliseconds.</summary>
+        public double length => _clock.Duration * 1000;
+
         public double rate
         {
             get => _clock.Rate;
