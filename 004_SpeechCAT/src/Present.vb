@@ -99,6 +99,7 @@ Public MustInherit Class Present
 						' present files. For example, 3 breaks against 2 sections opens it.
 						If iSectionBreakCount <> iSectionCount OrElse bNoLayoutFile OrElse mJob.HiddenPresentFileCount > 0 Then
 							frmPromptLayout = New PromptLayout
+							Try
 							With frmPromptLayout
 								.TargetSectionCount = iSectionBreakCount
 								.LayoutFile = mStyle.Layout
@@ -114,7 +115,10 @@ Public MustInherit Class Present
 									CreatePresentFile(.LayoutFile)
 								End If
 							End With
-							frmPromptLayout = Nothing
+							Finally
+								frmPromptLayout.Dispose()
+								frmPromptLayout = Nothing
+							End Try
 						End If
 					End If
 				End If
