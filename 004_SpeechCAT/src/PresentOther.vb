@@ -21,12 +21,11 @@ Public Class PresentOther : Inherits Present
 	End Sub
 
 	Public Overrides Function FirstOpen() As Boolean
-		' The file is opened in the external program only after the base build succeeds, and True
-		' is returned whatever ReOpen reports.
+		' The file is opened in the external program only after the base build succeeds, and
+		' what ReOpen reports is returned.
 		If MyBase.FirstOpen Then
 			Try
-				ReOpen()
-				Return True
+				Return ReOpen()
 			Catch ex As Exception
 				gLogger.WriteException(ex, "PresentWord", "FirstOpen")
 				Return False
@@ -47,6 +46,7 @@ Public Class PresentOther : Inherits Present
 						.Arguments = """" & mJob.PresentFile & """"
 					End With
 					.Start()
+					.Dispose()
 				End With
 				Return True
 			Else
