@@ -189,8 +189,7 @@ Public Class PresentPrintSet
       mtxtPrint.ViewMode = TXTextControl.ViewMode.Document
       'OK we are ready, so lets invoke the print to PDF
       If printer.PrintToPDF(sPDF, linesPerPage, lines) Then
-        Dim watcher As System.IO.FileSystemWatcher
-        watcher = New System.IO.FileSystemWatcher(System.IO.Path.GetDirectoryName(sPDF))
+        Using watcher As New System.IO.FileSystemWatcher(System.IO.Path.GetDirectoryName(sPDF))
 
         ' Filtering on the file name means only writes to this one PDF end the wait.
         watcher.Filter = System.IO.Path.GetFileName(sPDF)
@@ -199,6 +198,7 @@ Public Class PresentPrintSet
 
         ' Gracefully waits until the created event is thrown
         watcher.WaitForChanged(IO.WatcherChangeTypes.Changed, 15000)
+        End Using
       Else
         MsgBox("An error has occured during the print process")
       End If
