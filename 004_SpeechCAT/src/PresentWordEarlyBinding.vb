@@ -60,8 +60,8 @@ End Function
 ''' <summary>
 ''' Creating a Word.Document yields a Word Application, which then opens the present file. Every
 ''' other document, including the blank one just created, is then closed, leaving only the job file
-''' visible, maximized and focused. Errors are logged here, not rethrown, so FirstOpen and ReOpen
-''' still return True.
+''' visible, maximized and focused. Errors are logged here and rethrown, so FirstOpen and ReOpen
+''' return False.
 ''' </summary>
 Private Sub Open()
     Try
@@ -90,6 +90,7 @@ Private Sub Open()
     Catch ex As Exception
         CheckException(ex.Message)
         gLogger.WriteException(ex, "PresentWord", "Open")
+        Throw
     End Try
 End Sub
 ''' <summary>
@@ -101,7 +102,8 @@ Private Sub KillExtraDocuments(ByVal WordApplication As Word.Application, ByVal 
     Try
         sFile = System.IO.Path.GetFileName(sFile).ToUpper
         With WordApplication
-            For Each wd As Word.Document In .Documents
+            For i As Integer = .Documents.Count To 1 Step -1
+                Dim wd As Word.Document = .Documents(i)
                 If wd.Name.ToUpper <> sFile Then
                     wd.Close()
                 End If
@@ -237,7 +239,7 @@ End Sub
 			End If
 
             With wd.Application.Selection
-                Dim iSDStart As Integer
+                Dim iSDStart As Integer = -1
                 .GoTo(What:=wdGoToLine, Which:=wdGoToAbsolute, Count:=1)
                 With .Find
                     .ClearFormatting()
@@ -249,9 +251,9 @@ End Sub
                     End If
                 End With
 
-                ' iSDStart is reset to 0 before each search, so 0 also means no marker was found
+                ' iSDStart is reset to -1 before each search, so -1 also means no marker was found
                 ' and ends the loop.
-                Do Until iSDStart = 0
+                Do Until iSDStart = -1
                     Dim iEnd As Integer
                     With .Find
                         .ClearFormatting()
@@ -277,7 +279,7 @@ End Sub
                     .GoTo(What:=wdGoToSection, Which:=wdGoToAbsolute, Count:=iSectionNo)
                     .Paste()
                     iSectionNo += 1
-                    iSDStart = 0
+                    iSDStart = -1
                     .GoTo(What:=wdGoToLine, Which:=wdGoToAbsolute, Count:=1)
                     With .Find
                         .ClearFormatting()
