@@ -24,8 +24,7 @@ Public Class PresentWordPerfect
     Public Overrides Function FirstOpen() As Boolean
         If MyBase.FirstOpen() Then
             Try
-                ReOpen()
-                FirstOpen = True
+                FirstOpen = ReOpen()
             Catch e As Exception
                 Main.gLogger.WriteException(e, "PresentWord", "FirstOpen")
                 FirstOpen = False
@@ -36,8 +35,8 @@ Public Class PresentWordPerfect
     End Function
 
     Public Overrides Function ReOpen() As Boolean
+        Dim oWPPS As Object = Nothing
         Try
-            Dim oWPPS As Object
             Dim bRTF As Boolean
             ' The extension loses its dot and is lower-cased before the comparison, so
             ' "Report.RTF" and "notes.rtf" both take the conversion branch, while a file with no
@@ -67,6 +66,13 @@ Public Class PresentWordPerfect
 
         Catch e As Exception
             Main.gLogger.WriteException(e, "ReOpen", "PresentWordPerfect")
+            If oWPPS IsNot Nothing Then
+                Try
+                    oWPPS.Quit()
+                Catch
+                End Try
+                oWPPS = Nothing
+            End If
             ReOpen = False
         End Try
     End Function
