@@ -611,7 +611,8 @@ Public Class PrintSet
     End Sub
 
     ''' <summary>
-    ''' Page-number entries read a position, a numbering style integer, a format string and a font.
+    ''' Page-number entries read a position, a numbering style integer, a format string, a start
+    ''' number and a font.
     ''' The font defaults to Courier New at size 14 when those keys are absent.
     ''' </summary>
     Private Sub LoadPageNumbers(ByVal iCount As Integer)
@@ -636,6 +637,8 @@ Public Class PrintSet
                     mFormatsPageNumbers(i).Numbers = iValue
                     .Key = "FormatString" & i.ToString
                     .GetValue(mFormatsPageNumbers(i).PageNumberFormat, "", False)
+                    .Key = "StartNumber" & i.ToString
+                    .GetValue(mFormatsPageNumbers(i).StartNumber, mFormatsPageNumbers(i).StartNumber)
                     .Key = "FontName" & i.ToString
                     .GetValue(mFormatsPageNumbers(i).FontName, "Courier New", False)
                     .Key = "FontSize" & i.ToString
