@@ -247,8 +247,10 @@ Public Class PrintSetEditor
                 gLogger.WriteException(ex, "PrintSetEditor", "EditStyle")
             End Try
             Me.Visible = True
+            editor.Dispose()
 
         Catch ex As Exception
+            Me.Cursor = Windows.Forms.Cursors.Default
             gLogger.WriteException(ex, "PrintSetEditor", "EditStyle")
         End Try
     End Sub
@@ -270,8 +272,10 @@ Public Class PrintSetEditor
                 gLogger.WriteException(ex, "PrintSetEditor", "EditDisplaySet")
             End Try
             Me.Visible = True
+            editor.Dispose()
 
         Catch ex As Exception
+            Me.Cursor = Windows.Forms.Cursors.Default
             gLogger.WriteException(ex, "PrintSetEditor", "EditDisplaySet")
         End Try
     End Sub
