@@ -173,6 +173,7 @@ Public Class PrintSetMgr
                     dlg = New PrintSetEditor(False)
                     dlg.PrintSet = dpOpen
                     dlg.ShowDialog(Me)
+                    dlg.Dispose()
                 Catch ex As Exception
                     gLogger.WriteException(ex, "PrintSetMgr", "OpenFile2")
                     Me.mStatus.ErrorMsg("There was a problem opening the print set.")
