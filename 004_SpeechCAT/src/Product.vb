@@ -872,8 +872,8 @@ Public Class Product
               ' gProduct's data folder when that exists; failing that, if GetFileList finds no
               ' case files, the user is asked to create one.
               If IO.File.Exists(PathCase & "None.case") = False Then
-                If IO.File.Exists(gProduct.PathData & "case\NONE.CASE") Then
-                  SafeCopyFile(gProduct.PathData & "case\NONE.CASE", PathCase & "None.case", False)
+                If IO.File.Exists(gProduct.PathHardCodedData & "case\NONE.CASE") Then
+                  SafeCopyFile(gProduct.PathHardCodedData & "case\NONE.CASE", PathCase & "None.case", False)
                 ElseIf Sharp.FileUtils.GetFileList(PathCase, "case", CraziLazyComponentAidedArray, 0) = False Then
                   MsgBox("There are no secure cases defined.  Please create a new case!", MsgBoxStyle.Information, "Create A Case!")
                 End If
