@@ -33,23 +33,25 @@ Public Class PromptCloud
       ' example, with DropboxFolder "Dropbox", this checks C:\Users\<user>\Dropbox, and the list
       ' is opened with an empty path.
       If IO.Directory.Exists(cloudFolder) OrElse gOptions.DropboxPath = "" Then
-        Dim cloud As BrowseCloudFolder = New BrowseCloudFolder("")
-        Dim res As DialogResult = cloud.ShowDialog(Me)
-        If res = Windows.Forms.DialogResult.OK Then
-          If cloud.lstFolders.SelectedIndex >= 0 Then
-            Me.txtFolderName.Text = cloud.lstFolders.SelectedItem.ToString
+        Using cloud As BrowseCloudFolder = New BrowseCloudFolder("")
+          Dim res As DialogResult = cloud.ShowDialog(Me)
+          If res = Windows.Forms.DialogResult.OK Then
+            If cloud.lstFolders.SelectedIndex >= 0 Then
+              Me.txtFolderName.Text = cloud.lstFolders.SelectedItem.ToString
+            End If
           End If
-        End If
+        End Using
       ElseIf gOptions.DropboxPath <> "" AndAlso IO.Directory.Exists(gOptions.DropboxPath) Then
         ' Reached only when the profile folder is missing and DropboxPath is set and exists. In
         ' that case the list opens on DropboxPath.
-        Dim cloud As BrowseCloudFolder = New BrowseCloudFolder(gOptions.DropboxPath)
-        Dim res As DialogResult = cloud.ShowDialog(Me)
-        If res = Windows.Forms.DialogResult.OK Then
-          If cloud.lstFolders.SelectedIndex >= 0 Then
-            Me.txtFolderName.Text = cloud.lstFolders.SelectedItem.ToString
+        Using cloud As BrowseCloudFolder = New BrowseCloudFolder(gOptions.DropboxPath)
+          Dim res As DialogResult = cloud.ShowDialog(Me)
+          If res = Windows.Forms.DialogResult.OK Then
+            If cloud.lstFolders.SelectedIndex >= 0 Then
+              Me.txtFolderName.Text = cloud.lstFolders.SelectedItem.ToString
+            End If
           End If
-        End If
+        End Using
 
       Else
         ' The message names the profile path that was checked, not DropboxPath.
