@@ -33,6 +33,7 @@ Public Class PromptCloudFolder
           Me.txtFolderName.Text = cloud.lstFolders.SelectedItem.ToString
         End If
       End If
+      cloud.Dispose()
     Else
       netcloud = New DropboxPicker(Me)
       res = netcloud.ShowDialog(Me)
@@ -41,6 +42,7 @@ Public Class PromptCloudFolder
         ' picker itself.
         Me.txtFolderName.Text = gOptions.DropboxFolder
       End If
+      netcloud.Dispose()
     End If
 
   End Sub
