@@ -1,8 +1,9 @@
 ''' <summary>
 ''' Shows the saved sound setups as a list so the caller can read back the chosen name or index
 ''' after the dialog closes. On load it copies every name from a SoundSetupPersist into an array,
-''' binds the list to that array and selects the first entry. Go, Enter or a double-click closes the
-''' dialog with OK, and Cancel or Escape closes it with Cancel.
+''' binds the list to that array and selects the entry set through SelectedIndex, the first by
+''' default. Go, Enter or a double-click closes the dialog with OK, and Cancel or Escape closes it
+''' with Cancel.
 ''' </summary>
 Public Class PromptConfig
     Inherits System.Windows.Forms.Form
@@ -10,13 +11,15 @@ Public Class PromptConfig
     Private msConfigurations() As String
     Private mIni As New Ini(gProduct.FileApplicationINI, "Sound Setup Persist", "")
     Private mPersist As New SoundSetupPersist
+    Private miSelectedIndex As Integer = 0
 
     Public Property SelectedIndex() As Integer
         Get
             Return lstConfiguration.SelectedIndex
         End Get
         Set(ByVal value As Integer)
-            lstConfiguration.SelectedItem = value
+            miSelectedIndex = value
+            If lstConfiguration.Items.Count > 0 Then lstConfiguration.SelectedIndex = value
         End Set
     End Property
 
@@ -49,8 +52,8 @@ Public Class PromptConfig
             Next
         End With
         lstConfiguration.DataSource = msConfigurations
-        ' Guarded because setting index 0 on an empty list would throw.
-        If lstConfiguration.Items.Count > 0 Then lstConfiguration.SelectedIndex = 0
+        ' Guarded because setting an index on an empty list would throw.
+        If lstConfiguration.Items.Count > 0 Then lstConfiguration.SelectedIndex = miSelectedIndex
     End Sub
 
     ''' <summary>
