@@ -218,17 +218,17 @@ Public Class PromptSetName
     End Sub
 
     Private Sub UpdatePath(ByRef sPath As String)
-        ' Only paths containing ARCHIVE. plus the set name, compared in upper case, are touched;
-        ' with set name Set1, d:\jobs\archive.set1\a.wav matches and every other path keeps its
-        ' drive.
-        If InStr(sPath.ToUpper, "ARCHIVE." & lblSetName.Text.ToUpper) > 0 Then
+        ' Only paths containing ARCHIVE. plus the set name and a backslash, compared in upper case,
+        ' are touched; with set name Set1, d:\jobs\archive.set1\a.wav matches and every other path
+        ' keeps its drive.
+        If InStr(sPath.ToUpper, "ARCHIVE." & lblSetName.Text.ToUpper & "\") > 0 Then
             ' Swaps just the first character, the same way btnOK_Click rewrote the test file.
             sPath = cboDrive.Text & Mid$(sPath, 2)
         End If
     End Sub
 
     Private Sub UpdatePath2(ByRef sPath As String, ByVal sNewPath As String)
-        If InStr(sPath.ToUpper, "ARCHIVE." & lblSetName.Text.ToUpper) Then
+        If InStr(sPath.ToUpper, "ARCHIVE." & lblSetName.Text.ToUpper & "\") Then
             ' This is the position, within the directory string, of the backslash before the last
             ' folder name: for D:\Jobs\Archive.SET1\a.wav the directory is D:\Jobs\Archive.SET1,
             ' the index is 7, and Substring(7) keeps \Archive.SET1\a.wav.
