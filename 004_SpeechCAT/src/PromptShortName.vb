@@ -56,7 +56,7 @@ Public Class PromptShortName
     End Sub
 
     Private Sub txtPrompt_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles txtPrompt.KeyDown
-        If e.KeyCode = Keys.Back Then
+        If e.KeyCode = Keys.Back AndAlso (txtPrompt.SelectionStart > 0 OrElse txtPrompt.SelectionLength > 0) Then
             mfDisregardSearch = True
         End If
     End Sub
