@@ -470,6 +470,7 @@ Public Class RTFCodeEditor
         ' from the controls and checked by ReadFromDisplay.
         If fFromFile Then
             ReadFromFile()
+            fDataOk = True
         Else
             fDataOk = ReadFromDisplay()
         End If
@@ -482,7 +483,7 @@ Public Class RTFCodeEditor
             WriteToFile()
             Return True
         ElseIf Not fFromFile Then
-            Return True
+            Return False
         End If
 
     End Function
