@@ -264,8 +264,12 @@ Public MustInherit Class RealTimeFeedReceiver
 
                 iPos = InStr(iStart + 1, sText, Me.msCommandChar)
                 If iPos > 0 Then
-                    StringToTextFile(Mid(sText, iStart, iPos - iStart), sFileName)
-                    RaiseEvent ReceivedFile(sFileName)
+                    Try
+                        StringToTextFile(Mid(sText, iStart + 1, iPos - iStart - 1), sFileName)
+                        RaiseEvent ReceivedFile(sFileName)
+                    Catch ex As Exception
+                        gLogger.WriteException(ex, "RealTimeFeedReceiver", "ProcessFile")
+                    End Try
                 End If
 
                 sText = Mid(sText, iPos + 1)
