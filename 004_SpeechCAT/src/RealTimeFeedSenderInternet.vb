@@ -17,6 +17,7 @@ Public Class RealTimeFeedSenderInternet
 
     Protected mTcpclient(mkiMaxClientsUBound) As TcpClient
     Protected mStream(mkiMaxClientsUBound) As NetworkStream
+    Private ReadOnly mSendLock As New Object
     ''' <summary>
     ''' UTF-8 means the note marker added in music mode takes several bytes on the wire, so byte
     ''' length can exceed character length.
@@ -139,6 +140,7 @@ Public Class RealTimeFeedSenderInternet
     ''' written unless some slot has connected.
     ''' </summary>
     Public Overrides Function Send(ByVal sText As String, Optional ByVal iIndex As Integer = -1) As Boolean
+        SyncLock mSendLock
         Try
 
             MyBase.Send(sText, -1)
@@ -184,6 +186,7 @@ Public Class RealTimeFeedSenderInternet
             End If
             Return False
         End Try
+        End SyncLock
 
     End Function
 
@@ -213,7 +216,7 @@ Public Class RealTimeFeedSenderInternet
                 End If
             Else
                 mfIsFirstLineOfMusicMode = True
-                If mfPreviousLineWasMusic Then
+                If mfPreviousLineWasMusic AndAlso sText.Contains(vbCrLf) Then
                     sText = sText.Replace(vbCrLf, "♩" & vbCrLf)
                     mfPreviousLineWasMusic = False
                 End If
@@ -310,6 +313,7 @@ Public Class RealTimeFeedSenderInternet
             ' just sends the bytes that are passed through
             If Not mStream(0) Is Nothing Then
                 mStream(0).Write(bytes, 0, bytes.Length)
+                Return True
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "RealtimeFeedSenderInternet", "SendBytes")
