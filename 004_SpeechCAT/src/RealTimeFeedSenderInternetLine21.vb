@@ -314,12 +314,12 @@ Public Class RealTimeFeedSenderInternetLine21
     End Sub
 
     ''' <summary>
-    ''' Keeps the column count in step with removed characters, but only when fewer are removed than
-    ''' the count; for example a count of 5 and an iCount of 5 leave it at 5.
+    ''' Keeps the column count in step with removed characters, but only when no more are removed than
+    ''' the count; for example a count of 5 and an iCount of 5 leave it at 0.
     ''' </summary>
     Public Overrides Sub TrimEnd(ByVal iCount As Integer)
         Try
-            If iCount < miLineCharacterCount Then
+            If iCount <= miLineCharacterCount Then
                 miLineCharacterCount -= iCount
             End If
 
@@ -460,7 +460,8 @@ Public Class RealTimeFeedSenderInternetLine21
 
                 ' Backs up from the last column that fits to the nearest space, so the break falls
                 ' after that space; if none is found, nothing is sent this pass and the line is
-                ' marked full.
+                ' marked full, unless the line is still empty, when the text is cut at the line
+                ' end, or sent whole when the line has no usable width.
                 If runOutOfSpaceOnLine Then
                     Do While nInsertLocation > 0
                         If Mid(sText, nInsertLocation, 1) = " " Then Exit Do
@@ -470,6 +471,9 @@ Public Class RealTimeFeedSenderInternetLine21
                             Exit Do
                         End If
                     Loop
+                    If nInsertLocation <= 0 AndAlso (miLineCharacterCount = 0 OrElse (mfMusicMode AndAlso miLineCharacterCount = 2)) Then
+                        If nLength > 0 Then nInsertLocation = nLength Else nInsertLocation = sText.Length
+                    End If
                 End If
 
                 If nInsertLocation > 0 Then
