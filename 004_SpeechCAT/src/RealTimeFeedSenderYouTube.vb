@@ -44,7 +44,7 @@ Public Class RealTimeFeedSenderYouTube : Inherits RealTimeFeedSender
 
         End Using
 
-        MyBase.Send(sText)
+        Return MyBase.Send(sText)
     End Function
 
 
