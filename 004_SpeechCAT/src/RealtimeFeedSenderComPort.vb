@@ -400,10 +400,10 @@ Public Class RealTimeFeedSenderComPort
     Public Overrides Sub TrimEnd(ByVal iCount As Integer)
         Try
             If mfL21 Then
-                ' The count shrinks only when more characters than iCount are already on the row.
-                ' For example, a count of 10 trimmed by 3 becomes 7, while a trim of 12 leaves it
-                ' at 10.
-                If iCount < miLineCharacterCount Then
+                ' The count shrinks only when at least iCount characters are already on the row.
+                ' For example, a count of 10 trimmed by 3 becomes 7, a trim of 10 leaves 0, while a
+                ' trim of 12 leaves it at 10.
+                If iCount <= miLineCharacterCount Then
                     miLineCharacterCount -= iCount
                 End If
             End If
@@ -496,7 +496,7 @@ Public Class RealTimeFeedSenderComPort
                     mfIsFirstLineOfMusicMode = True
 
                     'If the previous line was music and this line is not...close the music line with a note.
-                    If mfPreviousLineWasMusic Then
+                    If mfPreviousLineWasMusic AndAlso sText.Contains(vbNewLine) Then
                         ' For example, "e\r\nf" after music ends becomes "e¶\r\nf", closing the
                         ' last music row.
                         sText = sText.Replace(vbNewLine, "¶" + vbNewLine)
@@ -582,9 +582,15 @@ Public Class RealTimeFeedSenderComPort
                         Exit While
                     End If
                 End While
+                ' A word longer than a whole fresh row is cut at the row width.
+                ' With no usable width, as with a width of 0, the text is sent whole.
+                If i <= 0 AndAlso (miLineCharacterCount = 0 OrElse (mfMusicMode AndAlso miLineCharacterCount = 2)) Then
+                    If iLength > 0 Then i = iLength Else i = sText.Length
+                End If
 
             End If
-            ' If no split point is found, i is 0 and nothing is written in this pass.
+            ' If no split point is found on a partly filled row, i is 0 and nothing is written in
+            ' this pass.
             If i > 0 Then
                 sSplit = Left(sText, i)
                 sText = Mid(sText, i + 1)
