@@ -76,6 +76,7 @@ Public Class RealtimeFeedSenderFile
                     ' than when the buffer fills.
                     mioStream.Flush()
                 End If
+                Return True
             End If
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "RealtimeSenderFile", "Send")
