@@ -266,10 +266,11 @@ Public Class RealTimeFeedSenderMultipleEncoder
     Public Overrides Function Send(ByVal sText As String, Optional ByVal iIndex As Integer = -1) As Boolean
         Try
             ' Sends to every feed whatever its connection state; an exception from one feed skips
-            ' the feeds after it, and the result is always False.
+            ' the feeds after it, and the result is then False.
             mIpFeed1.Send(sText, iIndex)
             mTelnetFeed2.Send(sText, iIndex)
             mComFeed3.Send(sText, iIndex)
+            Return True
 
         Catch ex As Exception
             gLogger.WriteException(ex, "RealTimeFeedSenderMultipleEncoder", "Send")
