@@ -107,6 +107,7 @@ Public Class RealtimeRules
                 gLogger.WriteException(ex, "Realtime Rules", "btnAdd_Click2")
             End Try
             Me.Visible = True
+            add.Dispose()
 
         Catch ex As Exception
             gLogger.WriteException(ex, "Realtime Rules", "btnAdd_Click")
@@ -169,6 +170,7 @@ Public Class RealtimeRules
                 gLogger.WriteException(ex, "RealtimeRules", "EditDelete")
             End Try
             Me.Visible = True
+            formEditDelete.Dispose()
 
         Catch ex As Exception
             gLogger.WriteException(ex, "RealtimeRules", "EditDeleteClick")
