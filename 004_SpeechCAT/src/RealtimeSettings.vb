@@ -652,7 +652,9 @@ Public Class RealtimeSettings
             MessageBox.Show(strResultMessage, strResult, MessageBoxButtons.OKCancel)
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             gLogger.WriteException(ex, "RealtimeSettings", "ShowMyIP")
+            MessageBox.Show("You could not successfully ping: " & txtReceiversIPAddress.Text & ".", "Ping Result: Failure", MessageBoxButtons.OK)
         End Try
 
 
@@ -692,7 +694,7 @@ Public Class RealtimeSettings
                 cboParity.Value = "None"
                 cboDataBit.Value = "8"
                 cboStopBit.Value = "1"
-            ElseIf PresetDropDownList.Value = "Ultech-8" Then
+            ElseIf PresetDropDownList.Value = "Ultech" Then
                 cboLineSpeed.Value = "1200"
                 cboParity.Value = "None"
                 cboDataBit.Value = "8"
