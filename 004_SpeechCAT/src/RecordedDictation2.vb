@@ -371,7 +371,7 @@ Public Class RecordedDictation2
           Win32API.PostMessage(mhWndGarrozo, WM_MIC_OFF, 0, 0)
         End If
       End If
-      MyBase.ToggleSREMic(fChecked)
+      Return MyBase.ToggleSREMic(fChecked)
     Catch ex As Exception
       Main.gLogger.WriteException(ex, "RecordedDictation2", "ToggleSREMic")
     End Try
@@ -501,6 +501,7 @@ Public Class RecordedDictation2
         mStatus.GoodMsg("Playback time set to " & sTime & ".", "Msg")
         mTranscript.SelectionStart = iTmp1
         mTranscript.SelectionLength = iTmp2
+        SetPlaybackTime = True
       End If
     Catch ex As Exception
       Main.gLogger.WriteException(ex, "RecordedDictation2", "SetPlaybackTime")
