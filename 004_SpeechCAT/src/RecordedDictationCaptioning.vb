@@ -351,7 +351,7 @@ Public Class RecordedDictationCaptioning
             End If
 
         End If
-        MyBase.ToggleSREMic(fChecked)
+        Return MyBase.ToggleSREMic(fChecked)
     End Function
 
 
@@ -443,6 +443,7 @@ Public Class RecordedDictationCaptioning
             End If
 
             mStatus.GoodMsg("Playback time set to " & sTime & ".", "Msg")
+            Return True
 
         End If
 
