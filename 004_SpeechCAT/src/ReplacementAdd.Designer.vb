@@ -17,14 +17,14 @@ Partial Class ReplacementAdd
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager(GetType(BriefFormAdd))
+        Dim resources As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager(GetType(ReplacementAdd))
         '
-        'BriefFormAdd
+        'ReplacementAdd
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(396, 237)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Name = "BriefFormAdd"
+        Me.Name = "ReplacementAdd"
 
     End Sub
 
