@@ -275,12 +275,11 @@ Public MustInherit Class Rtf
                 ' A forward search starts just after the current selection, so repeated searches
                 ' move on past the last match.
                 tFinder.chrg.cpMin = iCharacter + iLength
-                tFinder.chrg.cpMax = TextLength - 1
+                tFinder.chrg.cpMax = TextLength
             Else
-                ' A backward search covers the range from the start of the text to one character
-                ' past the selection start.
-                tFinder.chrg.cpMin = 0
-                tFinder.chrg.cpMax = iCharacter + 1
+                ' A backward search runs from the selection start back to the start of the text.
+                tFinder.chrg.cpMin = iCharacter
+                tFinder.chrg.cpMax = 0
             End If
             If fMatchCase Then
                 iFlags = iFlags Or FR_MATCHCASE
