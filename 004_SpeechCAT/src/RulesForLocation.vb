@@ -181,6 +181,7 @@ Public Class RulesForLocation
             RealtimeRulesPanel.DeleteRule(sRule, sFile)
         Catch ex As Exception
             gLogger.WriteException(ex, "RulesForLocation", "DeleteRule")
+            Throw
         End Try
     End Sub
     Private Sub Edit()
@@ -215,6 +216,7 @@ Public Class RulesForLocation
                     gLogger.WriteException(ex, "RulesForLocation", "Delete2")
                 End Try
                 Me.Visible = True
+                f.Dispose()
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "RulesForLocation", "Delete")
@@ -307,8 +309,8 @@ Public Class RulesForLocation
         If fSearchUp Then
             If fFindNext Then
                 nStart = lstRules.SelectedIndex - 1
-                If nStart < 0 Then
-                    nStart = 0
+                If lstRules.SelectedIndex < 0 Then
+                    nStart = lstRules.Items.Count - 1
                 End If
             Else
                 nStart = lstRules.Items.Count - 1
@@ -316,13 +318,10 @@ Public Class RulesForLocation
             nEnd = 0
             nStep = -1
         Else
-            ' Continuing down starts after the selection and is clamped to the last row; with
-            ' nothing selected, -1 + 1 starts at row 0.
+            ' Continuing down starts after the selection, so nothing is checked past the last row;
+            ' with nothing selected, -1 + 1 starts at row 0.
             If fFindNext Then
                 nStart = lstRules.SelectedIndex + 1
-                If nStart > lstRules.Items.Count - 1 Then
-                    nStart = lstRules.Items.Count - 1
-                End If
             Else
                 nStart = 0
             End If
