@@ -32,7 +32,9 @@ Public Class RulesListBox
             ' Rows are drawn into the OffScreen bitmap first, and the finished image is copied to
             ' the screen in one step.
             Dim g As Graphics = Graphics.FromImage(OffScreen)
-            g.FillRectangle(New SolidBrush(Me.BackColor), Me.ClientRectangle)
+            Using bgBrush As New SolidBrush(Me.BackColor)
+                g.FillRectangle(bgBrush, Me.ClientRectangle)
+            End Using
             Dim curTop As Integer = 0
             Dim fillBrush As SolidBrush = Nothing
             Dim r As Rectangle
@@ -58,6 +60,7 @@ Public Class RulesListBox
                         fillBrush = New SolidBrush(Color.FromArgb(171, 160, 163))
                     End If
                     g.FillRectangle(fillBrush, r)
+                    fillBrush.Dispose()
                 End If
                 g.DrawRectangle(Pens.Blue, r)
                 rObj.DrawControl(g, r)
@@ -73,15 +76,17 @@ Public Class RulesListBox
     End Sub
 
     Protected Overrides Sub OnPaintBackground(ByVal e As System.Windows.Forms.PaintEventArgs)
-        e.Graphics.DrawRectangle(New Pen(Color.Black), 0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
+        Using borderPen As New Pen(Color.Black)
+            e.Graphics.DrawRectangle(borderPen, 0, 0, Me.ClientSize.Width - 1, Me.ClientSize.Height - 1)
+        End Using
     End Sub
 
     Private Sub RulesListBox_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseWheel
         Try
             ' One wheel notch has a delta of 120, which moves the scroll position by 12 rows.
             ' Rolling the wheel down gives a negative delta and so increases Value. A result
-            ' outside the scroll bar's range throws, is logged, and leaves the position unchanged.
-            VScrollBar.Value += e.Delta / (-10)
+            ' outside the scroll bar's range is held at the nearest end of that range.
+            VScrollBar.Value = Math.Max(VScrollBar.Minimum, Math.Min(VScrollBar.Maximum, CInt(VScrollBar.Value + e.Delta / (-10))))
         Catch ex As Exception
             gLogger.WriteException(ex, "RulesListBox", "MouseWheel")
         End Try
