@@ -375,6 +375,7 @@ Partial Public Class ScopeDictation
                 ' is set and the warning is shown instead.
                 If Me.MediaControl.Channel = eMediaChannel.CED OrElse iTime <= Me.MediaControl.TotalSeconds Then
                     Me.MediaControl.GarrozoTime = sTime
+                    SetPlaybackTime = True
 
                     mStatus.GoodMsg("Playback time set to " & sTime & ".")
 
