@@ -221,6 +221,7 @@ Public Class ScopeJob
                     If fPlay Then
                         MediaControl.Play()
                     End If
+                    Return True
                 Else
                     mStatus.WarningMsg("The audio on this channel is not long enough to set to use time of " & sTime)
                 End If
