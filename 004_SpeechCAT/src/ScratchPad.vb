@@ -90,6 +90,7 @@ Public Class ScratchPad
             mfIgnoreSave = False
             gOptions.ScratchPadDisplaySetFile = mJob.DisplaySetFile
         Catch ex As Exception
+            mfIgnoreSave = False
             gLogger.WriteException(ex, "ScratchPad", "NextDisplaySet")
         End Try
 
