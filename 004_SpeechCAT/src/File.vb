@@ -17,9 +17,8 @@ Public Class File
 	Public ReadOnly Property Created() As String
 		Get
 			Try
-				' A missing file does not throw here, since GetCreationTime then returns a
-				' fixed placeholder time; only an invalid path reaches the catch and yields an
-				' empty string.
+				' A missing file or an invalid path yields an empty string.
+				If Not System.IO.File.Exists(msFile) Then Return ""
 				Return Format(System.IO.File.GetCreationTime(msFile), gsFormatString)
 			Catch ex As Exception
 				Return ""
@@ -31,6 +30,7 @@ Public Class File
 		Get
 			Try
 				' Same rule as Created: an error gives an empty string rather than a date.
+				If Not System.IO.File.Exists(msFile) Then Return ""
 				Return Format(System.IO.File.GetLastWriteTime(msFile), gsFormatString)
 			Catch ex As Exception
 				Return ""
