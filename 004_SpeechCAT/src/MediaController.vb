@@ -1620,6 +1620,8 @@ Public Class MediaController
         Dim oVol As New Volumes(asNames, aiValues)
         AddHandler oVol.VolumeChange, AddressOf VolumeChanged
         oVol.ShowDialog(Me)
+        RemoveHandler oVol.VolumeChange, AddressOf VolumeChanged
+        oVol.Dispose()
 
     End Sub
 
