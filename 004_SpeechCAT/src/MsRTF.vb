@@ -1785,7 +1785,7 @@ MOVEMENT_DONE:
 
             ' The name and size are converted explicitly because the control returns them as
             ' untyped values.
-            fnt = New System.Drawing.Font(Convert.ToString(mtxt.SelFontName), Convert.ToSingle(mtxt.SelFontSize), fs)
+            fnt = New System.Drawing.Font(Convert.ToString(mtxt.SelFontName), If(mtxt.SelFontSize Is Nothing OrElse TypeOf mtxt.SelFontSize Is DBNull, mtxt.Font.SizeInPoints, Convert.ToSingle(mtxt.SelFontSize)), fs)
             SelectionFont = fnt
 
 
