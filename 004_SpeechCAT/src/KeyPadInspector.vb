@@ -232,12 +232,12 @@ Public Class KeyPadInspector
     End Sub
 
     ''' <summary>
-    ''' Enter acts as Tab, except on the row with index 249, where it moves backward.
+    ''' Enter acts as Tab, except on the last key row, where it moves backward.
     ''' </summary>
     Private Sub grd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles grd.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
-            If grd.ActiveCell.Row.Index = 249 Then
+            If grd.ActiveCell.Row.Index = mKeys.GetUpperBound(0) Then
                 SendKeys.SendWait("+{TAB}")
             Else
                 SendKeys.SendWait("{TAB}")
