@@ -952,6 +952,7 @@ Public Class RecordedDictation
                 ' Starts Garrozo playback.
                 GarrozoUI.Play()
             End If
+            Return True
         End If
     End Function
 

@@ -498,6 +498,7 @@ Public Class RecordedDictationCart
             Win32API.PostMessage(mhWndGarrozo, WM_SET_PLAYBACK_TIME, iSeconds, 0)
             If fPlay Then Win32API.PostMessage(mhWndGarrozo, WM_PLAY, 0, 0)
             mStatus.GoodMsg("Playback time set to " & sTime & ".", "Msg")
+            Return True
         End If
     End Function
 

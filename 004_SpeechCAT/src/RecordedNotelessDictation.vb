@@ -494,7 +494,7 @@ Public Class RecordedNotelessDictation
             If fPlay Then
                 Me.GarrozoUI.Play()
             End If
-
+            Return True
         End If
     End Function
 
