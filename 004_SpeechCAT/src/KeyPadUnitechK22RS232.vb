@@ -33,11 +33,17 @@ Public Class KeyPadUnitechK22RS232
 	End Function
 
 	''' <summary>
-	''' Only the first character of sData is examined, so each call reports at most one key; further
-	''' characters are ignored and an unlisted code fires nothing. sData must not be empty, as Asc
-	''' raises an error on an empty string.
+	''' Each character of sData is one key's code, so codes that arrive together are each reported;
+	''' an unlisted code fires nothing. sData must not be empty, as Asc raises an error on an empty
+	''' string.
 	''' </summary>
 	Protected Overrides Sub ReceivedData(ByVal sData As String)
+		If sData.Length > 1 Then
+			For Each c As Char In sData
+				ReceivedData(c)
+			Next
+			Return
+		End If
 		Select Case Asc(sData)
 			Case &H8E : FireKeyEvent("0")
 			Case &H90 : FireKeyEvent(".")
