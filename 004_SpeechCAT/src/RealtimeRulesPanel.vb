@@ -663,6 +663,7 @@ Public Class RealtimeRulesPanel
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "RealtimeRulesPanel", "DeleteRule")
+            Throw
         End Try
     End Sub
     ''' <summary>
