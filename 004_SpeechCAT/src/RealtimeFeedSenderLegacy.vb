@@ -117,10 +117,10 @@ Public Class RealtimeFeedSenderLegacy
     Public Overrides Function SendBytes(ByVal bytes As Byte()) As Boolean
         Try
             If mPort Is Nothing Then Return False
-            ' Writes only to an open port; the function returns False on every path, so its result
-            ' never signals a successful write.
+            ' Writes only to an open port, and returns True after a write.
             If mPort.IsOpen Then
                 mPort.Write(bytes)
+                Return True
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "RealtimeFeedSenderLegacy", "SendBytes")
