@@ -41,6 +41,7 @@ Public Class ViewerTests
                          Dim mc As MediaController = v.MediaController
                          Assert.Equal(2, mc.ChannelCount)
                          Assert.Equal("Judge", mc.lblChannel.Text)
+                         Assert.Equal(3, mc.TotalSeconds, 1)
                          mc.StepValue = 1
                          ClickTool(v, "Play")
                          Assert.Equal("Play Channel 0.", v.Status.Panels("Msg").Text)
@@ -58,6 +59,7 @@ Public Class ViewerTests
                          ClickTool(v, "Switch Channel")
                          Assert.Equal(1, mc.Channel)
                          Assert.Equal("Witness", mc.lblChannel.Text)
+                         Assert.False(mc.chk1.Checked)
                      End Sub),
             Function() Shown(Of MediaViewer).MediaController.lblTime.Text = "00:00:03 / 00:00:04",
             OnViewer(Sub(v)
@@ -130,6 +132,26 @@ Public Class ViewerTests
                                End Sub))
         Assert.Equal("courthouse", sSelected)
         Assert.Contains("QCFindChoice0=courthouse", DataText(Path.Combine("BririZo", "CM.ini")))
+    End Sub
+
+    <Fact>
+    Public Sub FindUpSelectsTheMatchBeforeTheCaret()
+        Dim iSelected, iExpected As Integer
+        Run(SampleFolder(),
+            OnViewer(Sub(v)
+                         iExpected = v.txtWords.Text.IndexOf("Q.  Where")
+                         v.txtWords.Select(v.txtWords.Text.IndexOf("A.  At"), 0)
+                         ClickTool(v, "Find")
+                     End Sub),
+            OnForm(Of FindNet)(Sub(f)
+                                   f.cboFind.Text = "Q."
+                                   f.optDirection.Value = "Up"
+                                   f.btnFindNext.PerformClick()
+                                   iSelected = Shown(Of MediaViewer).txtWords.SelectionStart
+                                   f.Close()
+                                   Shown(Of MediaViewer).Close()
+                               End Sub))
+        Assert.Equal(iExpected, iSelected)
     End Sub
 
     <Fact>
