@@ -193,6 +193,39 @@ Public Class AudioTests
     End Sub
 
     ''' <summary>
+    ''' Key Pad Setup with a stored port that isn't listed (0): it still shows the stored keypad,
+    ''' and Apply stores the type chosen and keeps the port.
+    ''' </summary>
+    <Fact>
+    Public Sub KeyPadSetupWithAPortNotListedStoresTheKeypadChosen()
+        Audio.EnsureGlobals()
+        Dim sOldType As String = Main.gOptions.KeypadType
+        Dim iOldPort As Integer = Main.gOptions.KeypadCommPort
+        Dim asFaults As New List(Of String)
+        Dim frm As KeyPadSetup = Nothing
+        Try
+            Main.gOptions.KeypadType = "Port 22-Key"
+            Main.gOptions.KeypadCommPort = 0
+            Audio.Capture(asFaults,
+                Sub()
+                    SCUtils.OpenKeyPadSetup(frm, Nothing, "AudioTests")
+                    Application.DoEvents()
+                    Dim cboType As Object = GetType(KeyPadSetup).GetProperty("cboType", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)
+                    Assert.Equal("Port 22-Key", CStr(cboType.Text))
+                    cboType.Text = "Genovation Model 633"
+                    GetType(KeyPadSetup).GetMethod("btnApply_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {frm, EventArgs.Empty})
+                End Sub)
+            Assert.Empty(asFaults)
+            Assert.Equal("Genovation Model 633", Main.gOptions.KeypadType)
+            Assert.Equal(0, Main.gOptions.KeypadCommPort)
+        Finally
+            If frm IsNot Nothing Then frm.Dispose()
+            Main.gOptions.KeypadType = sOldType
+            Main.gOptions.KeypadCommPort = iOldPort
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Key Pad from the Job Manager on the selected job: a key raises the command set for it in
     ''' the global keys (Play), a Use Text key adds its text as a note, and once Local is ticked the
     ''' keys are the job's own, read past a speaker key (Rewind).
@@ -348,7 +381,8 @@ Public Class AudioTests
 
     ''' <summary>
     ''' The Genovation keypad's codes arrive a character at a time: each two-character code is
-    ''' parsed into its keys, one KeyPressed each, and a gesture code cancels the keys with it.
+    ''' parsed into its keys, one KeyPressed each, and a gesture code cancels the keys with it; two
+    ''' codes that arrive together are both parsed.
     ''' </summary>
     <Fact>
     Public Sub KeypadCodesAreMappedToKeys()
@@ -366,6 +400,8 @@ Public Class AudioTests
         received.Invoke(pad, {"X]"})
         received.Invoke(pad, {"  "})
         Assert.Equal(4, asKeys.Count)
+        received.Invoke(pad, {"QP_^"})
+        Assert.Equal({"1", "2", "0", ".", "1", "2", "0", "."}, asKeys)
         Assert.Equal("9", pad.Parse("X"))
     End Sub
 
