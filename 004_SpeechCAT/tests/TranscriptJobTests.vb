@@ -257,6 +257,21 @@ Public Class TranscriptJobTests
     End Sub
 
     ''' <summary>
+    ''' Find in the brief forms finds a brief form again after the row that it found last was
+    ''' deleted, as the Brief Form Manager's Find and Delete do.
+    ''' </summary>
+    <Fact>
+    Public Sub BriefFormsFindAfterTheRowFoundLastIsDeleted()
+        Dim forms As New BriefForms(BriefForm.BriefFormType.BriefBoth) With {.DataSource = {
+            New BriefForm("zqa", BriefForm.BriefFormType.BriefPlainText, "counsel", False),
+            New BriefForm("zqb", BriefForm.BriefFormType.BriefPlainText, "witness", False)}}
+        Assert.True(forms.FindAny("witness"))
+        forms.Delete("zqb")
+        Assert.True(forms.FindAny("counsel"))
+        Assert.Equal(0, forms.Row)
+    End Sub
+
+    ''' <summary>
     ''' Speaker Macro inserts the name that the editor's speaker list holds for the number given
     ''' (the third here: the list's own default is the two speaker configurations' names).
     ''' </summary>
