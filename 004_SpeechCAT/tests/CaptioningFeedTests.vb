@@ -112,6 +112,44 @@ Public Class CaptioningFeedTests
     End Sub
 
     ''' <summary>
+    ''' A word longer than the caption line, with no space to break at, is cut at the line's width
+    ''' on a fresh line, and the rest opens the next line.
+    ''' </summary>
+    <Fact>
+    Public Sub WordLongerThanALine21LineIsCutAtTheWidth()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Try
+            Dim sStyle As String = NewFeedStyle("Caption Encoder", IPAddress.Loopback.ToString, CType(listener.LocalEndpoint, IPEndPoint).Port)
+            Dim oStyle As New Style(sStyle)
+            oStyle.CharactersPerLine = 12
+            oStyle.RollupRows = 2
+            oStyle.DisplayRow = 15
+            oStyle.DataService = "C1"
+
+            Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "TCP", sStyle)
+            Assert.True(oSender.Connect())
+            Using client As TcpClient = listener.AcceptTcpClient()
+                Assert.True(Task.Run(Function() oSender.Send("Transcontinental")).Wait(5000))
+                oSender.Disconnect()
+                client.ReceiveTimeout = 5000
+                Dim sAll As New StringBuilder
+                Dim buffer(4095) As Byte
+                Dim n As Integer = client.GetStream.Read(buffer, 0, buffer.Length)
+                Do While n > 0
+                    sAll.Append(Encoding.UTF8.GetString(buffer, 0, n))
+                    n = client.GetStream.Read(buffer, 0, buffer.Length)
+                Loop
+
+                Dim sStart As String = ChrW(20) & "-" & ChrW(3) & ChrW(1) & "3" & ChrW(13) & ChrW(20) & "%" & ChrW(20) & "p"
+                Assert.Equal(sStart & "Transcontine" & sStart & "ntal" & ChrW(6) & ChrW(6), sAll.ToString)
+            End Using
+        Finally
+            listener.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The governor sends the first chunk at once, then one chunk a tick, each cut after its last
     ''' space within the limit, and stops its timer when the buffer is empty.
     ''' </summary>
