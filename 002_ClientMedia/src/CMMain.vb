@@ -184,14 +184,14 @@ Public Class CMOptions
     End Property
     ''' <summary>
     ''' Default property indexed by channel, so options(1) uses key "MediaVolume1". A missing key
-    ''' reads as 0.
+    ''' reads as 100.
     ''' </summary>
     Default Public Property MediaVolume(ByVal iChannel As Integer) As Integer
         Get
             Dim iValue As Integer
             With mIni
                 .Key = "MediaVolume" & iChannel.ToString
-                .GetValue(iValue, 0)
+                .GetValue(iValue, 100)
             End With
             MediaVolume = iValue
         End Get
