@@ -105,6 +105,12 @@ Public Class SettingsTests
         DefaultsKeep(Of ApplicationOptionsDTLite)("chkIgnoreDuplicateNotes", Function(o) o.IgnoreDuplicateNotes, Sub(o, f) o.IgnoreDuplicateNotes = f)
     End Sub
 
+    ''' <summary>A media channel whose volume was never saved, as on a new install, plays at full volume.</summary>
+    <Fact>
+    Public Sub AMediaChannelNeverSavedHasFullVolume()
+        Assert.Equal(100, New Options().MediaVolume(7))
+    End Sub
+
     <Fact>
     Public Sub SeatingChartEditorKeepsACreatedSeatInTheJob()
         Main.gOptions.LoadAllJobs = True
@@ -411,6 +417,50 @@ Public Class SettingsTests
         Assert.True(JobManagerSupport.SameFile(oSet.File, sPrintSet), sPrintSet)
     End Sub
 
+    ''' <summary>
+    ''' In a style's replacement fields, a disabled field renamed stays disabled, and two rows
+    ''' deleted together take those two fields and no other.
+    ''' </summary>
+    <Fact>
+    Public Sub EditStylesRenamesAndDeletesReplacementFields()
+        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", "")
+        Dim oStyle As New Style(sFile)
+        oStyle.Title = "T" & Guid.NewGuid.ToString("N")
+        Dim asNames() As String = {"Plaintiff", "Defendant", "Witness"}
+        For i As Integer = 0 To 2
+            oStyle.ReplacementField(i) = asNames(i)
+            oStyle.UseReplacementField(i) = i < 2
+        Next
+        oStyle.ReplacementFieldCount = 3
+        Dim sFields As String = Nothing
+        EditInManager(Of StyleEditor, StyleMgr)("Edit Styles", sFile,
+            Function()
+                Dim oRead As New Style(sFile)
+                sFields = oRead.ReplacementFieldCount & " " & oRead.ReplacementField(0) & " " & oRead.UseReplacementField(0)
+                Return oRead.Title
+            End Function,
+            Sub(f, sTitle)
+                f.txtTitle.Text = sTitle
+                f.tabStyle.SelectedTab = f.tabStyle.Tabs("ReplacementFields")
+                Dim grd = DirectCast(f.Controls.Find("grdReplacementField", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+                grd.Rows(2).Selected = True
+                f.btnEditReplacementField.PerformClick()
+                For Each r In grd.Rows
+                    r.Selected = r.Index < 2
+                Next
+                f.btnDeleteReplacementField.PerformClick()
+                f.btnOK.PerformClick()
+            End Sub,
+            Sub(f)
+                With CType(f, PromptText)
+                    .txtPrompt.Text = "Expert"
+                    .btnAdd.PerformClick()
+                    .Close()
+                End With
+            End Sub)
+        Assert.Equal("1 Expert False", sFields)
+    End Sub
+
     <Fact>
     Public Sub EditDisplaySetsKeepsATitleChangedInTheEditor()
         Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathDisplaySet, "set", Nothing, "", "", "")
@@ -419,6 +469,32 @@ Public Class SettingsTests
                 f.txtTitle.Text = sTitle
                 f.btnOK.PerformClick()
             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A display set whose font size is past the editor's spinner keeps its other values, such as
+    ''' Bold, when its title is changed in the editor.
+    ''' </summary>
+    <Fact>
+    Public Sub EditDisplaySetsKeepsTheValuesOfASetWithALargeFont()
+        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathDisplaySet, "set", Nothing, "", "", "")
+        Call New Ini(sFile, "General", "Title").SetValue("T" & Guid.NewGuid.ToString("N"), False)
+        With New DisplaySet(sFile)
+            .FontSize = 120
+            .Bold = True
+        End With
+        Dim fBold As Boolean
+        EditInManager(Of DisplaySetEditor, DisplaySetMgr)("Edit Display Sets", sFile,
+            Function()
+                Dim oRead As New DisplaySet(sFile)
+                fBold = oRead.Bold
+                Return oRead.Title
+            End Function,
+            Sub(f, sTitle)
+                f.txtTitle.Text = sTitle
+                f.btnOK.PerformClick()
+            End Sub)
+        Assert.True(fBold)
     End Sub
 
     ''' <summary>The Print Set Editor lists each style by its title and keeps a name changed in it.</summary>
