@@ -272,6 +272,49 @@ Public Class TranscriptJobTests
     End Sub
 
     ''' <summary>
+    ''' Replace All of a find text typed after another search, whose replacement holds it: the run
+    ''' ends at the document's end and leaves the text it put in alone.
+    ''' </summary>
+    <Fact>
+    Public Sub ReplaceAllOfANewFindTextLeavesItsReplacementsAlone()
+        Dim sReplaced As String = Nothing
+        Dim iStep As Integer
+        Dim run As JobRun = TranscriptJobs.RunScope(
+            Sub(sJob, mgr)
+                Dim oJob As New Job(sJob) With {.RichTextFile = Path.ChangeExtension(sJob, "rtf")}
+                IO.File.WriteAllText(oJob.RichTextFile, "{\rtf1\ansi Good morning. Good night.}")
+            End Sub,
+            Function(f)
+                Dim ed As JobEditor = Application.OpenForms.OfType(Of JobEditor).FirstOrDefault
+                If TypeOf f Is FindReplace Then
+                    Dim fr As FindReplace = CType(f, FindReplace)
+                    If iStep <> 1 AndAlso iStep <> 4 Then Return sReplaced IsNot Nothing
+                    iStep += 1
+                    ' First a search for another text, then, in the box opened again, Replace All.
+                    fr.BeginInvoke(New Action(Sub()
+                                                  fr.cboFindWhat.Text = If(iStep = 2, "morning", "good")
+                                                  fr.cboReplaceWith.Text = "very good"
+                                                  If iStep = 2 Then fr.btnFindNext.PerformClick() Else fr.btnReplaceAll.PerformClick()
+                                                  iStep += 1
+                                              End Sub))
+                ElseIf f IsNot ed Then
+                    JobManagerSupport.PressButton(f, "No")
+                ElseIf (iStep = 0 AndAlso TranscriptJobs.Ready(ed)) OrElse iStep = 3 Then
+                    iStep += 1
+                    TranscriptJobs.ClickTool(ed, "Replace")
+                ElseIf iStep = 6 Then
+                    ' The replacements reach the editor's text through its message loop.
+                    iStep = 7
+                ElseIf iStep = 7 Then
+                    sReplaced = ed.txtWords.Text
+                End If
+                Return f Is ed AndAlso sReplaced IsNot Nothing
+            End Function)
+
+        Assert.True("good morning. very good night." = sReplaced?.ToLower, run.Describe & " / " & sReplaced)
+    End Sub
+
+    ''' <summary>
     ''' Speaker Macro inserts the name that the editor's speaker list holds for the number given
     ''' (the third here: the list's own default is the two speaker configurations' names).
     ''' </summary>
