@@ -663,6 +663,22 @@ Public Class SettingsTests
         End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A phrase rule whose replacement ends a sentence keeps its other periods, such as an
+    ''' abbreviation's, among the words it puts in.
+    ''' </summary>
+    <Fact>
+    Public Sub APhraseRuleKeepsEveryPeriodOfItsReplacement()
+        Dim sFile As String = RealtimeRulesPanel.GenerateFileName(RealtimeRulesPanel.RuleLocation.ViewCourt, Nothing, True, Nothing)
+        KeepRulesFile(sFile, Sub(sWord)
+            IO.File.WriteAllText(sFile, sWord & " smith|Dr. Smith.  Next" & vbCrLf)
+            Dim rules As New Translations()
+            rules.Load(Nothing, Options.View.CourtReporting)
+            Dim p As Phrase = rules.phraseList().First(Function(x) x.PhraseText = sWord & " smith")
+            Assert.Equal({"Dr.", "Smith", ".", "Next"}, Enumerable.Range(0, p.ReplacementWordCount).Select(Function(i) p.ReplacementWord(i)))
+        End Sub)
+    End Sub
+
     <Fact>
     Public Sub ADuplicateSpeakerIsFound()
         Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
