@@ -265,6 +265,29 @@ Public Class JobManagerTests
         Assert.Equal("THE WITNESS", Reread(oJob.File).Speakers(0))
     End Sub
 
+    ''' <summary>Job Information with the speakers from the case and the untranslates from the style: another style chosen gives the job that style's untranslates.</summary>
+    <Fact>
+    Public Sub JobInformationTakesTheChosenStylesUntranslates()
+        Dim oJob As Job = NewJob()
+        Dim oStyle As New Style(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style"))
+        oStyle.Title = msTitle
+        oStyle.Untranslates(0) = "OBJECTION"
+        Dim oCase As New ASCase(Main.CreateCase(False, msTitle))
+        oCase.StyleFile = New Style(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style")) With {.Title = msTitle & " 2"}.File
+        mJobs.AddRange({oStyle.File, oCase.File, oCase.StyleFile})
+        oJob.CaseFile = oCase.File
+        oJob.SpeakerSource = "Case"
+        oJob.UntransSource = "Style"
+        Assert.True(SelectJob(mFrm, oJob.File))
+        NoFault(Click(mFrm, "Job Information", Sub(f)
+                                                   With AllControls(f).OfType(Of Infragistics.Win.UltraWinGrid.UltraCombo).First(Function(c) c.Name = "cboStyle")
+                                                       .SelectedRow = .Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) SameFile(r.Cells("Text2").Text, oStyle.File))
+                                                   End With
+                                                   PressButton(f, "OK")
+                                               End Sub))
+        Assert.Equal("OBJECTION", Reread(oJob.File).Untranslates(0))
+    End Sub
+
     ''' <summary>Show Files lists the job's own file and its transcript.</summary>
     <Fact>
     Public Sub ShowFiles()
