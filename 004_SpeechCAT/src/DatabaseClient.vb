@@ -41,10 +41,11 @@ Public Class DatabaseClient
         End Get
         Set(ByVal Value As Client)
             ' Replacing the selected client re-sorts the array so LocalFind's binary search keeps
-            ' working. The replaced client may then be at a different index than miIndex.
+            ' working. miIndex then follows the replaced client.
             If Selected = True Then
                 mClients(miIndex) = Value
                 Array.Sort(mClients)
+                miIndex = Array.IndexOf(mClients, Value)
             End If
         End Set
     End Property
@@ -278,6 +279,7 @@ Public Class DatabaseClient
     ''' <param name="sFile">File to write to.</param>
     ''' <remarks></remarks>
     Public Overrides Sub WriteData(ByVal sFile As String)
+        Dim sw As StreamWriter = Nothing
         Try
             ' An empty list leaves the file empty, so Load doesn't take the backup Save has just
             ' made and bring the deleted clients back.
@@ -287,7 +289,7 @@ Public Class DatabaseClient
             End If
 
             ' The file is rewritten from the start rather than appended to.
-            Dim sw As New StreamWriter(sFile, False)
+            sw = New StreamWriter(sFile, False)
             Dim sRecord As String
             Dim c As Client
             For i As Integer = 0 To mClients.GetUpperBound(0)
@@ -312,10 +314,10 @@ Public Class DatabaseClient
                 sw.WriteLine(sRecord)
             Next
 
-            sw.Close()
-
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "DatabaseSpeakerInformation", "WriteData")
+        Finally
+            If sw IsNot Nothing Then sw.Close()
         End Try
     End Sub
 
