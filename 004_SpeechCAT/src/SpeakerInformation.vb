@@ -35,13 +35,13 @@ Public Class SpeakerInformation
 			If TypeOf obj Is SpeakerInformation Then
 				' String.CompareTo is culture-sensitive, so the sort order follows the current
 				' culture.
-				Return Me.msShortName.CompareTo(CType(obj, SpeakerInformation).ShortName)
+				Return String.Compare(Me.msShortName, CType(obj, SpeakerInformation).ShortName)
 			ElseIf TypeOf obj Is String Then
 				Dim sObject As String = CType(obj, String)
 				' The matching mode is read from the global on every call, so it must not change
 				' while a sort or search is running.
 				If gSpeakerInfo.MatchComplete Then
-					Return Me.msShortName.CompareTo(sObject)
+					Return String.Compare(Me.msShortName, sObject)
 				Else
 					' Left returns the whole name when it is shorter than the search string, so
 					' BOB against BOBBY compares BOB with BOBBY and returns a negative value.
@@ -52,6 +52,7 @@ Public Class SpeakerInformation
 			End If
 		Catch ex As Exception
 			gLogger.WriteException(ex, "SpeakerInformation", "CompareTo")
+			Throw
 		End Try
 	End Function
 
