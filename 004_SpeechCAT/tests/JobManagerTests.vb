@@ -458,6 +458,30 @@ Public Class JobManagerTests
         Assert.False(oJob.HasCompressedFiles)
     End Sub
 
+    ''' <summary>An encoder that ends in an error and writes no MP3: the job keeps its wave track.</summary>
+    <Fact>
+    Public Sub CompressJobWhenTheEncoderFails()
+        Dim oJob As Job = NewJobWithAudio()
+        Dim sLame As String = Main.gProduct.PathBinary & "lame.exe"
+        mJobs.Add(sLame)
+        IO.File.WriteAllText(sLame, "#!/bin/sh" & vbLf & "exit 1" & vbLf)
+        Process.Start("chmod", "+x """ & sLame & """").WaitForExit()
+        Assert.True(SelectJob(mFrm, oJob.File))
+        Dim sStatus As String = Nothing
+        NoFault(Click(mFrm, "Compress Job", Sub(f)
+                                                With CType(f, CompressJob)
+                                                    .btnCompress.PerformClick()
+                                                    WaitFor(Function() .btnClose.Text = "Close")
+                                                    sStatus = .Status.Panels("Msg").Text
+                                                    .Close()
+                                                End With
+                                            End Sub))
+        Assert.Contains("could not be compressed", sStatus)
+        oJob = Reread(oJob.File)
+        Assert.True(IO.File.Exists(oJob(0)))
+        Assert.False(oJob.HasCompressedFiles)
+    End Sub
+
     ''' <summary>Delete Orphaned Files lists a recording that no job names, and not a job's, and deletes it.</summary>
     <Fact>
     Public Sub DeleteOrphanedFiles()
