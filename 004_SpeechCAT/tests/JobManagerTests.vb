@@ -672,6 +672,19 @@ Public Class JobManagerTests
         Assert.Equal(msTitle, New Style(sFile).Title)
     End Sub
 
+    ''' <summary>Restore Options answered No restores nothing, and the program keeps running.</summary>
+    <Fact>
+    Public Sub RestoreOptionsAnsweredNo()
+        Directory.CreateDirectory(Main.DataPathRoot() & "SettingsBackup")
+        Dim sAsked As String = Nothing
+        NoFault(Click(mFrm, "Import", Sub(f)
+                                          If TypeOf f Is LinksImport Then FollowLink(f, "Restore Options") : f.Close() : Return
+                                          sAsked = f.Text
+                                          PressButton(f, "No")
+                                      End Sub))
+        Assert.Equal("Are You Sure You Want To Replace Files?", sAsked)
+    End Sub
+
     ''' <summary>
     ''' Backup System zips the data folder into the destination, but for its log and its Temp and
     ''' Backup folders; once a file it holds is changed, Restore System lists that backup with its
