@@ -391,6 +391,28 @@ Public Class OutputJobTests
         Assert.Equal(2, iChannels)
     End Sub
 
+    ''' <summary>Create Client Media for a job not yet presented: the program asks for a present, and opens nothing.</summary>
+    <Fact>
+    Public Sub ClientMediaCreatorAsksForAPresentFirst()
+        mJob.Presented = False
+        Dim fAsked As Boolean, fOpened As Boolean
+        Assert.True(SelectJob(mFrm, mJob.File))
+        NoFault(Click(mFrm, "Export",
+            Sub(f)
+                If TypeOf f Is LinksExport Then
+                    FollowLink(f, "Create Client Media")
+                ElseIf TypeOf f Is ClientMediaCreator Then
+                    fOpened = True
+                    f.Close()
+                Else
+                    fAsked = True
+                    PressButton(f, "OK")
+                End If
+            End Sub))
+        Assert.True(fAsked)
+        Assert.False(fOpened)
+    End Sub
+
     ''' <summary>
     ''' A new print set from Edit Print Sets: a format section of each kind added and named in its own
     ''' editor, and all five kept in the print set's file.
