@@ -132,6 +132,10 @@ Partial Public Class JobEditor
 
 	End Sub
 
+	Private Sub JobEditor_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+		RemoveHandler Application.ThreadException, AddressOf Handler
+	End Sub
+
 #Region " Instantiation Stuff "
 
 	''' <summary>

@@ -177,6 +177,10 @@ Public Class Record
         End Try
     End Sub
 
+    Private Sub Record_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        RemoveHandler Application.ThreadException, AddressOf Handler
+    End Sub
+
     ''' <summary>
     ''' Disposes any earlier gains window and builds a new one from the gain channels GarrozoUI
     ''' reports now, so the window opens with current levels. Changes come back through
