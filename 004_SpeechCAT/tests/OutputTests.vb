@@ -227,6 +227,30 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' Generate Ascii File from a Word present file: a character that plain text can't hold is
+    ''' dropped, the one after it kept, and Word is left without the document.
+    ''' </summary>
+    <Fact>
+    Public Sub GenerateAsciiFileFromTheWordPresentFile()
+        NewJob("Word", "See 5")
+        Dim oJob As New Job(mJobFile)
+        oJob.PresentFile = Path.Combine(mFolder, "present.rtf")
+        IO.File.WriteAllText(oJob.PresentFile, "{\rtf1\ansi See \'a75}")
+        Dim sAscii As String = Path.Combine(mFolder, "present.txt")
+        Using frm As New GenerateASCIIFile(mJobFile)
+            frm.Show()
+            Application.DoEvents()
+            frm.cboSource.SelectedIndex = 1
+            frm.txtFileName.Text = sAscii
+            frm.btnGo.PerformClick()
+            frm.Close()
+        End Using
+        Assert.Contains("See 5", IO.File.ReadAllText(sAscii))
+        Dim oWord As Microsoft.Office.Interop.Word.Application = New Microsoft.Office.Interop.Word.Document().Application
+        Assert.DoesNotContain("present.rtf", oWord.Documents.Cast(Of Microsoft.Office.Interop.Word.Document).Select(Function(d) d.Name))
+    End Sub
+
+    ''' <summary>
     ''' The Client Media Creator stages its case in the temp folder and copies it to the destination,
     ''' where it then looks for the Temp folder itself.
     ''' </summary>
