@@ -198,6 +198,20 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' A print set's page numbers that start at 5 still start at 5 when the print set is read again.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintSetKeepsThePageNumbersStartNumber()
+        Dim sPrintSet As String = Path.Combine(mFolder, "numbers.prs")
+        Dim oSet As New PrintSet(sPrintSet)
+        oSet.FormatSection(PrintSet.FormatType.PageNumbers) = New FormatSectionPageNumbering() {New FormatSectionPageNumbering With {.StartNumber = 5}}
+        oSet.SaveSections()
+
+        Dim fsRead As FormatSectionPageNumbering = CType(New PrintSet(sPrintSet).FormatSection(PrintSet.FormatType.PageNumbers).Single, FormatSectionPageNumbering)
+        Assert.Equal(5, fsRead.StartNumber)
+    End Sub
+
+    ''' <summary>
     ''' Generate Ascii File from the scope file, with page and line numbers, limited to two lines a
     ''' page: the file is written with each line numbered, the last one too, and the pages from the
     ''' starting page.
