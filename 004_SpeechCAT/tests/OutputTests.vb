@@ -212,6 +212,35 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' Deleting the first entry of an index page in its editor: the entry after it moves up with its
+    ''' own page and line.
+    ''' </summary>
+    <Fact>
+    Public Sub IndexPageEditorDeletesAnEntryAndKeepsTheNextOnesLine()
+        Dim oJob As Job = NewJob("Word", "Indexed")
+        For i As Integer = 0 To 1
+            oJob.IndexName(1, i) = "Exhibit " & (i + 1).ToString
+            oJob.IndexPage(1, i) = i + 1
+            oJob.IndexLine(1, i) = 10 + i
+        Next
+        oJob.IndexCount(1) = 2
+        Using frm As New IndexPageEditor(mJobFile, 1)
+            frm.Show()
+            Application.DoEvents()
+            Dim grd As Infragistics.Win.UltraWinGrid.UltraGrid = CType(frm.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+            grd.ActiveRow = grd.Rows(0)
+            JobManagerSupport.Run(Nothing, Sub() GetType(IndexPageEditor).GetMethod("UltraToolbarsManager_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm,
+                {frm.UltraToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(frm.UltraToolbarsManager.Tools("Delete"))}))
+        End Using
+
+        Dim oRead As New Job(mJobFile)
+        Assert.Equal(1, oRead.IndexCount(1))
+        Assert.Equal("Exhibit 2", oRead.IndexName(1, 0))
+        Assert.Equal(2, oRead.IndexPage(1, 0))
+        Assert.Equal(11, oRead.IndexLine(1, 0))
+    End Sub
+
+    ''' <summary>
     ''' Generate Ascii File from the scope file, with page and line numbers, limited to two lines a
     ''' page: the file is written with each line numbered, the last one too, and the pages from the
     ''' starting page.
