@@ -71,6 +71,8 @@ Public Class FSBordersEditor
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
         Try
+            Dim newHeight As Double = CDbl(txtHeight.Text)
+            Dim newWidth As Double = CDbl(txtWidth.Text)
             With mfs
                 .Name = txtName.Text
                 .FirstPage = SafeCInt(txtFirstPage.Text, False)
@@ -86,11 +88,8 @@ Public Class FSBordersEditor
 
                 .Top = SafeCDouble(txtTop.Text, False)
                 .Left = SafeCDouble(txtLeft.Text, False)
-                ' Height and Width use CDbl, which throws on non-numeric text. The exception is
-                ' caught and logged, DialogResult is not set and the dialog stays open, with the
-                ' fields assigned before it already changed.
-                .Height = CDbl(txtHeight.Text)
-                .Width = CDbl(txtWidth.Text)
+                .Height = newHeight
+                .Width = newWidth
             End With
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()

@@ -51,19 +51,20 @@ Public Class FSImagesEditor
     End Sub
 
     ''' <summary>
-    ''' Assigns the fields one at a time, so an error part way through leaves the earlier fields
-    ''' changed.
+    ''' The position is read first, so text that is no number leaves the section unchanged.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Try
+            Dim newTop As Double = Convert.ToDouble(Me.txtTop.Text)
+            Dim newLeft As Double = Convert.ToDouble(Me.txtLeft.Text)
             With Me.mfs
                 .Name = Me.txtName.Text
                 .FirstPage = Utils.SafeCInt(Me.txtFirstPage.Text, False)
                 .LastPage = Utils.SafeCInt(Me.txtLastPage.Text, False)
                 .CountLastPageFromEnd = Me.chkLastPageFromEnd.Checked
                 .NumberTillEnd = Me.chkNumberTillEnd.Checked
-                .Top = Convert.ToDouble(Me.txtTop.Text)
-                .Left = Convert.ToDouble(Me.txtLeft.Text)
+                .Top = newTop
+                .Left = newLeft
                 .ImagePath = Me.txtImagePath.Text
             End With
             ' This is how a caller using ShowDialog learns the section was updated; Cancel leaves
