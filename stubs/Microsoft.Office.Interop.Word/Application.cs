@@ -38,6 +38,9 @@ namespace Microsoft.Office.Interop.Word
         public Selection Selection => ActiveDocument?.Selection;
 
         public void Activate() { }
+
+        /// <summary>Ends "Word": every document still open is closed.</summary>
+        public void Quit() { foreach (Document document in Open.ToList()) document.Close(); }
     }
 
     public class Window
