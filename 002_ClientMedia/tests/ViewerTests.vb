@@ -75,9 +75,9 @@ Public Class ViewerTests
         Run(sFolder,
             OnViewer(Sub(v)
                          Dim mc As MediaController = v.MediaController
-                         Assert.Equal(0, mc.tbVolume.Value)
-                         ClickTool(v, "Volume Up")
-                         Assert.Equal(100, mc.wmp1.settings.volume)
+                         Assert.Equal(100, mc.tbVolume.Value)
+                         ClickTool(v, "Volume Down")
+                         Assert.Equal(0, mc.wmp1.settings.volume)
                          mc.StepValue = 7
                          mc.tbPlaybackSpeed.Value = 150
                          Assert.Equal(1.5, mc.wmp2.settings.rate)
@@ -86,8 +86,8 @@ Public Class ViewerTests
         Run(sFolder,
             OnViewer(Sub(v)
                          Dim mc As MediaController = v.MediaController
-                         Assert.Equal(100, mc.tbVolume.Value)
-                         Assert.Equal(0, mc.wmp2.settings.volume)
+                         Assert.Equal(0, mc.tbVolume.Value)
+                         Assert.Equal(100, mc.wmp2.settings.volume)
                          Assert.Equal(7, mc.StepValue)
                          Assert.Equal(150, mc.tbPlaybackSpeed.Value)
                          v.Close()
@@ -108,7 +108,7 @@ Public Class ViewerTests
                                End Sub),
             OnViewer(Sub(v)
                          Assert.Equal(80, v.MediaController.wmp2.settings.volume)
-                         Assert.Equal(0, v.MediaController.wmp1.settings.volume)
+                         Assert.Equal(100, v.MediaController.wmp1.settings.volume)
                          v.Close()
                      End Sub))
     End Sub
