@@ -41,6 +41,7 @@ Public Class ViewerTests
                          Dim mc As MediaController = v.MediaController
                          Assert.Equal(2, mc.ChannelCount)
                          Assert.Equal("Judge", mc.lblChannel.Text)
+                         Assert.Equal(3, mc.TotalSeconds, 1)
                          mc.StepValue = 1
                          ClickTool(v, "Play")
                          Assert.Equal("Play Channel 0.", v.Status.Panels("Msg").Text)
@@ -58,6 +59,7 @@ Public Class ViewerTests
                          ClickTool(v, "Switch Channel")
                          Assert.Equal(1, mc.Channel)
                          Assert.Equal("Witness", mc.lblChannel.Text)
+                         Assert.False(mc.chk1.Checked)
                      End Sub),
             Function() Shown(Of MediaViewer).MediaController.lblTime.Text = "00:00:03 / 00:00:04",
             OnViewer(Sub(v)
@@ -73,9 +75,9 @@ Public Class ViewerTests
         Run(sFolder,
             OnViewer(Sub(v)
                          Dim mc As MediaController = v.MediaController
-                         Assert.Equal(0, mc.tbVolume.Value)
-                         ClickTool(v, "Volume Up")
-                         Assert.Equal(100, mc.wmp1.settings.volume)
+                         Assert.Equal(100, mc.tbVolume.Value)
+                         ClickTool(v, "Volume Down")
+                         Assert.Equal(0, mc.wmp1.settings.volume)
                          mc.StepValue = 7
                          mc.tbPlaybackSpeed.Value = 150
                          Assert.Equal(1.5, mc.wmp2.settings.rate)
@@ -84,8 +86,8 @@ Public Class ViewerTests
         Run(sFolder,
             OnViewer(Sub(v)
                          Dim mc As MediaController = v.MediaController
-                         Assert.Equal(100, mc.tbVolume.Value)
-                         Assert.Equal(0, mc.wmp2.settings.volume)
+                         Assert.Equal(0, mc.tbVolume.Value)
+                         Assert.Equal(100, mc.wmp2.settings.volume)
                          Assert.Equal(7, mc.StepValue)
                          Assert.Equal(150, mc.tbPlaybackSpeed.Value)
                          v.Close()
@@ -106,7 +108,7 @@ Public Class ViewerTests
                                End Sub),
             OnViewer(Sub(v)
                          Assert.Equal(80, v.MediaController.wmp2.settings.volume)
-                         Assert.Equal(0, v.MediaController.wmp1.settings.volume)
+                         Assert.Equal(100, v.MediaController.wmp1.settings.volume)
                          v.Close()
                      End Sub))
     End Sub
@@ -130,6 +132,26 @@ Public Class ViewerTests
                                End Sub))
         Assert.Equal("courthouse", sSelected)
         Assert.Contains("QCFindChoice0=courthouse", DataText(Path.Combine("BririZo", "CM.ini")))
+    End Sub
+
+    <Fact>
+    Public Sub FindUpSelectsTheMatchBeforeTheCaret()
+        Dim iSelected, iExpected As Integer
+        Run(SampleFolder(),
+            OnViewer(Sub(v)
+                         iExpected = v.txtWords.Text.IndexOf("Q.  Where")
+                         v.txtWords.Select(v.txtWords.Text.IndexOf("A.  At"), 0)
+                         ClickTool(v, "Find")
+                     End Sub),
+            OnForm(Of FindNet)(Sub(f)
+                                   f.cboFind.Text = "Q."
+                                   f.optDirection.Value = "Up"
+                                   f.btnFindNext.PerformClick()
+                                   iSelected = Shown(Of MediaViewer).txtWords.SelectionStart
+                                   f.Close()
+                                   Shown(Of MediaViewer).Close()
+                               End Sub))
+        Assert.Equal(iExpected, iSelected)
     End Sub
 
     <Fact>

@@ -265,6 +265,29 @@ Public Class JobManagerTests
         Assert.Equal("THE WITNESS", Reread(oJob.File).Speakers(0))
     End Sub
 
+    ''' <summary>Job Information with the speakers from the case and the untranslates from the style: another style chosen gives the job that style's untranslates.</summary>
+    <Fact>
+    Public Sub JobInformationTakesTheChosenStylesUntranslates()
+        Dim oJob As Job = NewJob()
+        Dim oStyle As New Style(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style"))
+        oStyle.Title = msTitle
+        oStyle.Untranslates(0) = "OBJECTION"
+        Dim oCase As New ASCase(Main.CreateCase(False, msTitle))
+        oCase.StyleFile = New Style(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style")) With {.Title = msTitle & " 2"}.File
+        mJobs.AddRange({oStyle.File, oCase.File, oCase.StyleFile})
+        oJob.CaseFile = oCase.File
+        oJob.SpeakerSource = "Case"
+        oJob.UntransSource = "Style"
+        Assert.True(SelectJob(mFrm, oJob.File))
+        NoFault(Click(mFrm, "Job Information", Sub(f)
+                                                   With AllControls(f).OfType(Of Infragistics.Win.UltraWinGrid.UltraCombo).First(Function(c) c.Name = "cboStyle")
+                                                       .SelectedRow = .Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) SameFile(r.Cells("Text2").Text, oStyle.File))
+                                                   End With
+                                                   PressButton(f, "OK")
+                                               End Sub))
+        Assert.Equal("OBJECTION", Reread(oJob.File).Untranslates(0))
+    End Sub
+
     ''' <summary>Show Files lists the job's own file and its transcript.</summary>
     <Fact>
     Public Sub ShowFiles()
@@ -430,6 +453,30 @@ Public Class JobManagerTests
                                                 End With
                                             End Sub))
         Assert.Contains("Cannot find the specified file", sStatus)
+        oJob = Reread(oJob.File)
+        Assert.True(IO.File.Exists(oJob(0)))
+        Assert.False(oJob.HasCompressedFiles)
+    End Sub
+
+    ''' <summary>An encoder that ends in an error and writes no MP3: the job keeps its wave track.</summary>
+    <Fact>
+    Public Sub CompressJobWhenTheEncoderFails()
+        Dim oJob As Job = NewJobWithAudio()
+        Dim sLame As String = Main.gProduct.PathBinary & "lame.exe"
+        mJobs.Add(sLame)
+        IO.File.WriteAllText(sLame, "#!/bin/sh" & vbLf & "exit 1" & vbLf)
+        Process.Start("chmod", "+x """ & sLame & """").WaitForExit()
+        Assert.True(SelectJob(mFrm, oJob.File))
+        Dim sStatus As String = Nothing
+        NoFault(Click(mFrm, "Compress Job", Sub(f)
+                                                With CType(f, CompressJob)
+                                                    .btnCompress.PerformClick()
+                                                    WaitFor(Function() .btnClose.Text = "Close")
+                                                    sStatus = .Status.Panels("Msg").Text
+                                                    .Close()
+                                                End With
+                                            End Sub))
+        Assert.Contains("could not be compressed", sStatus)
         oJob = Reread(oJob.File)
         Assert.True(IO.File.Exists(oJob(0)))
         Assert.False(oJob.HasCompressedFiles)
@@ -623,6 +670,19 @@ Public Class JobManagerTests
         Assert.False(Directory.Exists("C:/USR") OrElse Directory.Exists("/USR"))
         Main.gMemory.Free()
         Assert.Equal(msTitle, New Style(sFile).Title)
+    End Sub
+
+    ''' <summary>Restore Options answered No restores nothing, and the program keeps running.</summary>
+    <Fact>
+    Public Sub RestoreOptionsAnsweredNo()
+        Directory.CreateDirectory(Main.DataPathRoot() & "SettingsBackup")
+        Dim sAsked As String = Nothing
+        NoFault(Click(mFrm, "Import", Sub(f)
+                                          If TypeOf f Is LinksImport Then FollowLink(f, "Restore Options") : f.Close() : Return
+                                          sAsked = f.Text
+                                          PressButton(f, "No")
+                                      End Sub))
+        Assert.Equal("Are You Sure You Want To Replace Files?", sAsked)
     End Sub
 
     ''' <summary>

@@ -198,6 +198,49 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' A print set's page numbers that start at 5 still start at 5 when the print set is read again.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintSetKeepsThePageNumbersStartNumber()
+        Dim sPrintSet As String = Path.Combine(mFolder, "numbers.prs")
+        Dim oSet As New PrintSet(sPrintSet)
+        oSet.FormatSection(PrintSet.FormatType.PageNumbers) = New FormatSectionPageNumbering() {New FormatSectionPageNumbering With {.StartNumber = 5}}
+        oSet.SaveSections()
+
+        Dim fsRead As FormatSectionPageNumbering = CType(New PrintSet(sPrintSet).FormatSection(PrintSet.FormatType.PageNumbers).Single, FormatSectionPageNumbering)
+        Assert.Equal(5, fsRead.StartNumber)
+    End Sub
+
+    ''' <summary>
+    ''' Deleting the first entry of an index page in its editor: the entry after it moves up with its
+    ''' own page and line.
+    ''' </summary>
+    <Fact>
+    Public Sub IndexPageEditorDeletesAnEntryAndKeepsTheNextOnesLine()
+        Dim oJob As Job = NewJob("Word", "Indexed")
+        For i As Integer = 0 To 1
+            oJob.IndexName(1, i) = "Exhibit " & (i + 1).ToString
+            oJob.IndexPage(1, i) = i + 1
+            oJob.IndexLine(1, i) = 10 + i
+        Next
+        oJob.IndexCount(1) = 2
+        Using frm As New IndexPageEditor(mJobFile, 1)
+            frm.Show()
+            Application.DoEvents()
+            Dim grd As Infragistics.Win.UltraWinGrid.UltraGrid = CType(frm.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+            grd.ActiveRow = grd.Rows(0)
+            JobManagerSupport.Run(Nothing, Sub() GetType(IndexPageEditor).GetMethod("UltraToolbarsManager_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm,
+                {frm.UltraToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(frm.UltraToolbarsManager.Tools("Delete"))}))
+        End Using
+
+        Dim oRead As New Job(mJobFile)
+        Assert.Equal(1, oRead.IndexCount(1))
+        Assert.Equal("Exhibit 2", oRead.IndexName(1, 0))
+        Assert.Equal(2, oRead.IndexPage(1, 0))
+        Assert.Equal(11, oRead.IndexLine(1, 0))
+    End Sub
+
+    ''' <summary>
     ''' Generate Ascii File from the scope file, with page and line numbers, limited to two lines a
     ''' page: the file is written with each line numbered, the last one too, and the pages from the
     ''' starting page.
@@ -224,6 +267,30 @@ Public Class OutputTests
         ' mode a page's number is written where that page ends and the next begins.
         Dim sNl As String = Environment.NewLine
         Assert.Equal(" 1" & vbTab & "First line" & sNl & " 2" & vbTab & "Second line" & sNl & "5" & sNl & " 1" & vbTab & "Third line" & sNl & " 2" & vbTab & "Fourth line" & sNl, sText)
+    End Sub
+
+    ''' <summary>
+    ''' Generate Ascii File from a Word present file: a character that plain text can't hold is
+    ''' dropped, the one after it kept, and Word is left without the document.
+    ''' </summary>
+    <Fact>
+    Public Sub GenerateAsciiFileFromTheWordPresentFile()
+        NewJob("Word", "See 5")
+        Dim oJob As New Job(mJobFile)
+        oJob.PresentFile = Path.Combine(mFolder, "present.rtf")
+        IO.File.WriteAllText(oJob.PresentFile, "{\rtf1\ansi See \'a75}")
+        Dim sAscii As String = Path.Combine(mFolder, "present.txt")
+        Using frm As New GenerateASCIIFile(mJobFile)
+            frm.Show()
+            Application.DoEvents()
+            frm.cboSource.SelectedIndex = 1
+            frm.txtFileName.Text = sAscii
+            frm.btnGo.PerformClick()
+            frm.Close()
+        End Using
+        Assert.Contains("See 5", IO.File.ReadAllText(sAscii))
+        Dim oWord As Microsoft.Office.Interop.Word.Application = New Microsoft.Office.Interop.Word.Document().Application
+        Assert.DoesNotContain("present.rtf", oWord.Documents.Cast(Of Microsoft.Office.Interop.Word.Document).Select(Function(d) d.Name))
     End Sub
 
     ''' <summary>
@@ -389,6 +456,28 @@ Public Class OutputJobTests
         Assert.Contains("The witness was sworn.", sText)
         Assert.Equal("Judge", sChannel)
         Assert.Equal(2, iChannels)
+    End Sub
+
+    ''' <summary>Create Client Media for a job not yet presented: the program asks for a present, and opens nothing.</summary>
+    <Fact>
+    Public Sub ClientMediaCreatorAsksForAPresentFirst()
+        mJob.Presented = False
+        Dim fAsked As Boolean, fOpened As Boolean
+        Assert.True(SelectJob(mFrm, mJob.File))
+        NoFault(Click(mFrm, "Export",
+            Sub(f)
+                If TypeOf f Is LinksExport Then
+                    FollowLink(f, "Create Client Media")
+                ElseIf TypeOf f Is ClientMediaCreator Then
+                    fOpened = True
+                    f.Close()
+                Else
+                    fAsked = True
+                    PressButton(f, "OK")
+                End If
+            End Sub))
+        Assert.True(fAsked)
+        Assert.False(fOpened)
     End Sub
 
     ''' <summary>
