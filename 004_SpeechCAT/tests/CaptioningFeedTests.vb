@@ -76,6 +76,27 @@ Public Class CaptioningFeedTests
     ''' </summary>
     <Fact>
     Public Sub TextIsEncodedForLine21()
+        ' Resume caption loading, roll-up 2 rows (Chr(37)), and row 15 of field 1.
+        Dim sStart As String = ChrW(20) & "-" & ChrW(3) & ChrW(1) & "3" & ChrW(13) & ChrW(20) & "%" & ChrW(20) & "p"
+        ' The disconnect ends with two Chr(6).
+        Assert.Equal(sStart & "hello world " & sStart & "again" & ChrW(6) & ChrW(6), Line21Received("hello world again"))
+    End Sub
+
+    ''' <summary>
+    ''' A word longer than the caption line, with no space to break at, is cut at the line's width
+    ''' on a fresh line, and the rest opens the next line.
+    ''' </summary>
+    <Fact>
+    Public Sub WordLongerThanALine21LineIsCutAtTheWidth()
+        Dim sStart As String = ChrW(20) & "-" & ChrW(3) & ChrW(1) & "3" & ChrW(13) & ChrW(20) & "%" & ChrW(20) & "p"
+        Assert.Equal(sStart & "Transcontine" & sStart & "ntal" & ChrW(6) & ChrW(6), Line21Received("Transcontinental"))
+    End Sub
+
+    ''' <summary>
+    ''' What a caption encoder on 12-character lines, rolling up 2 rows at row 15, receives when
+    ''' sText is sent, which must succeed within 5 seconds, and the sender then disconnects.
+    ''' </summary>
+    Private Function Line21Received(ByVal sText As String) As String
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Try
@@ -90,7 +111,9 @@ Public Class CaptioningFeedTests
             Assert.IsType(Of RealTimeFeedSenderInternetLine21)(oSender)
             Assert.True(oSender.Connect())
             Using client As TcpClient = listener.AcceptTcpClient()
-                Assert.True(oSender.Send("hello world again"))
+                Dim sending As Task(Of Boolean) = Task.Run(Function() oSender.Send(sText))
+                Assert.True(sending.Wait(5000))
+                Assert.True(sending.Result)
                 oSender.Disconnect()
                 client.ReceiveTimeout = 5000
                 Dim sAll As New StringBuilder
@@ -100,54 +123,12 @@ Public Class CaptioningFeedTests
                     sAll.Append(Encoding.UTF8.GetString(buffer, 0, n))
                     n = client.GetStream.Read(buffer, 0, buffer.Length)
                 Loop
-
-                ' Resume caption loading, roll-up 2 rows (Chr(37)), and row 15 of field 1.
-                Dim sStart As String = ChrW(20) & "-" & ChrW(3) & ChrW(1) & "3" & ChrW(13) & ChrW(20) & "%" & ChrW(20) & "p"
-                ' The disconnect ends with two Chr(6).
-                Assert.Equal(sStart & "hello world " & sStart & "again" & ChrW(6) & ChrW(6), sAll.ToString)
+                Return sAll.ToString
             End Using
         Finally
             listener.Stop()
         End Try
-    End Sub
-
-    ''' <summary>
-    ''' A word longer than the caption line, with no space to break at, is cut at the line's width
-    ''' on a fresh line, and the rest opens the next line.
-    ''' </summary>
-    <Fact>
-    Public Sub WordLongerThanALine21LineIsCutAtTheWidth()
-        Dim listener As New TcpListener(IPAddress.Loopback, 0)
-        listener.Start()
-        Try
-            Dim sStyle As String = NewFeedStyle("Caption Encoder", IPAddress.Loopback.ToString, CType(listener.LocalEndpoint, IPEndPoint).Port)
-            Dim oStyle As New Style(sStyle)
-            oStyle.CharactersPerLine = 12
-            oStyle.RollupRows = 2
-            oStyle.DisplayRow = 15
-            oStyle.DataService = "C1"
-
-            Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "TCP", sStyle)
-            Assert.True(oSender.Connect())
-            Using client As TcpClient = listener.AcceptTcpClient()
-                Assert.True(Task.Run(Function() oSender.Send("Transcontinental")).Wait(5000))
-                oSender.Disconnect()
-                client.ReceiveTimeout = 5000
-                Dim sAll As New StringBuilder
-                Dim buffer(4095) As Byte
-                Dim n As Integer = client.GetStream.Read(buffer, 0, buffer.Length)
-                Do While n > 0
-                    sAll.Append(Encoding.UTF8.GetString(buffer, 0, n))
-                    n = client.GetStream.Read(buffer, 0, buffer.Length)
-                Loop
-
-                Dim sStart As String = ChrW(20) & "-" & ChrW(3) & ChrW(1) & "3" & ChrW(13) & ChrW(20) & "%" & ChrW(20) & "p"
-                Assert.Equal(sStart & "Transcontine" & sStart & "ntal" & ChrW(6) & ChrW(6), sAll.ToString)
-            End Using
-        Finally
-            listener.Stop()
-        End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' The governor sends the first chunk at once, then one chunk a tick, each cut after its last

@@ -442,6 +442,14 @@ Public Class JobManagerTests
     <Fact>
     Public Sub CompressJobWithoutTheEncoder()
         Dim oJob As Job = NewJobWithAudio()
+        Assert.Contains("Cannot find the specified file", CompressJobStatus(oJob))
+        oJob = Reread(oJob.File)
+        Assert.True(IO.File.Exists(oJob(0)))
+        Assert.False(oJob.HasCompressedFiles)
+    End Sub
+
+    ''' <summary>Compress Job on oJob, run until its Close button is back; returns its status message.</summary>
+    Private Function CompressJobStatus(ByVal oJob As Job) As String
         Assert.True(SelectJob(mFrm, oJob.File))
         Dim sStatus As String = Nothing
         NoFault(Click(mFrm, "Compress Job", Sub(f)
@@ -452,11 +460,8 @@ Public Class JobManagerTests
                                                     .Close()
                                                 End With
                                             End Sub))
-        Assert.Contains("Cannot find the specified file", sStatus)
-        oJob = Reread(oJob.File)
-        Assert.True(IO.File.Exists(oJob(0)))
-        Assert.False(oJob.HasCompressedFiles)
-    End Sub
+        Return sStatus
+    End Function
 
     ''' <summary>An encoder that ends in an error and writes no MP3: the job keeps its wave track.</summary>
     <Fact>
@@ -466,17 +471,7 @@ Public Class JobManagerTests
         mJobs.Add(sLame)
         IO.File.WriteAllText(sLame, "#!/bin/sh" & vbLf & "exit 1" & vbLf)
         Process.Start("chmod", "+x """ & sLame & """").WaitForExit()
-        Assert.True(SelectJob(mFrm, oJob.File))
-        Dim sStatus As String = Nothing
-        NoFault(Click(mFrm, "Compress Job", Sub(f)
-                                                With CType(f, CompressJob)
-                                                    .btnCompress.PerformClick()
-                                                    WaitFor(Function() .btnClose.Text = "Close")
-                                                    sStatus = .Status.Panels("Msg").Text
-                                                    .Close()
-                                                End With
-                                            End Sub))
-        Assert.Contains("could not be compressed", sStatus)
+        Assert.Contains("could not be compressed", CompressJobStatus(oJob))
         oJob = Reread(oJob.File)
         Assert.True(IO.File.Exists(oJob(0)))
         Assert.False(oJob.HasCompressedFiles)
