@@ -334,6 +334,8 @@ Public Class Seat
                 ' width and height that Contains tests.
                 g.DrawRectangle(p, drawLeft, drawTop, Me.Width, Me.Height)
             End If
+            p.Dispose()
+            b.Dispose()
 
             '*** draw text***
 
@@ -346,8 +348,12 @@ Public Class Seat
             ' Speaker that reaches this point, which can only be Untranslate, gets "Untrns".
             ' FontSize is in points.
             If Me.Type <> SeatType.ShapeOnly Then
-                g.DrawString(IIf((Me.Type = SeatType.Speaker), "Spkr", "Untrns").ToString + " " + Me.Number.ToString + ": " + Me._text, New Font("Arial", FontSize, FontStyle.Regular, GraphicsUnit.Point), bText, r, sf)
+                Using f As New Font("Arial", FontSize, FontStyle.Regular, GraphicsUnit.Point)
+                    g.DrawString(IIf((Me.Type = SeatType.Speaker), "Spkr", "Untrns").ToString + " " + Me.Number.ToString + ": " + Me._text, f, bText, r, sf)
+                End Using
             End If
+            bText.Dispose()
+            sf.Dispose()
         Catch ex As Exception
             gLogger.WriteException(ex, "Seat", "Paint")
         End Try
