@@ -61,14 +61,14 @@ Public Class SeatEditor
             .Number = cboNumber.SelectedIndex + 1
             .Top = Utils.SafeCInt(txtTop.Text, False)
             .Left = Utils.SafeCInt(txtLeft.Text, False)
-            .Height = txtHeight.Text
-            .Width = txtWidth.Text
-            .DisplayLeft = txtDisplayLeft.Text
-            .DisplayTop = txtDisplayTop.Text
+            .Height = Utils.SafeCInt(txtHeight.Text, False)
+            .Width = Utils.SafeCInt(txtWidth.Text, False)
+            .DisplayLeft = Utils.SafeCInt(txtDisplayLeft.Text, False)
+            .DisplayTop = Utils.SafeCInt(txtDisplayTop.Text, False)
             .BackColor = pnlBackColor.BackColor
             .TextColor = pnlTextColor.BackColor
-            .LineThickness = txtLineThickness.Text
-            .FontSize = txtFontSize.Text
+            .LineThickness = Utils.SafeCInt(txtLineThickness.Text, False)
+            .FontSize = Utils.SafeCInt(txtFontSize.Text, False)
             .SaveDefaultSeat()
             ' Invalidating makes pnlDisplay_Paint redraw the preview with the new values.
             pnlDisplay.Invalidate()
