@@ -266,6 +266,7 @@ Partial Public Class SeatingChartEditor
         Try
             'X,Y point where user clicked
             'Get seat that would contain that point
+            SaveSeatText() 'Commit pending inline text to the current seat first
             _seatSelected = _seatingChart.GetSeat(New Point(X, Y))
             Me.pnlMain.Invalidate()
         Catch ex As Exception
