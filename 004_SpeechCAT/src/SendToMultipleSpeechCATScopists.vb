@@ -144,7 +144,7 @@ Public Class SendToMultipleSpeechCATScopists
     ''' <summary>
     ''' checkport is tried first with the address and port. Only if it fails does an ICMP ping run,
     ''' which tells a reachable host with an unreachable port apart from an unreachable host. Port
-    ''' text must be numeric, or CInt throws, since no Try wraps this.
+    ''' text that is not a whole number counts as a port that could not be connected to.
     ''' </summary>
     Private Sub Ping_Click(sender As Object, e As EventArgs) Handles Ping1.Click, Ping2.Click, Ping3.Click, Ping4.Click, Ping5.Click
         Dim b As Button = CType(sender, Button)
@@ -155,7 +155,8 @@ Public Class SendToMultipleSpeechCATScopists
         Me.Status.Refresh()
         Me.Cursor = Cursors.WaitCursor
 
-        If checkport(mtxtIPAddress(b.Tag - 1).Text, CInt(mtxtIPPort(b.Tag - 1).Text)) Then
+        Dim iPort As Integer
+        If Integer.TryParse(mtxtIPPort(b.Tag - 1).Text, iPort) AndAlso checkport(mtxtIPAddress(b.Tag - 1).Text, iPort) Then
             mStatus.AttentionMsg("You successfully pinged: " & mtxtIPAddress(b.Tag - 1).Text & ". It should be possible to connect to a receiver at this IP Address")
         Else
             If My.Computer.Network.Ping(mtxtIPAddress(b.Tag - 1).Text) Then
@@ -168,20 +169,17 @@ Public Class SendToMultipleSpeechCATScopists
         Me.Cursor = Cursors.Default
     End Sub
     ''' <summary>
-    ''' When the owner is in cart mode or not captioning, the flag is set True; otherwise it is set
-    ''' False. For example, with cart False and captioning False, the flag becomes True and
-    ''' pass-through is sent to slot Tag - 1. With captioning already True, the flag becomes False
-    ''' and nothing is sent.
+    ''' When the owner is in cart mode or the switch is checked, the flag is set True; otherwise it is
+    ''' left as it is. For example, with cart False and the switch checked, the flag becomes True and
+    ''' pass-through is sent to slot Tag - 1. Unchecking a switch leaves the editor captioning.
     ''' </summary>
     Private Sub CC_CheckedChanged(sender As Object, e As EventArgs) Handles CC1.CheckedChanged, CC2.CheckedChanged, CC3.CheckedChanged, CC4.CheckedChanged, CC5.CheckedChanged
 
         Dim cc As UltraCheckEditor = CType(sender, UltraCheckEditor)
 
         Dim de As JobEditor = CType(Owner, JobEditor)
-        If de.getMfIsCart() OrElse Not de.getmfIsCaptioning() Then
+        If de.getMfIsCart() OrElse cc.Checked Then
             de.setmfIsCaptioning(True)
-        Else
-            de.setmfIsCaptioning(False)
         End If
         If de.getmfIsCaptioning() Then
             Me.CaptionsPassThrough(False, CInt(cc.Tag) - 1)
