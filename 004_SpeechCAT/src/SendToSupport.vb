@@ -89,10 +89,14 @@ Public Class SendToSupport
         Catch ex As Exception
             gLogger.WriteException(ex, "SendToSupport", "Send")
             mStatus.ErrorMsg("There was a problem creating or sending the data.")
+            Me.Cursor = Cursors.Default
+            btnCancel.Enabled = True
         End Try
     End Sub
 
     Private Sub AfterZip()
+        Me.Cursor = Cursors.Default
+        btnCancel.Enabled = True
         ' Opens the temp folder in the shell so the user can find the archive.
         Process.Start(gProduct.PathTemp)
     End Sub
