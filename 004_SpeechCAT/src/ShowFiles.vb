@@ -305,6 +305,7 @@ Public Class ShowFiles
             Call LoadSoundFiles()
 
             iIndex = 0
+            mDictations = Nothing
             ' The current dictation forms the first row when any of its four paths is set. Its
             ' time is shown as "N / A" and its Hidden flag is False; that flag is what
             ' HideUnhideDictation reads to decide between hiding and showing.
@@ -1020,6 +1021,7 @@ Public Class ShowFiles
     Private Sub GatherLogs()
         Try
             mStatus.Reset()
+            mfPackageStreamFiles = False
             Call Utils.GatherLogs(Me, msPath, gProduct.FileApplicationINI, gProduct.FileLog, mZip)
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "ShowFiles", "GatherLogs")
@@ -1162,6 +1164,7 @@ Public Class ShowFiles
             End If
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "DeleteSelectedFiles", "ShowFiles")
+            mStatus.ErrorMsg("There was a problem deleting that file.")
         End Try
 
     End Sub
@@ -1232,6 +1235,8 @@ Public Class ShowFiles
                 End If
                 If fFileIndex AndAlso iIndex < .HiddenSoundFileCount - 1 Then
                     .HiddenSoundFile(iIndex) = .HiddenSoundFile(iIndex + 1)
+                    .HiddenSoundFileDescription(iIndex) = .HiddenSoundFileDescription(iIndex + 1)
+                    .HiddenSoundFileFormat(iIndex) = .HiddenSoundFileFormat(iIndex + 1)
                 End If
             Next
             If fFileIndex Then
@@ -1262,6 +1267,8 @@ Public Class ShowFiles
                         .WaveFile(i) = .WaveFile(i + 1)
                         .WaveFormat(i) = .WaveFormat(i + 1)
                         .TrackName(i) = .TrackName(i + 1)
+                        .WaveFileMirror(i) = .WaveFileMirror(i + 1)
+                        .WaveFileMirrorFormat(i) = .WaveFileMirrorFormat(i + 1)
                     End If
                 Next
                 If fFileIndex Then
@@ -1292,8 +1299,8 @@ Public Class ShowFiles
     ''' After confirmation, deletes the AS word list and voice data files of the selected dictation,
     ''' provided VoiceDataFileExists is "Yes". For a hidden dictation, the first entry with a
     ''' matching voice data path has both files deleted and both paths cleared, and the entry itself
-    ''' is kept. For the current dictation both files are deleted and the AS word list path is
-    ''' cleared before the event is logged.
+    ''' is kept. For the current dictation both files are deleted, the event is logged and the AS
+    ''' word list path is then cleared.
     ''' </summary>
     Private Sub DeleteVoiceData()
         Dim oDictation As HiddenDictation
@@ -1320,8 +1327,8 @@ Public Class ShowFiles
                         Else
                             Call Utils.SafeDelete(mJob.ASWordListFile)
                             Call Utils.SafeDelete(mJob.VoiceDataFile)
-                            mJob.ASWordListFile = ""
                             Main.gLogger.WriteForJob(mJob, "Deleted Voice Data: " & mJob.ASWordListFile, False)
+                            mJob.ASWordListFile = ""
                         End If
                         Call Gather()
                     Else
