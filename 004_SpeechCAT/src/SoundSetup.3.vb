@@ -446,6 +446,7 @@ Partial Public Class SoundSetup
 
     Private Sub chkRewind_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRewind.CheckedChanged
         Try
+            If Not chkRewind.Checked Then Exit Sub
             ' The box is set back to unchecked so that each click acts like a button press.
             chkRewind.Checked = False
             mRecorder.PlaybackRewind()
@@ -456,6 +457,7 @@ Partial Public Class SoundSetup
 
     Private Sub chkFastForward_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkFastForward.CheckedChanged
         Try
+            If Not chkFastForward.Checked Then Exit Sub
             chkFastForward.Checked = False
             mRecorder.PlaybackFastForward()
         Catch ex As Exception
@@ -517,6 +519,7 @@ Partial Public Class SoundSetup
                     lblConfiguration.Text = .LastNewText
                 End If
             End With
+            dlgNewConfig.Dispose()
         End If
     End Sub
 
@@ -540,6 +543,7 @@ Partial Public Class SoundSetup
                     gOptions.SoundSetupConfiguration = dlgLoadList.SelectedName
                     lblConfiguration.Text = dlgLoadList.SelectedName
                 End If
+                dlgLoadList.Dispose()
             End If
         End If
     End Sub
@@ -558,10 +562,12 @@ Partial Public Class SoundSetup
                     gOptions.SoundSetupConfiguration = dlgLoadList.SelectedName
                     Cursor = Cursors.Default
                 End If
+                dlgLoadList.Dispose()
             Else
                 mStatus.WarningMsg("There are no saved configurations to load.")
             End If
         Catch ex As Exception
+            Cursor = Cursors.Default
             gLogger.WriteException(ex, "SoundSetup", "LoadConfiguration")
         End Try
     End Sub
@@ -601,6 +607,7 @@ Partial Public Class SoundSetup
                     End If
                 End With
             End If
+            dlgLoadList.Dispose()
         Catch ex As Exception
             gLogger.WriteException(ex, "SoundSetup", "DeleteConfiguration")
         End Try
