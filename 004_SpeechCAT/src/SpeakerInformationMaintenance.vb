@@ -150,6 +150,7 @@ Public Class SpeakerInformationMaintenance
             End Using
         Catch ex As Exception
             gLogger.WriteException(ex, "SpeakerInformationMaintenance", "Import")
+            mStatus.ErrorMsg("There was a problem importing that file.")
         End Try
     End Sub
 
@@ -166,19 +167,21 @@ Public Class SpeakerInformationMaintenance
             Dim saveFile = dbFolder & My.Computer.Name & "_" & localnow.Year.ToString & "-" & localnow.Month.ToString & "-" & localnow.Day.ToString & "_" & localnow.Hour.ToString & "-" & localnow.Minute.ToString & "-" & localnow.Second.ToString & ".asdbe"
             If fullExport Then
                 ' File.Copy does not overwrite, so an existing file of the same name throws; the
-                ' catch logs it and the folder prompt is skipped.
+                ' catch logs and reports it, and the folder prompt is skipped.
                 System.IO.File.Copy(gSpeakerInfo.filName, saveFile)
             Else
                 ' The picker receives the target path and does the chosen-speaker export itself;
                 ' this method only shows it modally.
-                Dim picker As New SpeakerListExporterPicker(saveFile)
-                picker.ShowDialog()
+                Using picker As New SpeakerListExporterPicker(saveFile)
+                    picker.ShowDialog()
+                End Using
             End If
             If MsgBox("Display Export Folder?", MsgBoxStyle.YesNo, "Export Finished") = MsgBoxResult.Yes Then
                 Process.Start(dbFolder)
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "SpeakerInformationMaintenance", "Export")
+            mStatus.ErrorMsg("There was a problem exporting the speakers.")
         End Try
     End Sub
 
