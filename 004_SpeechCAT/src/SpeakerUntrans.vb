@@ -49,9 +49,9 @@ Public Class SpeakerUntrans
 		End Get
 		Set(ByVal Value As String)
 			Try
-				' Writes by array position, unlike the getter; an index outside 0 to 249 throws
+				' Finds the slot by its Count, like the getter; an index outside 0 to 249 throws
 				' and is logged with the index instead of propagating.
-				mItems(iIndex).Text = Value
+				mItems.First(Function(i As FileCountedTextTripple) i.Count = (iIndex + 1).ToString).Text = Value
 			Catch ex As Exception
 				Main.gLogger.WriteException(ex, "SpeakerUntrans", "Item Set")
 				Main.gLogger.Write("Index is " & iIndex.ToString)
@@ -296,7 +296,7 @@ Public Class SpeakerUntrans
 				With .DisplayLayout.Bands(0)
 					' The layout is expected to have exactly four columns: Count, Text, Text2 and
 					' Text3.
-					If .Columns.Count <> 4 Then Exit Sub
+					If .Columns.Count <> 4 Then grd.EndUpdate() : Exit Sub
 					If grd.Width > (20 + .Columns("Count").Width) Then
 						' Text fills the width left after Count and a 20-pixel margin, e.g. a
 						' 300-wide grid with a 40-wide Count gives Text 240.
