@@ -83,12 +83,15 @@ Public Class SpeakerUntransImportExport
 
         Try
             If isImport Then
-                ' Only speaker slots are cleared here. This runs before the lists are applied, so
-                ' imported names are not wiped.
+                ' Only the slots of the selected kinds are cleared here. This runs before the lists
+                ' are applied, so imported names are not wiped.
                 If chkOverwriteExistingEntries.Checked Then
                     Dim i As Integer
                     For i = 0 To 249
-                        If thisJob.Speakers(i) IsNot Nothing Then
+                        If (rbtnImportUntransOnly.Checked OrElse rbtnImportSpeakerUntrans.Checked) AndAlso thisJob.Untranslates(i) IsNot Nothing Then
+                            If Not thisJob.Untranslates(i) = "" Then thisJob.Untranslates(i) = ""
+                        End If
+                        If (rbtnImportSpeakersOnly.Checked OrElse rbtnImportSpeakerUntrans.Checked) AndAlso thisJob.Speakers(i) IsNot Nothing Then
                             If Not thisJob.Speakers(i) = "" Then
                                 thisJob.Speakers(i) = ""
                             End If
@@ -98,8 +101,8 @@ Public Class SpeakerUntransImportExport
                 If rbtnImportSpeakersOnly.Checked OrElse rbtnImportSpeakerUntrans.Checked Then
                     For Each s As String In ImportSpeakers.Items
                         ' Items come from the browse handler as "index|text". A non-numeric index
-                        ' or one outside the array throws and is logged, and any entries written
-                        ' before it stay written.
+                        ' or one outside the array throws, is logged and reported, and any entries
+                        ' written before it stay written.
                         Dim ss() As String = Split(s, "|")
                         thisJob.Speakers(CInt(ss(0))) = ss(1)
                     Next
@@ -151,6 +154,9 @@ Public Class SpeakerUntransImportExport
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "SpeakerUntransImportExport", "btnComplete_Click")
+            If isImport Then
+                MsgBox("The import stopped at an invalid entry. Entries before it were already written to: " & thisJob.Title & vbCrLf & ex.Message)
+            End If
         End Try
 
     End Sub
