@@ -28,7 +28,7 @@ Public Class SpeechCat6Import
     Private iHistoryRowCount As Integer = mqryHistory.RowCount
     Private iCaseRowCount As Integer = mqryCase.RowCount
     ''' <summary>
-    ''' Nothing in this class sets it to False. The Import click reads it to choose between the
+    ''' Each import sets it to False when it fails. The Import click reads it to choose between the
     ''' completion and failure message boxes.
     ''' </summary>
     Private fSuccess As Boolean = True
@@ -47,6 +47,7 @@ Public Class SpeechCat6Import
                                   ByVal e As System.EventArgs) Handles btnImport.Click
         Try
             mStatus.Reset()
+            fSuccess = True
             ' With nothing ticked, the user is prompted and no import runs.
             If chkBriefForms.Checked = False And _
                chkWordSwaps.Checked = False And _
@@ -178,7 +179,8 @@ Public Class SpeechCat6Import
                 sRtfCodeStart = qryStyle.Item(i, "Speaker Codes Start")
                 sRtfCodeStop = qryStyle.Item(i, "Speaker Codes Stop")
                 If sRtfCodeStart <> "" AndAlso sRtfCodeStop <> "" AndAlso _
-                        InStr(sRtfCodes, "{") > 0 AndAlso InStr(sRtfCodes, "}") > 0 Then
+                        InStr(sRtfCodeStart & sRtfCodeStop, "{") > 0 AndAlso _
+                        InStr(sRtfCodeStart & sRtfCodeStop, "}") > 0 Then
                     'parse the codes for the style
                     ParseRtfCodes(sRtfCodeStart, sRtfCodeStop, aStyles(i), Style.SCATRtfType.Speaker)
                     ' Points the RTF code editor at this style's file and its Speaker section,
@@ -215,6 +217,7 @@ Public Class SpeechCat6Import
         Catch ex As Exception
             gLogger.WriteException(ex, "SpeechCat6Import", "ImportOptions")
             mStatus.WarningMsg("There was a problem importing options.")
+            fSuccess = False
         End Try
 
     End Sub
@@ -239,6 +242,7 @@ Public Class SpeechCat6Import
         Catch ex As Exception
             gLogger.WriteException(ex, "SpeechCat6Import", "ImportBriefForms")
             mStatus.WarningMsg("There was a problem importing brief forms.")
+            fSuccess = False
         End Try
 
     End Sub
@@ -262,6 +266,7 @@ Public Class SpeechCat6Import
         Catch ex As Exception
             gLogger.WriteException(ex, "SpeechCat6Import", "ImportWordSwap")
             mStatus.WarningMsg("There was a problem importing word swaps.")
+            fSuccess = False
         End Try
 
     End Sub
@@ -270,8 +275,11 @@ Public Class SpeechCat6Import
             Dim sPathArray() As String
             Dim i As Integer
             ' Directory.GetFiles throws when the folder is missing, so a missing Include folder
-            ' sends control to the catch and the Layout folder is not copied either.
-            sPathArray = Directory.GetFiles("C:\BririZo\SpeechCAT\Include")
+            ' is skipped and the Layout folder is still copied.
+            sPathArray = Nothing
+            If Directory.Exists("C:\BririZo\SpeechCAT\Include") Then
+                sPathArray = Directory.GetFiles("C:\BririZo\SpeechCAT\Include")
+            End If
             If Not sPathArray Is Nothing Then
                 For i = 0 To sPathArray.GetUpperBound(0)
                     ' Each file keeps its name in the product's include folder, with True passed
@@ -288,6 +296,7 @@ Public Class SpeechCat6Import
         Catch ex As Exception
             gLogger.WriteException(ex, "SpeechCat6Import", "ImportWordSwap")
             mStatus.WarningMsg("There was a problem importing includes.")
+            fSuccess = False
         End Try
 
 
@@ -325,8 +334,8 @@ Public Class SpeechCat6Import
         sSubRtfCodeStop = Split(sRtfCodeStop, "\")
 
         'determine bold and underline
-        oStyle.UseBoldByType(SCATRtfType) = Array.IndexOf(sSubRtfCodeStart, "b") > 0
-        oStyle.UseUnderlineByType(SCATRtfType) = Array.IndexOf(sSubRtfCodeStart, "ul") > 0
+        oStyle.UseBoldByType(SCATRtfType) = Array.IndexOf(sSubRtfCodeStart, "b") >= 0
+        oStyle.UseUnderlineByType(SCATRtfType) = Array.IndexOf(sSubRtfCodeStart, "ul") >= 0
 
         'determine tabs before
         oStyle.TabsBeforeByType(SCATRtfType) = CountArrayElem(sSubRtfCodeStart, "tab")
@@ -351,10 +360,9 @@ Public Class SpeechCat6Import
         ElseIf InStr(sModifiedRtfCodeStop, " ") = InStrRev(sModifiedRtfCodeStop, " ") Then
             oStyle.SpacesAfterByType(SCATRtfType) = 1
         Else
-            ' Counts the span from the first space to the last, inclusive. This equals the number
-            ' of spaces only when they are contiguous.
-            oStyle.SpacesAfterByType(SCATRtfType) = InStrRev(sModifiedRtfCodeStop, " ") - _
-                                        InStr(sModifiedRtfCodeStop, " ") + 1
+            ' Counts every space in the element, whether or not they are contiguous.
+            oStyle.SpacesAfterByType(SCATRtfType) = Len(sModifiedRtfCodeStop) - _
+                                        Len(Replace(sModifiedRtfCodeStop, " ", ""))
         End If
         oStyle.UseSpacesAfterByType(SCATRtfType) = oStyle.SpacesAfterByType(SCATRtfType) > 0
 
