@@ -148,11 +148,15 @@ Partial Public Class Steno
             Cursor = Cursors.WaitCursor
             ' The editor gets this pane's own producer instance. The wait cursor covers only
             ' the editor's construction, not the modal dialog.
-            Dim oSEditor As StenoEditior = New StenoEditior(mStenoProducer)
-            Cursor = Cursors.Default
-            oSEditor.ShowDialog(Me)
+            Using oSEditor As StenoEditior = New StenoEditior(mStenoProducer)
+                Cursor = Cursors.Default
+                oSEditor.ShowDialog(Me)
+            End Using
 
         Catch ex As Exception
+            Cursor = Cursors.Default
+            gLogger.WriteException(ex, "Steno", "EditDictionary")
+            Me.mStatus.ErrorMsg("There was a problem editing the steno dictionary.")
         End Try
     End Sub
 
