@@ -66,7 +66,7 @@ Public Class StenoEditior
 
     ''' <summary>
     ''' Yes saves, No does nothing, and Cancel sets fCancel to True. If saving throws, the error is
-    ''' logged and fCancel stays False.
+    ''' logged and fCancel is set to True.
     ''' </summary>
     Private Sub Save(ByRef fCancel As Boolean)
         Try
@@ -79,6 +79,7 @@ Public Class StenoEditior
             End If
         Catch exc As Exception
             Main.gLogger.WriteException(exc, "StenoEditor", "Save")
+            fCancel = True
             mStatus.ErrorMsg("There was a problem saving the dictionary.")
         End Try
     End Sub
@@ -183,6 +184,7 @@ Public Class StenoEditior
             ' is obtained.
             If Not (GetSelectedValue(grd, "Text1", stenoText, 0)) Then
                 mStatus.WarningMsg("Please select an entry to remove.")
+                Exit Try
             End If
 
             mStenoProducer.RemoveDictionaryEntry(stenoText)
@@ -206,6 +208,7 @@ Public Class StenoEditior
             Dim stenoText As String = Nothing
             If Not (GetSelectedValue(grd, "Text1", stenoText, 0)) Then
                 mStatus.WarningMsg("Please select an entry to edit.")
+                Exit Try
             End If
 
             ' Find positions the producer on the entry. SelectedSteno and SelectedText then read
