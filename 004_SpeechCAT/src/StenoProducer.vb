@@ -503,9 +503,10 @@ Public Class StenoProducer
 					' Word text is stored lower-cased.
 					mData(miSelectedIndex).SetText1(value.ToLower())
 
-					' The word is the searched key, so the array is re-sorted; miSelectedIndex is
-					' not updated and may now point at another entry.
+					' The word is the searched key, so the array is re-sorted and miSelectedIndex
+					' is searched again for the new word.
 					Array.Sort(mData)
+					miSelectedIndex = Array.BinarySearch(mData, value.ToLower())
 
 				End If
 			End If
@@ -619,6 +620,7 @@ Public Class StenoProducer
 			End If
 
 			srCurrent = New StreamWriter(Main.gProduct.StenoFile, False)
+			Try
 
 			sSep = "  =  "
 
@@ -635,7 +637,9 @@ Public Class StenoProducer
 
 			Next
 
-			srCurrent.Close()
+			Finally
+				srCurrent.Close()
+			End Try
 
 			' Reached only when every line was written; on an exception the error is logged and
 			' Dirty stays True.
