@@ -138,6 +138,7 @@ Partial Public Class StyleEditor
                 Dim theForm As New RealtimeSettings(True, mStyle.File)
                 Me.Cursor = Cursors.Default
                 theForm.ShowDialog(Me)
+                theForm.Dispose()
             Catch ex As Exception
                 Main.gLogger.WriteException(ex, "btnRealtimeSettingsSender", "Click")
             End Try
@@ -157,6 +158,7 @@ Partial Public Class StyleEditor
                 Dim theForm As New RealtimeSettings(False, mStyle.File)
                 Me.Cursor = Cursors.Default
                 theForm.ShowDialog(Me)
+                theForm.Dispose()
             Catch ex As Exception
                 Main.gLogger.WriteException(ex, "btnRealtimeSettingsReceiver", "Click")
             End Try
@@ -466,6 +468,7 @@ Partial Public Class StyleEditor
                 .Style = mStyle
             }
             form.ShowDialog(Me)
+            form.Dispose()
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "StyleEditor", "lnkEncodersConnectionDetails_LinkClicked")
         End Try
