@@ -23,6 +23,7 @@ Public Class StyleSet
             mUnzip.File = sFile
         Catch ex As Exception
             gLogger.WriteException(ex, "StyleSet", "New")
+            Throw
         End Try
     End Sub
 #End Region
@@ -64,6 +65,7 @@ Public Class StyleSet
             sPanel.Visible = False
         Catch ex As Exception
             gLogger.WriteException(ex, "StyleSet", "Extract")
+            Throw
         End Try
     End Sub
 #End Region
