@@ -49,6 +49,7 @@ Public Class TestRealtimeFeedReceiver
     Private Sub TestRealtimeFeedReceiver_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         If mFeed IsNot Nothing Then
             mFeed.Cancel()
+            mFeed.Disconnect()
         End If
         ' Clearing the WithEvents field unhooks ReceivedText and ConnectionEstablished from this
         ' closing form.
