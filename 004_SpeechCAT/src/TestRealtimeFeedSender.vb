@@ -82,7 +82,8 @@ Public Class TestRealtimeFeedSender
 
     Private Sub TestRealtimeFeedSender_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' The timer is stopped before mFeed is released, so no tick runs against a released
-        ' sender.
+        ' sender. It runs only while the feed is connected and sending.
+        If mTimer.Enabled Then mFeed.Disconnect()
         mTimer.Enabled = False
         mFeed = Nothing
     End Sub
