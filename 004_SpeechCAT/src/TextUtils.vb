@@ -205,10 +205,10 @@ Module TextUtils
     Function IsAlpha(ByVal sText As String) As Boolean
         For x As Integer = 0 To sText.Length - 1
             If "a" > sText.Substring(x, 1).ToLower OrElse "z" < sText.Substring(x, 1).ToLower Then       'if not a character but is white space
-                ' When a non-letter is found, the whole string is tested rather than that one
-                ' character. So only all-letter or all-white-space text passes: "a b" and "ab1"
-                ' give False, and "" gives True.
-                If Not IsWhiteSpace(sText) Then
+                ' When a non-letter is found, only that one character is tested for white space.
+                ' So text of letters and white space passes: "a b" gives True, "ab1" gives False,
+                ' and "" gives True.
+                If Not IsWhiteSpace(sText.Substring(x, 1)) Then
                     Return False
                 End If
             End If
