@@ -147,7 +147,7 @@ Partial Public Class Transcribe
             End If
 
             If .AcquiredFileCount > 0 Then
-                For i = 0 To .AcquiredFileCount
+                For i = 0 To .AcquiredFileCount - 1
                     ' Upper-casing the extension lets ".wav" and ".Wav" match the same list.
                     s = Path.GetExtension(.AcquiredFile(i)).ToUpper
                     If s = ".WAV" OrElse s = ".MP3" OrElse s = ".WMA" OrElse s = ".DSS" Then
