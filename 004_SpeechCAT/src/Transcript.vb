@@ -376,12 +376,12 @@ Public Class Transcript
                     'Creates a new version of the Transcript
                     Dim sDirPath As String = Path.GetDirectoryName(sTextFileName)
 
-                    ' Candidates are all files in the folder whose full path contains the base
-                    ' name. For base name "Depo", both "Depo-2.txt" and "OldDepo-7.txt" take part
-                    ' in the version search.
+                    ' Candidates are the files in the folder whose name starts with the base
+                    ' name and a hyphen. For base name "Depo", "Depo-2.txt" takes part in the
+                    ' version search and "OldDepo-7.txt" does not.
                     Dim filesList As New List(Of String)
                     'Filter the list to get only the files that start with the specified name
-                    filesList = Directory.GetFiles(sDirPath).Where(Function(i) i.Contains(Path.GetFileNameWithoutExtension(sTextFileName))).ToList()
+                    filesList = Directory.GetFiles(sDirPath).Where(Function(i) Path.GetFileNameWithoutExtension(i).StartsWith(Path.GetFileNameWithoutExtension(sTextFileName) & "-", StringComparison.OrdinalIgnoreCase)).ToList()
                     'Find the greatest version number
                     Dim version As Integer = 1
                     Dim verList As New List(Of Integer)
@@ -572,6 +572,7 @@ Public Class Transcript
         Dim brush As New SolidBrush(mcolorNumbersBack)
         g.FillRectangle(brush, rNumbers)
 
+        brush.Dispose()
         brush = New SolidBrush(mcolorNumbersFore)
 
         '' draw the numbers
@@ -579,7 +580,7 @@ Public Class Transcript
           ' Drawing stops, for the whole paint, at the first index that is not below Lines.Count
           ' or has no line object.
           If mtxt Is Nothing OrElse mtxt.Lines Is Nothing OrElse mtxt.Lines.Count <= iLine OrElse mtxt.Lines(iLine) Is Nothing Then
-            Exit Sub
+            Exit For
           End If
 
           '' no translation due to margins
@@ -607,8 +608,10 @@ Public Class Transcript
                    mTimeStamps.Insert(iLine - 1, sStamp)
                  End If
           End If
-          g.DrawString(sStamp, f, Brushes.Black, point)
+          g.DrawString(sStamp, f, brush, point)
         Next iLine
+        f.Dispose()
+        brush.Dispose()
       End If
     Catch ex As Exception
       gLogger.WriteException(ex, "Transcript", "drawTimeStamps")
@@ -630,7 +633,7 @@ Public Class Transcript
         Dim firstLine As Integer = Math.Max(cp - LinesPerPage, 1)
         Dim lastLine As Integer = cp + LinesPerPage + 1
 
-        Dim iPage As Integer = CInt(Math.Floor(firstLine / lastLine) + 1)
+        Dim iPage As Integer = CInt(Math.Floor(firstLine / LinesPerPage) + 1)
         Dim iLine As Integer = firstLine Mod LinesPerPage
         iStatus = "Two"
 
@@ -663,6 +666,7 @@ Public Class Transcript
         iStatus = "Five"
 
         '' draw the numbers
+        brush.Dispose()
         brush = New SolidBrush(mcolorNumbersFore)
         Dim sLnNums As String
         ' Each step advances iOnLine. When it reaches LinesPerPage, the page number goes up and
@@ -685,7 +689,7 @@ Public Class Transcript
           End If
 
           If mtxt Is Nothing OrElse mtxt.Lines Is Nothing OrElse mtxt.Lines.Count <= iLineIndex OrElse mtxt.Lines(iLineIndex) Is Nothing Then
-            Exit Sub
+            Exit For
           End If
 
           '' no translation due to margins
@@ -696,10 +700,12 @@ Public Class Transcript
           Dim point As New PointF(0, newY)
 
           '' draw
-          g.DrawString(sLnNums, f, Brushes.Black, point)
+          g.DrawString(sLnNums, f, brush, point)
 
           iLine += 1
         Next
+        f.Dispose()
+        brush.Dispose()
       Catch ex As Exception
         gLogger.WriteException(ex, "Transcript", "drawLineNumbering")
         gLogger.Write("Status is: " & iStatus)
@@ -756,6 +762,7 @@ Public Class Transcript
         iStatus = "Five"
 
         '' draw the numbers
+        brush.Dispose()
         brush = New SolidBrush(mcolorNumbersFore)
         Dim sLnNums As String
         ' iOnLine starts two below iLine, so the first increment leaves it one below iLine. A page
@@ -775,7 +782,7 @@ Public Class Transcript
           End If
 
           If mtxt Is Nothing OrElse mtxt.Lines Is Nothing OrElse mtxt.Lines.Count <= iLineIndex OrElse mtxt.Lines(iLineIndex) Is Nothing Then
-            Exit Sub
+            Exit For
           End If
 
           '' no translation due to margins
@@ -798,10 +805,12 @@ Public Class Transcript
           End If
           ' Each row is the stamp text, a space, then the page/line column. Rows without a cached
           ' or supplied stamp start with just the space.
-          g.DrawString(sStamp & " " & sLnNums, f, Brushes.Black, point)
+          g.DrawString(sStamp & " " & sLnNums, f, brush, point)
 
           iLine += 1
         Next
+        f.Dispose()
+        brush.Dispose()
       Catch ex As Exception
         gLogger.WriteException(ex, "Transcript", "drawLineNumberingAndTimeStamps")
         gLogger.Write("Status is: " & iStatus)
@@ -1939,7 +1948,7 @@ Public Class Transcript
       If mtxt.Selection.Italic Then
         oFontStyle = oFontStyle Or FontStyle.Italic
       End If
-      Return (New System.Drawing.Font(mtxt.Selection.FontName, mtxt.Selection.FontSize, oFontStyle))
+      Return (New System.Drawing.Font(mtxt.Selection.FontName, CSng(mtxt.Selection.FontSize / 20), oFontStyle))
     End Get
     Set(Value As System.Drawing.Font)
       If mtxt.Selection Is Nothing Then
@@ -2436,6 +2445,12 @@ Public Class Transcript
     End Try
   End Sub
 
+  Private Function ScreenDpi(fVertical As Boolean) As Single
+    Using g As Graphics = mtxt.CreateGraphics()
+      Return If(fVertical, g.DpiY, g.DpiX)
+    End Using
+  End Function
+
   '  missing from txt version 9
   Private Function Pixels2Twips(px As Integer, dpi As Double) As Integer
     ' Pixels divided by dots per inch times 1440 twips per inch: 960 pixels at 96 dpi gives 14400.
@@ -2842,8 +2857,10 @@ Public Class Transcript
   Public Function SaveFile(sRichTextFile As String) As Boolean
     Try
       mtxt.Save(sRichTextFile, StreamType.RichTextFormat)
+      Return True
     Catch ex As Exception
       gLogger.WriteException(ex, "Transcript", "SaveFile")
+      Return False
     End Try
   End Function
 
@@ -2973,7 +2990,7 @@ Public Class Transcript
       Dim iVBuffWidth As Integer = 360
 
       '   Get Height of Viewable Area
-      Dim iTxHeight As Integer = Pixels2Twips(mtxt.Height, mtxt.CreateGraphics().DpiY)
+      Dim iTxHeight As Integer = Pixels2Twips(mtxt.Height, ScreenDpi(True))
       ' At zoom above 100%, the view size is divided by the zoom factor to match document twips.
       If mtxt.ZoomFactor > 100 Then
         iTxHeight = CInt(iTxHeight / dZoomfactor)
@@ -2994,7 +3011,7 @@ Public Class Transcript
       '   Get Width of Viewable Area
       Dim iInputX As Integer = mtxt.InputPosition.Location.X
       Dim iHBuffWidth As Integer = 360
-      Dim iTxWidth As Integer = Pixels2Twips(mtxt.Width, mtxt.CreateGraphics().DpiX)
+      Dim iTxWidth As Integer = Pixels2Twips(mtxt.Width, ScreenDpi(False))
       If mtxt.ZoomFactor > 100 Then
         iTxWidth = CInt(iTxWidth / dZoomfactor)
       End If
@@ -3064,13 +3081,13 @@ Public Class Transcript
         '   Calculate values for scroll bars
         Dim ipage As Page = mtxt.GetPages()(mtxt.Pages)
         '   Determine if Vertical Scroll bar is visible
-        If ipage.Bounds.Bottom + 567 < Pixels2Twips(mtxt.Height, mtxt.CreateGraphics().DpiY) Then
+        If ipage.Bounds.Bottom + 567 < Pixels2Twips(mtxt.Height, ScreenDpi(True)) Then
           fVertical = False
         Else
           fVertical = True
         End If
         '   Determine if Horizontal Scroll bar is visible
-        If ipage.Bounds.Right + 1134 > Pixels2Twips(mtxt.Width, mtxt.CreateGraphics().DpiX) Then
+        If ipage.Bounds.Right + 1134 > Pixels2Twips(mtxt.Width, ScreenDpi(False)) Then
           ' The page extends past the control's width, so a horizontal scrollbar is expected.
           fHorizontal = True
         Else
@@ -3079,7 +3096,7 @@ Public Class Transcript
       Else
         '   Calculate values for scroll bars
         '   Determine if Vertical Scroll bar is visible
-        If mtxt.Lines(mtxt.Lines.Count).TextBounds.Bottom > Pixels2Twips(mtxt.Height, mtxt.CreateGraphics().DpiY) Then
+        If mtxt.Lines(mtxt.Lines.Count).TextBounds.Bottom > Pixels2Twips(mtxt.Height, ScreenDpi(True)) Then
           ' The last line's bottom lies below the control's height, so a vertical scrollbar is
           ' expected.
           fVertical = True
@@ -3091,7 +3108,7 @@ Public Class Transcript
         ' Text width is page width minus left and right margins, scaled by 14.4 before it is
         ' compared with the control width in twips.
         Dim dPageWidth As Double = (cSection.Format.PageSize.Width - cSection.Format.PageMargins.Left - cSection.Format.PageMargins.Right) * 14.4
-        If dPageWidth > Pixels2Twips(mtxt.Width, mtxt.CreateGraphics().DpiY) Then
+        If dPageWidth > Pixels2Twips(mtxt.Width, ScreenDpi(True)) Then
           fHorizontal = True
         Else
           fHorizontal = False
@@ -3119,7 +3136,7 @@ Public Class Transcript
       End If
 
       '' get width from controls size
-      dInches = Pixels2Twips(mtxt.Width, mtxt.CreateGraphics().DpiX) / 1440
+      dInches = Pixels2Twips(mtxt.Width, ScreenDpi(False)) / 1440
       '' div by 0?
       If dInches = 0 Then
         ' A zero width, such as a control that has not been laid out, leaves the page unchanged.
