@@ -277,13 +277,21 @@ Public Class TransferRTFFiles
     ''' Checked, so switching away from Includes reruns this binding too.
     ''' </summary>
     Private Sub radioIncludes_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioIncludes.CheckedChanged
-        bindIncludes()
-        bindIncludeExisting()
+        Try
+            bindIncludes()
+            bindIncludeExisting()
+        Catch ex As Exception
+            gLogger.WriteException(ex, "TransferRTFFiles", "radioIncludes_CheckedChanged")
+        End Try
     End Sub
 
     Private Sub radioLayouts_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioLayouts.CheckedChanged
-        bindLayouts()
-        bindLayoutExisting()
+        Try
+            bindLayouts()
+            bindLayoutExisting()
+        Catch ex As Exception
+            gLogger.WriteException(ex, "TransferRTFFiles", "radioLayouts_CheckedChanged")
+        End Try
     End Sub
 
     ''' <summary>
@@ -334,7 +342,7 @@ Public Class TransferRTFFiles
                         ' Example: if "Court.inc" already exists, the copy goes to "Court_1.inc".
                         ' If that name exists too, File.Copy with Overwrite False throws and the
                         ' item is only logged.
-                        newName = newName.Replace(System.IO.Path.GetExtension(newName), "_1" & System.IO.Path.GetExtension(newName))
+                        newName = newName.Substring(0, newName.Length - System.IO.Path.GetExtension(newName).Length) & "_1" & System.IO.Path.GetExtension(newName)
                     End If
                 End If
                 System.IO.File.Copy(tmpItem.fullPath, newName, Overwrite)
@@ -344,7 +352,7 @@ Public Class TransferRTFFiles
                 Dim newName As String = gProduct.PathLayout & System.IO.Path.GetFileName(tmpItem.fullPath)
                 If Overwrite = False Then
                     If System.IO.File.Exists(newName) Then
-                        newName = newName.Replace(System.IO.Path.GetExtension(newName), "_1" & System.IO.Path.GetExtension(newName))
+                        newName = newName.Substring(0, newName.Length - System.IO.Path.GetExtension(newName).Length) & "_1" & System.IO.Path.GetExtension(newName)
                     End If
                 End If
                 System.IO.File.Copy(tmpItem.fullPath, newName, Overwrite)
@@ -366,13 +374,16 @@ Public Class TransferRTFFiles
                             System.IO.File.Copy(qItem.fullPath & "wordreplacements.txt", gProduct.PathData & "wordreplacements.txt", Overwrite)
                         Else
                             ' Picks the realtime-rule folders whose full path contains "Main".
-                            ' Last needs at least one match, or it throws and the transfer is only
-                            ' logged.
+                            ' With no numbered match the new folder is Main1.
                             Dim dirList As List(Of String) = System.IO.Directory.GetDirectories(gProduct.PathRealtimeRules).Where(Function(i) i.IndexOf("Main") > -1).ToList
-                            ' Because + binds tighter than &, the number is raised before it is
-                            ' joined. Example: folders Main1 and Main2 sort with Main2 last, "2"
-                            ' becomes 2, and the new path ends in Main3.
-                            Dim tmpRulesPath As String = gProduct.PathRealtimeRules & "Main" & CInt(System.IO.Path.GetFileNameWithoutExtension(dirList.OrderBy(Function(i) i).Last()).Replace("Main", "")) + 1
+                            ' The highest number is found numerically. Example: folders Main2 and
+                            ' Main10 give 10, and the new path ends in Main11.
+                            Dim lastNumber As Integer = 0
+                            For Each qDir As String In dirList
+                                Dim qNumber As Integer
+                                If Integer.TryParse(System.IO.Path.GetFileNameWithoutExtension(qDir).Replace("Main", ""), qNumber) AndAlso qNumber > lastNumber Then lastNumber = qNumber
+                            Next
+                            Dim tmpRulesPath As String = gProduct.PathRealtimeRules & "Main" & (lastNumber + 1) & System.IO.Path.DirectorySeparatorChar
                             System.IO.Directory.CreateDirectory(tmpRulesPath)
 
                             System.IO.File.Copy(qItem.fullPath & "phrasereplacements.txt", tmpRulesPath & "phrasereplacements.txt")
