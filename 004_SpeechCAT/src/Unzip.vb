@@ -57,7 +57,7 @@ Public Class Unzip
   Private Function GetFileList() As String()
     Try
       Dim sZipFileEntryList As String = UniqueNewFileName(Main.gProduct.PathTemp, "txt", Nothing, "", "", "")
-      Dim Proc As New System.Diagnostics.Process
+      Using Proc As New System.Diagnostics.Process
       Dim sArgs As String = "zip-file-list " & """" & msFile & """ """ & sZipFileEntryList & """ "
       Dim Psi As New System.Diagnostics.ProcessStartInfo(Main.gProduct.PathBinary & "\BririZoZipper.exe", sArgs)
       Psi.UseShellExecute = False
@@ -65,6 +65,7 @@ Public Class Unzip
       Proc.Start()
       ' User cannot proceed until unzip is completed
       Proc.WaitForExit()
+      End Using
 
       GetFileList = System.IO.File.ReadAllLines(sZipFileEntryList)
     Catch ex As Exception
@@ -120,7 +121,7 @@ Public Class Unzip
   End Property
 
   Private Sub ExtractRename(ByVal sFileSpec As String)
-    Dim rarProcess As New System.Diagnostics.Process
+    Using rarProcess As New System.Diagnostics.Process
     Dim sArgs As String
     Dim iCount As Integer
     Dim sMapFileOriginal As String = UniqueNewFileName(Main.gProduct.PathTemp, "txt", Nothing, "", "", "")
@@ -144,6 +145,7 @@ Public Class Unzip
     While Not rarProcess.HasExited
       Application.DoEvents()
     End While
+    End Using
   End Sub
 
   Public Sub Extract(ByVal fIncludeAudio As Boolean, ByVal fIncludeVoiceData As Boolean, _
@@ -170,6 +172,7 @@ Public Class Unzip
       ExtractRename(sFileSpec)
     Catch ex As Exception
       SpeechCAT.Main.gLogger.WriteException(ex, "Unzip", "Extract")
+      Throw
     End Try
   End Sub
 
@@ -283,7 +286,7 @@ Public Class Unzip
       If iSlash < 0 Then
         Return sItemName
       Else
-        sDrive = sPath.Substring(0, iSlash)
+        sDrive = sPath.Substring(0, sPath.IndexOf("\"))
       End If
 
       If sDrive = "C:" AndAlso Main.gOptions.UseSecureCase AndAlso System.IO.Directory.Exists(Main.gOptions.SecureCaseDrive & ":") Then
