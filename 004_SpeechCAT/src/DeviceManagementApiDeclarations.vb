@@ -29,4 +29,9 @@ Public Module DeviceManagementApiDeclarations
         Return False
     End Function
 
+    ''' <summary>True: the empty set holds nothing to free.</summary>
+    Public Function SetupDiDestroyDeviceInfoList(ByVal DeviceInfoSet As IntPtr) As Boolean
+        Return True
+    End Function
+
 End Module

@@ -92,6 +92,7 @@ Public Class UsbDevice
 
       Runtime.InteropServices.Marshal.FreeHGlobal(lpPtr)
     Loop
+    DeviceManagementApiDeclarations.SetupDiDestroyDeviceInfoList(hDevInfo)
     ' no suitable devices found:
     If iNbrDevices = 0 Then Return False
     For iSubcnt As Integer = 0 To iNbrDevices - 1
@@ -126,6 +127,7 @@ Public Class UsbDevice
 
   Public Sub Close()
     Try
+      If mOverlapped.hEvent <> 0 Then FileIOApiDeclarations.CloseHandle(mOverlapped.hEvent)
       mOverlapped.hEvent = 0
       miBufferSize = 0
       If Not (miReadHandle = -1) Then
