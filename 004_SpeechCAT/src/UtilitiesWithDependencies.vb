@@ -111,7 +111,7 @@ Friend Module UtilitiesWithDependencies
     End Function
 
     ''' <summary>
-    ''' Reads the count under sKeyBase &amp; "Count", then reads the items under keys sKeyBase0,
+    ''' Reads the count under the plain key "Count", then reads the items under keys sKeyBase0,
     ''' sKeyBase1, and so on. When the count is zero or missing, Text is left exactly as passed in.
     ''' </summary>
     Public Sub IniToTextArray(ByVal sFile As String, ByVal sSection As String, ByVal sKeyBase As String,
@@ -119,7 +119,7 @@ Friend Module UtilitiesWithDependencies
         Try
             Dim lIndex As Integer
             Dim sText As String = Nothing
-            Dim ini As New Ini(sFile, sSection, sKeyBase & "Count")
+            Dim ini As New Ini(sFile, sSection, "Count")
 
             ini.GetValue(iCount, 0)
 
