@@ -71,9 +71,9 @@ Public Class WaveRepair
 
             If mJob.AcquiredFileCount > 0 Then
                 For i As Integer = 0 To mJob.AcquiredFileCount - 1
-                    ' Acquired tracks are labelled from 1 for display, while their ID is the
-                    ' 0-based loop index i.
-                    mTracks(iIndex) = New Track("Acquired File " & (i + 1).ToString, i)
+                    ' Acquired tracks are labelled from 1 for display, while their ID is their
+                    ' position in the array, after the wave tracks.
+                    mTracks(iIndex) = New Track("Acquired File " & (i + 1).ToString, iIndex)
                     iIndex += 1
                 Next
             End If
@@ -172,6 +172,7 @@ Public Class WaveRepair
             ' Start returns at once; btnPlay, btnKeep and tbPosition are enabled only when
             ' WM_COMPLETED arrives.
             oProcess.Start()
+            oProcess.Dispose()
         Catch ex As Exception
             gLogger.WriteException(ex, "WaveRepair", "btnRebuild_Click")
         End Try
