@@ -58,6 +58,7 @@ Public Class WordSwapMgr
             mWordSwaps.Add(hWordSwapEdit.WordSwap)
             Initialize()
         End If
+        hWordSwapEdit.Dispose()
     End Sub
 
     Private Sub grd_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles grd.InitializeLayout
@@ -125,6 +126,7 @@ Public Class WordSwapMgr
                 hWordSwapEdit.WordSwap = mWordSwaps.WordsArray
                 hWordSwapEdit.ShowDialog(Me)
                 mWordSwaps.WordsArray = hWordSwapEdit.WordSwap
+                hWordSwapEdit.Dispose()
                 Initialize()
             End If
         End If
@@ -140,6 +142,7 @@ Public Class WordSwapMgr
         mfrmPromptFind = New PromptText(msFindLastText, "Word", "", True, "Please enter the word to search for.", "Find")
 
         mfrmPromptFind.ShowDialog(Me)
+        mfrmPromptFind.Dispose()
     End Sub
 
     Private Sub mfrmPromptFind_NewText(ByVal sText As String) Handles mfrmPromptFind.NewText
