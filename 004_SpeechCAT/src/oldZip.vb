@@ -120,6 +120,8 @@ Public Class OldZip
 
             End If
 
+            Return (True)
+
         Catch excp As Exception
 
             Main.gLogger.WriteException(excp, "Zip", "AddDirectory")
