@@ -96,6 +96,8 @@ Public Class ucReplacement
             ' row while the dialog is still open.
             mfrmPromptFind = New PromptText(msFindLastText, "Word", "", True, "Please enter the word to search for.", "Find")
             mfrmPromptFind.ShowDialog(Me)
+            mfrmPromptFind.Dispose()
+            mfrmPromptFind = Nothing
 
         Catch ex As Exception
             gLogger.WriteException(ex, "ucReplacement", "FindText")
@@ -320,6 +322,7 @@ Public Class ucReplacement
                     gLogger.WriteException(ex, "ucReplacement2", "btnEdit_Click")
                 End Try
                 Me.ParentForm.Visible = True
+                frmEdit1.Dispose()
 
                 Exit Sub    '-------->
 
@@ -510,13 +513,15 @@ Public Class ucReplacement
             Dim streamtW As StreamWriter = New System.IO.StreamWriter(msFile, False)
 
             Dim i As Integer
-            For i = 0 To mData.GetUpperBound(0)
-                streamtW.WriteLine(mData(i).Text1.Trim(" ") & "|" & mData(i).Text2.Trim(" "))
-            Next i
-
-            ' Closing flushes the writer. An exception earlier in the loop skips this line, and
-            ' the exception is only logged.
-            streamtW.Close()
+            Try
+                For i = 0 To mData.GetUpperBound(0)
+                    streamtW.WriteLine(mData(i).Text1.Trim(" ") & "|" & mData(i).Text2.Trim(" "))
+                Next i
+            Finally
+                ' Closing flushes the writer, and runs even when the loop fails. Any exception
+                ' is only logged.
+                streamtW.Close()
+            End Try
         Catch ex As Exception
             gLogger.WriteException(ex, "ucReplacement", "Save")
         End Try
