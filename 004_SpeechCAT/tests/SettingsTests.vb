@@ -151,6 +151,25 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    ''' <summary>Text typed on one seat stays on it when another seat is right-clicked.</summary>
+    <Fact>
+    Public Sub SeatingChartEditorKeepsInlineTextOnItsSeat()
+        Dim sFile As String = IO.Path.GetTempFileName()
+        Dim oChart As New SeatingChart
+        oChart.Add(New Seat With {.Left = 0, .Top = 0, .Width = 100, .Height = 50})
+        oChart.Add(New Seat With {.Left = 0, .Top = 100, .Width = 100, .Height = 50})
+        oChart.Save(sFile)
+        Using f As New SeatingChartEditor(sFile)
+            f.Show()
+            Dim rightClick = Sub(y As Integer) GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.pnlMain, {New MouseEventArgs(MouseButtons.Right, 1, 50, y, 0)})
+            rightClick(25)
+            f.txt.Text = "MR. SMITH"
+            rightClick(125)
+            Assert.Equal({"MR. SMITH", New Seat().Text}, {ChartShown(f).GetSeat(New Drawing.Point(50, 25)).Text, ChartShown(f).GetSeat(New Drawing.Point(50, 125)).Text})
+        End Using
+        IO.File.Delete(sFile)
+    End Sub
+
     ''' <summary>
     ''' The editor's Seating Chart shows the job's chart, each speaker seat named by the job's
     ''' speaker of its number, and so is a seat made in it.
