@@ -166,6 +166,7 @@ Public Class StenoEditior
 
                 End If
             End If
+            frm.Dispose()
         Catch exc As Exception
             Main.gLogger.WriteException(exc, "StenoEditor", "AddDictionaryEntry")
             mStatus.ErrorMsg("There was a problem adding that entry.")
@@ -228,6 +229,7 @@ Public Class StenoEditior
                         SetNullable(grd)
                     End If
                 End If
+                frm.Dispose()
             End If
 
 
