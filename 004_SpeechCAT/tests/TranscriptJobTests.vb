@@ -272,6 +272,21 @@ Public Class TranscriptJobTests
     End Sub
 
     ''' <summary>
+    ''' A steno dictionary entry whose word is edited keeps its steno: the selection follows the
+    ''' entry when the dictionary is sorted again.
+    ''' </summary>
+    <Fact>
+    Public Sub StenoEntryKeepsItsStenoWhenItsWordIsEdited()
+        If Main.gProduct Is Nothing Then Main.CreateGlobals(True, False, False, False, False, False)
+        IO.File.WriteAllText(Main.gProduct.StenoFile, "KAT  =  cat" & vbCrLf & "TKOG  =  dog" & vbCrLf)
+        Dim oSteno As New StenoProducer
+        IO.File.Delete(Main.gProduct.StenoFile)
+        Assert.True(oSteno.Find("cat"))
+        oSteno.SelectedText = "zebra"
+        Assert.Equal("KAT", oSteno.SelectedSteno)
+    End Sub
+
+    ''' <summary>
     ''' Replace All of a find text typed after another search, whose replacement holds it: the run
     ''' ends at the document's end and leaves the text it put in alone.
     ''' </summary>
