@@ -122,7 +122,7 @@ Public Class CloudTests
 
     ''' <summary>
     ''' Send Job To Support, sent, packs the job's files into a ForSupport archive in the temp
-    ''' folder.
+    ''' folder; Close, enabled again then, closes the window.
     ''' </summary>
     <Fact>
     Public Sub SendJobToSupportPacksTheJobsFiles()
@@ -131,15 +131,15 @@ Public Class CloudTests
                 Function(f)
                     If TypeOf f IsNot SendToSupport Then Return False
                     If Not fSent Then Return ClickButton(f, "Send", fSent)
+                    ' Close is enabled again once the archive is done.
+                    If Not f.Controls.Find("btnCancel", True)(0).Enabled Then Return False
                     Dim sTemp As String = Main.gProduct.PathTemp
                     Dim sZip As String = If(Directory.Exists(sTemp), Directory.GetFiles(sTemp, "ForSupport-*").FirstOrDefault, Nothing)
                     If sZip Is Nothing Then Return False
                     Using zip As IO.Compression.ZipArchive = IO.Compression.ZipFile.OpenRead(sZip)
                         asNames = zip.Entries.Select(Function(e) e.Name).ToArray
                     End Using
-                    ' Close stays disabled after a send: the window's own close box ends it.
-                    f.Close()
-                    Return True
+                    Return ClickButton(f, "Close", fSent)
                 End Function, Nothing)
         Assert.Contains(Path.GetFileName(job.File), asNames)
         Assert.Contains(Path.GetFileName(job.RichTextFile), asNames)
