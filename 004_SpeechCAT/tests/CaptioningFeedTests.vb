@@ -71,6 +71,22 @@ Public Class CaptioningFeedTests
     End Sub
 
     ''' <summary>
+    ''' Ping in the window for several scopists, with a port box that holds no number, pings the
+    ''' row's address alone and says so, and the wait cursor goes.
+    ''' </summary>
+    <Fact>
+    Public Sub PingWithoutAPortNumberPingsTheAddress()
+        Using frm As New SendToMultipleSpeechCATScopists(NewFeedStyle("SpeechCAT", "127.0.0.1", 0))
+            frm.Show()
+            frm.txtReceiversIPAddress1.Text = "127.0.0.1"
+            frm.txtReceiversIPPort1.Text = "none"
+            frm.Ping1.PerformClick()
+            Assert.Contains("127.0.0.1", frm.Status.Panels("Msg").Text)
+            Assert.Equal(Cursors.Default, frm.Cursor)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A caption encoder gets Line 21 codes: the roll-up and row codes open each caption line, and
     ''' text wraps at a space before the line's width is reached.
     ''' </summary>
