@@ -1,6 +1,8 @@
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
+Imports Infragistics.Win.UltraWinEditors
+Imports Infragistics.Win.UltraWinToolbars
 
 ''' <summary>
 ''' The rules the captioning and realtime jobs rest on: a feed sent by the TCP sender and received
@@ -84,6 +86,42 @@ Public Class CaptioningFeedTests
             Assert.Contains("127.0.0.1", frm.Status.Panels("Msg").Text)
             Assert.Equal(Cursors.Default, frm.Cursor)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' In a captioning window, the CC switches of two connected scopist rows, turned on one after
+    ''' the other, leave captioning on, and so does turning one off again.
+    ''' </summary>
+    <Fact>
+    Public Sub CCSwitchesOfTwoRowsLeaveCaptioningOn()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim sStyle As String = NewFeedStyle("SpeechCAT", "127.0.0.1", 0)
+        Dim oStyle As New Style(sStyle) With {.ConnectionMethodSender = "Internet"}
+        Dim afCaptioning As New List(Of Boolean)
+        Try
+            CaptioningJobTests.RunJobTool("Captioning", GetType(Captioning),
+                Sub(f)
+                    Dim d As Captioning = CType(f, Captioning)
+                    GetType(UltraToolbarsManager).GetMethod("PerformClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.UltraToolbarsManager, {d.UltraToolbarsManager.Tools("Send To Multiple SpeechCAT Scopists")})
+                    Dim frm As SendToMultipleSpeechCATScopists = Application.OpenForms.OfType(Of SendToMultipleSpeechCATScopists).First
+                    For Each sRow As String In {"1", "2"}
+                        frm.Controls.Find("txtReceiversIPAddress" & sRow, True)(0).Text = "127.0.0.1"
+                        frm.Controls.Find("txtReceiversIPPort" & sRow, True)(0).Text = CType(listener.LocalEndpoint, IPEndPoint).Port.ToString
+                        CType(frm.Controls.Find("chkConnect" & sRow, True)(0), UltraCheckEditor).Checked = True
+                        Dim cc As UltraCheckEditor = CType(frm.Controls.Find("CC" & sRow, True)(0), UltraCheckEditor)
+                        cc.Checked = True
+                        ' The switch is enabled once its row is connected.
+                        afCaptioning.Add(cc.Enabled AndAlso d.getmfIsCaptioning())
+                    Next
+                    ' Unchecking a switch leaves the editor captioning.
+                    CType(frm.Controls.Find("CC2", True)(0), UltraCheckEditor).Checked = False
+                    afCaptioning.Add(d.getmfIsCaptioning())
+                End Sub, sStyle)
+        Finally
+            listener.Stop()
+        End Try
+        Assert.Equal({True, True, True}, afCaptioning)
     End Sub
 
     ''' <summary>
