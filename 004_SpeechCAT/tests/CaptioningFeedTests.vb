@@ -125,6 +125,39 @@ Public Class CaptioningFeedTests
     End Sub
 
     ''' <summary>
+    ''' The test feed sender, connected and sending to a receiver on this machine, ends its
+    ''' connection when its window closes.
+    ''' </summary>
+    <Fact>
+    Public Sub TestFeedSenderClosedEndsItsConnection()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim sStyle As String = NewFeedStyle("SpeechCAT", "127.0.0.1", CType(listener.LocalEndpoint, IPEndPoint).Port)
+        Dim oStyle As New Style(sStyle) With {.ConnectionMethodSender = "Internet"}
+        Dim fEnded As Boolean
+        Try
+            Dim frm As New TestRealtimeFeedSender(sStyle)
+            frm.Show()
+            GetType(UltraToolbarsManager).GetMethod("PerformClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.UltraToolbarsManager, {frm.UltraToolbarsManager.Tools("Connect")})
+            Assert.True(listener.Pending)
+            Using client As TcpClient = listener.AcceptTcpClient()
+                frm.Close()
+                client.ReceiveTimeout = 3000
+                Dim buffer(255) As Byte
+                Try
+                    Do While client.GetStream.Read(buffer, 0, buffer.Length) > 0
+                    Loop
+                    fEnded = True
+                Catch ex As IOException
+                End Try
+            End Using
+        Finally
+            listener.Stop()
+        End Try
+        Assert.True(fEnded)
+    End Sub
+
+    ''' <summary>
     ''' A caption encoder gets Line 21 codes: the roll-up and row codes open each caption line, and
     ''' text wraps at a space before the line's width is reached.
     ''' </summary>
