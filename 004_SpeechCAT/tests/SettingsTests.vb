@@ -105,6 +105,51 @@ Public Class SettingsTests
         DefaultsKeep(Of ApplicationOptionsDTLite)("chkIgnoreDuplicateNotes", Function(o) o.IgnoreDuplicateNotes, Sub(o, f) o.IgnoreDuplicateNotes = f)
     End Sub
 
+    ''' <summary>
+    ''' Transfer RTF Files, opened from Defaults, copies another program's Main realtime rules
+    ''' without overwriting the current ones into a new numbered Main folder under Rules.
+    ''' </summary>
+    <Fact>
+    Public Sub TransferRTFFilesPutsAnotherProgramsMainRulesInANewMainFolder()
+        Dim sOther As String = Main.gProduct.GetProdPath("GarroZo Lite")
+        Utils.MakeDirs(sOther & "Rules\")
+        Utils.MakeDirs(Main.gProduct.PathRealtimeRules)
+        Dim asMade As String() = {sOther & "phrasereplacements.txt", sOther & "wordreplacements.txt", Main.gProduct.PathData & "phrasereplacements.txt", Main.gProduct.PathData & "wordreplacements.txt"}.Where(Function(s) Not IO.File.Exists(s)).ToArray
+        For Each sFile As String In asMade
+            IO.File.WriteAllText(sFile, "")
+        Next
+        Dim asBefore As String() = Directory.GetDirectories(Main.gProduct.PathRealtimeRules)
+        Dim click As Reflection.MethodInfo = GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Try
+            JobManagerSupport.NoFault(JobManagerSupport.Click(mMgr, "Defaults",
+                Sub(f)
+                    If TypeOf f Is ApplicationOptions Then
+                        f.BeginInvoke(New Action(Sub()
+                                                     click.Invoke(CType(f, ApplicationOptions).btnTransferRTFFiles, {EventArgs.Empty})
+                                                     f.Close()
+                                                 End Sub))
+                    ElseIf TypeOf f Is TransferRTFFiles Then
+                        With CType(f, TransferRTFFiles)
+                            .cboOtherPrograms.SelectedItem = "GarroZo Lite"
+                            .radioRR.Checked = True
+                            .SourceList.SelectedIndex = .SourceList.Items.Count - 1
+                            .btnTransferSingle.PerformClick()
+                            .Close()
+                        End With
+                    End If
+                End Sub))
+            Dim sNew As String = Directory.GetDirectories(Main.gProduct.PathRealtimeRules).Except(asBefore).Single
+            Assert.True(IO.File.Exists(Path.Combine(sNew, "phrasereplacements.txt")) AndAlso IO.File.Exists(Path.Combine(sNew, "wordreplacements.txt")), sNew)
+        Finally
+            For Each sDir As String In Directory.GetDirectories(Main.gProduct.PathRealtimeRules).Except(asBefore)
+                Directory.Delete(sDir, True)
+            Next
+            For Each sFile As String In asMade
+                IO.File.Delete(sFile)
+            Next
+        End Try
+    End Sub
+
     ''' <summary>A media channel whose volume was never saved, as on a new install, plays at full volume.</summary>
     <Fact>
     Public Sub AMediaChannelNeverSavedHasFullVolume()
