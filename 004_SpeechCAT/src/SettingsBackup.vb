@@ -21,7 +21,7 @@ Public Class SettingsBackup
     Sub New()
         Try
             If gProduct Is Nothing Then
-                msPathData = DataPathRoot() & "CourtReporter"
+                msPathData = DataPathRoot() & "CourtReporter\"
             Else
                 msPathData = gProduct.PathHardCodedData
             End If
