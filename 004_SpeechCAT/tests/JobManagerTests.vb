@@ -288,6 +288,25 @@ Public Class JobManagerTests
         Assert.Equal("OBJECTION", Reread(oJob.File).Untranslates(0))
     End Sub
 
+    ''' <summary>The untranslate list sorted by text shows its rows, and a slot written by number is the job's own.</summary>
+    <Fact>
+    Public Sub AlphabetizedUntranslatesKeepTheirSlots()
+        Dim oJob As Job = NewJob()
+        oJob.Untranslates(1) = "BBB"
+        Main.gOptions.UntransAreAlphabetized = True
+        Try
+            Using uc As New SpeakerUntrans()
+                uc.Populate(oJob.File, "Untranslate")
+                uc(0) = "OBJECTION"
+                Assert.Equal(250, CType(uc.Controls.Find("grd", True)(0), DataGridView).Rows.Count)
+            End Using
+        Finally
+            Main.gOptions.UntransAreAlphabetized = False
+        End Try
+        Assert.Equal("OBJECTION", Reread(oJob.File).Untranslates(0))
+        Assert.Equal("BBB", Reread(oJob.File).Untranslates(1))
+    End Sub
+
     ''' <summary>Show Files lists the job's own file and its transcript.</summary>
     <Fact>
     Public Sub ShowFiles()
