@@ -102,6 +102,7 @@ Public MustInherit Class Database
 
         Catch ex As Exception
             gLogger.WriteException(ex, "Database", "Append")
+            Throw
         Finally
             If lsr IsNot Nothing Then lsr.Close()
         End Try
