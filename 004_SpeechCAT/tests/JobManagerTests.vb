@@ -686,6 +686,31 @@ Public Class JobManagerTests
         Assert.Equal(msTitle, New Style(sFile).Title)
     End Sub
 
+    ''' <summary>
+    ''' Import Speaker/Untrans for the job, untranslates only, over the existing entries: the job's
+    ''' untranslates are the imported ones alone, and its speakers stay.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportUntranslatesOnlyKeepsTheSpeakers()
+        Dim oJob As Job = NewJob()
+        oJob.Speakers(0) = "THE WITNESS"
+        oJob.Untranslates(3) = "OLD"
+        Assert.True(SelectJob(mFrm, oJob.File))
+        NoFault(Click(mFrm, "Import", Sub(f)
+                                          If TypeOf f Is LinksImport Then FollowLink(f, "Import Speaker/Untrans") : f.Close() : Return
+                                          If TypeOf f IsNot SpeakerUntransImportExport Then PressButton(f, "OK") : Return
+                                          With CType(f, SpeakerUntransImportExport)
+                                              .ImportUntrans.Items.Add("1|OBJECTION")
+                                              .rbtnImportUntransOnly.Checked = True
+                                              .chkOverwriteExistingEntries.Checked = True
+                                              .btnComplete.PerformClick()
+                                          End With
+                                      End Sub))
+        Assert.Equal("THE WITNESS", Reread(oJob.File).Speakers(0))
+        Assert.Equal("OBJECTION", Reread(oJob.File).Untranslates(1))
+        Assert.Equal("", Reread(oJob.File).Untranslates(3))
+    End Sub
+
     ''' <summary>Restore Options answered No restores nothing, and the program keeps running.</summary>
     <Fact>
     Public Sub RestoreOptionsAnsweredNo()
