@@ -1247,10 +1247,10 @@ Public Class ShowFiles
     End Sub
 
     ''' <summary>
-    ''' Searches the wave tracks first, shifting the path, format and track name of each later track
-    ''' down. If no track matches, the acquired files are searched the same way. A path in neither
-    ''' list leaves the job unchanged. Example: tracks [W1,W2,W3]; deleting W1 gives [W2,W3] and a
-    ''' count of 2.
+    ''' Searches the wave tracks first, shifting the path, format, track name, mirror and display
+    ''' flags of each later track down. If no track matches, the acquired files are searched the
+    ''' same way. A path in neither list leaves the job unchanged. Example: tracks [W1,W2,W3];
+    ''' deleting W1 gives [W2,W3] and a count of 2.
     ''' </summary>
     Private Sub RemoveFromCurrentSoundFiles(ByVal oSoundFile As HiddenFileSound)
         Dim fFileIndex As Boolean
@@ -1269,6 +1269,8 @@ Public Class ShowFiles
                         .TrackName(i) = .TrackName(i + 1)
                         .WaveFileMirror(i) = .WaveFileMirror(i + 1)
                         .WaveFileMirrorFormat(i) = .WaveFileMirrorFormat(i + 1)
+                        .DisplayLeft(i) = .DisplayLeft(i + 1)
+                        .DisplayRight(i) = .DisplayRight(i + 1)
                     End If
                 Next
                 If fFileIndex Then
