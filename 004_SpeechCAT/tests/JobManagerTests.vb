@@ -327,6 +327,37 @@ Public Class JobManagerTests
         Assert.Contains(Path.GetFileName(oJob.RichTextFile), sFiles)
     End Sub
 
+    ''' <summary>
+    ''' Show Files deletes the first of two tracks, whose mirror the second track's then takes, and
+    ''' the job's only dictation, which leaves the dictation list empty.
+    ''' </summary>
+    <Fact>
+    Public Sub ShowFilesDeletesATrackAndTheLastDictation()
+        Dim oJob As Job = NewJob()
+        oJob.RichTextFile = Path.ChangeExtension(oJob.File, "rtf")
+        oJob.WaveFileCount = 2
+        For i As Integer = 0 To 1
+            oJob(i) = Path.ChangeExtension(oJob.File, i & ".wav")
+            oJob.WaveFileMirror(i) = Path.ChangeExtension(oJob.File, i & ".mirror.wav")
+        Next
+        Assert.True(SelectJob(mFrm, oJob.File))
+        Dim iDictations As Integer = -1
+        NoFault(Click(mFrm, "Show Files", Sub(f)
+                                              If TypeOf f IsNot ShowFiles Then PressButton(f, "OK") : Return
+                                              Dim grid = Function(s As String) AllControls(f).OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First(Function(g) g.Name = s)
+                                              Dim tools As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = CType(f, ShowFiles).UltraToolbarsManager
+                                              For Each sGrid As String In {"grdSound", "grdDictation"}
+                                                  grid(sGrid).Rows(0).Selected = True
+                                                  GetType(ShowFiles).GetMethod("UltraToolbarsManager_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f,
+                                                      {tools, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(tools.Tools("Delete Selected File"))})
+                                              Next
+                                              iDictations = grid("grdDictation").Rows.Count
+                                              f.Close()
+                                          End Sub))
+        Assert.Equal(0, iDictations)
+        Assert.Equal(Path.ChangeExtension(oJob.File, "1.mirror.wav"), Reread(oJob.File).WaveFileMirror(0))
+    End Sub
+
     ''' <summary>Search Job(s) lists the jobs whose title holds the text, and only those.</summary>
     <Fact>
     Public Sub SearchJobs()
