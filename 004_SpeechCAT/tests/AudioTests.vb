@@ -155,6 +155,45 @@ Public Class AudioTests
     End Sub
 
     ''' <summary>
+    ''' Rebuild of an acquired track takes the acquired file, not the wave track of the same
+    ''' number: an acquired MP3 is refused as no wave file, and no rebuild starts.
+    ''' </summary>
+    <Fact>
+    Public Sub WaveRepairRebuildsTheAcquiredFileChosen()
+        Dim asFaults As New List(Of String)
+        Dim fRepairing, fClicked, fDone, fRebuild As Boolean
+        Dim sJob As String = Audio.WriteJobWithWaves(Support.NewFolder())
+        Dim oJob As New Job(sJob)
+        oJob.AcquiredFileCount = 1
+        oJob.AcquiredFile(0) = Path.ChangeExtension(sJob, "mp3")
+        Dim run As JobRun = TranscriptJobs.RunTool("Show Files", Nothing,
+            Function(f)
+                If TypeOf f Is ShowFiles Then
+                    Dim tools As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = CType(f, ShowFiles).UltraToolbarsManager
+                    If Not fRepairing Then f.BeginInvoke(New Action(Sub() GetType(ShowFiles).GetMethod("UltraToolbarsManager_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f,
+                        {tools, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(tools.Tools("Repair Wave File"))})))
+                    fRepairing = True
+                    Return fDone
+                End If
+                Dim frm As WaveRepair = TryCast(f, WaveRepair)
+                If frm Is Nothing Then Return True
+                ' Clicked from the message loop, so that the tick comes again for the message box.
+                If Not fClicked Then frm.BeginInvoke(New Action(Sub()
+                                                                   frm.cboTrack.SelectedIndex = 2
+                                                                   Audio.Capture(asFaults, Sub() frm.btnRebuild.PerformClick())
+                                                                   fRebuild = frm.btnRebuild.Enabled
+                                                                   fDone = True
+                                                               End Sub))
+                fClicked = True
+                Return fDone
+            End Function, sJob)
+
+        Assert.Contains("Selected Track Is Not A Wave File", run.Captions)
+        Assert.Empty(asFaults)
+        Assert.True(fRebuild)
+    End Sub
+
+    ''' <summary>
     ''' Key Pad Setup as the editors open it: it shows the stored keypad and port, and Apply
     ''' stores the type and port chosen and tells the keypad's owner to reset.
     ''' </summary>
