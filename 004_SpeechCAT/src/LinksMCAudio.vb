@@ -186,6 +186,8 @@ Public Class LinksMCAudio
             Return fHaveSndExtractedFiles
         Catch ex As Exception
             gLogger.WriteException(ex, "LinksMCAudio", "UnzipAudioToTemp")
+            If mfrmMessageProgress IsNot Nothing Then mfrmMessageProgress.Close()
+            mfrmMessageProgress = Nothing
             Return False
         End Try
     End Function
