@@ -572,6 +572,49 @@ Public Class TranscriptJobTests
     End Sub
 
     ''' <summary>
+    ''' Saved onto a file that is there, not over it but as a new version: the text goes to the name's
+    ''' first version, and the versions of another name that holds it (OldNotes-7) count for nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub ScratchPadSavesANewVersionOfAFileThatIsThere()
+        Dim sName As String = "Notes" & Guid.NewGuid.ToString("N").Substring(0, 6), sFolder As String = Nothing
+        Dim iStep As Integer
+        Dim run As JobRun = TranscriptJobs.RunTool("Scratch Pad",
+            Sub(sJob, mgr)
+                sFolder = Main.gProduct.PathScratchPad
+                IO.File.WriteAllText(sFolder & sName & ".txt", "old")
+                IO.File.WriteAllText(sFolder & "Old" & sName & "-7.txt", "old")
+            End Sub,
+            Function(f)
+                Dim ed As ScratchPad = TryCast(f, ScratchPad)
+                If ed Is Nothing Then
+                    ' Not overwritten (No), but saved as a new version (Yes); the save dialog names the file.
+                    Dim btn As Button = JobManagerSupport.AllControls(f).OfType(Of Button).FirstOrDefault(Function(b) {"Yes", "OK"}.Contains(b.Text.Replace("&", "")))
+                    If f.Text = "Save File" Then
+                        JobManagerSupport.PressButton(f, "No")
+                    ElseIf btn IsNot Nothing Then
+                        btn.PerformClick()
+                    ElseIf iStep = 2 AndAlso JobManagerSupport.AllControls(f).OfType(Of Button).Any(Function(b) b.Text.Replace("&", "") = "Save") Then
+                        iStep = 3
+                        JobManagerSupport.AllControls(f).OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".txt")).Text = sName & ".txt"
+                        f.BeginInvoke(New Action(Sub() JobManagerSupport.PressButton(f, "Save")))
+                    End If
+                    Return False
+                ElseIf iStep = 0 AndAlso TranscriptJobs.Ready(ed) Then
+                    TranscriptJobs.PressKeys(ed.txtWords, Keys.N, Keys.E, Keys.W)
+                    iStep = 1
+                ElseIf iStep = 1 AndAlso ed.txtWords.Text = "new" Then
+                    iStep = 2
+                    ed.BeginInvoke(New Action(Sub() TranscriptJobs.ClickTool(ed, "Save")))
+                End If
+                Return iStep = 3 AndAlso ed.Text.EndsWith(".txt")
+            End Function)
+
+        Assert.True(IO.File.Exists(sFolder & sName & "-1.txt"), run.Describe)
+        Assert.Equal("new", IO.File.ReadAllText(sFolder & sName & "-1.txt").Trim(ChrW(&HFEFF)))
+    End Sub
+
+    ''' <summary>
     ''' Merge Transcripts on a new job: a dictated job, double-clicked in its list and merged, has
     ''' its text and its word times put into the new job, whose status names it.
     ''' </summary>
