@@ -622,6 +622,7 @@ Partial Public Class JobEditor
                 newSettingsForm.Style = Me.mStyle
 
                 newSettingsForm.ShowDialog(Me)
+                newSettingsForm.Dispose()
 
                 ' See if Music Mode toolbar button needs updating
                 If (Not mStyle.MultipleEncoderOutput) AndAlso
