@@ -66,7 +66,7 @@ Public Class StenoEditior
 
     ''' <summary>
     ''' Yes saves, No does nothing, and Cancel sets fCancel to True. If saving throws, the error is
-    ''' logged and fCancel stays False.
+    ''' logged and fCancel is set to True.
     ''' </summary>
     Private Sub Save(ByRef fCancel As Boolean)
         Try
@@ -79,6 +79,7 @@ Public Class StenoEditior
             End If
         Catch exc As Exception
             Main.gLogger.WriteException(exc, "StenoEditor", "Save")
+            fCancel = True
             mStatus.ErrorMsg("There was a problem saving the dictionary.")
         End Try
     End Sub
@@ -165,6 +166,7 @@ Public Class StenoEditior
 
                 End If
             End If
+            frm.Dispose()
         Catch exc As Exception
             Main.gLogger.WriteException(exc, "StenoEditor", "AddDictionaryEntry")
             mStatus.ErrorMsg("There was a problem adding that entry.")
@@ -183,6 +185,7 @@ Public Class StenoEditior
             ' is obtained.
             If Not (GetSelectedValue(grd, "Text1", stenoText, 0)) Then
                 mStatus.WarningMsg("Please select an entry to remove.")
+                Exit Try
             End If
 
             mStenoProducer.RemoveDictionaryEntry(stenoText)
@@ -206,6 +209,7 @@ Public Class StenoEditior
             Dim stenoText As String = Nothing
             If Not (GetSelectedValue(grd, "Text1", stenoText, 0)) Then
                 mStatus.WarningMsg("Please select an entry to edit.")
+                Exit Try
             End If
 
             ' Find positions the producer on the entry. SelectedSteno and SelectedText then read
@@ -225,6 +229,7 @@ Public Class StenoEditior
                         SetNullable(grd)
                     End If
                 End If
+                frm.Dispose()
             End If
 
 

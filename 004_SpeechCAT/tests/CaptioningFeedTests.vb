@@ -1,6 +1,8 @@
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
+Imports Infragistics.Win.UltraWinEditors
+Imports Infragistics.Win.UltraWinToolbars
 
 ''' <summary>
 ''' The rules the captioning and realtime jobs rest on: a feed sent by the TCP sender and received
@@ -68,6 +70,91 @@ Public Class CaptioningFeedTests
             oSender.Disconnect()
             oReceiver.Cancel()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Ping in the window for several scopists, with a port box that holds no number, pings the
+    ''' row's address alone and says so, and the wait cursor goes.
+    ''' </summary>
+    <Fact>
+    Public Sub PingWithoutAPortNumberPingsTheAddress()
+        Using frm As New SendToMultipleSpeechCATScopists(NewFeedStyle("SpeechCAT", "127.0.0.1", 0))
+            frm.Show()
+            frm.txtReceiversIPAddress1.Text = "127.0.0.1"
+            frm.txtReceiversIPPort1.Text = "none"
+            frm.Ping1.PerformClick()
+            Assert.Contains("127.0.0.1", frm.Status.Panels("Msg").Text)
+            Assert.Equal(Cursors.Default, frm.Cursor)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' In a captioning window, the CC switches of two connected scopist rows, turned on one after
+    ''' the other, leave captioning on, and so does turning one off again.
+    ''' </summary>
+    <Fact>
+    Public Sub CCSwitchesOfTwoRowsLeaveCaptioningOn()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim sStyle As String = NewFeedStyle("SpeechCAT", "127.0.0.1", 0)
+        Dim oStyle As New Style(sStyle) With {.ConnectionMethodSender = "Internet"}
+        Dim afCaptioning As New List(Of Boolean)
+        Try
+            CaptioningJobTests.RunJobTool("Captioning", GetType(Captioning),
+                Sub(f)
+                    Dim d As Captioning = CType(f, Captioning)
+                    GetType(UltraToolbarsManager).GetMethod("PerformClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.UltraToolbarsManager, {d.UltraToolbarsManager.Tools("Send To Multiple SpeechCAT Scopists")})
+                    Dim frm As SendToMultipleSpeechCATScopists = Application.OpenForms.OfType(Of SendToMultipleSpeechCATScopists).First
+                    For Each sRow As String In {"1", "2"}
+                        frm.Controls.Find("txtReceiversIPAddress" & sRow, True)(0).Text = "127.0.0.1"
+                        frm.Controls.Find("txtReceiversIPPort" & sRow, True)(0).Text = CType(listener.LocalEndpoint, IPEndPoint).Port.ToString
+                        CType(frm.Controls.Find("chkConnect" & sRow, True)(0), UltraCheckEditor).Checked = True
+                        Dim cc As UltraCheckEditor = CType(frm.Controls.Find("CC" & sRow, True)(0), UltraCheckEditor)
+                        cc.Checked = True
+                        ' The switch is enabled once its row is connected.
+                        afCaptioning.Add(cc.Enabled AndAlso d.getmfIsCaptioning())
+                    Next
+                    ' Unchecking a switch leaves the editor captioning.
+                    CType(frm.Controls.Find("CC2", True)(0), UltraCheckEditor).Checked = False
+                    afCaptioning.Add(d.getmfIsCaptioning())
+                End Sub, sStyle)
+        Finally
+            listener.Stop()
+        End Try
+        Assert.Equal({True, True, True}, afCaptioning)
+    End Sub
+
+    ''' <summary>
+    ''' The test feed sender, connected and sending to a receiver on this machine, ends its
+    ''' connection when its window closes.
+    ''' </summary>
+    <Fact>
+    Public Sub TestFeedSenderClosedEndsItsConnection()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim sStyle As String = NewFeedStyle("SpeechCAT", "127.0.0.1", CType(listener.LocalEndpoint, IPEndPoint).Port)
+        Dim oStyle As New Style(sStyle) With {.ConnectionMethodSender = "Internet"}
+        Dim fEnded As Boolean
+        Try
+            Dim frm As New TestRealtimeFeedSender(sStyle)
+            frm.Show()
+            GetType(UltraToolbarsManager).GetMethod("PerformClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.UltraToolbarsManager, {frm.UltraToolbarsManager.Tools("Connect")})
+            Assert.True(listener.Pending)
+            Using client As TcpClient = listener.AcceptTcpClient()
+                frm.Close()
+                client.ReceiveTimeout = 3000
+                Dim buffer(255) As Byte
+                Try
+                    Do While client.GetStream.Read(buffer, 0, buffer.Length) > 0
+                    Loop
+                    fEnded = True
+                Catch ex As IOException
+                End Try
+            End Using
+        Finally
+            listener.Stop()
+        End Try
+        Assert.True(fEnded)
     End Sub
 
     ''' <summary>

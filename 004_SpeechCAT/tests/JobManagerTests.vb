@@ -288,6 +288,25 @@ Public Class JobManagerTests
         Assert.Equal("OBJECTION", Reread(oJob.File).Untranslates(0))
     End Sub
 
+    ''' <summary>The untranslate list sorted by text shows its rows, and a slot written by number is the job's own.</summary>
+    <Fact>
+    Public Sub AlphabetizedUntranslatesKeepTheirSlots()
+        Dim oJob As Job = NewJob()
+        oJob.Untranslates(1) = "BBB"
+        Main.gOptions.UntransAreAlphabetized = True
+        Try
+            Using uc As New SpeakerUntrans()
+                uc.Populate(oJob.File, "Untranslate")
+                uc(0) = "OBJECTION"
+                Assert.Equal(250, CType(uc.Controls.Find("grd", True)(0), DataGridView).Rows.Count)
+            End Using
+        Finally
+            Main.gOptions.UntransAreAlphabetized = False
+        End Try
+        Assert.Equal("OBJECTION", Reread(oJob.File).Untranslates(0))
+        Assert.Equal("BBB", Reread(oJob.File).Untranslates(1))
+    End Sub
+
     ''' <summary>Show Files lists the job's own file and its transcript.</summary>
     <Fact>
     Public Sub ShowFiles()
@@ -306,6 +325,37 @@ Public Class JobManagerTests
                                           End Sub))
         Assert.Contains(Path.GetFileName(oJob.File), sFiles)
         Assert.Contains(Path.GetFileName(oJob.RichTextFile), sFiles)
+    End Sub
+
+    ''' <summary>
+    ''' Show Files deletes the first of two tracks, whose mirror the second track's then takes, and
+    ''' the job's only dictation, which leaves the dictation list empty.
+    ''' </summary>
+    <Fact>
+    Public Sub ShowFilesDeletesATrackAndTheLastDictation()
+        Dim oJob As Job = NewJob()
+        oJob.RichTextFile = Path.ChangeExtension(oJob.File, "rtf")
+        oJob.WaveFileCount = 2
+        For i As Integer = 0 To 1
+            oJob(i) = Path.ChangeExtension(oJob.File, i & ".wav")
+            oJob.WaveFileMirror(i) = Path.ChangeExtension(oJob.File, i & ".mirror.wav")
+        Next
+        Assert.True(SelectJob(mFrm, oJob.File))
+        Dim iDictations As Integer = -1
+        NoFault(Click(mFrm, "Show Files", Sub(f)
+                                              If TypeOf f IsNot ShowFiles Then PressButton(f, "OK") : Return
+                                              Dim grid = Function(s As String) AllControls(f).OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First(Function(g) g.Name = s)
+                                              Dim tools As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = CType(f, ShowFiles).UltraToolbarsManager
+                                              For Each sGrid As String In {"grdSound", "grdDictation"}
+                                                  grid(sGrid).Rows(0).Selected = True
+                                                  GetType(ShowFiles).GetMethod("UltraToolbarsManager_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f,
+                                                      {tools, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(tools.Tools("Delete Selected File"))})
+                                              Next
+                                              iDictations = grid("grdDictation").Rows.Count
+                                              f.Close()
+                                          End Sub))
+        Assert.Equal(0, iDictations)
+        Assert.Equal(Path.ChangeExtension(oJob.File, "1.mirror.wav"), Reread(oJob.File).WaveFileMirror(0))
     End Sub
 
     ''' <summary>Search Job(s) lists the jobs whose title holds the text, and only those.</summary>
@@ -665,6 +715,31 @@ Public Class JobManagerTests
         Assert.False(Directory.Exists("C:/USR") OrElse Directory.Exists("/USR"))
         Main.gMemory.Free()
         Assert.Equal(msTitle, New Style(sFile).Title)
+    End Sub
+
+    ''' <summary>
+    ''' Import Speaker/Untrans for the job, untranslates only, over the existing entries: the job's
+    ''' untranslates are the imported ones alone, and its speakers stay.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportUntranslatesOnlyKeepsTheSpeakers()
+        Dim oJob As Job = NewJob()
+        oJob.Speakers(0) = "THE WITNESS"
+        oJob.Untranslates(3) = "OLD"
+        Assert.True(SelectJob(mFrm, oJob.File))
+        NoFault(Click(mFrm, "Import", Sub(f)
+                                          If TypeOf f Is LinksImport Then FollowLink(f, "Import Speaker/Untrans") : f.Close() : Return
+                                          If TypeOf f IsNot SpeakerUntransImportExport Then PressButton(f, "OK") : Return
+                                          With CType(f, SpeakerUntransImportExport)
+                                              .ImportUntrans.Items.Add("1|OBJECTION")
+                                              .rbtnImportUntransOnly.Checked = True
+                                              .chkOverwriteExistingEntries.Checked = True
+                                              .btnComplete.PerformClick()
+                                          End With
+                                      End Sub))
+        Assert.Equal("THE WITNESS", Reread(oJob.File).Speakers(0))
+        Assert.Equal("OBJECTION", Reread(oJob.File).Untranslates(1))
+        Assert.Equal("", Reread(oJob.File).Untranslates(3))
     End Sub
 
     ''' <summary>Restore Options answered No restores nothing, and the program keeps running.</summary>
