@@ -132,9 +132,7 @@ Public Class AudioTests
         Dim run As JobRun = TranscriptJobs.RunTool("Show Files", Nothing,
             Function(f)
                 If TypeOf f Is ShowFiles Then
-                    Dim tools As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = CType(f, ShowFiles).UltraToolbarsManager
-                    If Not fRepairing Then f.BeginInvoke(New Action(Sub() GetType(ShowFiles).GetMethod("UltraToolbarsManager_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f,
-                        {tools, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(tools.Tools("Repair Wave File"))})))
+                    If Not fRepairing Then f.BeginInvoke(New Action(Sub() JobManagerSupport.ClickShowFilesTool(CType(f, ShowFiles), "Repair Wave File")))
                     fRepairing = True
                     Return asNames.Count > 0
                 End If
@@ -169,9 +167,7 @@ Public Class AudioTests
         Dim run As JobRun = TranscriptJobs.RunTool("Show Files", Nothing,
             Function(f)
                 If TypeOf f Is ShowFiles Then
-                    Dim tools As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = CType(f, ShowFiles).UltraToolbarsManager
-                    If Not fRepairing Then f.BeginInvoke(New Action(Sub() GetType(ShowFiles).GetMethod("UltraToolbarsManager_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f,
-                        {tools, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(tools.Tools("Repair Wave File"))})))
+                    If Not fRepairing Then f.BeginInvoke(New Action(Sub() JobManagerSupport.ClickShowFilesTool(CType(f, ShowFiles), "Repair Wave File")))
                     fRepairing = True
                     Return fDone
                 End If

@@ -112,6 +112,12 @@ Friend Module JobManagerSupport
     End Sub
 
     ''' <summary>Clicks the middle of the link of a Links window (Import, Export) whose text starts with sText, as the mouse does.</summary>
+    ''' <summary>Show Files' tool of the key clicked, as its toolbar's click handler takes it.</summary>
+    Public Sub ClickShowFilesTool(ByVal f As ShowFiles, ByVal sKey As String)
+        GetType(ShowFiles).GetMethod("UltraToolbarsManager_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f,
+            {f.UltraToolbarsManager, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(f.UltraToolbarsManager.Tools(sKey))})
+    End Sub
+
     Public Sub FollowLink(ByVal f As Form, ByVal sText As String)
         Dim lnk As LinkLabel = AllControls(f).OfType(Of LinkLabel).First(Function(l) l.Text.StartsWith(sText))
         Dim e As New MouseEventArgs(MouseButtons.Left, 1, lnk.Width \ 2, lnk.Height \ 2, 0)

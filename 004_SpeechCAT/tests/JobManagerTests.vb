@@ -345,11 +345,9 @@ Public Class JobManagerTests
         NoFault(Click(mFrm, "Show Files", Sub(f)
                                               If TypeOf f IsNot ShowFiles Then PressButton(f, "OK") : Return
                                               Dim grid = Function(s As String) AllControls(f).OfType(Of Infragistics.Win.UltraWinGrid.UltraGrid).First(Function(g) g.Name = s)
-                                              Dim tools As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager = CType(f, ShowFiles).UltraToolbarsManager
                                               For Each sGrid As String In {"grdSound", "grdDictation"}
                                                   grid(sGrid).Rows(0).Selected = True
-                                                  GetType(ShowFiles).GetMethod("UltraToolbarsManager_ToolClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f,
-                                                      {tools, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(tools.Tools("Delete Selected File"))})
+                                                  ClickShowFilesTool(CType(f, ShowFiles), "Delete Selected File")
                                               Next
                                               iDictations = grid("grdDictation").Rows.Count
                                               f.Close()
