@@ -31,7 +31,8 @@ Public Class SettingsBackup
             Dim sFiles As String() = {"Application.ini", "phrasereplacements.txt", "wordreplacements.txt", "Speakers.txt", "SpeakersBackup.txt"}
             ' Each directory is later copied into a subfolder of msTargetDir named after its last
             ' path segment, e.g. msPathData & "Include" maps to msTargetDir\Include.
-            Dim sDirs As String() = If(gProduct Is Nothing, New String() {msPathData & "Include", msPathData & "Case", msPathData & "Style", msPathData & "Rules"}, New String() {msPathData & "Include", msPathData & "Case", msPathData & "Style", msPathData & "Rules", gProduct.PathHomework})
+            Dim sDirs As String() = {msPathData & "Include", msPathData & "Case", msPathData & "Style", msPathData & "Rules"}
+            If gProduct IsNot Nothing Then sDirs = sDirs.Concat({gProduct.PathHomework}).ToArray()
 
             msFiles = sFiles
             msDirectories = sDirs
