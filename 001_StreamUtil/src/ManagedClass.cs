@@ -60,32 +60,20 @@ namespace StreamUtil {
         // Strip newlines from a string and replace with a carriage return
         public string StripLF(string sValue)
         {            
-            string originalString;
-            string strippedString;
-
-            originalString = sValue;
             // Null passes through unchanged.
-            if (originalString == null)
-                return originalString;
+            if (sValue == null)
+                return sValue;
             // A bare LF with no CR before it is left as it is.
-            strippedString = originalString.Replace("\r\n", Convert.ToString((char)13));
-
-            return strippedString;
+            return sValue.Replace("\r\n", Convert.ToString((char)13));
         }
 
         public string AddLF(string sValue)
         {
-            string originalString;
-            string strippedString;
-
-            originalString = sValue;
-            if (originalString == null)
-                return originalString;
+            if (sValue == null)
+                return sValue;
             // Every CR is expanded, so running StripLF and then AddLF restores text whose carriage
             // returns all came from CRLF pairs.
-            strippedString = originalString.Replace(Convert.ToString((char)13), "\r\n");  
-
-            return strippedString;
+            return sValue.Replace(Convert.ToString((char)13), "\r\n");  
         }
     }
 }
