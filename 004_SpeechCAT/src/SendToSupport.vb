@@ -36,7 +36,7 @@ Public Class SendToSupport
 
         ' Only Zip's own message codes are handled here; every message, those included, still goes
         ' on to the base WndProc.
-        Select Case CType(m.Msg, Integer)
+        Select Case m.Msg
         Case Zip.WM_ADD_PROGRESS
             mZip.ProcessAddEvent(m)
         Case Zip.WM_SAVE_PROGRESS
