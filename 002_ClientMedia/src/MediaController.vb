@@ -258,12 +258,12 @@ Public Class MediaController
       Dim iChannel As Integer
       With mJob
         For I As Integer = 0 To .WaveFileCount - 1
-          If iChannel = 8 Then Exit For
+          If iChannel = mkiMaxChannelCount Then Exit For
           ProcessSoundFile(iChannel, .IsStereo(I), .WaveFile(I), .TrackName(I))
         Next
         miFirstAcquiredChannel = iChannel
         For I As Integer = 0 To .AcquiredFileCount - 1
-          If iChannel = 8 Then Exit For
+          If iChannel = mkiMaxChannelCount Then Exit For
           ProcessSoundFile(iChannel, .AcquiredIsStereo(I, mfMP3sAreTwoChannel), .AcquiredFile(I), "Acquired File " & (I + 1).ToString())
         Next
       End With

@@ -86,7 +86,7 @@ Public Class PlaybackWMP
          ' or 100 for right.
          If Not isStereo Then
             'playing a mono file, so turn balance off
-            _WMP.settings.balance = 0
+            _WMP.settings.balance = mkiBalanceCenter
 
          Else
 

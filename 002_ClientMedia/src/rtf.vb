@@ -152,7 +152,7 @@ Public MustInherit Class Rtf
 
     Public Sub SetReadOnly()
         Try
-            Win32API.SendMessageByVal(miHandle, Win32API.EM_SETOPTIONS, 2, Win32API.ECO_READONLY)
+            Win32API.SendMessageByVal(miHandle, Win32API.EM_SETOPTIONS, Win32API.ECOOP_OR, Win32API.ECO_READONLY)
         Catch ex As Exception
             CMMain.gLogger.WriteException(ex, "MsRTF", "SetReadOnly")
         End Try
@@ -160,7 +160,7 @@ Public MustInherit Class Rtf
 
     Public Sub SetNoHideSelection()
         Try
-            Win32API.SendMessageByVal(miHandle, Win32API.EM_SETOPTIONS, 2, Win32API.ECO_NOHIDESEL)
+            Win32API.SendMessageByVal(miHandle, Win32API.EM_SETOPTIONS, Win32API.ECOOP_OR, Win32API.ECO_NOHIDESEL)
         Catch ex As Exception
             CMMain.gLogger.WriteException(ex, "MsRTF", "SetNoHideSelection")
         End Try
