@@ -238,7 +238,7 @@ Public Class MediaController
       ' The tooltip is the only store of the track name; the Channel setter and the volumes dialog
       ' read it back from here.
       ToolTip.SetToolTip(mchkSelect(iChannel), sTrackName)
-      CType(mchkMulti(iChannel), Infragistics.Win.UltraWinEditors.UltraCheckEditor).Enabled = True
+      mchkMulti(iChannel).Enabled = True
       mchkSelect(iChannel).Enabled = True
       ' Enabling the two controls here is what marks the channel as usable; PlayAll and
       ' linkVolumes_LinkClicked stop at the first disabled one.
@@ -378,7 +378,7 @@ Public Class MediaController
       ' Multi-play selections never survive a channel change, and each programmatic uncheck is
       ' flagged so chkMulti_CheckedChanged skips it.
       For I = 0 To mchkMulti.Count - 1
-        With CType(mchkMulti(I), Infragistics.Win.UltraWinEditors.UltraCheckEditor)
+        With mchkMulti(I)
           If .Checked Then
             mfIgnoreMultiChanged = True
             .Checked = False
@@ -466,7 +466,7 @@ Public Class MediaController
     ' Each tick is flagged so chkMulti_CheckedChanged does not start that channel early.
     For I = 0 To mchkMulti.Count - 1
 
-      With CType(mchkMulti(I), Infragistics.Win.UltraWinEditors.UltraCheckEditor)
+      With mchkMulti(I)
         If Not .Enabled Then
           Exit For
         ElseIf Not .Checked Then
@@ -498,7 +498,7 @@ Public Class MediaController
         If mPlayback(I).Playing Then
           Continue For
         Else
-          If I <> miChannel AndAlso Not CType(mchkMulti(I), Infragistics.Win.UltraWinEditors.UltraCheckEditor).Checked Then
+          If I <> miChannel AndAlso Not mchkMulti(I).Checked Then
             Continue For
           End If
           ' Every started channel copies the active channel's current position, which keeps them
