@@ -542,9 +542,7 @@ Public Class DisplayedJob
                 Return ""
             End If
 
-            Dim sCaseTitle As String = mCase.Title
-
-            Return sCaseTitle
+            Return mCase.Title
 
         End Get
     End Property

@@ -47,9 +47,8 @@ Public Class Style
             For Count = 0 To AttachmentCount - 1
                 Total += Utils.FileSize(Attachment(Count))
             Next
-            Dim size As Double = (Total + Utils.FileSize(File) + _
+            Return (Total + Utils.FileSize(File) + _
                 Utils.FileSize(Cover) + Utils.FileSize(Cert) + Utils.FileSize(Layout) + Utils.FileSize(DisplaySetFile)) / 1024
-            Return size
         End Get
     End Property
 

@@ -100,9 +100,7 @@ Public Class VideoViewer
 
     Public Property GarrozoTime() As String
         Get
-            Dim sCurPosition As String = "00:00:00"
-
-            Return sCurPosition
+            Return "00:00:00"
         End Get
         Set(ByVal newVal As String)
             UpdateTimes()

@@ -90,8 +90,7 @@ Public MustInherit Class Rtf
             Dim iLength As Integer
             Dim iStart As Integer
             GetSelectionStartAndLength(iStart, iLength)
-            Dim iLine As Integer = Win32API.SendMessageByVal(miHandle, Win32API.EM_EXLINEFROMCHAR, 0, iStart)
-            Return iLine
+            Return Win32API.SendMessageByVal(miHandle, Win32API.EM_EXLINEFROMCHAR, 0, iStart)
         End Get
     End Property
 
@@ -132,11 +131,9 @@ Public MustInherit Class Rtf
         End Set
     End Property
     Public Function LineToCharacter(ByVal iLine As Integer) As Integer
-        Dim iChar As Integer
         ' EM_LINEINDEX gives the index of the line's first character, or -1 when the line is past
         ' the last one.
-        iChar = Win32API.SendMessageByVal(miHandle, Win32API.EM_LINEINDEX, iLine, 0)
-        Return iChar
+        Return Win32API.SendMessageByVal(miHandle, Win32API.EM_LINEINDEX, iLine, 0)
     End Function
 
     Public Sub SetScrollPosition(ByVal x As Integer, ByVal y As Integer)
@@ -220,8 +217,7 @@ Public MustInherit Class Rtf
     End Sub
     ReadOnly Property LineCount() As Integer
         Get
-            Dim iCount As Integer = Win32API.SendMessageByVal(miHandle, Win32API.EM_GETLINECOUNT, 0, 0)
-            Return iCount
+            Return Win32API.SendMessageByVal(miHandle, Win32API.EM_GETLINECOUNT, 0, 0)
         End Get
     End Property
 
