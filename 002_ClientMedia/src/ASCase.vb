@@ -29,13 +29,13 @@ Public Class ASCase
 
     Public Property StyleFile() As String
         Get
-            Dim styleFile1 As String = ""
+            Dim sStyleFile As String = ""
             With mIni
                 .Section = "General"
                 .Key = "Style File"
-                .GetValue(styleFile1, "", False)
+                .GetValue(sStyleFile, "", False)
             End With
-            StyleFile = styleFile1
+            StyleFile = sStyleFile
         End Get
         Set(ByVal Value As String)
             With mIni

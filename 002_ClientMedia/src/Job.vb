@@ -764,33 +764,33 @@ Public Class Job
     Public Sub PopulateTotalSizeKb(ByVal fIncludeAudio As Boolean, ByVal fIncludeVoiceData As Boolean, ByVal fIncludeVideo As Boolean, ByVal fIncludeMirror As Boolean)
         '-----------------------------------
         '-----------------------------------
-        Dim lTotalSize As Double
+        Dim dTotalSize As Double
         Dim i As Integer
         '-----------------------------------
 
         If mfUseAllFiles = True Then
             ' When all files are wanted, the job's own settings file and the text, stream, case,
             ' style, tag and display-set files are summed in bytes before the audio is added below.
-            lTotalSize = lTotalSize + Utils.FileSize(File)
-            lTotalSize = lTotalSize + Utils.FileSize(PresentFile)
-            lTotalSize = lTotalSize + Utils.FileSize(StreamFile)
-            lTotalSize = lTotalSize + Utils.FileSize(RichTextFile)
-            lTotalSize = lTotalSize + Utils.FileSize(CaseFile)
-            lTotalSize = lTotalSize + Utils.FileSize(StyleFile)
-            lTotalSize = lTotalSize + Utils.FileSize(TagFile)
-            lTotalSize = lTotalSize + Utils.FileSize(DisplaySetFile)
+            dTotalSize = dTotalSize + Utils.FileSize(File)
+            dTotalSize = dTotalSize + Utils.FileSize(PresentFile)
+            dTotalSize = dTotalSize + Utils.FileSize(StreamFile)
+            dTotalSize = dTotalSize + Utils.FileSize(RichTextFile)
+            dTotalSize = dTotalSize + Utils.FileSize(CaseFile)
+            dTotalSize = dTotalSize + Utils.FileSize(StyleFile)
+            dTotalSize = dTotalSize + Utils.FileSize(TagFile)
+            dTotalSize = dTotalSize + Utils.FileSize(DisplaySetFile)
 
             ' Add Other Files, if any.
             For i = 0 To OtherFileCount - 1
                 ' The loop reads OtherFileCount. With a count of 0 it runs from 0 to -1, which
                 ' means no passes.
-                lTotalSize = lTotalSize + Utils.FileSize(OtherFile(i))
+                dTotalSize = dTotalSize + Utils.FileSize(OtherFile(i))
             Next i
         End If
 
         ' miTotalSizeKb is an Integer, so the Double quotient is rounded to a whole number on
         ' assignment. For example, 1,536 bytes gives 1.5, which becomes 2.
-        miTotalSizeKb = lTotalSize / 1024
+        miTotalSizeKb = dTotalSize / 1024
 
         ' The stream flag passed is Not mfUseAllFiles, because the all-files branch above has
         ' already counted StreamFile. Passing True in that case would count the stream twice. The
@@ -852,7 +852,7 @@ Public Class Job
     Public Sub PopulateAudioSizeKb(ByVal fIncludeAudio As Boolean, ByVal fIncludeVoiceData As Boolean, ByVal fIncludeMirror As Boolean, ByVal fIncludeVideo As Boolean, ByVal fIncludeStream As Boolean)
         '-----------------------------------
         '-----------------------------------
-        Dim lTotalSize As Double
+        Dim dTotalSize As Double
         Dim i As Integer
         '-----------------------------------
 
@@ -860,18 +860,18 @@ Public Class Job
             ' The word-list and voice-data files travel together: both are added or neither. The
             ' voice path is derived from the word-list path, so an empty word list adds nothing.
             If fIncludeVoiceData = True Then
-                lTotalSize = lTotalSize + Utils.FileSize(ASWordListFile)
-                lTotalSize = lTotalSize + Utils.FileSize(VoiceDataFile)
+                dTotalSize = dTotalSize + Utils.FileSize(ASWordListFile)
+                dTotalSize = dTotalSize + Utils.FileSize(VoiceDataFile)
             End If
 
             If fIncludeVideo = True Then
-                lTotalSize = lTotalSize + Utils.FileSize(VideoFile)
+                dTotalSize = dTotalSize + Utils.FileSize(VideoFile)
             End If
 
             ' PopulateTotalSizeKb passes True here only when the all-files branch did not already
             ' count the stream.
             If fIncludeStream = True Then
-                lTotalSize = lTotalSize + Utils.FileSize(StreamFile)
+                dTotalSize = dTotalSize + Utils.FileSize(StreamFile)
             End If
 
             If fIncludeAudio = True Then
@@ -879,21 +879,21 @@ Public Class Job
                 If mfUseAllFiles = False Then
                     ' When all files are used, the tag file has already been counted in
                     ' PopulateTotalSizeKb. It is added here only in the media-only case.
-                    lTotalSize = lTotalSize + Utils.FileSize(TagFile)
+                    dTotalSize = dTotalSize + Utils.FileSize(TagFile)
                 End If
 
                 ' Tracks are walked until the first empty path, not by WaveFileCount. With paths
                 ' in Track0 and Track1, an empty Track2 and a path in Track3, only tracks 0 and 1
                 ' are summed. The loop relies on i starting at 0.
                 Do While WaveFile(i).Length > 0
-                    lTotalSize = lTotalSize + Utils.FileSize(WaveFile(i))
+                    dTotalSize = dTotalSize + Utils.FileSize(WaveFile(i))
                     i = i + 1
                 Loop
 
                 ' Acquired files are counted by AcquiredFileCount. This reuses i, so the mirror
                 ' loop below must reset it.
                 For i = 0 To AcquiredFileCount - 1
-                    lTotalSize = lTotalSize + Utils.FileSize(AcquiredFile(i))
+                    dTotalSize = dTotalSize + Utils.FileSize(AcquiredFile(i))
                 Next
             End If
 
@@ -903,14 +903,14 @@ Public Class Job
                 ' walked the same gap-stopping way as tracks.
                 i = 0
                 Do While WaveFileMirror(i).Length > 0
-                    lTotalSize = lTotalSize + Utils.FileSize(WaveFileMirror(i))
+                    dTotalSize = dTotalSize + Utils.FileSize(WaveFileMirror(i))
                     i = i + 1
                 Loop
             End If
 
             ' Size is first calculated in bytes.
             ' Convert to Kb and round.
-            miAudioSizeKb = lTotalSize / 1024
+            miAudioSizeKb = dTotalSize / 1024
         Catch ex As Exception
             ' On failure the audio size becomes 0 rather than a partial sum. PopulateTotalSizeKb
             ' then adds 0, and the total reflects only the non-audio files.

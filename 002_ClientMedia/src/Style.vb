@@ -313,13 +313,13 @@ Public Class Style
     ''' </summary>
     Property SpeakerIndent() As Double
         Get
-            Dim sTemp As Double
+            Dim dTemp As Double
             With mIni
                 .Section = "Speaker"
                 .Key = "Indent"
-                .GetValue(sTemp, 0)
+                .GetValue(dTemp, 0)
             End With
-            Return sTemp
+            Return dTemp
         End Get
         Set(ByVal Value As Double)
             With mIni
@@ -357,13 +357,13 @@ Public Class Style
     ''' </summary>
     Property SpeakerIndentHanging() As Double
         Get
-            Dim sTemp As Double
+            Dim dTemp As Double
             With mIni
                 .Section = "Speaker"
                 .Key = "IndentHanging"
-                .GetValue(sTemp, 0)
+                .GetValue(dTemp, 0)
             End With
-            Return sTemp
+            Return dTemp
         End Get
         Set(ByVal Value As Double)
             With mIni
@@ -400,13 +400,13 @@ Public Class Style
     ''' </summary>
     Property SpeakerIndentRight() As Double
         Get
-            Dim sTemp As Double
+            Dim dTemp As Double
             With mIni
                 .Section = "Speaker"
                 .Key = "IndentRight"
-                .GetValue(sTemp, 0)
+                .GetValue(dTemp, 0)
             End With
-            Return sTemp
+            Return dTemp
         End Get
         Set(ByVal Value As Double)
             With mIni
@@ -443,13 +443,13 @@ Public Class Style
     ''' </summary>
     Property SpeakerTabsBefore() As Integer
         Get
-            Dim sTemp As Integer
+            Dim iTemp As Integer
             With mIni
                 .Section = "Speaker"
                 .Key = "TabsBefore"
-                .GetValue(sTemp, 0)
+                .GetValue(iTemp, 0)
             End With
-            Return sTemp
+            Return iTemp
         End Get
         Set(ByVal Value As Integer)
             With mIni
@@ -583,13 +583,13 @@ Public Class Style
     End Property
     Property SpeakerTabsAfter() As Integer
         Get
-            Dim sTemp As Integer
+            Dim iTemp As Integer
             With mIni
                 .Section = "Speaker"
                 .Key = "TabsAfter"
-                .GetValue(sTemp, 0)
+                .GetValue(iTemp, 0)
             End With
-            Return sTemp
+            Return iTemp
         End Get
         Set(ByVal Value As Integer)
             With mIni
@@ -623,13 +623,13 @@ Public Class Style
     End Property
     Property SpeakerSpacesAfter() As Integer
         Get
-            Dim sTemp As Integer
+            Dim iTemp As Integer
             With mIni
                 .Section = "Speaker"
                 .Key = "SpacesAfter"
-                .GetValue(sTemp, 0)
+                .GetValue(iTemp, 0)
             End With
-            Return sTemp
+            Return iTemp
         End Get
         Set(ByVal Value As Integer)
             With mIni
@@ -670,13 +670,13 @@ Public Class Style
     ''' </summary>
     Property SpeakerSpacesBefore() As Integer
         Get
-            Dim sTemp As Integer
+            Dim iTemp As Integer
             With mIni
                 .Section = "Speaker"
                 .Key = "SpacesBefore"
-                .GetValue(sTemp, 0)
+                .GetValue(iTemp, 0)
             End With
-            Return sTemp
+            Return iTemp
         End Get
         Set(ByVal Value As Integer)
             With mIni
@@ -716,13 +716,13 @@ Public Class Style
     ''' </summary>
     Property QAIndent() As Double
         Get
-            Dim sTemp As Double
+            Dim dTemp As Double
             With mIni
                 .Section = "Q And A"
                 .Key = "Indent"
-                .GetValue(sTemp, 0)
+                .GetValue(dTemp, 0)
             End With
-            Return sTemp
+            Return dTemp
         End Get
         Set(ByVal Value As Double)
             With mIni
@@ -752,13 +752,13 @@ Public Class Style
     End Property
     Property QAIndentHanging() As Double
         Get
-            Dim sTemp As Double
+            Dim dTemp As Double
             With mIni
                 .Section = "Q And A"
                 .Key = "IndentHanging"
-                .GetValue(sTemp, 0)
+                .GetValue(dTemp, 0)
             End With
-            Return sTemp
+            Return dTemp
         End Get
         Set(ByVal Value As Double)
             With mIni
@@ -788,13 +788,13 @@ Public Class Style
     End Property
     Property QAIndentRight() As Double
         Get
-            Dim sTemp As Double
+            Dim dTemp As Double
             With mIni
                 .Section = "Q And A"
                 .Key = "IndentRight"
-                .GetValue(sTemp, 0)
+                .GetValue(dTemp, 0)
             End With
-            Return sTemp
+            Return dTemp
         End Get
         Set(ByVal Value As Double)
             With mIni
@@ -824,13 +824,13 @@ Public Class Style
     End Property
     Property QATabsBefore() As Integer
         Get
-            Dim sTemp As Integer
+            Dim iTemp As Integer
             With mIni
                 .Section = "Q And A"
                 .Key = "TabsBefore"
-                .GetValue(sTemp, 0)
+                .GetValue(iTemp, 0)
             End With
-            Return sTemp
+            Return iTemp
         End Get
         Set(ByVal Value As Integer)
             With mIni
@@ -863,13 +863,13 @@ Public Class Style
     ''' </summary>
     Property QASpacesBefore() As Integer
         Get
-            Dim sTemp As Integer
+            Dim iTemp As Integer
             With mIni
                 .Section = "Q And A"
                 .Key = "SpacesBefore"
-                .GetValue(sTemp, 0)
+                .GetValue(iTemp, 0)
             End With
-            Return sTemp
+            Return iTemp
         End Get
         Set(ByVal Value As Integer)
             With mIni
@@ -992,13 +992,13 @@ Public Class Style
     End Property
     Property QATabsAfter() As Integer
         Get
-            Dim sTemp As Integer
+            Dim iTemp As Integer
             With mIni
                 .Section = "Q And A"
                 .Key = "TabsAfter"
-                .GetValue(sTemp, 0)
+                .GetValue(iTemp, 0)
             End With
-            Return sTemp
+            Return iTemp
         End Get
         Set(ByVal Value As Integer)
             With mIni
@@ -1033,13 +1033,13 @@ Public Class Style
     ''' </summary>
     Property QASpacesAfter() As Integer
         Get
-            Dim sTemp As Integer
+            Dim iTemp As Integer
             With mIni
                 .Section = "Q And A"
                 .Key = "SpacesAfter"
-                .GetValue(sTemp, 0)
+                .GetValue(iTemp, 0)
             End With
-            Return sTemp
+            Return iTemp
         End Get
         Set(ByVal Value As Integer)
             With mIni
@@ -1085,16 +1085,16 @@ Public Class Style
     ''' </summary>
     Property IndentByType(ByVal Type As SCATRtfType) As Double
         Get
-            Dim sTemp As Double = 0
+            Dim dTemp As Double = 0
 
             Select Case Type
                 Case SCATRtfType.Speaker
-                    sTemp = SpeakerIndent
+                    dTemp = SpeakerIndent
                 Case SCATRtfType.QA
-                    sTemp = QAIndent
+                    dTemp = QAIndent
             End Select
 
-            Return sTemp
+            Return dTemp
         End Get
         Set(ByVal Value As Double)
             Select Case Type
@@ -1136,16 +1136,16 @@ Public Class Style
     ''' </summary>
     Property IndentHangingByType(ByVal Type As SCATRtfType) As Double
         Get
-            Dim sTemp As Double = 0
+            Dim dTemp As Double = 0
 
             Select Case Type
                 Case SCATRtfType.Speaker
-                    sTemp = SpeakerIndentHanging
+                    dTemp = SpeakerIndentHanging
                 Case SCATRtfType.QA
-                    sTemp = QAIndentHanging
+                    dTemp = QAIndentHanging
             End Select
 
-            Return sTemp
+            Return dTemp
         End Get
         Set(ByVal Value As Double)
             Select Case Type
@@ -1186,16 +1186,16 @@ Public Class Style
     ''' </summary>
     Property IndentRightByType(ByVal Type As SCATRtfType) As Double
         Get
-            Dim sTemp As Double = 0
+            Dim dTemp As Double = 0
 
             Select Case Type
                 Case SCATRtfType.Speaker
-                    sTemp = SpeakerIndentRight
+                    dTemp = SpeakerIndentRight
                 Case SCATRtfType.QA
-                    sTemp = QAIndentRight
+                    dTemp = QAIndentRight
             End Select
 
-            Return sTemp
+            Return dTemp
         End Get
         Set(ByVal Value As Double)
             Select Case Type
@@ -1236,16 +1236,16 @@ Public Class Style
     ''' </summary>
     Property TabsBeforeByType(ByVal Type As SCATRtfType) As Integer
         Get
-            Dim sTemp As Integer
+            Dim iTemp As Integer
 
             Select Case Type
                 Case SCATRtfType.Speaker
-                    sTemp = SpeakerTabsBefore
+                    iTemp = SpeakerTabsBefore
                 Case SCATRtfType.QA
-                    sTemp = QATabsBefore
+                    iTemp = QATabsBefore
             End Select
 
-            Return sTemp
+            Return iTemp
         End Get
         Set(ByVal Value As Integer)
             Select Case Type
@@ -1398,16 +1398,16 @@ Public Class Style
 
     Property TabsAfterByType(ByVal Type As SCATRtfType) As Integer
         Get
-            Dim sTemp As Integer
+            Dim iTemp As Integer
 
             Select Case Type
                 Case SCATRtfType.Speaker
-                    sTemp = SpeakerTabsAfter
+                    iTemp = SpeakerTabsAfter
                 Case SCATRtfType.QA
-                    sTemp = QATabsAfter
+                    iTemp = QATabsAfter
             End Select
 
-            Return sTemp
+            Return iTemp
         End Get
         Set(ByVal Value As Integer)
             Select Case Type
@@ -1447,16 +1447,16 @@ Public Class Style
     ''' </summary>
     Property SpacesAfterByType(ByVal Type As SCATRtfType) As Integer
         Get
-            Dim sTemp As Integer
+            Dim iTemp As Integer
 
             Select Case Type
                 Case SCATRtfType.Speaker
-                    sTemp = SpeakerSpacesAfter
+                    iTemp = SpeakerSpacesAfter
                 Case SCATRtfType.QA
-                    sTemp = QASpacesAfter
+                    iTemp = QASpacesAfter
             End Select
 
-            Return sTemp
+            Return iTemp
         End Get
         Set(ByVal Value As Integer)
             Select Case Type
@@ -1893,14 +1893,14 @@ Public Class Style
         ' in list order; for example, three files give indexes 0 to 2. When GetFileList returns
         ' False, oStyles stays Nothing rather than becoming an empty array, so callers must check
         ' for Nothing before indexing or taking its length.
-        Dim mGot As Boolean
+        Dim fGot As Boolean
         Dim sFilelist() As String = Nothing
         Dim iTemp As Integer
         ' Clearing first means any array the caller passed in ByRef is dropped, even when no files
         ' are found.
         oStyles = Nothing
-        mGot = Utils.GetFileList(CMMain.gProduct.PathStyle, "style", sFilelist)
-        If mGot Then
+        fGot = Utils.GetFileList(CMMain.gProduct.PathStyle, "style", sFilelist)
+        If fGot Then
             For iTemp = 0 To sFilelist.GetUpperBound(0)
                 ' ReDim Preserve grows the array by one each pass and keeps the Style objects
                 ' already built, so after the loop its upper bound equals the file list's.
@@ -2138,14 +2138,14 @@ Public Class Style
         ' "; for example, two other styles titled A and B sharing this Cover give "A, B". The
         ' result is True whenever that text is non-empty. If GetFileList returns False, the text
         ' stays empty and the result is False.
-        Dim mGot As Boolean
+        Dim fGot As Boolean
         Dim sFilelist() As String = Nothing
         Dim iCounter As Integer
         ' The incoming text is discarded, so the parameter is output only and cannot be used to
         ' append to an existing list.
         sFoundStyles = ""
-        mGot = Utils.GetFileList(CMMain.gProduct.PathStyle, "style", sFilelist)
-        If mGot Then
+        fGot = Utils.GetFileList(CMMain.gProduct.PathStyle, "style", sFilelist)
+        If fGot Then
             For iCounter = 0 To sFilelist.GetUpperBound(0)
                 ' The comparison upper-cases both full path strings, so the style's own file is
                 ' skipped however its letters are cased.
