@@ -96,7 +96,7 @@ Public Class FindNet
         Me.Close()
     End Sub
 
-    Private Sub FindSimple_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FindNet_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' The history is bound before the form is shown, so the combo lists the saved terms.
             PopulateChoices()
@@ -133,7 +133,7 @@ Public Class FindNet
     End Sub
 
     
-    Private Sub FindSimple_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub FindNet_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Every way of closing the form passes through here, including Cancel and Escape through
         ' CancelButton.
         SaveChoices()

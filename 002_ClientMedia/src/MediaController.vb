@@ -627,22 +627,22 @@ Public Class MediaController
         Exit Sub
       End If
 
-      Dim mchk As Infragistics.Win.UltraWinEditors.UltraCheckEditor = sender
+      Dim chk As Infragistics.Win.UltraWinEditors.UltraCheckEditor = sender
       ' A button being checked unchecks all the others, giving single selection. The Tag string in
       ' the designer is compared with the numeric index.
-      If mchk.Checked Then
+      If chk.Checked Then
         Dim I As Integer
         For I = 0 To miChannelCount - 1
 
-          If I <> mchk.Tag Then
+          If I <> chk.Tag Then
             mchkSelect(I).Checked = False
           End If
         Next
 
         ' The guard avoids re-running the costly Channel setter when the clicked button is already
         ' the active channel.
-        If Channel <> mchk.Tag Then
-          Channel = mchk.Tag
+        If Channel <> chk.Tag Then
+          Channel = chk.Tag
         End If
       End If
     Catch ex As Exception
@@ -942,14 +942,14 @@ Public Class MediaController
   ''' </summary>
   Private mfIgnoreMultiChanged As Boolean
   ''' <summary>
-  ''' Builds parallel arrays of track names and current volumes for the usable channels, despite the
-  ''' integer array's name, and opens the volumes dialog modally.
+  ''' Builds parallel arrays of track names and current volumes for the usable channels, and opens
+  ''' the volumes dialog modally.
   ''' </summary>
   Private Sub linkVolumes_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkVolumes.LinkClicked
     Dim vl As Volumes
     Dim iIndex As Integer
     Dim sTrackNames() As String = Nothing
-    Dim iMediaIndexs() As Integer = Nothing
+    Dim iVolumes() As Integer = Nothing
     Dim I As Integer
     For I = 0 To mchkSelect.Count - 1
       If Not mchkSelect(I).Enabled Then
@@ -959,12 +959,12 @@ Public Class MediaController
       End If
       ReDim Preserve sTrackNames(iIndex)
       sTrackNames(iIndex) = ToolTip.GetToolTip(mchkSelect(I))
-      ReDim Preserve iMediaIndexs(iIndex)
-      iMediaIndexs(iIndex) = mPlayback(I).Volume
+      ReDim Preserve iVolumes(iIndex)
+      iVolumes(iIndex) = mPlayback(I).Volume
       iIndex += 1
     Next
 
-    vl = New Volumes(sTrackNames, iMediaIndexs)
+    vl = New Volumes(sTrackNames, iVolumes)
     ' The dialog's VolumeChange events arrive while ShowDialog is open and are routed to
     ' VolumeChanged.
     AddHandler vl.VolumeChange, AddressOf VolumeChanged

@@ -305,8 +305,8 @@ Public MustInherit Class Playback
 			Dim fPlay As Boolean = Playing
 
 			If fPlay Then
-				Dim positionInMilliseconds As Integer = iSeekIncrement * 1000
-				Time = Time + positionInMilliseconds
+				Dim iSeekMilliseconds As Integer = iSeekIncrement * 1000
+				Time = Time + iSeekMilliseconds
 				SetPlayTime()
 			Else
 				_secondsPlayed += iSeekIncrement
@@ -345,9 +345,9 @@ Public MustInherit Class Playback
 			Dim fPlay As Boolean = Playing
 
 			If fPlay Then
-				Dim positionInMilliseconds As Integer = iSeekIncrement * 1000
-				If Time >= positionInMilliseconds Then
-					Time = Time - positionInMilliseconds
+				Dim iSeekMilliseconds As Integer = iSeekIncrement * 1000
+				If Time >= iSeekMilliseconds Then
+					Time = Time - iSeekMilliseconds
 				Else
 					Time = 0
 
