@@ -40,10 +40,10 @@ Module CMMain
             If Not SetJobDirectory() Then
                 MsgBox("Client Media Data was not found.", MsgBoxStyle.Information, "Client Media Data Not Found")
             Else
-                Dim menu As New MediaViewer
+                Dim frm As New MediaViewer
                 ' ShowDialog blocks until the viewer closes, and Main returns after that, which
                 ' ends the program.
-                menu.ShowDialog()
+                frm.ShowDialog()
             End If
             gLogger.Write("ClientMedia exited normally.")
         Catch ex As Exception
