@@ -238,7 +238,7 @@ Public Class MediaController
       ' The tooltip is the only store of the track name; the Channel setter and the volumes dialog
       ' read it back from here.
       ToolTip.SetToolTip(mchkSelect(iChannel), sTrackName)
-      CType(mchkMulti(iChannel), Infragistics.Win.UltraWinEditors.UltraCheckEditor).Enabled = True
+      mchkMulti(iChannel).Enabled = True
       mchkSelect(iChannel).Enabled = True
       ' Enabling the two controls here is what marks the channel as usable; PlayAll and
       ' linkVolumes_LinkClicked stop at the first disabled one.
@@ -258,12 +258,12 @@ Public Class MediaController
       Dim iChannel As Integer
       With mJob
         For I As Integer = 0 To .WaveFileCount - 1
-          If iChannel = 8 Then Exit For
+          If iChannel = mkiMaxChannelCount Then Exit For
           ProcessSoundFile(iChannel, .IsStereo(I), .WaveFile(I), .TrackName(I))
         Next
         miFirstAcquiredChannel = iChannel
         For I As Integer = 0 To .AcquiredFileCount - 1
-          If iChannel = 8 Then Exit For
+          If iChannel = mkiMaxChannelCount Then Exit For
           ProcessSoundFile(iChannel, .AcquiredIsStereo(I, mfMP3sAreTwoChannel), .AcquiredFile(I), "Acquired File " & (I + 1).ToString())
         Next
       End With
@@ -378,7 +378,7 @@ Public Class MediaController
       ' Multi-play selections never survive a channel change, and each programmatic uncheck is
       ' flagged so chkMulti_CheckedChanged skips it.
       For I = 0 To mchkMulti.Count - 1
-        With CType(mchkMulti(I), Infragistics.Win.UltraWinEditors.UltraCheckEditor)
+        With mchkMulti(I)
           If .Checked Then
             mfIgnoreMultiChanged = True
             .Checked = False
@@ -466,7 +466,7 @@ Public Class MediaController
     ' Each tick is flagged so chkMulti_CheckedChanged does not start that channel early.
     For I = 0 To mchkMulti.Count - 1
 
-      With CType(mchkMulti(I), Infragistics.Win.UltraWinEditors.UltraCheckEditor)
+      With mchkMulti(I)
         If Not .Enabled Then
           Exit For
         ElseIf Not .Checked Then
@@ -498,7 +498,7 @@ Public Class MediaController
         If mPlayback(I).Playing Then
           Continue For
         Else
-          If I <> miChannel AndAlso Not CType(mchkMulti(I), Infragistics.Win.UltraWinEditors.UltraCheckEditor).Checked Then
+          If I <> miChannel AndAlso Not mchkMulti(I).Checked Then
             Continue For
           End If
           ' Every started channel copies the active channel's current position, which keeps them
@@ -627,22 +627,22 @@ Public Class MediaController
         Exit Sub
       End If
 
-      Dim mchk As Infragistics.Win.UltraWinEditors.UltraCheckEditor = sender
+      Dim chk As Infragistics.Win.UltraWinEditors.UltraCheckEditor = sender
       ' A button being checked unchecks all the others, giving single selection. The Tag string in
       ' the designer is compared with the numeric index.
-      If mchk.Checked Then
+      If chk.Checked Then
         Dim I As Integer
         For I = 0 To miChannelCount - 1
 
-          If I <> mchk.Tag Then
+          If I <> chk.Tag Then
             mchkSelect(I).Checked = False
           End If
         Next
 
         ' The guard avoids re-running the costly Channel setter when the clicked button is already
         ' the active channel.
-        If Channel <> mchk.Tag Then
-          Channel = mchk.Tag
+        If Channel <> chk.Tag Then
+          Channel = chk.Tag
         End If
       End If
     Catch ex As Exception
@@ -942,14 +942,14 @@ Public Class MediaController
   ''' </summary>
   Private mfIgnoreMultiChanged As Boolean
   ''' <summary>
-  ''' Builds parallel arrays of track names and current volumes for the usable channels, despite the
-  ''' integer array's name, and opens the volumes dialog modally.
+  ''' Builds parallel arrays of track names and current volumes for the usable channels, and opens
+  ''' the volumes dialog modally.
   ''' </summary>
   Private Sub linkVolumes_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkVolumes.LinkClicked
     Dim vl As Volumes
     Dim iIndex As Integer
     Dim sTrackNames() As String = Nothing
-    Dim iMediaIndexs() As Integer = Nothing
+    Dim iVolumes() As Integer = Nothing
     Dim I As Integer
     For I = 0 To mchkSelect.Count - 1
       If Not mchkSelect(I).Enabled Then
@@ -959,12 +959,12 @@ Public Class MediaController
       End If
       ReDim Preserve sTrackNames(iIndex)
       sTrackNames(iIndex) = ToolTip.GetToolTip(mchkSelect(I))
-      ReDim Preserve iMediaIndexs(iIndex)
-      iMediaIndexs(iIndex) = mPlayback(I).Volume
+      ReDim Preserve iVolumes(iIndex)
+      iVolumes(iIndex) = mPlayback(I).Volume
       iIndex += 1
     Next
 
-    vl = New Volumes(sTrackNames, iMediaIndexs)
+    vl = New Volumes(sTrackNames, iVolumes)
     ' The dialog's VolumeChange events arrive while ShowDialog is open and are routed to
     ' VolumeChanged.
     AddHandler vl.VolumeChange, AddressOf VolumeChanged
