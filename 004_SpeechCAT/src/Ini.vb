@@ -180,8 +180,8 @@ Public NotInheritable Class Ini
             End If
             Dim fFound As Boolean
             Dim fInSection As Boolean
-            Dim sreaderWriter As StreamWriter
-            sreaderWriter = New StreamWriter(sTempFile)
+            Dim oWriter As StreamWriter
+            oWriter = New StreamWriter(sTempFile)
             ' This is a two-state scan. Lines outside the target are copied. The exact,
             ' case-sensitive header match starts skipping. While skipping, the first line
             ' beginning with "[" ends the section and is copied. For example, [A], x=1, [B], y=2
@@ -193,18 +193,18 @@ Public NotInheritable Class Ini
                         fFound = True
                     Else
                         'just write the line to the temp file unaltered
-                        sreaderWriter.WriteLine(sLine(i))
+                        oWriter.WriteLine(sLine(i))
                     End If
                 Else
                     If Left(sLine(i), 1) = "[" Then
                         fInSection = False
                         'just write the line to the temp file unaltered
-                        sreaderWriter.WriteLine(sLine(i))
+                        oWriter.WriteLine(sLine(i))
                     End If
                 End If
             Next
             ' The writer must be closed before the copy so the temp file holds all written lines.
-            sreaderWriter.Close()
+            oWriter.Close()
             ' If the header never matched, the original file is left untouched and False is
             ' returned.
             If fFound Then

@@ -867,14 +867,14 @@ Public Class Product
             If IO.Directory.Exists(msSecureDrive & ":\Audio") = False Then
               MakeDirs(msSecureDrive & ":\")
               IO.Directory.CreateDirectory(msSecureDrive & ":\Topic Files\MyCleanText")
-              Dim CraziLazyComponentAidedArray() As String = Nothing
+              Dim asCaseFiles() As String = Nothing
               ' Seeds the secure Case folder with None.case copied from NONE.CASE under the global
               ' gProduct's data folder when that exists; failing that, if GetFileList finds no
               ' case files, the user is asked to create one.
               If IO.File.Exists(PathCase & "None.case") = False Then
                 If IO.File.Exists(gProduct.PathHardCodedData & "case\NONE.CASE") Then
                   SafeCopyFile(gProduct.PathHardCodedData & "case\NONE.CASE", PathCase & "None.case", False)
-                ElseIf Sharp.FileUtils.GetFileList(PathCase, "case", CraziLazyComponentAidedArray, 0) = False Then
+                ElseIf Sharp.FileUtils.GetFileList(PathCase, "case", asCaseFiles, 0) = False Then
                   MsgBox("There are no secure cases defined.  Please create a new case!", MsgBoxStyle.Information, "Create A Case!")
                 End If
               End If

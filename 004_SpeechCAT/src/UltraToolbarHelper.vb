@@ -24,11 +24,11 @@ Public Class UltraToolbarHelper
 
             ' The popup is registered in the manager's Tools first, so that AddTool on the toolbar
             ' can place an instance of it by key.
-            Dim tempTool As New PopupMenuTool(sKey)
+            Dim popupTool As New PopupMenuTool(sKey)
 
-            tempTool.SharedProps.Caption = sKey
+            popupTool.SharedProps.Caption = sKey
 
-            _manager.Tools.Add(tempTool)
+            _manager.Tools.Add(popupTool)
 
             ' Add the tool to the toolbar -
             Dim insertedTool As PopupMenuTool =
