@@ -5,10 +5,7 @@
 Public Class Message
     Public Property MessageText() As String
         Get
-            Dim s As String
-
-            s = lblMessage.Text
-            Return s
+            Return lblMessage.Text
         End Get
 
         Set(ByVal Text As String)

@@ -5,10 +5,7 @@
 Public Class MessageProgress
     Public Property ProgressValue() As Integer
         Get
-            Dim i As Integer
-
-            i = Progress.Value
-            Return i
+            Return Progress.Value
         End Get
 
         Set(ByVal Value As Integer)
@@ -20,10 +17,7 @@ Public Class MessageProgress
 
     Public Property ProgressMaximum() As Integer
         Get
-            Dim i As Integer
-
-            i = Progress.Maximum
-            Return i
+            Return Progress.Maximum
         End Get
 
         Set(ByVal Value As Integer)

@@ -274,8 +274,7 @@ Module Utils
 
     Private Function DriveRoot(ByVal sDrive As String) As String
         If sDrive.Length = 1 Then sDrive &= ":\"
-        Dim sRoot As String = Path.GetPathRoot(Path.GetFullPath(sDrive))
-        Return sRoot
+        Return Path.GetPathRoot(Path.GetFullPath(sDrive))
     End Function
 
     Public Function GetDiskTotalBytes(ByVal sDrive As String) As Long
