@@ -311,7 +311,7 @@ Module Main
     End Function
 
     Public Sub SpeechGateOptions(ByVal hWnd As IntPtr)
-        ShowWithHelp(False, 2, Nothing, Nothing)
+        ShowWithHelp(False, SpchGateLib.eSetupCommand.SetupCommand_SpeechGate, Nothing, Nothing)
     End Sub
 
     ''' <summary>
