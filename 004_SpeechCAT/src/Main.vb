@@ -41,7 +41,7 @@ Module Main
     ''' A speech engine dialog waiting to be opened (command and kind); -1 when none.
     ''' </summary>
     Public giCmd As Integer = -1
-    Public giCmdType As Integer = -1
+    Public giCmdType As Integer = Options.CmdType.None
 
     ''' <summary>
     ''' The licence check's answers: TermApp stays True until an edition registers, and
@@ -161,7 +161,7 @@ Module Main
         gSGUtil = New SgUtilLib.SgUtilClass
         gSpchGate = New SpchGateLib.SpchGate
         giCmd = -1
-        giCmdType = -1
+        giCmdType = Options.CmdType.None
     End Sub
 
     ''' <summary>
@@ -301,7 +301,7 @@ Module Main
                 rc = gSpchGate.ShowSetup(0, CType(iCmd, SpchGateLib.eSetupCommand))
             End If
             giCmd = -1
-            giCmdType = -1
+            giCmdType = Options.CmdType.None
             Return rc >= 0
         Catch ex As Exception
             gLogger.WriteException(ex, "Main", "ShowWithHelp")

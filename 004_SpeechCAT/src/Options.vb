@@ -2481,7 +2481,7 @@ Public Class Options
             ' The stored integer is compared with the enum's value. For example, with
             ' ViewNumber 0, CART with fIncludeAll True gives True and with False gives False.
             ' With ViewNumber 2 (CART), CART gives True either way.
-            If (fIncludeAll AndAlso gOptions.ViewNumber = 0) OrElse gOptions.ViewNumber = view Then
+            If (fIncludeAll AndAlso gOptions.ViewNumber = Options.View.All) OrElse gOptions.ViewNumber = view Then
                 ViewIs = True
             Else
                 ViewIs = False
