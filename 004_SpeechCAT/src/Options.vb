@@ -230,7 +230,7 @@ Public Class Options
             iDefault = 0
             mIni.Key = "Default Speech Engine"
             ' A missing key yields 1, which is then cast to the enum.
-            mIni.GetValue(iDefault, 1)
+            mIni.GetValue(iDefault, eEngineType.EngineType_DragonNaturallySpeaking)
             ' CType does not check the integer against the enum's members. Any number found in
             ' the file becomes an eEngineType value, even one with no named member.
             EngineDefault = CType(iDefault, eEngineType)
