@@ -407,8 +407,8 @@ Module Utils
         Return CInt(Math.Round(dInches * 1440))
     End Function
 
-    Public Function TwipsToInches(ByVal iTwips As Double) As Double
-        Return iTwips / 1440
+    Public Function TwipsToInches(ByVal dTwips As Double) As Double
+        Return dTwips / 1440
     End Function
 
     Public Function FormatInteger(ByVal lValue As Long) As String
