@@ -274,8 +274,7 @@ Module Utils
 
     Private Function DriveRoot(ByVal sDrive As String) As String
         If sDrive.Length = 1 Then sDrive &= ":\"
-        Dim sRoot As String = Path.GetPathRoot(Path.GetFullPath(sDrive))
-        Return sRoot
+        Return Path.GetPathRoot(Path.GetFullPath(sDrive))
     End Function
 
     Public Function GetDiskTotalBytes(ByVal sDrive As String) As Long
@@ -408,8 +407,8 @@ Module Utils
         Return CInt(Math.Round(dInches * 1440))
     End Function
 
-    Public Function TwipsToInches(ByVal iTwips As Double) As Double
-        Return iTwips / 1440
+    Public Function TwipsToInches(ByVal dTwips As Double) As Double
+        Return dTwips / 1440
     End Function
 
     Public Function FormatInteger(ByVal lValue As Long) As String
