@@ -555,7 +555,7 @@ Public Class MediaController
             ' the speed into the job.
             If gOptions IsNot Nothing Then
                 For i As Integer = 0 To mPlayback.GetUpperBound(0)
-                    gOptions.MediaVolume(i) = CType(mPlayback(i), PlaybackWMP).Volume
+                    gOptions.MediaVolume(i) = mPlayback(i).Volume
                 Next
 
                 StopAll()
@@ -837,7 +837,7 @@ Public Class MediaController
                 ' Keeps the position of the channel being left, so that leaving the voice track
                 ' later can resume there.
                 If miChannel > 0 Then
-                    mdSavePosition = CType(mPlayback(miChannel - 1), PlaybackWMP).Position
+                    mdSavePosition = mPlayback(miChannel - 1).Position
                 End If
 
                 'Force change to visible channel
@@ -905,7 +905,7 @@ Public Class MediaController
                     lblVolume.Enabled = True
                     ' When this differs from the slider's value, tbVolume_ValueChanged fires and
                     ' writes the same volume back to the player.
-                    tbVolume.Value = CType(mPlayback(miChannel - 1), PlaybackWMP).Volume
+                    tbVolume.Value = mPlayback(miChannel - 1).Volume
                     tbVolume.Enabled = True
 
                 End If
@@ -936,12 +936,12 @@ Public Class MediaController
                 ' Going from channel 1 at 42 s to the voice track and then to channel 2, channel 2
                 ' starts at 42 s if its file is longer.
                 If iOldChannel > 0 Then
-                    dWillBePositionDown = CType(mPlayback(iOldChannel - 1), PlaybackWMP).Position
+                    dWillBePositionDown = mPlayback(iOldChannel - 1).Position
                 Else
                     dWillBePositionDown = mdSavePosition
                 End If
 
-                With CType(mPlayback(miChannel - 1), PlaybackWMP)
+                With mPlayback(miChannel - 1)
                     If Strings.Right(.FileName, 3).ToUpper = "ASF" Then
 
                         'Before this was implemented the com component XPMedia was
@@ -997,7 +997,7 @@ Public Class MediaController
         ' StopChannels.
         Dim iPlayingCount As Integer
         For i As Integer = 0 To mPlayback.GetUpperBound(0)
-            If CType(mPlayback(i), PlaybackWMP).Playing Then
+            If mPlayback(i).Playing Then
                 ReDim Preserve iMediaIndexs(iPlayingCount)
                 iMediaIndexs(iPlayingCount) = i
                 iPlayingCount += 1
@@ -1290,7 +1290,7 @@ Public Class MediaController
                     If i = mPlayback.GetUpperBound(0) Then
                         ' The host receives the fraction reached by the last player, for example
                         ' 0.25, but only when that player has a length.
-                        RaiseEvent ScrollPositionChanged(CType(mPlayback(i), PlaybackWMP).Position / mPlayback(i).TotalSeconds)
+                        RaiseEvent ScrollPositionChanged(mPlayback(i).Position / mPlayback(i).TotalSeconds)
                     End If
                 End If
                 w1 = Nothing
@@ -1423,13 +1423,13 @@ Public Class MediaController
                 ' other case, including the voice track, gives 00:00:00.
                 If Not mfInitialized AndAlso miChannelCount >= 2 Then
 
-                    Dim dPosition As Double = CType(mPlayback(0), PlaybackWMP).Position
+                    Dim dPosition As Double = mPlayback(0).Position
                     Return Format(DateAdd(Microsoft.VisualBasic.DateInterval.Second, dPosition, CDate("00:00:00")), "HH:mm:ss")
 
                 ElseIf mfInitialized AndAlso miChannel > 0 AndAlso _
-                  CType(mPlayback(miChannel - 1), PlaybackWMP).Position > 0 Then
+                  mPlayback(miChannel - 1).Position > 0 Then
 
-                    Dim dPosition As Double = CType(mPlayback(miChannel - 1), PlaybackWMP).Position
+                    Dim dPosition As Double = mPlayback(miChannel - 1).Position
                     Return Format(DateAdd(Microsoft.VisualBasic.DateInterval.Second, dPosition, CDate("00:00:00")), "HH:mm:ss")
 
                 Else
@@ -1454,8 +1454,8 @@ Public Class MediaController
 
                 ' Only the current channel moves; other players keep their positions until Play
                 ' aligns them.
-                If dPosition <= CType(mPlayback(miChannel - 1), PlaybackWMP).TotalSeconds Then
-                    CType(mPlayback(miChannel - 1), PlaybackWMP).Position = dPosition
+                If dPosition <= mPlayback(miChannel - 1).TotalSeconds Then
+                    mPlayback(miChannel - 1).Position = dPosition
                     UpdateTimes()
                 End If
             Catch oException As Exception
@@ -1471,7 +1471,7 @@ Public Class MediaController
             Try
                 ' 0 during setup and on the voice track.
                 If Not mfInitialized OrElse miChannel = 0 Then Return 0
-                Return CType(mPlayback(miChannel - 1), PlaybackWMP).TotalSeconds
+                Return mPlayback(miChannel - 1).TotalSeconds
             Catch oException As Exception
                 gLogger.WriteException(oException, "MediaController", "TotalSeconds")
             End Try
@@ -1498,7 +1498,7 @@ Public Class MediaController
                     End If
 
                     If iIndex = mPlayback.GetUpperBound(0) Then
-                        RaiseEvent ScrollPositionChanged(CType(mPlayback(iIndex), PlaybackWMP).Position / mPlayback(iIndex).TotalSeconds)
+                        RaiseEvent ScrollPositionChanged(mPlayback(iIndex).Position / mPlayback(iIndex).TotalSeconds)
                     End If
                 End If
 
@@ -1549,7 +1549,7 @@ Public Class MediaController
             If Not mfInitialized OrElse miChannel = 0 Then Exit Sub
             ' Only the current channel's player changes; other channels' volumes are set through
             ' the All Volumes dialog.
-            CType(mPlayback(miChannel - 1), PlaybackWMP).Volume = tbVolume.Value
+            mPlayback(miChannel - 1).Volume = tbVolume.Value
         Catch oException As Exception
             gLogger.WriteException(oException, "MediaController", "tbVolume_ValueChanged")
         End Try
@@ -1611,7 +1611,7 @@ Public Class MediaController
             ReDim Preserve asNames(iCount)
             asNames(iCount) = ToolTip.GetToolTip(mchkSelect(i))
             ReDim Preserve aiValues(iCount)
-            aiValues(iCount) = CType(mPlayback(i - 1), PlaybackWMP).Volume
+            aiValues(iCount) = mPlayback(i - 1).Volume
             iCount += 1
         Next
 
@@ -1629,7 +1629,7 @@ Public Class MediaController
     Private Sub VolumeChanged(ByVal iChannel As Integer, ByVal iValue As Integer)
 
         'Set the volume
-        CType(mPlayback(iChannel - 1), PlaybackWMP).Volume = iValue
+        mPlayback(iChannel - 1).Volume = iValue
 
         'Move the volume trackbar if necessary
         If iChannel = miChannel Then
@@ -1657,7 +1657,7 @@ Public Class MediaController
 
         ' A multi box takes effect right away only while the current channel is playing; otherwise
         ' Play reads the boxes when playback starts.
-        If miChannel = 0 OrElse Not CType(mPlayback(miChannel - 1), PlaybackWMP).Playing Then Exit Sub
+        If miChannel = 0 OrElse Not mPlayback(miChannel - 1).Playing Then Exit Sub
 
         Dim chkM As UltraCheckEditor = CType(sender, UltraCheckEditor)
 

@@ -28,7 +28,7 @@ Public Class MediaControllerOptions
         txtNewAudioPath.Text = gOptions.NewAudioPath
         ' The start-screen option set uses data values 0 to 3, so the enum is turned into an Int32
         ' to select the matching item.
-        optMCStarts.Value = Convert.ToInt32(CType(gOptions.MediaControllerStartScreen, Int32))
+        optMCStarts.Value = CType(gOptions.MediaControllerStartScreen, Int32)
         chkMP3sAreTwoChannel.Checked = gOptions.MP3sAreTwoChannel
         chkGarrozoLiteDataPath.Checked = gOptions.GarrozoLiteDataPath
     End Sub

@@ -323,7 +323,7 @@ Public Class MultiTrackRecorder
 
                 If track > _recorder.GetUpperBound(0) Then Return 0
 
-                Return CInt(_recorder(track).MicrophoneLevel)
+                Return _recorder(track).MicrophoneLevel
 
             Catch ex As Exception
                 gLogger.WriteException(ex, "MultiTrackRecorder", "Volume - Get")
