@@ -44,7 +44,6 @@ Public Class ComPortOld
                 .RThreshold = 1
                 .CommPort = CShort(iCommPort)
 
-                Dim o As Options = gOptions
                 ' For example, 9600, "None", 8 and 1 give "9600,N,8,1", because only the first
                 ' letter of the parity is used. An empty parity string throws here, and Open then
                 ' returns False.
@@ -113,7 +112,6 @@ Public Class ComPortOld
             ' nothing.
             If Not mComm Is Nothing AndAlso mComm.PortOpen Then
                 mComm.PortOpen = False
-                Dim c As Integer = mComm.CommPort
             End If
 
             ' The reference is dropped even when the control came from the caller; the caller's

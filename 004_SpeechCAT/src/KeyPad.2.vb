@@ -74,7 +74,6 @@ Public MustInherit Class KeyPad
         Dim sLetter As String
 
         sLetter = sData
-        sLetter = sData
         msBuffer &= sLetter
         ' Every complete code is taken per call. For example, if 4 characters arrive at once with
         ' KeyLength 2, both pairs are parsed in order and nothing stays in msBuffer.

@@ -20,8 +20,7 @@ Public Class KeypadGenovation623
     Public Sub New(ByVal CommOcx As AxMSCommLib.AxMSComm)
         MyBase.New(CommOcx)
 
-        Dim tempValues() As String = {"0", ".", "1", "2", "3", "4", "5", "6", "7", "8", "9"}
-        msKeys = tempValues
+        msKeys = New String() {"0", ".", "1", "2", "3", "4", "5", "6", "7", "8", "9"}
     End Sub
 
     Protected Overrides ReadOnly Property BaudRate() As Integer
@@ -119,8 +118,7 @@ Public Class KeypadStandardKeyboard
     Public Sub New(ByVal CommOcx As AxMSCommLib.AxMSComm)
         MyBase.New(CommOcx)
 
-        Dim tempValues() As String = {"1", "2", "3", "4", "5", "6", "7", "8", "9", "0"}
-        msKeys = tempValues
+        msKeys = New String() {"1", "2", "3", "4", "5", "6", "7", "8", "9", "0"}
     End Sub
 
     Protected Overrides ReadOnly Property BaudRate() As Integer

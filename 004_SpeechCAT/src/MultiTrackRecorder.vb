@@ -505,10 +505,9 @@ Public Class MultiTrackRecorder
             ' A voice track that goes to the speech engine (track 0) is not recorded here, but in
             ' the six-channel setup: the recorders, channels and wave files then start at track 1.
             _first = If(fVoiceTrackIsSRE AndAlso Not gOptions.SixChannelSoundSetup, 1, 0)
-            Dim first As Integer = _first
             ' With no tracks, the recorder array and the channel count keep their previous
             ' contents.
-            If TrackCount - 1 - first < 0 Then
+            If TrackCount - 1 - _first < 0 Then
                 Return True
             End If
 
@@ -516,10 +515,10 @@ Public Class MultiTrackRecorder
             ' channel count.
             Dim iChannel As Integer = 0
             ' A fresh array of Nothing slots, which discards any earlier recorders.
-            ReDim _recorder(TrackCount - 1 - first)
+            ReDim _recorder(TrackCount - 1 - _first)
 
             For r As Integer = 0 To _recorder.GetUpperBound(0)
-                Dim track As Integer = r + first
+                Dim track As Integer = r + _first
 
                 Dim _isStereo As Boolean = InStr(Format(track).ToUpper(), "STEREO") > 0
 

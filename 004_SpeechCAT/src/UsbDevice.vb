@@ -141,15 +141,12 @@ Public Class UsbDevice
 
   Private Function GetDeviceCapabilities(ByVal iHandle As Integer) As HidApiDeclarations.HIDP_CAPS
     Dim oCaps As New HidApiDeclarations.HIDP_CAPS
-    Dim abPreparsedData() As Byte = New Byte((29)) {}
     Dim lpData As IntPtr
     Dim i(1023) As Byte
 
     Try
       'Get the top-level collection's preparsed data.
       HidApiDeclarations.HidD_GetPreparsedData(iHandle, lpData)
-
-      Dim sVal As String = System.Convert.ToBase64String(abPreparsedData)
 
       ' use the HidP_GetCaps function to find out more about the device:
       If HidApiDeclarations.HidP_GetCaps(lpData, oCaps) <> 0 Then
@@ -165,13 +162,11 @@ Public Class UsbDevice
 
   Public Function Read() As Byte()
     Dim dw As Integer
-    Dim r As Integer
     Try
       ReDim mbReadBuffer(miBufferSize - 1)
 
       FileIOApiDeclarations.ReadFile(miReadHandle, mbReadBuffer(0), miBufferSize, dw, mOverlapped)
-      r = FileIOApiDeclarations.WaitForSingleObject(mOverlapped.hEvent, 0)
-      Select Case r
+      Select Case FileIOApiDeclarations.WaitForSingleObject(mOverlapped.hEvent, 0)
         Case FileIOApiDeclarations.WAIT_OBJECT_0
           Return mbReadBuffer
         Case FileIOApiDeclarations.WAIT_TIMEOUT
