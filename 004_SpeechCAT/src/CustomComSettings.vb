@@ -14,7 +14,7 @@ Public Class CustomComSettings
     Private mCommOps As ComOptions
     ''' <summary>
     ''' Stays False until the form is shown, so cboPresetNums_SelectedIndexChanged ignores any index
-    ''' change raised while the lists are bound in the constructor and before helf has filled the
+    ''' change raised while the lists are bound in the constructor and before CustomComSettings_Shown has filled the
     ''' fields.
     ''' </summary>
     Private isLoaded As Boolean = False
@@ -66,7 +66,7 @@ Public Class CustomComSettings
     ''' fields. It looks only at slot 1, because the preset list is still on its first item at this
     ''' point.
     ''' </summary>
-    Private Sub helf(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub CustomComSettings_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         isLoaded = True
         ' In VB a Nothing string equals "", so a slot that was never set also counts as empty. The
         ' fields then default to index 0 of each list: COM 1, 110, Even, 4, 1 and None.
@@ -259,7 +259,7 @@ Public Class CustomComSettings
     Private Sub cboPresetNums_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPresetNums.SelectedIndexChanged
         Try
             ' Without this guard, changes raised during construction would write into the fields
-            ' before helf sets them.
+            ' before CustomComSettings_Shown sets them.
             If Not isLoaded Then Exit Sub
             If Me.cboPresetNums.SelectedIndex = 0 Then
                 With mCommOps

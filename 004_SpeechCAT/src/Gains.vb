@@ -81,7 +81,7 @@ Public Class Gains
         End Try
     End Sub
 
-    Private Sub tbFive_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbSix.GotFocus, tbFour.GotFocus, tbOne.GotFocus, tbTwo.GotFocus, tbThree.GotFocus, tbFive.GotFocus, tbVR.GotFocus
+    Private Sub tb_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbSix.GotFocus, tbFour.GotFocus, tbOne.GotFocus, tbTwo.GotFocus, tbThree.GotFocus, tbFive.GotFocus, tbVR.GotFocus
         SelectChannel(sender.Tag)
     End Sub
     Private Sub tb_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbSix.MouseEnter, tbFour.MouseEnter, tbOne.MouseEnter, tbTwo.MouseEnter, tbThree.MouseEnter, tbFive.MouseEnter, tbVR.MouseEnter

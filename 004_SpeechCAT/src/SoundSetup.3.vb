@@ -469,7 +469,7 @@ Partial Public Class SoundSetup
     ''' Each Play box's Tag chooses the playback channel. The click then starts playback, or stops
     ''' it if playback is already running.
     ''' </summary>
-    Private Sub chkPlay0_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkPlay0.CheckedChanged, chkPlay1.CheckedChanged, chkPlay2.CheckedChanged, chkPlay3.CheckedChanged, chkPlay4.CheckedChanged, chkPlay5.CheckedChanged
+    Private Sub chkPlay_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkPlay0.CheckedChanged, chkPlay1.CheckedChanged, chkPlay2.CheckedChanged, chkPlay3.CheckedChanged, chkPlay4.CheckedChanged, chkPlay5.CheckedChanged
         mRecorder.PlaybackChannel = CInt(sender.Tag)
         If Not mRecorder.Playing Then
             mRecorder.StartPlayback()
