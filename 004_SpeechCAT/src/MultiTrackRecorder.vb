@@ -289,14 +289,13 @@ Public Class MultiTrackRecorder
             Try
                 If _recorder Is Nothing Then Return
 
-                ' The two flags are passed here in swapped order, so fIsStereo receives the
-                ' left-side flag. The branch below therefore writes Gain for a left or mono
-                ' channel and Gain2 for a right channel.
-                Dim track As Integer = ChannelToTrack(channel, fIsStereo, fUseLeft)
+                ' The branch below writes Gain for a left or mono channel and Gain2 for a right
+                ' channel.
+                Dim track As Integer = ChannelToTrack(channel, fUseLeft, fIsStereo)
 
                 If track > _recorder.GetUpperBound(0) Then Return
 
-                If fIsStereo Then
+                If fUseLeft Then
                     _recorder(track).Gain = Value
                 Else
                     _recorder(track).Gain2 = Value
@@ -335,7 +334,7 @@ Public Class MultiTrackRecorder
 
                 Dim fIsStereo As Boolean
                 Dim fUseLeft As Boolean
-                Dim track As Integer = ChannelToTrack(channel, fIsStereo, fUseLeft)
+                Dim track As Integer = ChannelToTrack(channel, fUseLeft, fIsStereo)
 
                 If track > _recorder.GetUpperBound(0) Then Return
 
@@ -520,27 +519,27 @@ Public Class MultiTrackRecorder
             For r As Integer = 0 To _recorder.GetUpperBound(0)
                 Dim track As Integer = r + _first
 
-                Dim _isStereo As Boolean = InStr(Format(track).ToUpper(), "STEREO") > 0
+                Dim fIsStereo As Boolean = InStr(Format(track).ToUpper(), "STEREO") > 0
 
-                Dim iTwoChannels As Integer
-                If _isStereo Then
-                    iTwoChannels = 2
+                Dim iChannels As Integer
+                If fIsStereo Then
+                    iChannels = 2
                 Else
-                    iTwoChannels = 1
+                    iChannels = 1
                 End If
 
                 ' Maps the configured device name to a device number; a negative number means no
                 ' such device.
-                Dim trackNbr As Integer = _devices.DeviceNumber(WaveIn(track))
-                gLogger.Write("Device: " & WaveIn(track) & ", Number: " & trackNbr.ToString())
-                If trackNbr < 0 Then
+                Dim iDeviceNumber As Integer = _devices.DeviceNumber(WaveIn(track))
+                gLogger.Write("Device: " & WaveIn(track) & ", Number: " & iDeviceNumber.ToString())
+                If iDeviceNumber < 0 Then
                     gLogger.Write("MultiTrackRecorder, Load, Device Not FOUND.")
-                    MsgBox("Device: " & WaveIn(track) & ", Number: " & trackNbr.ToString() & " was not found", MsgBoxStyle.Exclamation, "Device Not Found")
+                    MsgBox("Device: " & WaveIn(track) & ", Number: " & iDeviceNumber.ToString() & " was not found", MsgBoxStyle.Exclamation, "Device Not Found")
                     Return False
                 End If
 
                 ' A stereo track records its two channels into its single wave file.
-                _recorder(r) = New AudioScribeRecorder.Recorder(WaveIn(track), trackNbr, waveFileName(r), iTwoChannels, gOptionsRecorder.LogState)
+                _recorder(r) = New AudioScribeRecorder.Recorder(WaveIn(track), iDeviceNumber, waveFileName(r), iChannels, gOptionsRecorder.LogState)
 
                 ' Only track 0 drives the record clock and the stopped indicator, while every
                 ' track reports its own errors.
@@ -552,7 +551,7 @@ Public Class MultiTrackRecorder
 
                 ' Peak handlers are attached before monitoring starts, so the first level events
                 ' already have a listener.
-                SetUpLevelHandlers(r, iChannel, _isStereo)
+                SetUpLevelHandlers(r, iChannel, fIsStereo)
 
                 _recorder(r).Load()     '* New.
 
@@ -567,7 +566,7 @@ Public Class MultiTrackRecorder
 
                 ' A stereo track's right side takes the next channel number and gets its own
                 ' volume report and Gain2.
-                If _isStereo Then
+                If fIsStereo Then
                     iChannel = iChannel + 1
 
                     RaiseEvent VolumeChanged(iChannel, RightVolume(track))

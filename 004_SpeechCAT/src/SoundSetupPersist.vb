@@ -119,17 +119,17 @@ Partial Public Class SoundSetup
             End Try
 
             ' And items
-            Dim i2 As Integer
+            Dim iChannel As Integer
             ' This loop runs even when Apply failed or returned False.
-            For i2 = 0 To numChannelCount.Value - 1
+            For iChannel = 0 To numChannelCount.Value - 1
                 ' A stored value below zero, including the -1 returned for a missing key, is
                 ' skipped and the track bar keeps its current value.
-                If lInfo.Volume(iIndex, i2) >= 0 AndAlso mtbVolume(i2).Visible Then
-                    mtbVolume(i2).Value = lInfo.Volume(iIndex, i2)
+                If lInfo.Volume(iIndex, iChannel) >= 0 AndAlso mtbVolume(iChannel).Visible Then
+                    mtbVolume(iChannel).Value = lInfo.Volume(iIndex, iChannel)
                 End If
                 ' Gain follows the same rule but does not check track-bar visibility.
-                If lInfo.Gain(iIndex, i2) >= 0 Then
-                    mtbGain(i2).Value = lInfo.Gain(iIndex, i2)
+                If lInfo.Gain(iIndex, iChannel) >= 0 Then
+                    mtbGain(iChannel).Value = lInfo.Gain(iIndex, iChannel)
                 End If
             Next
             lInfo = Nothing

@@ -142,7 +142,7 @@ Public Class UsbDevice
   Private Function GetDeviceCapabilities(ByVal iHandle As Integer) As HidApiDeclarations.HIDP_CAPS
     Dim oCaps As New HidApiDeclarations.HIDP_CAPS
     Dim lpData As IntPtr
-    Dim i(1023) As Byte
+    Dim abValueCaps(1023) As Byte
 
     Try
       'Get the top-level collection's preparsed data.
@@ -150,7 +150,7 @@ Public Class UsbDevice
 
       ' use the HidP_GetCaps function to find out more about the device:
       If HidApiDeclarations.HidP_GetCaps(lpData, oCaps) <> 0 Then
-        HidApiDeclarations.HidP_GetValueCaps(0, i(0), oCaps.NumberInputValueCaps, lpData)
+        HidApiDeclarations.HidP_GetValueCaps(0, abValueCaps(0), oCaps.NumberInputValueCaps, lpData)
         HidApiDeclarations.HidD_FreePreparsedData(lpData)
       End If
       Return oCaps

@@ -50,10 +50,10 @@ Public Class Volumes
     End Sub
 
     Private Sub tbVolume_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbVolume1.Scroll, tbVolume2.Scroll, tbVolume3.Scroll, tbVolume4.Scroll, tbVolume5.Scroll, tbVolume6.Scroll, tbVolume7.Scroll, tbVolume8.Scroll, tbVolume9.Scroll
-        Dim sSource As System.Windows.Forms.TrackBar = sender
+        Dim tbSource As System.Windows.Forms.TrackBar = sender
         ' Tag holds the text "0" to "8", which is converted to a number here, so tbVolume3 (Tag
         ' "2") raises channel 3.
-        RaiseEvent VolumeChange(sSource.Tag + 1, sSource.Value)
+        RaiseEvent VolumeChange(tbSource.Tag + 1, tbSource.Value)
 
     End Sub
 
