@@ -25,28 +25,28 @@ Public Class ComOptions
     ''' </summary>
     Public Property SettingName1() As String
         Get
-            ' path starts empty, and the getter returns whatever GetValue leaves in it. The second
+            ' sValue starts empty, and the getter returns whatever GetValue leaves in it. The second
             ' argument to GetValue is the text used when the key is missing; for names it is an
             ' empty string.
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 ' Key must be assigned before GetValue, because the lookup uses whatever key the
                 ' shared object holds at that moment. Without this line the call would read the
                 ' key the previous property left behind.
                 .Key = "SettingName1"
-                .GetValue(path, "")
+                .GetValue(sValue, "")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             ' The setter also points the shared object at the key first, so SetValue writes to
             ' this profile's entry and not to the last key used.
             With mIni
                 .Key = "SettingName1"
                 ' The text goes to SetValue exactly as given, with no trimming or checks, so an
                 ' empty or malformed string is written unchanged.
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -56,18 +56,18 @@ Public Class ComOptions
     ''' </summary>
     Public Property SettingName2() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "SettingName2"
-                .GetValue(path, "")
+                .GetValue(sValue, "")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "SettingName2"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -76,18 +76,18 @@ Public Class ComOptions
     ''' </summary>
     Public Property SettingName3() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "SettingName3"
-                .GetValue(path, "")
+                .GetValue(sValue, "")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "SettingName3"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -96,18 +96,18 @@ Public Class ComOptions
     ''' </summary>
     Public Property SettingName4() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "SettingName4"
-                .GetValue(path, "")
+                .GetValue(sValue, "")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "SettingName4"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -117,18 +117,18 @@ Public Class ComOptions
     ''' </summary>
     Public Property SettingName5() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "SettingName5"
-                .GetValue(path, "")
+                .GetValue(sValue, "")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "SettingName5"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -138,21 +138,21 @@ Public Class ComOptions
     ''' </summary>
     Public Property CommPort1() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "CommPort1"
                 ' The default has a space between COM and the digit, so a profile with no saved
                 ' port reads back exactly "COM 1". Until a port is saved, all five profiles report
                 ' this same port.
-                .GetValue(path, "COM 1")
+                .GetValue(sValue, "COM 1")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "CommPort1"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -162,52 +162,52 @@ Public Class ComOptions
     ''' </summary>
     Public Property CommPort2() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "CommPort2"
-                .GetValue(path, "COM 1")
+                .GetValue(sValue, "COM 1")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "CommPort2"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property CommPort3() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "CommPort3"
-                .GetValue(path, "COM 1")
+                .GetValue(sValue, "COM 1")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "CommPort3"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property CommPort4() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "CommPort4"
-                .GetValue(path, "COM 1")
+                .GetValue(sValue, "COM 1")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "CommPort4"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -216,18 +216,18 @@ Public Class ComOptions
     ''' </summary>
     Public Property CommPort5() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "CommPort5"
-                .GetValue(path, "COM 1")
+                .GetValue(sValue, "COM 1")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "CommPort5"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -239,71 +239,71 @@ Public Class ComOptions
     ''' </summary>
     Public Property LineSpeed1() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "LineSpeed1"
                 ' An unsaved profile reads "110". Whatever string was saved is returned instead,
                 ' even one that is not a number.
-                .GetValue(path, "110")
+                .GetValue(sValue, "110")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "LineSpeed1"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property LineSpeed2() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "LineSpeed2"
-                .GetValue(path, "110")
+                .GetValue(sValue, "110")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "LineSpeed2"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property LineSpeed3() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "LineSpeed3"
-                .GetValue(path, "110")
+                .GetValue(sValue, "110")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "LineSpeed3"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property LineSpeed4() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "LineSpeed4"
-                .GetValue(path, "110")
+                .GetValue(sValue, "110")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "LineSpeed4"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -313,18 +313,18 @@ Public Class ComOptions
     ''' </summary>
     Public Property LineSpeed5() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "LineSpeed5"
-                .GetValue(path, "110")
+                .GetValue(sValue, "110")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "LineSpeed5"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -335,71 +335,71 @@ Public Class ComOptions
     ''' </summary>
     Public Property Parity1() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "Parity1"
                 ' The parity default "None" is the same text used as the handshaking default
                 ' further down.
-                .GetValue(path, "None")
+                .GetValue(sValue, "None")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "Parity1"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property Parity2() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "Parity2"
-                .GetValue(path, "None")
+                .GetValue(sValue, "None")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "Parity2"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property Parity3() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "Parity3"
-                .GetValue(path, "None")
+                .GetValue(sValue, "None")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "Parity3"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property Parity4() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "Parity4"
-                .GetValue(path, "None")
+                .GetValue(sValue, "None")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "Parity4"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -408,18 +408,18 @@ Public Class ComOptions
     ''' </summary>
     Public Property Parity5() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "Parity5"
-                .GetValue(path, "None")
+                .GetValue(sValue, "None")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "Parity5"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -428,72 +428,72 @@ Public Class ComOptions
     '8 - 8 bits
     Public Property DataBit1() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             ' The value stays text. Under the codes listed above, an unsaved profile reads "4".
             With mIni
                 .Key = "DataBit1"
                 ' Nothing limits the value to the two codes listed. A saved "7", for example, is
                 ' returned as "7".
-                .GetValue(path, "4")
+                .GetValue(sValue, "4")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "Databit1"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property DataBit2() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "DataBit2"
-                .GetValue(path, "4")
+                .GetValue(sValue, "4")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "DataBit2"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property DataBit3() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "DataBit3"
-                .GetValue(path, "4")
+                .GetValue(sValue, "4")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "DataBit3"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property DataBit4() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "DataBit4"
-                .GetValue(path, "4")
+                .GetValue(sValue, "4")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "DataBit4"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -502,18 +502,18 @@ Public Class ComOptions
     ''' </summary>
     Public Property DataBit5() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "DataBit5"
-                .GetValue(path, "4")
+                .GetValue(sValue, "4")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "DataBit5"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -524,72 +524,72 @@ Public Class ComOptions
     '3 - 2 Stop Bits
     Public Property StopBit1() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             ' Stop bits are stored as a code, not a count. A stored "2" stands for 1.5 stop bits
             ' and "3" for 2, so the string cannot be used directly as the number of stop bits.
             With mIni
                 .Key = "StopBit1"
                 ' The default "1" is the code for one stop bit, which an unsaved profile gets.
-                .GetValue(path, "1")
+                .GetValue(sValue, "1")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "StopBit1"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property StopBit2() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "StopBit2"
-                .GetValue(path, "1")
+                .GetValue(sValue, "1")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "StopBit2"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property StopBit3() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "StopBit3"
-                .GetValue(path, "1")
+                .GetValue(sValue, "1")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "StopBit3"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property StopBit4() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "StopBit4"
-                .GetValue(path, "1")
+                .GetValue(sValue, "1")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "StopBit4"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -598,18 +598,18 @@ Public Class ComOptions
     ''' </summary>
     Public Property StopBit5() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "StopBit5"
-                .GetValue(path, "1")
+                .GetValue(sValue, "1")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "StopBit5"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -619,18 +619,18 @@ Public Class ComOptions
     ''' </summary>
     Public Property Handshaking1() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "Handshaking1"
-                .GetValue(path, "None")
+                .GetValue(sValue, "None")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "Handshaking1"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -641,54 +641,54 @@ Public Class ComOptions
     ''' </summary>
     Public Property Handshaking2() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "Handshaking2"
-                .GetValue(path, "None")
+                .GetValue(sValue, "None")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "Handshaking2"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
 
     Public Property Handshaking3() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "Handshaking3"
-                .GetValue(path, "None")
+                .GetValue(sValue, "None")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "Handshaking3"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
 
     Public Property Handshaking4() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "Handshaking4"
-                .GetValue(path, "None")
+                .GetValue(sValue, "None")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "Handshaking4"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -699,18 +699,18 @@ Public Class ComOptions
     ''' </summary>
     Public Property Handshaking5() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "Handshaking5"
-                .GetValue(path, "None")
+                .GetValue(sValue, "None")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "Handshaking5"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -722,20 +722,20 @@ Public Class ComOptions
             ' A profile with no saved number reads back an empty string rather than a placeholder,
             ' so callers can test for emptiness to see whether a number was ever saved through
             ' PhoneNum1.
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "PhoneNum1"
                 ' The number is kept as typed, with any spaces or punctuation the setter was
                 ' given.
-                .GetValue(path, "")
+                .GetValue(sValue, "")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "PhoneNum1"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -744,52 +744,52 @@ Public Class ComOptions
     ''' </summary>
     Public Property PhoneNum2() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "PhoneNum2"
-                .GetValue(path, "")
+                .GetValue(sValue, "")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "PhoneNum2"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property PhoneNum3() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "PhoneNum3"
-                .GetValue(path, "")
+                .GetValue(sValue, "")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "PhoneNum3"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
     Public Property PhoneNum4() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "PhoneNum4"
-                .GetValue(path, "")
+                .GetValue(sValue, "")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "PhoneNum4"
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
@@ -798,20 +798,20 @@ Public Class ComOptions
     ''' </summary>
     Public Property PhoneNum5() As String
         Get
-            Dim path As String
-            path = ""
+            Dim sValue As String
+            sValue = ""
             With mIni
                 .Key = "PhoneNum5"
-                .GetValue(path, "")
+                .GetValue(sValue, "")
             End With
-            Return path
+            Return sValue
         End Get
-        Set(ByVal path As String)
+        Set(ByVal Value As String)
             With mIni
                 .Key = "PhoneNum5"
                 ' Like every setter here, this writes a single key. Saving a whole profile takes
                 ' one set on each of its eight properties, and no step ties those writes together.
-                .SetValue(path)
+                .SetValue(Value)
             End With
         End Set
     End Property
