@@ -235,7 +235,7 @@ Public Class KeyPadInspector
     ''' Enter acts as Tab, except on the last key row, where it moves backward.
     ''' </summary>
     Private Sub grd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles grd.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             If grd.ActiveCell.Row.Index = mKeys.GetUpperBound(0) Then
                 SendKeys.SendWait("+{TAB}")

@@ -514,16 +514,16 @@ Public Class Record
             If Not .Control AndAlso Not .Shift Then
 
                 If .Alt Then
-                    ' Keys.D1..D9 are 49..57 and NumPad1..NumPad9 are 97..105, so subtracting 48
-                    ' or 96 gives the digit: Alt+7 gives 55 - 48 = 7. The key is marked handled
+                    ' Keys.D1..D9 are 49..57 and NumPad1..NumPad9 are 97..105, so subtracting Keys.D0
+                    ' or Keys.NumPad0 gives the digit: Alt+7 gives 55 - 48 = 7. The key is marked handled
                     ' even when SendToKeypad does not forward it.
                     If .KeyCode >= Keys.D1 AndAlso .KeyCode <= Keys.D9 Then
-                        iDigit = .KeyCode - 48
+                        iDigit = .KeyCode - Keys.D0
                         SendToKeypad(iDigit)
                         e.Handled = True
                         e.SuppressKeyPress = True
                     ElseIf .KeyCode >= Keys.NumPad1 AndAlso .KeyCode <= Keys.NumPad9 Then
-                        iDigit = .KeyCode - 96
+                        iDigit = .KeyCode - Keys.NumPad0
                         SendToKeypad(iDigit)
                         e.Handled = True
                         e.SuppressKeyPress = True
