@@ -149,7 +149,7 @@ Public Class ComPortNew
         Try
             If gfLogState Then gLogger.Write("Recieved Data Starts")
             If e.EventType = System.IO.Ports.SerialData.Chars Then
-                Dim d As New frd(AddressOf FireReceivedData)
+                Dim d As New FireReceivedDataCallback(AddressOf FireReceivedData)
                 If Me.mParent IsNot Nothing Then
                     Me.mParent.BeginInvoke(d)
 
@@ -165,7 +165,7 @@ Public Class ComPortNew
 
     End Sub
 
-    Private Delegate Sub frd()
+    Private Delegate Sub FireReceivedDataCallback()
     ''' <summary>
     ''' Reads everything buffered at the moment it runs. Several queued calls can follow one burst
     ''' of data, and the later ones find zero bytes and do nothing. The array is sized in bytes, and

@@ -1279,13 +1279,13 @@ Public Class MediaController
             End If
 
             For i As Integer = 0 To mPlayback.GetUpperBound(0)
-                Dim w1 As PlaybackWMP
-                w1 = mPlayback(i)
+                Dim pb As PlaybackWMP
+                pb = mPlayback(i)
                 ' Every player with a known length moves to the same fraction of its own length.
                 ' At 25, a 200-second file goes to 50 s and a 120-second file to 30 s. Players
                 ' without a length yet are left alone.
-                If w1.TotalSeconds > 0 Then
-                    w1.Position = w1.TotalSeconds * tbPosition.Value / 100
+                If pb.TotalSeconds > 0 Then
+                    pb.Position = pb.TotalSeconds * tbPosition.Value / 100
                     'Only send this for the last media in the array
                     If i = mPlayback.GetUpperBound(0) Then
                         ' The host receives the fraction reached by the last player, for example
@@ -1293,7 +1293,7 @@ Public Class MediaController
                         RaiseEvent ScrollPositionChanged(mPlayback(i).Position / mPlayback(i).TotalSeconds)
                     End If
                 End If
-                w1 = Nothing
+                pb = Nothing
             Next
             UpdateTimes()
         Catch oException As Exception
