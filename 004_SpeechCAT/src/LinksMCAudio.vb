@@ -44,7 +44,7 @@ Public Class LinksMCAudio
             Dim sAudioFiles() As String = Nothing
 
 
-            'CR-757 default browse to burner!
+            'default browse to burner!
             Dim sPath As String = "C:\"
             ' The dialog starts at the first burner drive when one is reported and the path
             ' exists; otherwise it starts at C:\.
@@ -63,7 +63,7 @@ Public Class LinksMCAudio
                 .InitialDirectory = sPath
 
                 .Multiselect = True
-                'ISSUE 185 display MP2 files
+                'display MP2 files
                 .Filter = "Sound Files (*.wav, *.mp2, *.mp3, *.mpeg, *.mpg, *.asf, *.mov, *.wma)|*.wav; *.mp2; *.mp3; *.mpeg; *.mpg; *.asf; *.mov; *.wma|SpeechCAT Archive (*.job)|*.job|SpeechCAT Exported Files (export.*.zip)|export.*.zip|SpeechCAT 6 Tag Files (*.tag)|*.tag|All Files (*.*)|*.*"
                 .FilterIndex = 0
                 .ValidateNames = True
@@ -306,7 +306,7 @@ Public Class LinksMCAudio
             Dim sFiles() As String = Nothing
             Dim fAudio As Boolean = False
 
-            'CR-757 default browse to burner!
+            'default browse to burner!
             Dim sPath As String = "C:\"
             ' When a burner exists, the start folder moves into the first of its top-level folders
             ' whose name begins with "archive" in any letter case, for example "E:\Archive2".
