@@ -224,8 +224,8 @@ Public Class AsciiGeneratorScope
                                         ' Example: a previous line at 10:00:01:000 and a next line
                                         ' at 10:00:03:000 give a two-second difference, so this
                                         ' line is set to 10:00:02:000.
-                                        Dim differenceLoopTwoo As TimeSpan = DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i + 1).Start)) - DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i - 1).Start))
-                                        Dim middle As DateTime = DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i - 1).Start)).AddTicks(differenceLoopTwoo.Ticks / 2)
+                                        Dim differenceLoopTwo As TimeSpan = DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i + 1).Start)) - DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i - 1).Start))
+                                        Dim middle As DateTime = DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i - 1).Start)).AddTicks(differenceLoopTwo.Ticks / 2)
                                         ' The "HH:mm:ss:fff" pattern rebuilds the same four
                                         ' colon-separated parts that the Split calls produce from
                                         ' stream strings.
@@ -367,20 +367,20 @@ Public Class AsciiGeneratorScope
         Try
             ' Form feed character written between pages when page breaks are requested.
             Dim sFormFeed As String = Chr(12).ToString
-            Dim tempAppendix As String = ""
+            Dim sNewFileDest As String = ""
             ' An invalid name or an existing file sends the user to a prompt that repeats until a
             ' valid name is entered. A name that already exists gets a second prompt, and whatever
             ' is entered there becomes the destination.
             If Not Utils.FileNameValidation(sFileDest) Or IO.File.Exists(sFileDest) Then
                 Dim invalid As Boolean = True
                 Do While invalid
-                    tempAppendix = InputBox("Destination file name is invalid, please rename destination", "Invalid Desination Name", sFileDest)
-                    If Utils.FileNameValidation(tempAppendix) Then
-                        If IO.File.Exists(tempAppendix) Then
-                            tempAppendix = InputBox("New file name already exists, confirm file name if you would like to replace or enter new file name", "File already Exists", tempAppendix)
+                    sNewFileDest = InputBox("Destination file name is invalid, please rename destination", "Invalid Desination Name", sFileDest)
+                    If Utils.FileNameValidation(sNewFileDest) Then
+                        If IO.File.Exists(sNewFileDest) Then
+                            sNewFileDest = InputBox("New file name already exists, confirm file name if you would like to replace or enter new file name", "File already Exists", sNewFileDest)
                         End If
                         invalid = False
-                        sFileDest = tempAppendix
+                        sFileDest = sNewFileDest
                     End If
 
                 Loop

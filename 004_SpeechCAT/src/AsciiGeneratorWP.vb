@@ -120,8 +120,8 @@ Public Class AsciiGeneratorWP
                 If fLineNumbers AndAlso iLastPage <> mLines(idx).iPage + iStartPage Then
                     If idx > 0 Then
                         If iCount < iLinesPerPage Then
-                            For idx2 As Integer = iCount + 1 To iLinesPerPage
-                                swOut.WriteLine(Format(idx2, "00") & "   ")
+                            For iPadLine As Integer = iCount + 1 To iLinesPerPage
+                                swOut.WriteLine(Format(iPadLine, "00") & "   ")
                             Next
                         End If
                     End If
@@ -183,7 +183,7 @@ Public Class AsciiGeneratorWP
     End Function
 
     Private Sub BuildLineTimes(ByVal timestampFormat As Integer)
-        Dim us2 As UtteranceStreamLib.UtteranceStream
+        Dim oUtteranceStream As UtteranceStreamLib.UtteranceStream
         Dim sTime As String
         Dim iHour, iMinute, iSecond As Integer
         Try
@@ -195,16 +195,16 @@ Public Class AsciiGeneratorWP
             ReDim msLineTimes(mtxtWords.Lines.Count)
             'create a single instance of the UtteranceStream and keep it open
             'instead of creating hundreds of UtteranceStreams
-            us2 = New UtteranceStreamLib.UtteranceStream
+            oUtteranceStream = New UtteranceStreamLib.UtteranceStream
             'load once here
-            us2.Load(mJob.StreamFile, Nothing)
+            oUtteranceStream.Load(mJob.StreamFile, Nothing)
 
             sTime = ""
             ' A 12-character time is cut to hh:mm:ss. For example, "14:05:09" gives iHr 14 and
             ' becomes "02:05:09 PM", while hour 12 only gets " PM" appended.
             If timestampFormat = 0 Then
                 For lineNumber As Integer = 1 To mtxtWords.Lines.Count
-                    sTime = us2.PositionToTimeOfDayString(mtxtWords.Lines(lineNumber).Start - 1)
+                    sTime = oUtteranceStream.PositionToTimeOfDayString(mtxtWords.Lines(lineNumber).Start - 1)
                     If sTime.Length = 12 Then
                         sTime = sTime.Substring(0, 8)
                     End If
@@ -232,20 +232,20 @@ Public Class AsciiGeneratorWP
                     msLineTimes(lineNumber) = sTime
                 Next
             ElseIf timestampFormat = 1 Then
-                For ii3 As Integer = 1 To mtxtWords.Lines.Count
-                    sTime = us2.PositionToTimeOfDayString(mtxtWords.Lines(ii3).Start - 1)
+                For lineNumber As Integer = 1 To mtxtWords.Lines.Count
+                    sTime = oUtteranceStream.PositionToTimeOfDayString(mtxtWords.Lines(lineNumber).Start - 1)
                     ' Keeps the first 8 characters unchanged, which is the 24-hour hh:mm:ss part.
                     sTime = sTime.Substring(0, 8)
-                    msLineTimes(ii3) = sTime
+                    msLineTimes(lineNumber) = sTime
                 Next
             ElseIf timestampFormat = 2 Then
                 Dim elapsedStart As System.TimeSpan = TimeSpan.Zero
                 Dim elapsedTime As System.TimeSpan = TimeSpan.Zero
                 Dim totalTime As System.TimeSpan = TimeSpan.Zero
-                For ii4 As Integer = 1 To mtxtWords.Lines.Count
+                For lineNumber As Integer = 1 To mtxtWords.Lines.Count
                     ' The string is split at colons into at most four parts, and any fourth part
                     ' is ignored.
-                    Dim parts() As String = Split(us2.PositionToTimeOfDayString(mtxtWords.Lines(ii4).Start - 1), ":", 4, CompareMethod.Text)
+                    Dim parts() As String = Split(oUtteranceStream.PositionToTimeOfDayString(mtxtWords.Lines(lineNumber).Start - 1), ":", 4, CompareMethod.Text)
                     Dim hours As String = parts(0)
                     Dim minutes As String = parts(1)
                     Dim seconds As String = parts(2)
@@ -256,11 +256,11 @@ Public Class AsciiGeneratorWP
                     Integer.TryParse(seconds, iSecond)
                     elapsedTime = New TimeSpan(iHour, iMinute, iSecond)
 
-                    If ii4 = 1 Then
+                    If lineNumber = 1 Then
                         elapsedStart = elapsedTime
                     End If
                     totalTime = elapsedTime - elapsedStart
-                    msLineTimes(ii4) = totalTime.ToString()
+                    msLineTimes(lineNumber) = totalTime.ToString()
                 Next
             End If
         Catch exExcp As Exception

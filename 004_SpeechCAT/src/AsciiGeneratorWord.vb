@@ -325,7 +325,7 @@ Partial Public Class AsciiGeneratorWord
         Dim fDoLineNumber As Boolean 'Should the line number be written
         Dim fCalcLineNumber As Boolean 'Should the line increment the line number
         Dim fDoLine As Boolean ' Should the Line be numbered
-        Dim sStartDate As String
+        Dim sPageNumber As String
         Dim frmfeed As String 'form feed
         Dim fSingleSpaceOn As Boolean
         Dim fSpace As Boolean
@@ -426,11 +426,11 @@ Partial Public Class AsciiGeneratorWord
                                         ' 56 characters, right-aligns the number at column 56
                                         ' after the form feed. Example: page 12 gives 54 spaces
                                         ' then "12".
-                                        sStartDate = "                                                            "
-                                        sStartDate = sStartDate & (lnPagesPrinted + 1).ToString
+                                        sPageNumber = "                                                            "
+                                        sPageNumber = sPageNumber & (lnPagesPrinted + 1).ToString
                                         ' Chr(12) is the form feed, so the page number shares the
                                         ' first line of the new page.
-                                        swFileDest.WriteLine(frmfeed & Right(sStartDate, 56))
+                                        swFileDest.WriteLine(frmfeed & Right(sPageNumber, 56))
                                         If fLeadWithBlankLine Then swFileDest.WriteLine()
                                     Else
                                         swFileDest.WriteLine(frmfeed)
@@ -440,8 +440,8 @@ Partial Public Class AsciiGeneratorWord
                                 ' The first page has no form feed, so its "1" is right-aligned in
                                 ' 57 columns instead.
                                 If lnPagesPrinted = 0 AndAlso fPageNumberWithPageBreak AndAlso (fNoLineOrPageNumbers = False) Then
-                                    sStartDate = "                                                            1"
-                                    swFileDest.WriteLine(Right(sStartDate, 57))
+                                    sPageNumber = "                                                            1"
+                                    swFileDest.WriteLine(Right(sPageNumber, 57))
                                     If fLeadWithBlankLine Then swFileDest.WriteLine()
                                 End If
 
@@ -516,12 +516,12 @@ Partial Public Class AsciiGeneratorWord
                                     If (fNoLineOrPageNumbers) Then
                                         sFlushLeft = sLine & vbCrLf
                                     Else
-                                        Dim o = ""
-                                        If lnLinesOnPage.ToString.Length = 1 Then o = " "
+                                        Dim sPad = ""
+                                        If lnLinesOnPage.ToString.Length = 1 Then sPad = " "
                                         ' The trailing vbCrLf plus WriteLine's newline leaves a
                                         ' blank line after each friendly numbered line, matching
                                         ' the padding lines.
-                                        sFlushLeft = o & lnLinesOnPage.ToString & "   " & sLine & vbCrLf
+                                        sFlushLeft = sPad & lnLinesOnPage.ToString & "   " & sLine & vbCrLf
                                     End If
                                 Else
                                     ' In the non-friendly form the number and text share one line
@@ -679,25 +679,25 @@ Partial Public Class AsciiGeneratorWord
                     ' A 12-character time is cut to its first 8, hh:mm:ss. The hour is then read
                     ' from the first two characters, and the 6 characters after them are reused.
                     If sTimeStamp.Length = 12 Then sTimeStamp = sTimeStamp.Substring(0, 8)
-                    Dim sHour As Integer
+                    Dim iHour As Integer
                     ' If the hour does not parse, TryParse leaves 0 and the line is written as 00
                     ' AM.
-                    Integer.TryParse(sTimeStamp.Substring(0, 2), sHour)
-                    If sHour < 12 Then
-                        If sHour < 10 Then
-                            sTimeStamp = "0" & sHour.ToString & sTimeStamp.Substring(2, 6) & " AM"
-                        ElseIf sHour >= 10 Then
-                            sTimeStamp = sHour.ToString & sTimeStamp.Substring(2, 6) & " AM"
+                    Integer.TryParse(sTimeStamp.Substring(0, 2), iHour)
+                    If iHour < 12 Then
+                        If iHour < 10 Then
+                            sTimeStamp = "0" & iHour.ToString & sTimeStamp.Substring(2, 6) & " AM"
+                        ElseIf iHour >= 10 Then
+                            sTimeStamp = iHour.ToString & sTimeStamp.Substring(2, 6) & " AM"
                         End If
-                    ElseIf sHour > 12 AndAlso sHour < 24 Then
+                    ElseIf iHour > 12 AndAlso iHour < 24 Then
                         ' Example: "14:05:09" has hour 14, which becomes 2, giving "02:05:09 PM".
-                        sHour = sHour - 12
-                        If sHour < 10 Then
-                            sTimeStamp = "0" & sHour.ToString & sTimeStamp.Substring(2, 6) & " PM"
-                        ElseIf sHour >= 10 Then
-                            sTimeStamp = sHour.ToString & sTimeStamp.Substring(2, 6) & " PM"
+                        iHour = iHour - 12
+                        If iHour < 10 Then
+                            sTimeStamp = "0" & iHour.ToString & sTimeStamp.Substring(2, 6) & " PM"
+                        ElseIf iHour >= 10 Then
+                            sTimeStamp = iHour.ToString & sTimeStamp.Substring(2, 6) & " PM"
                         End If
-                    ElseIf sHour = 12 Then
+                    ElseIf iHour = 12 Then
                         ' Noon keeps its own text unchanged and just gains " PM". Midnight hours
                         ' fall in the AM branch as 00.
                         sTimeStamp = sTimeStamp & " PM"

@@ -270,22 +270,22 @@ Public Class GenerateASCIIFile
             ' mGenerator was just replaced, so the job is assigned to the new instance on every
             ' run.
             mGenerator.Job = mJob
-            Dim bVacuousNumberLines As Boolean
-            bVacuousNumberLines = False
+            Dim bExportSRT As Boolean
+            bExportSRT = False
             ' These two flags passed to Generate mark the SRT source (index 2) and the SCC source
             ' (index 3); at most one of them is True.
             If cboSource.SelectedIndex = 2 Then
-                bVacuousNumberLines = True
+                bExportSRT = True
             End If
-            Dim vacuousNumberLines2 As Boolean
-            vacuousNumberLines2 = False
+            Dim bExportSCC As Boolean
+            bExportSCC = False
             If cboSource.SelectedIndex = 3 Then
-                vacuousNumberLines2 = True
+                bExportSCC = True
             End If
             ' Arguments follow Generate's positional order; controls hidden for the current source
             ' still pass their current values, e.g. the single-space counts, which are shown only
             ' for the present-file source.
-            Return mGenerator.Generate(chkPageAndLineNumbers.Checked, sFile, txtFileName.Text, iStartingPageNumber, iMinimumLinesPerPage, chkWithPageBreaks.Checked, chkFriendlyLineAndPageNumbering.Checked, chkLimitToLinesOnPage.Checked, SafeCInt(txtBeginSingleSpaceCount.Text, False), SafeCInt(txtEndSingleSpaceCount.Text, False), chkFakeLineNumbering.Checked, chkLeadWithBlankLine.Checked, chkPageNumberWithPageBreak.Checked, chkNoLineOrPageNumbers.Checked, chkTimestamps.Checked, chkRightOrLeft.Checked, bVacuousNumberLines, timestampFormatCombobox.SelectedIndex, vacuousNumberLines2, chkPageNumAlignRight.Checked, IsAmericanSRT.Checked, chkIncludeMilliseconds.Checked)
+            Return mGenerator.Generate(chkPageAndLineNumbers.Checked, sFile, txtFileName.Text, iStartingPageNumber, iMinimumLinesPerPage, chkWithPageBreaks.Checked, chkFriendlyLineAndPageNumbering.Checked, chkLimitToLinesOnPage.Checked, SafeCInt(txtBeginSingleSpaceCount.Text, False), SafeCInt(txtEndSingleSpaceCount.Text, False), chkFakeLineNumbering.Checked, chkLeadWithBlankLine.Checked, chkPageNumberWithPageBreak.Checked, chkNoLineOrPageNumbers.Checked, chkTimestamps.Checked, chkRightOrLeft.Checked, bExportSRT, timestampFormatCombobox.SelectedIndex, bExportSCC, chkPageNumAlignRight.Checked, IsAmericanSRT.Checked, chkIncludeMilliseconds.Checked)
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "GenerateASCIIFile", "Go_Click")
             mStatus.ErrorMsg("There was a problem creating the ASCII file.")
