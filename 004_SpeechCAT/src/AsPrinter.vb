@@ -81,26 +81,26 @@ Public Class AsPrinter
         Try
             ' Builds the per-user settings file path under the local AppData folder and creates
             ' its folder first, so the profile writes below have somewhere to write.
-            Dim sTemp As String = "C:\Users\" & Environment.UserName & "\AppData\Local\PDF Writer\Bullzip PDF Printer\runonce.ini"
-            System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(sTemp))
+            Dim sSettingsFile As String = "C:\Users\" & Environment.UserName & "\AppData\Local\PDF Writer\Bullzip PDF Printer\runonce.ini"
+            System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(sSettingsFile))
             ' Both files are deleted first; File.Delete does not throw when a file is absent.
             ' Deleting the settings file drops keys left by an earlier job, since
             ' WritePrivateProfileString only sets the keys it is given.
             System.IO.File.Delete(sOutputFile)
-            System.IO.File.Delete(sTemp)
+            System.IO.File.Delete(sSettingsFile)
             ' Every key goes into the "PDF Printer" section: the output path, then switches that
             ' keep settings, the viewer, progress windows and the overwrite prompt from appearing
             ' during the silent save.
-            Win32API.WritePrivateProfileString("PDF Printer", "Output", sOutputFile, sTemp)
-            Win32API.WritePrivateProfileString("PDF Printer", "ShowSettings", "never", sTemp)
-            Win32API.WritePrivateProfileString("PDF Printer", "ShowPDF", "no", sTemp)
-            Win32API.WritePrivateProfileString("PDF Printer", "ShowProgress", "no", sTemp)
-            Win32API.WritePrivateProfileString("PDF Printer", "ShowProgressFinished", "no", sTemp)
-            Win32API.WritePrivateProfileString("PDF Printer", "ConfirmOverwrite", "no", sTemp)
+            Win32API.WritePrivateProfileString("PDF Printer", "Output", sOutputFile, sSettingsFile)
+            Win32API.WritePrivateProfileString("PDF Printer", "ShowSettings", "never", sSettingsFile)
+            Win32API.WritePrivateProfileString("PDF Printer", "ShowPDF", "no", sSettingsFile)
+            Win32API.WritePrivateProfileString("PDF Printer", "ShowProgress", "no", sSettingsFile)
+            Win32API.WritePrivateProfileString("PDF Printer", "ShowProgressFinished", "no", sSettingsFile)
+            Win32API.WritePrivateProfileString("PDF Printer", "ConfirmOverwrite", "no", sSettingsFile)
             ' The status file is placed in the application's data root, next to the other data
             ' files, and written as Unicode.
-            Win32API.WritePrivateProfileString("PDF Printer", "StatusFile", Main.DataPathRoot() & "PdfStatus.ini", sTemp)
-            Win32API.WritePrivateProfileString("PDF Printer", "StatusFileEncoding", "unicode", sTemp)
+            Win32API.WritePrivateProfileString("PDF Printer", "StatusFile", Main.DataPathRoot() & "PdfStatus.ini", sSettingsFile)
+            Win32API.WritePrivateProfileString("PDF Printer", "StatusFileEncoding", "unicode", sSettingsFile)
         Catch ex As Exception
             gLogger.WriteException(ex, "AsPrinter", "setBulzipSettings")
             Throw
@@ -292,8 +292,8 @@ Public Class AsPrinter
                                         ' has no colon, LastIndexOf returns -1, Substring throws,
                                         ' and the inner Catch leaves this line with just the
                                         ' number and its trailing space.
-                                        Dim i4 As Integer = sTimeStamp.LastIndexOf(":")
-                                        sTimeStamp = sTimeStamp.Substring(0, i4)
+                                        Dim iLastColon As Integer = sTimeStamp.LastIndexOf(":")
+                                        sTimeStamp = sTimeStamp.Substring(0, iLastColon)
                                     Else
                                         sTimeStamp = MillisecondsToGarrozoClock(mStream.PositionToTime(iLinePosition))
                                         ' A zero clock time is shown only on the document's first
@@ -693,14 +693,14 @@ Public Class AsPrinter
                 ' on to the next.
                 Try
                     Dim bm As New Bitmap(fsImages(i).ImagePath)
-                    Dim pt As Rectangle
-                    pt.X = InchesToDocument(fsImages(i).Left)
-                    pt.Y = InchesToDocument(fsImages(i).Top)
+                    Dim rect As Rectangle
+                    rect.X = InchesToDocument(fsImages(i).Left)
+                    rect.Y = InchesToDocument(fsImages(i).Top)
                     ' DrawImageUnscaled uses only the rectangle's location, so the zero width and
                     ' height have no effect and the image keeps its own size.
-                    pt.Width = 0
-                    pt.Height = 0
-                    g.DrawImageUnscaled(bm, pt)
+                    rect.Width = 0
+                    rect.Height = 0
+                    g.DrawImageUnscaled(bm, rect)
                     bm.Dispose()
                 Catch ex As Exception
                     gLogger.WriteException(ex, "AsPrinter", "DrawImages2")

@@ -28,7 +28,7 @@ Public Class FormatSectionsManager
     ''' built as the concrete section type, so under .NET array covariance storing a different
     ''' subtype into it throws.
     ''' </summary>
-    Public Event SaveData(ByVal mType As PrintSet.FormatType, ByVal fs() As FormatSection)
+    Public Event SaveData(ByVal type As PrintSet.FormatType, ByVal fs() As FormatSection)
 
 #End Region
 
@@ -166,12 +166,12 @@ Public Class FormatSectionsManager
                 RaiseEvent StatusWarning("This Format Section is already first.")
             Else
                 ' Swaps with the entry above. With three entries and index 2 selected: entry 1 is
-                ' held in i, slot 1 gets entry 2, slot 2 gets the held entry, and the selection
+                ' held in fsHeld, slot 1 gets entry 2, slot 2 gets the held entry, and the selection
                 ' drops to 1 so the moved section stays highlighted.
-                Dim i As FormatSection
-                i = CType(lst.Items.Item(lst.SelectedIndex - 1), FormatSection)
+                Dim fsHeld As FormatSection
+                fsHeld = CType(lst.Items.Item(lst.SelectedIndex - 1), FormatSection)
                 lst.Items.Item(lst.SelectedIndex - 1) = lst.Items.Item(lst.SelectedIndex)
-                lst.Items.Item(lst.SelectedIndex) = i
+                lst.Items.Item(lst.SelectedIndex) = fsHeld
                 lst.SelectedIndex -= 1
                 RaiseEvent StatusMessage("Moved Format Section up.")
             End If
@@ -191,10 +191,10 @@ Public Class FormatSectionsManager
             Else
                 ' Mirror of the move-up swap: with index 0 selected, entry 1 is held, slot 1 gets
                 ' entry 0, slot 0 gets the held entry, and the selection rises to 1.
-                Dim i As FormatSection
-                i = CType(lst.Items.Item(lst.SelectedIndex + 1), FormatSection)
+                Dim fsHeld As FormatSection
+                fsHeld = CType(lst.Items.Item(lst.SelectedIndex + 1), FormatSection)
                 lst.Items.Item(lst.SelectedIndex + 1) = lst.Items.Item(lst.SelectedIndex)
-                lst.Items.Item(lst.SelectedIndex) = i
+                lst.Items.Item(lst.SelectedIndex) = fsHeld
                 lst.SelectedIndex += 1
                 RaiseEvent StatusMessage("Moved Format Section down.")
             End If

@@ -127,30 +127,30 @@ Public Class IndexPageEditor
         Gather()
     End Sub
     Private Sub DeleteMember()
-        Dim Flag As Boolean
+        Dim fFound As Boolean
         If grd.ActiveRow Is Nothing OrElse grd.Rows.Count = 0 Then
             mStatus.WarningMsg("There are no entries to delete.")
         Else
             ' The entry is matched by item text, not row position, since grid order can differ
             ' from the job's. With duplicate names the first match in the job is removed.
-            Dim Storage As String = grd.ActiveRow.Cells("Text1").Text
-            If MsgBox("Are you sure you want to delete the entry: " & Storage & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Delete " & Storage & "?") = MsgBoxResult.No Then Exit Sub
+            Dim sItemName As String = grd.ActiveRow.Cells("Text1").Text
+            If MsgBox("Are you sure you want to delete the entry: " & sItemName & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Delete " & sItemName & "?") = MsgBoxResult.No Then Exit Sub
 
             Dim i As Integer
             ' From the first match on, each entry takes the next one's name, page and line. With A, B, C
             ' and B deleted, slot 1 becomes C and the count drops to 2. If the match is the last
             ' entry, the decrement alone drops it.
             For i = 0 To mJob.IndexCount(miListNumber) - 2
-                If mJob.IndexName(miListNumber, i) = Storage Then
-                    Flag = True
+                If mJob.IndexName(miListNumber, i) = sItemName Then
+                    fFound = True
                 End If
-                If Flag Then
+                If fFound Then
                     mJob.IndexName(miListNumber, i) = mJob.IndexName(miListNumber, i + 1)
                     mJob.IndexPage(miListNumber, i) = mJob.IndexPage(miListNumber, i + 1)
                     mJob.IndexLine(miListNumber, i) = mJob.IndexLine(miListNumber, i + 1)
                 End If
             Next
-            If Flag OrElse mJob.IndexName(miListNumber, mJob.IndexCount(miListNumber) - 1) = Storage Then
+            If fFound OrElse mJob.IndexName(miListNumber, mJob.IndexCount(miListNumber) - 1) = sItemName Then
                 mJob.IndexCount(miListNumber) = mJob.IndexCount(miListNumber) - 1
             End If
         End If
@@ -167,17 +167,17 @@ Public Class IndexPageEditor
         Gather()
     End Sub
     Private Sub grd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles grd.KeyPress
-        Dim tempBool As Boolean
+        Dim fListDigit As Boolean
         ' Only digits typed with no active cell or in the first column can switch lists, and "0"
         ' never does; elsewhere the digit is typed as usual.
         If (grd.ActiveCell Is Nothing OrElse grd.ActiveCell.Column.Index = 0) AndAlso Char.IsDigit(e.KeyChar) Then
-            tempBool = e.KeyChar.ToString() <> "0"
+            fListDigit = e.KeyChar.ToString() <> "0"
         Else
-            tempBool = False
+            fListDigit = False
         End If
         ' The current list's digit does nothing. Any other digit becomes the list number, so '3'
         ' gives 3, and Handled keeps it from being typed into the grid.
-        If tempBool And e.KeyChar.ToString <> miListNumber.ToString Then
+        If fListDigit And e.KeyChar.ToString <> miListNumber.ToString Then
             miListNumber = Asc(e.KeyChar) - Asc("0")
             e.Handled = True
             OnListNumberChange()

@@ -371,10 +371,10 @@ Public Class IndexItem
         End Try
     End Sub
 
-    Public Sub New(ByVal sName As String, ByVal iPage As Integer, ByVal iLine As String)
+    Public Sub New(ByVal sName As String, ByVal iPage As Integer, ByVal sLine As String)
         Try
             Dim iNewLine As Integer = 0
-            Integer.TryParse(iLine, iNewLine)
+            Integer.TryParse(sLine, iNewLine)
 
             msName = sName.Replace(vbCrLf, " ").Replace(vbTab, " ")
             miPage = iPage

@@ -5,10 +5,10 @@
 Public Class TempIndexLineOrganizer
 	Public thisItemMemPair As MemoryTextPairRW2
 	Public thisItemLineNumber As String
-	Public Sub New(ByVal iItemMempair As MemoryTextPairRW2, ByVal iItemLineNumber As String)
+	Public Sub New(ByVal oItemMemPair As MemoryTextPairRW2, ByVal sItemLineNumber As String)
 		Try
-			thisItemMemPair = iItemMempair
-			thisItemLineNumber = iItemLineNumber
+			thisItemMemPair = oItemMemPair
+			thisItemLineNumber = sItemLineNumber
 		Catch ex As Exception
 			gLogger.WriteException(ex, "TempIndexLineOrganizer", "New")
 		End Try
