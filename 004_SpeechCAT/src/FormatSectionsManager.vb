@@ -106,7 +106,7 @@ Public Class FormatSectionsManager
         Try
             ' The selection is not moved to a neighbouring entry after removal.
             If lst.SelectedIndex >= 0 Then
-                lst.Items.RemoveAt(CType(lst.SelectedIndex, Int32))
+                lst.Items.RemoveAt(lst.SelectedIndex)
                 RaiseEvent StatusMessage("Deleted Format Section.")
             Else
                 ' Nothing is selected here, so the warning depends on whether there was anything

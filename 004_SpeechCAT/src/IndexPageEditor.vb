@@ -74,7 +74,7 @@ Public Class IndexPageEditor
         mJob.IndexCount(miListNumber) = grd.Rows.Count
         Dim i As Integer
         For i = 0 To grd.Rows.Count - 1
-            mJob.IndexName(miListNumber, i) = CStr(grd.Rows(i).Cells("Text1").Text)
+            mJob.IndexName(miListNumber, i) = grd.Rows(i).Cells("Text1").Text
             ' A page that parses, such as "12", stores 12 and resets the line to 0. Text that does
             ' not parse, such as "" or "abc", stores page 0 and leaves the line as it was.
             Try
