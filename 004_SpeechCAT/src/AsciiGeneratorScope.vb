@@ -1014,8 +1014,7 @@ Public Class AsciiGeneratorScope
                 If lineToSplit(0).Length > 1 Then
                     Exit For
                 End If
-                Dim myBook As New SCClookup(Convert.ToChar(lineToSplit(0)), lineToSplit(2))
-                lookupTable(i) = myBook
+                lookupTable(i) = New SCClookup(Convert.ToChar(lineToSplit(0)), lineToSplit(2))
             Next
         Catch ex As Exception
             gLogger.WriteException(ex, "AsciiGeneratorScope", "GenerateLookupTable")

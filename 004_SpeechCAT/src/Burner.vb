@@ -86,10 +86,7 @@ Public MustInherit Class Burner
    ''' </summary>
    Public ReadOnly Property FirstDrive() As String
       Get
-         Dim sDrive As String
-         sDrive = mDevices.FirstBurner
-
-         Return (sDrive)
+         Return (mDevices.FirstBurner)
       End Get
    End Property
 

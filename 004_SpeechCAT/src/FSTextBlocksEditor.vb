@@ -42,7 +42,7 @@ Public Class FSTextBlocksEditor
             With menustrip
 
 
-                Dim ts As New ToolStripMenuItem
+                Dim ts As ToolStripMenuItem
 
                 ' Items.Add(String) returns a ToolStripItem, so the result is cast to reach
                 ' DropDownItems.
@@ -57,8 +57,7 @@ Public Class FSTextBlocksEditor
                 ts.DropDownItems.Add("Speaker Short", Nothing, AddressOf Me.SpeakerClick)
                 ts.DropDownItems.Add("Speaker Info", Nothing, AddressOf Me.SpeakerClick)
 
-                Dim one As New ToolStripSeparator
-                ts.DropDownItems.Add(one)
+                ts.DropDownItems.Add(New ToolStripSeparator)
 
                 ' Items read "Speaker Short 1" to "Speaker Short 10". SpeakerClick parses the
                 ' number starting at character 15, so this exact prefix matters.
@@ -66,8 +65,7 @@ Public Class FSTextBlocksEditor
                     ts.DropDownItems.Add("Speaker Short " & i.ToString, Nothing, AddressOf Me.SpeakerClick)
                 Next
 
-                Dim two As New ToolStripSeparator
-                ts.DropDownItems.Add(two)
+                ts.DropDownItems.Add(New ToolStripSeparator)
 
                 ' Items read "Speaker Info 1" to "Speaker Info 10". SpeakerClick parses the number
                 ' starting at character 14.

@@ -211,12 +211,10 @@ Public Class GenerateASCIIFile
                 End If
             End If
 
-            Dim sTextStartingPageNumber As String
             Dim iStartingPageNumber As Integer
             Dim sMessage As String
 
-            sTextStartingPageNumber = txtStartingPageNumber.Text
-            iStartingPageNumber = SafeCInt(sTextStartingPageNumber, False)
+            iStartingPageNumber = SafeCInt(txtStartingPageNumber.Text, False)
             sMessage = "Beginning document generation...."
 
             ' This check runs after the generator is built and for every source, including SRT and
@@ -485,9 +483,7 @@ Public Class GenerateASCIIFile
             ' The status bar is cleared first so messages from an earlier action do not linger;
             ' the Case keys match the ButtonTool keys set in the designer.
             mStatus.Reset()
-            Dim key As String
-            key = e.Tool.Key
-            Select Case key
+            Select Case e.Tool.Key
                 Case "Open Folder"
                     OpenFolder()
                 Case "Open With"

@@ -914,9 +914,7 @@ Public Class PrintSet
                     .SetValue(mFormatsTextBlocks(i).Text, False)
                     ' Line breaks are converted to the <CR> marker so that multi-line text fits a
                     ' single key. LoadTextBlocks reverses this.
-                    Dim s As String
-                    s = mFormatsTextBlocks(i).Text.Replace(vbNewLine, "<CR>")
-                    .SetValue(s, False)
+                    .SetValue(mFormatsTextBlocks(i).Text.Replace(vbNewLine, "<CR>"), False)
                     .Key = "FontName" & i.ToString
                     .SetValue(mFormatsTextBlocks(i).FontName, False)
                     .Key = "FontSize" & i.ToString
