@@ -271,9 +271,8 @@ Partial Public Class AsciiGeneratorWord
                 If miLine(miLineCount - 1) = Selection.Information(wdFirstCharacterLineNumber) AndAlso _
                    miPage(miLineCount - 1) = Selection.Information(wdActiveEndPageNumber) Then
 
-                    ' Passed in the What position, 1 is Word's page target, and with the next
-                    ' direction this jumps to the start of the following page.
-                    Selection.GoTo(wdGoToAbsolute, wdGoToNext)
+                    ' With the next direction this jumps to the start of the following page.
+                    Selection.GoTo(wdGoToPage, wdGoToNext)
                     Selection.StartOf(wdLine, wdMove)
                     Selection.EndOf(wdLine, wdExtend)
 
