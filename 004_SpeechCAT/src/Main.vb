@@ -527,7 +527,7 @@ Module Main
                     oPresent = New PresentOther(sFile)
             End Select
         End If
-        Return oPresent.co()
+        Return oPresent.Present()
     End Function
 
     ''' <summary>

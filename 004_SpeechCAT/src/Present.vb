@@ -42,7 +42,7 @@ Public MustInherit Class Present
 	''' Calls ReOpen once the job is marked presented and FirstOpen otherwise. Any exception is
 	''' logged and reported as False.
 	''' </summary>
-	Public Function co() As Boolean
+	Public Function Present() As Boolean
 		Try
 			If mJob.Presented Then
 				Return ReOpen()
@@ -140,7 +140,7 @@ Public MustInherit Class Present
 			gLogger.Write("Applying Global Changes.")
 			ApplyGlobalChanges(mJob.PresentFile)
 
-			' With NoPresentSet on, the job stays unpresented, so the next co call runs FirstOpen
+			' With NoPresentSet on, the job stays unpresented, so the next Present call runs FirstOpen
 			' again.
 			If Not gOptions.NoPresentSet Then
 				mJob.Presented = True
