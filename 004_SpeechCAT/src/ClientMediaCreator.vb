@@ -77,7 +77,7 @@ Public Class ClientMediaCreator
         ' txtWords2 sits on the form itself, not on a tab page, so it is pushed behind the tab
         ' control and the other controls.
         txtWords2.SendToBack()
-        Dim mMessage As Message = Nothing
+        Dim msgWait As Message = Nothing
         ' Stored before the Try so the path is kept even if loading the job throws.
         jobfile = sFile
         Try
@@ -103,16 +103,16 @@ Public Class ClientMediaCreator
 
             'put up a message during drive setup - sometimes it takes a while,
             'so let the user know what is going on.
-            mMessage = New Message
+            msgWait = New Message
             ' Drive detection in the burner constructor below can be slow, so a separate Message
             ' window is shown first.
-            mMessage.MessageText = "Getting Drive Information, Please Wait..."
+            msgWait.MessageText = "Getting Drive Information, Please Wait..."
 
             ' Show, BringToFront and Refresh together make the window paint now, since the
             ' constructor holds the UI thread until drive setup ends.
-            mMessage.Show()
-            mMessage.BringToFront()
-            mMessage.Refresh()
+            msgWait.Show()
+            msgWait.BringToFront()
+            msgWait.Refresh()
 
             ' The burner receives the form's timerOneShot. Creating it is the step the wait
             ' message covers.
@@ -144,8 +144,8 @@ Public Class ClientMediaCreator
         End Try
 
         ' The wait window is closed after the Try, so it also closes when loading failed partway.
-        If (mMessage IsNot Nothing) Then
-            mMessage.Close()
+        If (msgWait IsNot Nothing) Then
+            msgWait.Close()
         End If
 
     End Sub
