@@ -366,7 +366,7 @@ Public Class AsciiGeneratorScope
 
         Try
             ' Form feed character written between pages when page breaks are requested.
-            Dim sFormFeed As String = Chr(12).ToString
+            Dim sFormFeed As String = vbFormFeed
             Dim sNewFileDest As String = ""
             ' An invalid name or an existing file sends the user to a prompt that repeats until a
             ' valid name is entered. A name that already exists gets a second prompt, and whatever

@@ -111,7 +111,7 @@ Public Class AsciiGeneratorWP
             swOut = New System.IO.StreamWriter(sFileDest, False)
             iLastPage = -1
             ' Form-feed character, used as the page break.
-            sPageBreak = Chr(12).ToString
+            sPageBreak = vbFormFeed
 
             ' For an empty document mLines is still Nothing, so this call raises and the exception
             ' is logged with no output lines written.

@@ -343,7 +343,7 @@ Partial Public Class AsciiGeneratorWord
             Dim lnPagesPrinted As Integer = 0 'lastPageWritten, not reset after page break
 
             'generate ascii here
-            frmfeed = Chr(12)
+            frmfeed = vbFormFeed
             ' These flags carry the previous line's state into the next page change. They start
             ' True so a first page change pads as if a numbered line had been written.
             fDoLineNumber = True
@@ -427,7 +427,7 @@ Partial Public Class AsciiGeneratorWord
                                         ' then "12".
                                         sPageNumber = "                                                            "
                                         sPageNumber = sPageNumber & (lnPagesPrinted + 1).ToString
-                                        ' Chr(12) is the form feed, so the page number shares the
+                                        ' The form feed comes first, so the page number shares the
                                         ' first line of the new page.
                                         swFileDest.WriteLine(frmfeed & Right(sPageNumber, 56))
                                         If fLeadWithBlankLine Then swFileDest.WriteLine()

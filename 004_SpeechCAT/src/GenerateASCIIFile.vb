@@ -409,7 +409,7 @@ Public Class GenerateASCIIFile
     ''' </summary>
     Private Function StripPageNumbers(ByVal sInputFile As String, ByVal sOutputFile As String) As Boolean
         Try
-            Dim sPageBreak As String = Chr(12).ToString
+            Dim sPageBreak As String = vbFormFeed
             Dim oSR As System.IO.StreamReader = New System.IO.StreamReader(sInputFile)
             Dim oSW As System.IO.StreamWriter = New System.IO.StreamWriter(sOutputFile)
             Dim sLine As String
@@ -428,7 +428,7 @@ Public Class GenerateASCIIFile
                         bIsThereAPage2 = True
                     End If
                 End If
-                ' Chr(12) is the form-feed character; a line starting with it is written as a lone
+                ' A line starting with a form feed is written as a lone
                 ' form feed, discarding the rest of that line.
                 If Microsoft.VisualBasic.Left(sLine, 1) = sPageBreak Then
                     bLineIsPageBreak = True
