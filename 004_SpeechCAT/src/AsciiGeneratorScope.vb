@@ -992,15 +992,13 @@ Public Class AsciiGeneratorScope
             Dim myAssembly As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
             Dim resourceName As String = "SpeechCAT.SCCLookupTable.txt"
             ' Get the lookup table reference
-            Dim line As String = ""
             Dim allOptions(100) As String
             Dim numLines As Integer = 0
             Using myStream As IO.Stream = myAssembly.GetManifestResourceStream(resourceName)
                 Using myReader As New IO.StreamReader(myStream, System.Text.Encoding.ASCII)
                     ' Stops after 100 lines so that indexing stays inside allOptions.
                     Do While Not myReader.EndOfStream And Not numLines = 100
-                        line = myReader.ReadLine
-                        allOptions(numLines) = line
+                        allOptions(numLines) = myReader.ReadLine
                         numLines += 1
 
                     Loop

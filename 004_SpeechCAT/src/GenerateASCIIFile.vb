@@ -188,12 +188,10 @@ Public Class GenerateASCIIFile
                 txtWords.SendToBack()
                 mGenerator = New AsciiGeneratorScope(txtWords, oGatheredDisplaySet, oStyle, mJob.RichTextFile, iMinimumLinesPerPage)
             Else
-                Dim printsetFile As String
-                printsetFile = mStyle.PrintSetFile
                 ' A job whose style has a print set file is sent back to the scope-file source;
                 ' Exit Function returns False, and changing the combo also reruns the source
                 ' handler, which renames the output extension.
-                If System.IO.File.Exists(printsetFile) Then
+                If System.IO.File.Exists(mStyle.PrintSetFile) Then
                     MsgBox("This job uses Print Sets, and should use the Scope File as the source.", MsgBoxStyle.Information, "Use Scope File As Source")
                     cboSource.SelectedIndex = 0
                     Exit Function
