@@ -224,8 +224,8 @@ Public Class AsciiGeneratorScope
                                         ' Example: a previous line at 10:00:01:000 and a next line
                                         ' at 10:00:03:000 give a two-second difference, so this
                                         ' line is set to 10:00:02:000.
-                                        Dim differenceLoopTwoo As TimeSpan = DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i + 1).Start)) - DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i - 1).Start))
-                                        Dim middle As DateTime = DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i - 1).Start)).AddTicks(differenceLoopTwoo.Ticks / 2)
+                                        Dim differenceLoopTwo As TimeSpan = DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i + 1).Start)) - DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i - 1).Start))
+                                        Dim middle As DateTime = DecodedTime(stream.PositionToTimeOfDayString(mtxtWords.Lines.Item(i - 1).Start)).AddTicks(differenceLoopTwo.Ticks / 2)
                                         ' The "HH:mm:ss:fff" pattern rebuilds the same four
                                         ' colon-separated parts that the Split calls produce from
                                         ' stream strings.
@@ -366,21 +366,21 @@ Public Class AsciiGeneratorScope
 
         Try
             ' Form feed character written between pages when page breaks are requested.
-            Dim sFormFeed As String = Chr(12).ToString
-            Dim tempAppendix As String = ""
+            Dim sFormFeed As String = vbFormFeed
+            Dim sNewFileDest As String = ""
             ' An invalid name or an existing file sends the user to a prompt that repeats until a
             ' valid name is entered. A name that already exists gets a second prompt, and whatever
             ' is entered there becomes the destination.
             If Not Utils.FileNameValidation(sFileDest) Or IO.File.Exists(sFileDest) Then
                 Dim invalid As Boolean = True
                 Do While invalid
-                    tempAppendix = InputBox("Destination file name is invalid, please rename destination", "Invalid Desination Name", sFileDest)
-                    If Utils.FileNameValidation(tempAppendix) Then
-                        If IO.File.Exists(tempAppendix) Then
-                            tempAppendix = InputBox("New file name already exists, confirm file name if you would like to replace or enter new file name", "File already Exists", tempAppendix)
+                    sNewFileDest = InputBox("Destination file name is invalid, please rename destination", "Invalid Desination Name", sFileDest)
+                    If Utils.FileNameValidation(sNewFileDest) Then
+                        If IO.File.Exists(sNewFileDest) Then
+                            sNewFileDest = InputBox("New file name already exists, confirm file name if you would like to replace or enter new file name", "File already Exists", sNewFileDest)
                         End If
                         invalid = False
-                        sFileDest = tempAppendix
+                        sFileDest = sNewFileDest
                     End If
 
                 Loop
@@ -992,15 +992,13 @@ Public Class AsciiGeneratorScope
             Dim myAssembly As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
             Dim resourceName As String = "SpeechCAT.SCCLookupTable.txt"
             ' Get the lookup table reference
-            Dim line As String = ""
             Dim allOptions(100) As String
             Dim numLines As Integer = 0
             Using myStream As IO.Stream = myAssembly.GetManifestResourceStream(resourceName)
                 Using myReader As New IO.StreamReader(myStream, System.Text.Encoding.ASCII)
                     ' Stops after 100 lines so that indexing stays inside allOptions.
                     Do While Not myReader.EndOfStream And Not numLines = 100
-                        line = myReader.ReadLine
-                        allOptions(numLines) = line
+                        allOptions(numLines) = myReader.ReadLine
                         numLines += 1
 
                     Loop
@@ -1014,8 +1012,7 @@ Public Class AsciiGeneratorScope
                 If lineToSplit(0).Length > 1 Then
                     Exit For
                 End If
-                Dim myBook As New SCClookup(Convert.ToChar(lineToSplit(0)), lineToSplit(2))
-                lookupTable(i) = myBook
+                lookupTable(i) = New SCClookup(Convert.ToChar(lineToSplit(0)), lineToSplit(2))
             Next
         Catch ex As Exception
             gLogger.WriteException(ex, "AsciiGeneratorScope", "GenerateLookupTable")

@@ -188,12 +188,10 @@ Public Class GenerateASCIIFile
                 txtWords.SendToBack()
                 mGenerator = New AsciiGeneratorScope(txtWords, oGatheredDisplaySet, oStyle, mJob.RichTextFile, iMinimumLinesPerPage)
             Else
-                Dim printsetFile As String
-                printsetFile = mStyle.PrintSetFile
                 ' A job whose style has a print set file is sent back to the scope-file source;
                 ' Exit Function returns False, and changing the combo also reruns the source
                 ' handler, which renames the output extension.
-                If System.IO.File.Exists(printsetFile) Then
+                If System.IO.File.Exists(mStyle.PrintSetFile) Then
                     MsgBox("This job uses Print Sets, and should use the Scope File as the source.", MsgBoxStyle.Information, "Use Scope File As Source")
                     cboSource.SelectedIndex = 0
                     Exit Function
@@ -211,12 +209,10 @@ Public Class GenerateASCIIFile
                 End If
             End If
 
-            Dim sTextStartingPageNumber As String
             Dim iStartingPageNumber As Integer
             Dim sMessage As String
 
-            sTextStartingPageNumber = txtStartingPageNumber.Text
-            iStartingPageNumber = SafeCInt(sTextStartingPageNumber, False)
+            iStartingPageNumber = SafeCInt(txtStartingPageNumber.Text, False)
             sMessage = "Beginning document generation...."
 
             ' This check runs after the generator is built and for every source, including SRT and
@@ -270,22 +266,22 @@ Public Class GenerateASCIIFile
             ' mGenerator was just replaced, so the job is assigned to the new instance on every
             ' run.
             mGenerator.Job = mJob
-            Dim bVacuousNumberLines As Boolean
-            bVacuousNumberLines = False
+            Dim bExportSRT As Boolean
+            bExportSRT = False
             ' These two flags passed to Generate mark the SRT source (index 2) and the SCC source
             ' (index 3); at most one of them is True.
             If cboSource.SelectedIndex = 2 Then
-                bVacuousNumberLines = True
+                bExportSRT = True
             End If
-            Dim vacuousNumberLines2 As Boolean
-            vacuousNumberLines2 = False
+            Dim bExportSCC As Boolean
+            bExportSCC = False
             If cboSource.SelectedIndex = 3 Then
-                vacuousNumberLines2 = True
+                bExportSCC = True
             End If
             ' Arguments follow Generate's positional order; controls hidden for the current source
             ' still pass their current values, e.g. the single-space counts, which are shown only
             ' for the present-file source.
-            Return mGenerator.Generate(chkPageAndLineNumbers.Checked, sFile, txtFileName.Text, iStartingPageNumber, iMinimumLinesPerPage, chkWithPageBreaks.Checked, chkFriendlyLineAndPageNumbering.Checked, chkLimitToLinesOnPage.Checked, SafeCInt(txtBeginSingleSpaceCount.Text, False), SafeCInt(txtEndSingleSpaceCount.Text, False), chkFakeLineNumbering.Checked, chkLeadWithBlankLine.Checked, chkPageNumberWithPageBreak.Checked, chkNoLineOrPageNumbers.Checked, chkTimestamps.Checked, chkRightOrLeft.Checked, bVacuousNumberLines, timestampFormatCombobox.SelectedIndex, vacuousNumberLines2, chkPageNumAlignRight.Checked, IsAmericanSRT.Checked, chkIncludeMilliseconds.Checked)
+            Return mGenerator.Generate(chkPageAndLineNumbers.Checked, sFile, txtFileName.Text, iStartingPageNumber, iMinimumLinesPerPage, chkWithPageBreaks.Checked, chkFriendlyLineAndPageNumbering.Checked, chkLimitToLinesOnPage.Checked, SafeCInt(txtBeginSingleSpaceCount.Text, False), SafeCInt(txtEndSingleSpaceCount.Text, False), chkFakeLineNumbering.Checked, chkLeadWithBlankLine.Checked, chkPageNumberWithPageBreak.Checked, chkNoLineOrPageNumbers.Checked, chkTimestamps.Checked, chkRightOrLeft.Checked, bExportSRT, timestampFormatCombobox.SelectedIndex, bExportSCC, chkPageNumAlignRight.Checked, IsAmericanSRT.Checked, chkIncludeMilliseconds.Checked)
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "GenerateASCIIFile", "Go_Click")
             mStatus.ErrorMsg("There was a problem creating the ASCII file.")
@@ -411,7 +407,7 @@ Public Class GenerateASCIIFile
     ''' </summary>
     Private Function StripPageNumbers(ByVal sInputFile As String, ByVal sOutputFile As String) As Boolean
         Try
-            Dim sPageBreak As String = Chr(12).ToString
+            Dim sPageBreak As String = vbFormFeed
             Dim oSR As System.IO.StreamReader = New System.IO.StreamReader(sInputFile)
             Dim oSW As System.IO.StreamWriter = New System.IO.StreamWriter(sOutputFile)
             Dim sLine As String
@@ -430,7 +426,7 @@ Public Class GenerateASCIIFile
                         bIsThereAPage2 = True
                     End If
                 End If
-                ' Chr(12) is the form-feed character; a line starting with it is written as a lone
+                ' A line starting with a form feed is written as a lone
                 ' form feed, discarding the rest of that line.
                 If Microsoft.VisualBasic.Left(sLine, 1) = sPageBreak Then
                     bLineIsPageBreak = True
@@ -485,9 +481,7 @@ Public Class GenerateASCIIFile
             ' The status bar is cleared first so messages from an earlier action do not linger;
             ' the Case keys match the ButtonTool keys set in the designer.
             mStatus.Reset()
-            Dim key As String
-            key = e.Tool.Key
-            Select Case key
+            Select Case e.Tool.Key
                 Case "Open Folder"
                     OpenFolder()
                 Case "Open With"
