@@ -423,7 +423,7 @@ Partial Public Class ApplicationOptionsCART
             For i = 0 To asDrives.GetUpperBound(0)
                 If chkDataShowAllDrives.Checked OrElse _
                   (Win32API.GetDriveType(asDrives(i)) = 3 AndAlso asDrives(i).ToUpper <> "C:\") Then
-                    cboDataLetter.Items.Add(Microsoft.VisualBasic.Left(asDrives(i), 1).ToUpper) 'bug # 1978, made letters uppercase
+                    cboDataLetter.Items.Add(Microsoft.VisualBasic.Left(asDrives(i), 1).ToUpper) 'made letters uppercase
                     ' The comparison is against the item just added, so the flag is set only when
                     ' the current custom drive passed the filter.
                     If CustomDataDrive.ToUpper = cboDataLetter.Items(cboDataLetter.Items.Count - 1) Then bAlreadyInList = True
@@ -433,8 +433,8 @@ Partial Public Class ApplicationOptionsCART
             ' With no custom drive stored, nothing is appended or selected, and the box keeps
             ' whatever text it had.
             If CustomDataDrive.Length > 0 Then
-                If Not bAlreadyInList Then cboDataLetter.Items.Add(CustomDataDrive.ToUpper) 'bug # 1978, made letters uppercase
-                cboDataLetter.Text = CustomDataDrive.ToUpper() 'upper case per bug # 1978
+                If Not bAlreadyInList Then cboDataLetter.Items.Add(CustomDataDrive.ToUpper) 'made letters uppercase
+                cboDataLetter.Text = CustomDataDrive.ToUpper() 'upper case
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "ApplicationOptions", "PopulateDrives2")
@@ -450,7 +450,7 @@ Partial Public Class ApplicationOptionsCART
             ' box holds a file whose folder exists, that folder is used instead. For example,
             ' "notepad.exe" has an empty directory name, which does not exist, so the default
             ' stays.
-            sDefaultPath = "C:\Program Files\" 'Changed from C:\, bug #849
+            sDefaultPath = "C:\Program Files\" 'Changed from C:\
             If txtASCIIPath.Text.Length <> 0 AndAlso Directory.Exists(Path.GetDirectoryName(txtASCIIPath.Text)) Then _
                 sDefaultPath = Path.GetDirectoryName(txtASCIIPath.Text)
 

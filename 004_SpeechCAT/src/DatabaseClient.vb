@@ -28,7 +28,7 @@ Public Class DatabaseClient
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    ''' <remarks>[CD.06.01.00.3501]</remarks>
+    ''' <remarks></remarks>
     Public Property Client() As Client
         Get
             ' Returns the client at miIndex when Selected is true, otherwise the Nothing it starts

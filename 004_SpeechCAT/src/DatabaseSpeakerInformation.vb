@@ -10,7 +10,6 @@ Public Class DatabaseSpeakerInformation
 
     Public Sub New()
         '----------------------------------------------------------
-        ' [CD.05.00.01.3501]
         ' 09/09/05 Revised to load database and handle duplicate
         ' prompt here instead of different routines. Restructured
         ' Select to pick up Speaker selection even if multiple speakers
@@ -98,11 +97,10 @@ Public Class DatabaseSpeakerInformation
     ''' <param name="sShortName"></param>
     ''' <param name="iNumber"></param>
     ''' <returns>Boolean</returns>
-    ''' <remarks>[CD.05.00.03.3501]</remarks>
+    ''' <remarks></remarks>
     Public Function ChooseFromDuplicates(ByVal sShortName As String, _
                                          ByVal iNumber As Integer, ByVal frmOwner As System.Windows.Forms.Form) As Boolean
         '----------------------------------------------------------
-        ' [CD.05.00.05.3501]
         ' 10/20/05 Fixed problem with duplicates being ignored
         ' (DuplicateCount is the number of dupes, not the number
         '  of duplicates + 1)  On the one hand, a false return from Duplicate
@@ -111,7 +109,6 @@ Public Class DatabaseSpeakerInformation
         ' they should be presented with the duplicate dialog whether there is one or
         ' more speakers in the select duplicate command listing also.
         '----------------------------------------------------------
-        ' [CD.05.00.03.3501]
         ' 07/10/05 Added
         '----------------------------------------------------------
         Try
@@ -274,7 +271,6 @@ Public Class DatabaseSpeakerInformation
     End Property
 
     ''' <summary>
-    ''' [CD.10.05.00.01]
     ''' Process a line from the configuration file.
     ''' </summary>
     ''' <param name="sFields"></param>

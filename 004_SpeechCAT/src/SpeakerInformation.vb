@@ -274,7 +274,7 @@ Public Class SpeakerInformation
 	' This read-only property is provided to let you return a name
 	' from the Speaker Information object.  It builds a name for you
 	' string from the title, first, middle, and last names stored.
-	' If you don't like their format, just create your own.  CR 800.
+	' If you don't like their format, just create your own.
 	Public ReadOnly Property FullName() As String
 		Get
 			' Joins the four name parts with single spaces even when a part is empty, then adds a

@@ -260,7 +260,7 @@ Partial Public Class StyleEditor
         End If
     End Sub
 
-    'Bug fix #79 Announce which field has already been added before allowing user to add 3/15/04
+    'Announce which field has already been added before allowing user to add 3/15/04
     Private Sub EditDataSrc(ByVal sText As String, ByRef oReplacementField As ReplacementFieldName(), ByVal grd As UltraGrid)
         Dim iRow As Integer, fEnable As Boolean
 
@@ -286,7 +286,7 @@ Partial Public Class StyleEditor
     End Sub
 
 
-    'Bug fix #79 Announce which field has already been added before allowing user to add 3/15/04
+    'Announce which field has already been added before allowing user to add 3/15/04
     Private Sub AddToDataSrc(ByVal sText As String, ByRef oReplacementFields As ReplacementFieldName(), ByVal grd As UltraGrid)
         ' oReplacementFields is ByRef because ReDim Preserve allocates a new array, and the
         ' caller's mReplacementField must receive it. A Nothing list becomes a one-element array.
