@@ -84,8 +84,8 @@ Partial Public Class ApplicationOptions
                 .CreateHomeworkFilesBeforeScoping = chkCreateHomeworkFilesBeforeScoping.Checked
                 .BustoutCropIsSeconds = chkBustOutCropIsSeconds.Checked
                 .NoSpeechGATEDisconnect = chkNoSpeechGATEDisconnect.Checked
-                .ASCIIProgramName = CStr(txtASCIIName.Text)
-                .ASCIIProgramPath = CStr(txtASCIIPath.Text)
+                .ASCIIProgramName = txtASCIIName.Text
+                .ASCIIProgramPath = txtASCIIPath.Text
                 .MirrorWaveFiles = chkMirrorWaveFiles.Checked
                 .BriefFormsAreCaseSensitive = chkBriefFormsAreCaseSensitive.Checked
                 .UseLineNumbers = chkUseLineNumbers.Checked

@@ -64,7 +64,7 @@ Public Class DisplaySetEditor
 
             ' Matches the drop-down to the combo's width; cboLineSpacing_InitializeLayout then
             ' makes the single column 5 pixels narrower so it fits inside.
-            Me.cboLineSpacing.DropDownWidth = CInt(Me.cboLineSpacing.Width)
+            Me.cboLineSpacing.DropDownWidth = Me.cboLineSpacing.Width
             UtilsViewerSC.SetLineSpacing(mDisplaySet.LineSpacing, Me.cboLineSpacing, mLineSpacing)
 
             'Load UI from mDisplaySet object
@@ -179,7 +179,7 @@ Public Class DisplaySetEditor
     Private Sub cboLineSpacing_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cboLineSpacing.InitializeLayout
         With e.Layout.Bands(0)
             .ColHeadersVisible = False
-            .Columns(0).Width = CInt(Me.cboLineSpacing.Width) - 5
+            .Columns(0).Width = Me.cboLineSpacing.Width - 5
         End With
     End Sub
 

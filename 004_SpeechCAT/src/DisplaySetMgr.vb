@@ -95,7 +95,7 @@ Public Class DisplaySetMgr
             Dim sFile As String
 
             'get new file name
-            sFile = CStr(UniqueNewFileName(gProduct.PathDisplaySet, "set", Nothing, "", "", ""))
+            sFile = UniqueNewFileName(gProduct.PathDisplaySet, "set", Nothing, "", "", "")
 
             'create new file so that it appears in the summary list
             With New Ini(sFile, "General", "Title")
