@@ -70,10 +70,7 @@ Public Class PromptText
 
         Get
 
-            Dim s As String
-            s = Me.txtPrompt.Text
-
-            Return s
+            Return Me.txtPrompt.Text
 
 
         End Get
