@@ -422,7 +422,7 @@ Partial Public Class ApplicationOptionsCART
 
             For i = 0 To asDrives.GetUpperBound(0)
                 If chkDataShowAllDrives.Checked OrElse _
-                  (Win32API.GetDriveType(asDrives(i)) = 3 AndAlso asDrives(i).ToUpper <> "C:\") Then
+                  (Win32API.GetDriveType(asDrives(i)) = Win32API.DriveType.Fixed AndAlso asDrives(i).ToUpper <> "C:\") Then
                     cboDataLetter.Items.Add(Microsoft.VisualBasic.Left(asDrives(i), 1).ToUpper) 'made letters uppercase
                     ' The comparison is against the item just added, so the flag is set only when
                     ' the current custom drive passed the filter.
