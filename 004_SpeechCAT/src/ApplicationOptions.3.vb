@@ -112,7 +112,6 @@ Partial Public Class ApplicationOptions
                 ' cboDataLetter.
                 UseCustomDataDrive = chkUseDataDrive.Checked
                 If cboDataLetter.Text.Length > 0 Then
-                    Dim sTemp As String = CustomDataDrive()
                     CustomDataDrive = cboDataLetter.Text
                 Else
                     CustomDataDrive = ""
