@@ -67,9 +67,9 @@ Public NotInheritable Class CustomRulesFolders
             ' with no controls. The Rules folder is made first, so that a data folder without one
             ' lists no folders rather than failing.
             MakeDirs(gProduct.PathHardCodedData & "Rules")
-            Dim builtin As String() = gTranslations.UserDefinedFolders()
+            Dim sFolders As String() = gTranslations.UserDefinedFolders()
 
-            If builtin Is Nothing Then Return
+            If sFolders Is Nothing Then Return
 
             ' Rows are 50 pixels apart. With two user folders, Main sits at y=20, the folders at
             ' 70 and 120, and yDef ends at 170. The bottom links then go at 175, 200 and 225, and
@@ -83,8 +83,8 @@ Public NotInheritable Class CustomRulesFolders
             AddLink(410, yDef, "Add Phrase or Word", AddressOf addPhraseClicked, "Default-Main")
             AddLink(540, yDef, "Export Folder", AddressOf exportClicked, "Default-Main")
             yDef += 50
-            For i As Integer = 0 To builtin.GetUpperBound(0)
-                Dim f As String = System.IO.Path.GetFileName(builtin(i))
+            For i As Integer = 0 To sFolders.GetUpperBound(0)
+                Dim f As String = System.IO.Path.GetFileName(sFolders(i))
                 ' The checkbox text is the bare folder name, and chkBoxOnClick uses that text as
                 ' the key into gTranslations.
                 AddCheckbox(20, yDef, f, gTranslations(f), AddressOf chkBoxOnClick)

@@ -143,7 +143,7 @@ Public Class RulesForLocation
                 Dim rrp As RealtimeRulesPanel = DirectCast(Me.lstRules.SelectedItem, RealtimeRulesPanel)
                 ' The position is kept because LoadRules clears the list, which loses the
                 ' selection.
-                Dim N As Integer = Lstrules.SelectedIndex
+                Dim N As Integer = lstRules.SelectedIndex
 
                 ' DefaultButton2 makes No the default, so pressing Enter does not delete.
                 If MsgBox("Are you sure you want to delete the selected rule (Rule Replace Text is '" & rrp.LHS & "')?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Delete Rule, Are You Sure?") = MsgBoxResult.Yes Then
@@ -227,7 +227,7 @@ Public Class RulesForLocation
     ''' </summary>
     Private Sub SelectRule(ByVal sRule As String)
         Try
-            For N As Integer = 0 To Lstrules.Items.Count - 1
+            For N As Integer = 0 To lstRules.Items.Count - 1
                 If DirectCast(Me.lstRules.Items(N), RealtimeRulesPanel).Rule = sRule Then
                     lstRules.SelectedIndex = N
                     Exit For

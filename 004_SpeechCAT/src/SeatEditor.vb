@@ -20,7 +20,7 @@ Public Class SeatEditor
         End Set
     End Property
 
-    Private Sub Create_Seat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SeatEditor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Fill the combo boxes
         Dim nCount As Integer
         For nCount = 1 To 300
