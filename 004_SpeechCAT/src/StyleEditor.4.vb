@@ -252,7 +252,7 @@ Partial Public Class StyleEditor
         ' Only the first selected row is edited. Its current name is passed to the prompt, and
         ' NewText sends the result to EditDataSrc.
         If grdReplacementField.Selected.Rows.Count > 0 Then
-            mfrmEditReplacementField = New PromptText(CType(grdReplacementField.Selected.Rows(0).Cells("Name").Text, String), "Edit Field Replacement", "", True, "", "Edit")
+            mfrmEditReplacementField = New PromptText(grdReplacementField.Selected.Rows(0).Cells("Name").Text, "Edit Field Replacement", "", True, "", "Edit")
             mfrmEditReplacementField.ShowDialog(Me)
             mfrmEditReplacementField = Nothing
         Else
