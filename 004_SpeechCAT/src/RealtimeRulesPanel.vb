@@ -496,9 +496,9 @@ Public Class RealtimeRulesPanel
             If rules Is Nothing = False Then
                 For ndx As Integer = 0 To iRules - 1
                     If rules(ndx).IsPhraseReplacement = True Then
-                        swPhrases.WriteLine(rules(ndx).hv)
+                        swPhrases.WriteLine(rules(ndx).Text)
                     Else
-                        swWords.WriteLine(rules(ndx).hv)
+                        swWords.WriteLine(rules(ndx).Text)
                     End If
                 Next
             End If
@@ -641,10 +641,10 @@ Public Class RealtimeRulesPanel
                 Dim fFound As Boolean = False
 
                 For ndx As Integer = 0 To rules.GetUpperBound(0)
-                    ' The comparison is against hv, the fields rejoined with "|", not the raw
+                    ' The comparison is against Text, the fields rejoined with "|", not the raw
                     ' line. A line with stray spaces still matches as long as its field text is
                     ' identical.
-                    If rules(ndx).hv = sRule Then
+                    If rules(ndx).Text = sRule Then
                         rules(ndx) = Nothing
                         fFound = True
                         Exit For
@@ -655,7 +655,7 @@ Public Class RealtimeRulesPanel
                     Dim swOutput As New StreamWriter(sFile, False) With {.NewLine = vbCrLf}
 
                     For ndx As Integer = 0 To rules.GetUpperBound(0)
-                        If rules(ndx) Is Nothing = False Then swOutput.WriteLine(rules(ndx).hv)
+                        If rules(ndx) Is Nothing = False Then swOutput.WriteLine(rules(ndx).Text)
                     Next
 
                     swOutput.Close()
@@ -713,7 +713,7 @@ Public Class RealtimeRulesPanel
                     ' The search is for the original panel's Rule text. A rule stored with a
                     ' different field layout, for example with the extra RHS field that Rule
                     ' appends, will not be found.
-                    If rules(ndx).hv = rrpOriginal.Rule Then
+                    If rules(ndx).Text = rrpOriginal.Rule Then
                         rules(ndx) = New Rule(rrpNew.Rule.Split("|"))
                         fFound = True
                         Exit For
@@ -724,7 +724,7 @@ Public Class RealtimeRulesPanel
                     sw = New StreamWriter(sFile, False) With {.NewLine = vbCrLf}
 
                     For ndx As Integer = 0 To rules.GetUpperBound(0)
-                        If rules(ndx) Is Nothing = False Then sw.WriteLine(rules(ndx).hv)
+                        If rules(ndx) Is Nothing = False Then sw.WriteLine(rules(ndx).Text)
                     Next
 
                     sw.Close()
@@ -778,7 +778,7 @@ Public Class Rule
     ''' Rejoins the fields with "|". This is the exact text written back to the files and compared
     ''' by DeleteRule and ReplaceRule.
     ''' </summary>
-    Public ReadOnly Property hv() As String 'Human_Valued
+    Public ReadOnly Property Text() As String
         Get
             Dim sRule As String = msLHS & "|" & msRHS
             If msUnless Is Nothing = False Then
