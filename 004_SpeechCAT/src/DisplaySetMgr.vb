@@ -254,7 +254,7 @@ Public Class DisplaySetMgr
             band = e.Layout.Bands(0)
 
             'label the title column
-            DirectCast(band.Columns("Title").Header, Infragistics.Win.UltraWinGrid.HeaderBase).Caption = "Display Set Title"
+            band.Columns("Title").Header.Caption = "Display Set Title"
 
             'hide all the junk i dont want to see
             band.Columns("LastLineSpacing").Hidden = True

@@ -72,7 +72,7 @@ Public Class IncludeDirectorySetup
     Private Sub UltraToolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles UltraToolbarsManager.ToolClick
         ' Clears the previous message before any command runs.
         mStatus.Reset()
-        Select Case CType(e, Infragistics.Win.UltraWinToolbars.ToolEventArgs).Tool.Key
+        Select Case e.Tool.Key
             Case "New"
                 NewFile()
             Case "Open"
