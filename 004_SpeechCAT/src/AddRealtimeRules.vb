@@ -694,18 +694,18 @@ Public Class AddRealtimeRules
     ''' Keeps the array sorted after every insert so BinarySearch can reject an entry that is
     ''' already present. Both calls rely on Translation supplying its own ordering.
     ''' </summary>
-    Private Sub Add(ByVal Translation As Translation, ByRef mTranslations() As Translation)
+    Private Sub Add(ByVal Translation As Translation, ByRef arrTranslations() As Translation)
         Try
-            If Not mTranslations Is Nothing AndAlso Array.BinarySearch(mTranslations, Translation) >= 0 Then Exit Sub
-            If mTranslations Is Nothing Then
-                ReDim mTranslations(0)
+            If Not arrTranslations Is Nothing AndAlso Array.BinarySearch(arrTranslations, Translation) >= 0 Then Exit Sub
+            If arrTranslations Is Nothing Then
+                ReDim arrTranslations(0)
             Else
                 ' Grows the array by one: length 3 becomes indices 0 to 3, and the new entry goes
                 ' in the last slot.
-                ReDim Preserve mTranslations(mTranslations.Length)
+                ReDim Preserve arrTranslations(arrTranslations.Length)
             End If
-            mTranslations(mTranslations.GetUpperBound(0)) = Translation
-            Array.Sort(mTranslations)
+            arrTranslations(arrTranslations.GetUpperBound(0)) = Translation
+            Array.Sort(arrTranslations)
         Catch ex As Exception
             gLogger.WriteException(ex, "AddRealtimeRules", "Add")
         End Try

@@ -318,20 +318,20 @@ Public NotInheritable Class CustomRulesFolders
     End Sub
     ''' <summary>
     ''' Works the same way as the phrase overload, but fills TranslationFolderArray in parallel with
-    ''' mTranslations.
+    ''' arrTranslations.
     ''' </summary>
-    Private Sub Add(ByVal Translation As Translation, ByRef mTranslations() As Translation, ByVal OriginalFolder As String)
+    Private Sub Add(ByVal Translation As Translation, ByRef arrTranslations() As Translation, ByVal OriginalFolder As String)
         Try
-            If mTranslations IsNot Nothing AndAlso Array.Exists(mTranslations, Function(t) t.CompareTo(Translation) = 0) Then Exit Sub
+            If arrTranslations IsNot Nothing AndAlso Array.Exists(arrTranslations, Function(t) t.CompareTo(Translation) = 0) Then Exit Sub
 
-            If mTranslations Is Nothing Then
-                ReDim mTranslations(0)
+            If arrTranslations Is Nothing Then
+                ReDim arrTranslations(0)
                 ReDim TranslationFolderArray(0)
             Else
-                ReDim Preserve mTranslations(mTranslations.Length)
+                ReDim Preserve arrTranslations(arrTranslations.Length)
                 ReDim Preserve TranslationFolderArray(TranslationFolderArray.Length)
             End If
-            mTranslations(mTranslations.GetUpperBound(0)) = Translation
+            arrTranslations(arrTranslations.GetUpperBound(0)) = Translation
 
             ' Take care of the old structure where all realtime rules were loaded at directory t the same level.
             If OriginalFolder.ToLower = "CourtReporter".ToLower OrElse OriginalFolder.ToLower = "Garrozo".ToLower OrElse OriginalFolder.ToLower = "Save".ToLower OrElse OriginalFolder.ToLower = "Transcriptionist".ToLower Then
