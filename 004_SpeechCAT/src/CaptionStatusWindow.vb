@@ -158,7 +158,7 @@ Public Class CaptionStatusWindow
                         End If
                     Else
                         lblStatus.ForeColor = Color.Green
-                        'IS#279: when details are set, they are appended to the status text.
+                        'When details are set, they are appended to the status text.
                         If String.IsNullOrWhiteSpace(Details) Then
                             lblStatus.Text = "Connected."
                         Else
@@ -166,7 +166,7 @@ Public Class CaptionStatusWindow
                         End If
                     End If
                 Else
-                    'IS#279: the details must be cleared.
+                    'The details must be cleared.
                     Details = String.Empty
                     ' The rate is reset so that the next connection does not show a stale baud
                     ' rate unless BaudRate is set again. miBaudRateLastTry is kept.
