@@ -64,7 +64,7 @@ Public Class CaptionCurrentPosition
         End Try
     End Sub
 
-    Private Sub CaptionGraphicalPosition_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CaptionCurrentPosition_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
 
             mSizeSaver = New FormSizeSaver(Me, Nothing, 1)

@@ -157,7 +157,7 @@ Public Class CaptionGraphicalPosition
         Dim iRowPosition As Integer
         Dim oPen As Pen
         Dim oFont As Font
-        Dim oWhiteBrush As Brush
+        Dim oRedBrush As Brush
         Dim sRow As String
         Try
             oPen = New Pen(Color.Chartreuse, 3)
@@ -173,13 +173,13 @@ Public Class CaptionGraphicalPosition
             'draw the 15 row indicators
             iRowPosition = 53
             oFont = New Font("Courier New", 15, FontStyle.Bold, GraphicsUnit.Point)
-            oWhiteBrush = Brushes.Red
+            oRedBrush = Brushes.Red
 
             For iIndex As Integer = 1 To 15
                 sRow = iIndex.ToString()
                 ' Numbers below 10 get a leading space so every label is two characters wide.
                 If sRow.Length = 1 Then sRow = " " & sRow
-                g.DrawString(sRow, oFont, oWhiteBrush, 0, iRowPosition)
+                g.DrawString(sRow, oFont, oRedBrush, 0, iRowPosition)
                 iRowPosition += mkiRowSize
             Next
 

@@ -437,28 +437,28 @@ Public Class CaptionPosition
         Try
             Dim aPositions() As CaptionPosition = Nothing
             Dim iCount As Integer
-            Dim iMIDINote As Integer
+            Dim iIndex As Integer
             Dim ini As New Ini(sFile, "Captions", "PositionCount")
 
             ini.GetValue(iCount, 0)
             If iCount > 0 Then
                 ReDim aPositions(iCount - 1)
-                For iMIDINote = 0 To iCount - 1
-                    aPositions(iMIDINote) = New CaptionPosition
-                    With aPositions(iMIDINote)
+                For iIndex = 0 To iCount - 1
+                    aPositions(iIndex) = New CaptionPosition
+                    With aPositions(iIndex)
                         ' Each field's key is suffixed with its index, such as "DisplayRow2". The
                         ' defaults passed are 32 characters per line, service "C1", row 15 and 3
                         ' rollup rows.
-                        ini.Key = "CharactersPerLine" & iMIDINote.ToString
+                        ini.Key = "CharactersPerLine" & iIndex.ToString
                         ini.GetValue(.CharactersPerLine, 32)
 
-                        ini.Key = "DataService" & iMIDINote.ToString
+                        ini.Key = "DataService" & iIndex.ToString
                         ini.GetValue(.DataService, "C1", False)
 
-                        ini.Key = "DisplayRow" & iMIDINote.ToString
+                        ini.Key = "DisplayRow" & iIndex.ToString
                         ini.GetValue(.DisplayRow, 15)
 
-                        ini.Key = "RollupRows" & iMIDINote.ToString
+                        ini.Key = "RollupRows" & iIndex.ToString
                         ini.GetValue(.RollupRows, 3)
                     End With
                 Next
@@ -478,7 +478,7 @@ Public Class CaptionPosition
     Public Shared Sub Save(ByVal sFile As String, ByVal cp As CaptionPosition())
         ' Save all positions to the ini file
         Try
-            Dim iControlWord As Integer
+            Dim iIndex As Integer
             Dim ini As New Ini(sFile, "Captions", "PositionCount")
 
             ' A Nothing array writes a count of 0, which makes Load return Nothing.
@@ -487,20 +487,20 @@ Public Class CaptionPosition
             Else
                 ini.SetValue(cp.Length)
 
-                For iControlWord = 0 To cp.GetUpperBound(0)
-                    ini.Key = "CharactersPerLine" & iControlWord.ToString
-                    ini.SetValue(cp(iControlWord).CharactersPerLine)
+                For iIndex = 0 To cp.GetUpperBound(0)
+                    ini.Key = "CharactersPerLine" & iIndex.ToString
+                    ini.SetValue(cp(iIndex).CharactersPerLine)
 
-                    ini.Key = "DataService" & iControlWord.ToString
-                    ini.SetValue(cp(iControlWord).DataService, False)
+                    ini.Key = "DataService" & iIndex.ToString
+                    ini.SetValue(cp(iIndex).DataService, False)
 
-                    ini.Key = "DisplayRow" & iControlWord.ToString
-                    ini.SetValue(cp(iControlWord).DisplayRow)
+                    ini.Key = "DisplayRow" & iIndex.ToString
+                    ini.SetValue(cp(iIndex).DisplayRow)
 
 
-                    ini.Key = "RollupRows" & iControlWord.ToString
-                    ini.SetValue(cp(iControlWord).RollupRows)
-                Next iControlWord
+                    ini.Key = "RollupRows" & iIndex.ToString
+                    ini.SetValue(cp(iIndex).RollupRows)
+                Next iIndex
             End If
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "CaptionPosition", "Save")

@@ -69,9 +69,9 @@ Public Class RealtimeFeedSenderFile
             ' When not connected, nothing is written or passed to the base Send.
             If mfConnected Then
                 MyBase.Send(sText)
-                Dim iBuffer() As Byte = mEncoding.GetBytes(sText)
-                If Not iBuffer Is Nothing Then
-                    mioStream.Write(iBuffer, 0, iBuffer.Length)
+                Dim bytes() As Byte = mEncoding.GetBytes(sText)
+                If Not bytes Is Nothing Then
+                    mioStream.Write(bytes, 0, bytes.Length)
                     ' Flushing after each write makes the text visible to readers at once rather
                     ' than when the buffer fills.
                     mioStream.Flush()
