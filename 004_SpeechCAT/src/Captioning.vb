@@ -101,7 +101,7 @@ Public Class Captioning
 #Region "Set up size"
     Overrides Sub SetSize()
         Try
-            mSizeSaver = New FormSizeSaver(CType(Me, Windows.Forms.Form), "Captioning", 1)
+            mSizeSaver = New FormSizeSaver(Me, "Captioning", 1)
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "Captioning", "SetSize")
         End Try

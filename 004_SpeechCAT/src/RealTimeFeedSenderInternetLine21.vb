@@ -171,7 +171,7 @@ Public Class RealTimeFeedSenderInternetLine21
                 Case 2
                     sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(17).ToString & "p"
                 Case 3
-                    sL21StartOfLine = sL21StartOfLine & Chr(18.ToString()) & "P"
+                    sL21StartOfLine = sL21StartOfLine & Chr(18) & "P"
                 Case 4
                     sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(18).ToString & "p"
                 Case 5

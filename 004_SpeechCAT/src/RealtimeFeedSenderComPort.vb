@@ -220,7 +220,7 @@ Public Class RealTimeFeedSenderComPort
                 Case 2
                     sResult += Chr(&H11) + "p"
                 Case 3
-                    sResult += Chr(CInt((&H12).ToString())) + "P"
+                    sResult += Chr(&H12) + "P"
                 Case 4
                     sResult += Chr(&H12) + "p"
                 Case 5
