@@ -109,8 +109,7 @@ Public MustInherit Class RealTimeFeedSender
     ''' </summary>
     Public Shared Function AllocateAdditional(ByVal sStyleFile As String) As RealTimeFeedSender
         ' This is called to add additional comports.
-        Dim port As RealTimeFeedSenderComPort = New RealTimeFeedSenderComPort(sStyleFile)
-        Return port
+        Return New RealTimeFeedSenderComPort(sStyleFile)
     End Function
     ''' <summary>
     ''' Removes the last iCount characters in the form the current viewer expects; other viewers get

@@ -52,9 +52,7 @@ Public Class RealTimeFeedSenderInternetLine21Telnet
     ''' line ending added.
     ''' </summary>
     Protected Overrides Sub EncodedSend(ByVal iIndex As Integer, ByVal sText As String)
-        Dim thisencoded = mEncoding.GetBytes(sText)
-
-        mClient.WriteRawBytes(thisencoded)
+        mClient.WriteRawBytes(mEncoding.GetBytes(sText))
 
     End Sub
 
