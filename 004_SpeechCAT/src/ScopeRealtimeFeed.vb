@@ -36,7 +36,7 @@ Public Class ScopeRealtimeFeed
             .Item("Insert Time Stamps").SharedProps.Visible = False
             .Item("Remove Time Stamps").SharedProps.Visible = False
         End With
-        whatForm = 3
+        whatForm = FormType.ScopeRealtime
         SplitContainer2.Visible = False
 
         ' TestConnection finds this tool by the key "Connect" and casts it to a StateButtonTool.
