@@ -180,15 +180,15 @@ Public Class StenoEditior
     Private Sub RemoveDictionaryEntry()
         Me.Cursor = Cursors.WaitCursor
         Try
-            Dim stenoText As String = Nothing
-            ' Reads the selected row's Text1 value into stenoText, and returns False when no value
+            Dim entryText As String = Nothing
+            ' Reads the selected row's Text1 value into entryText, and returns False when no value
             ' is obtained.
-            If Not (GetSelectedValue(grd, "Text1", stenoText, 0)) Then
+            If Not (GetSelectedValue(grd, "Text1", entryText, 0)) Then
                 mStatus.WarningMsg("Please select an entry to remove.")
                 Exit Try
             End If
 
-            mStenoProducer.RemoveDictionaryEntry(stenoText)
+            mStenoProducer.RemoveDictionaryEntry(entryText)
 
             grd.DataSource = mStenoProducer.DataSrc
             grd.DataBind()
@@ -206,15 +206,15 @@ Public Class StenoEditior
     Private Sub EditDictionaryEntry()
         Me.Cursor = Cursors.WaitCursor
         Try
-            Dim stenoText As String = Nothing
-            If Not (GetSelectedValue(grd, "Text1", stenoText, 0)) Then
+            Dim entryText As String = Nothing
+            If Not (GetSelectedValue(grd, "Text1", entryText, 0)) Then
                 mStatus.WarningMsg("Please select an entry to edit.")
                 Exit Try
             End If
 
             ' Find positions the producer on the entry. SelectedSteno and SelectedText then read
             ' and write that entry directly, so no separate update call follows.
-            If mStenoProducer.Find(stenoText) Then
+            If mStenoProducer.Find(entryText) Then
                 Dim frm As New PromptDictionaryEntry(mStenoProducer.SelectedSteno, mStenoProducer.SelectedText)
                 Dim res As DialogResult = frm.ShowDialog(Me)
                 If res = Windows.Forms.DialogResult.OK Then

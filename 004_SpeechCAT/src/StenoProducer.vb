@@ -187,16 +187,16 @@ Public Class StenoProducer
 
 				If (iSeparator > 0) Then
 
-					Dim sTextKey As String
-					Dim sText2 As String
+					Dim sSteno As String
+					Dim sText As String
 
-					sTextKey = Left(sLines(iLine), iSeparator - 1).Trim()
-					sText2 = Mid(sLines(iLine), iSeparator + sSeparator.Length).Trim()
+					sSteno = Left(sLines(iLine), iSeparator - 1).Trim()
+					sText = Mid(sLines(iLine), iSeparator + sSeparator.Length).Trim()
 
 					' The left side goes in as the second argument, the same position
 					' AddDictionaryEntry uses for steno, and Save writes Text2 before the
 					' separator.
-					mData(iProgressObjects) = New MemoryTextPair(sText2, sTextKey)
+					mData(iProgressObjects) = New MemoryTextPair(sText, sSteno)
 
 					iProgressObjects += 1
 
