@@ -29,8 +29,8 @@ Public Class CaptionCurrentPosition
     ''' True while there are edits that Update has not yet applied.
     ''' </summary>
     Private mfUpdateMe As Boolean
-    Private mcolorLines As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(&HFF8FBC8B, Integer))
-    Private mcolorNumbers As System.Drawing.Color = System.Drawing.Color.FromArgb(CType(&HFFBC8F8F, Integer))
+    Private mcolorLines As System.Drawing.Color = System.Drawing.Color.FromArgb(&HFF8FBC8B)
+    Private mcolorNumbers As System.Drawing.Color = System.Drawing.Color.FromArgb(&HFFBC8F8F)
 
     ''' <summary>
     ''' Raised after the values are written into CaptionPosition, so handlers can read them from

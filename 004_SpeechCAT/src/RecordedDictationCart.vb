@@ -146,7 +146,7 @@ Public Class RecordedDictationCart
 
         ' Start up in page view if the option for it is set
         If gOptions.PageViewRealtime Then
-            CType(txtWords, TXTextControl.TextControl).ViewMode = TXTextControl.ViewMode.PageView
+            txtWords.ViewMode = TXTextControl.ViewMode.PageView
         End If
 
         UltraToolbarsManager.Tools("Audio").SharedProps.Enabled = True
