@@ -148,13 +148,12 @@ Public Class AutomationSender
         Try
             ' send the text, as utf8
             Dim bytes() As Byte
-            Dim encoder As System.Text.Encoding = mEncoding
 
             If mStream IsNot Nothing Then
-                bytes = encoder.GetBytes(sText)
+                bytes = mEncoding.GetBytes(sText)
                 ' GetByteCount gives the same length as the bytes array, so the whole encoded
                 ' text is written.
-                mStream.Write(bytes, 0, encoder.GetByteCount(sText))
+                mStream.Write(bytes, 0, mEncoding.GetByteCount(sText))
             End If
 
             Return True
