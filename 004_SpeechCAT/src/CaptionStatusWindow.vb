@@ -47,7 +47,7 @@ Public Class CaptionStatusWindow
         End Try
     End Sub
 
-    Public Sub SetSerialConnection(iComPort As Integer, iBaud As Integer, sParity As String, iDataBit As Integer, iStopBit As Integer, sHandshaking As Integer)
+    Public Sub SetSerialConnection(iComPort As Integer, iBaud As Integer, sParity As String, iDataBit As Integer, iStopBit As Integer, iHandshaking As Integer)
         Try
             ' Remembers the baud rate that was requested, so that Connected can later compare it
             ' with the rate in BaudRate and flag a mismatch.
