@@ -96,7 +96,7 @@ Public Class RealTimeFeedSenderInternetLine21
         Try
             Dim fSuccess As Boolean = False
             If Me.mfConnected Then
-                Me.Send(Char.ConvertFromUtf32(20).ToString & Char.ConvertFromUtf32(44).ToString)
+                Me.Send(Char.ConvertFromUtf32(20) & Char.ConvertFromUtf32(44))
                 ErasePreviewWindow()
                 fSuccess = True
             End If
@@ -114,7 +114,7 @@ Public Class RealTimeFeedSenderInternetLine21
 
     Public Sub New(ByVal sStyleFile As String)
         MyBase.New(sStyleFile)
-        msL21StartOfLineBase = Char.ConvertFromUtf32(20).ToString & "-" & Char.ConvertFromUtf32(3).ToString & Char.ConvertFromUtf32(1).ToString & "3" & Char.ConvertFromUtf32(13).ToString
+        msL21StartOfLineBase = Char.ConvertFromUtf32(20) & "-" & Char.ConvertFromUtf32(3) & Char.ConvertFromUtf32(1) & "3" & Char.ConvertFromUtf32(13)
         miPendingNewLines = 0
 
         If mStyle.ForceAsciiEncoding Then
@@ -159,7 +159,7 @@ Public Class RealTimeFeedSenderInternetLine21
 
         ' The roll-up code is character 35 plus RollupRows; for example 2 rows gives Chr(37), the
         ' percent sign.
-        Dim sL21StartOfLine As String = msL21StartOfLineBase & Char.ConvertFromUtf32(20).ToString & Microsoft.VisualBasic.Chr(35 + mCaptionPosition.RollupRows).ToString
+        Dim sL21StartOfLine As String = msL21StartOfLineBase & Char.ConvertFromUtf32(20) & Microsoft.VisualBasic.Chr(35 + mCaptionPosition.RollupRows).ToString
 
         ' Each row maps to a leading character followed by P or p. Rows 1 to 10, 12 to 13 and 14
         ' to 15 share a character in pairs, row 11 alone uses 16, and a DisplayRow outside 1 to 15
@@ -167,35 +167,35 @@ Public Class RealTimeFeedSenderInternetLine21
         If mCaptionPosition.DataService = "C1" Then '1st field
             Select Case mCaptionPosition.DisplayRow
                 Case 1
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(17).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(17) & "P"
                 Case 2
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(17).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(17) & "p"
                 Case 3
                     sL21StartOfLine = sL21StartOfLine & Chr(18) & "P"
                 Case 4
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(18).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(18) & "p"
                 Case 5
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(21).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(21) & "P"
                 Case 6
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(21).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(21) & "p"
                 Case 7
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(22).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(22) & "P"
                 Case 8
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(22).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(22) & "p"
                 Case 9
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(23).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(23) & "P"
                 Case 10
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(23).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(23) & "p"
                 Case 11
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(16).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(16) & "P"
                 Case 12
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(19).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(19) & "P"
                 Case 13
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(19).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(19) & "p"
                 Case 14
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(20).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(20) & "P"
                 Case 15
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(20).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(20) & "p"
             End Select
 
         Else ' 2nd field
@@ -203,35 +203,35 @@ Public Class RealTimeFeedSenderInternetLine21
             ' raised by 8; for example row 1 uses 25 instead of 17.
             Select Case mCaptionPosition.DisplayRow
                 Case 1
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(25).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(25) & "P"
                 Case 2
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(25).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(25) & "p"
                 Case 3
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(26).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(26) & "P"
                 Case 4
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(26).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(26) & "p"
                 Case 5
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(29).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(29) & "P"
                 Case 6
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(29).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(29) & "p"
                 Case 7
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(30).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(30) & "P"
                 Case 8
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(30).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(30) & "p"
                 Case 9
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(31).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(31) & "P"
                 Case 10
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(31).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(31) & "p"
                 Case 11
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(24).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(24) & "P"
                 Case 12
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(27).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(27) & "P"
                 Case 13
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(27).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(27) & "p"
                 Case 14
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(28).ToString & "P"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(28) & "P"
                 Case 15
-                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(28).ToString & "p"
+                    sL21StartOfLine = sL21StartOfLine & Char.ConvertFromUtf32(28) & "p"
             End Select
         End If
 
@@ -270,7 +270,7 @@ Public Class RealTimeFeedSenderInternetLine21
     Protected Overridable Sub DisconnectLine21()
         ' Sends character 6 twice; Disconnect calls this before the base disconnect so the
         ' characters go out first.
-        MyBase.Send(Char.ConvertFromUtf32(6).ToString & Char.ConvertFromUtf32(6).ToString)
+        MyBase.Send(Char.ConvertFromUtf32(6) & Char.ConvertFromUtf32(6))
     End Sub
 
     Public Overrides Sub Disconnect()
@@ -544,7 +544,7 @@ Public Class RealTimeFeedSenderInternetLine21
     Private Sub CaptionsBeginLine(Optional ByVal fDoTrailingMusicMode As Boolean = True)
         Try
             If mfMusicMode Then
-                If fDoTrailingMusicMode Then MyBase.Send(Char.ConvertFromUtf32(17).ToString & "7")
+                If fDoTrailingMusicMode Then MyBase.Send(Char.ConvertFromUtf32(17) & "7")
             End If
 
             MyBase.Send(msL21StartOfLine)
@@ -554,7 +554,7 @@ Public Class RealTimeFeedSenderInternetLine21
             SendPreviewNewLine()
 
             If mfMusicMode Then
-                MyBase.Send(Char.ConvertFromUtf32(17).ToString & Char.ConvertFromUtf32(55).ToString & " ")
+                MyBase.Send(Char.ConvertFromUtf32(17) & Char.ConvertFromUtf32(55) & " ")
                 miLineCharacterCount = 2
             End If
         Catch ex As Exception
@@ -569,7 +569,7 @@ Public Class RealTimeFeedSenderInternetLine21
         Try
 
             Select Case Microsoft.VisualBasic.Left(sText, 1)
-                Case Char.ConvertFromUtf32(3).ToString, Char.ConvertFromUtf32(1).ToString
+                Case Char.ConvertFromUtf32(3), Char.ConvertFromUtf32(1)
                     Return True
 
                 Case Else
