@@ -47,7 +47,7 @@ Public Class CaptionStatusWindow
         End Try
     End Sub
 
-    Public Sub SetSerialConnection(iComPort As Integer, iBaud As Integer, sParity As String, iDataBit As Integer, iStopBit As Integer, sHandshaking As Integer)
+    Public Sub SetSerialConnection(iComPort As Integer, iBaud As Integer, sParity As String, iDataBit As Integer, iStopBit As Integer, iHandshaking As Integer)
         Try
             ' Remembers the baud rate that was requested, so that Connected can later compare it
             ' with the rate in BaudRate and flag a mismatch.
@@ -158,7 +158,7 @@ Public Class CaptionStatusWindow
                         End If
                     Else
                         lblStatus.ForeColor = Color.Green
-                        'IS#279: when details are set, they are appended to the status text.
+                        'When details are set, they are appended to the status text.
                         If String.IsNullOrWhiteSpace(Details) Then
                             lblStatus.Text = "Connected."
                         Else
@@ -166,7 +166,7 @@ Public Class CaptionStatusWindow
                         End If
                     End If
                 Else
-                    'IS#279: the details must be cleared.
+                    'The details must be cleared.
                     Details = String.Empty
                     ' The rate is reset so that the next connection does not show a stale baud
                     ' rate unless BaudRate is set again. miBaudRateLastTry is kept.
