@@ -12,32 +12,32 @@ Partial Public Class JobMgr
   '============================================================================
   Private Sub Indexing()
 
-    ' These locals start empty and are passed to RunCLI, which must fill them; oIndexJobs is
+    ' These locals start empty and are passed to RunCLI, which must fill them; oJob is
     ' dereferenced right after the call, so a True result with it still Nothing ends in the Catch
     ' block below.
-    Dim oIndexJobs As Job = Nothing
-    Dim m_CLISources As String = Nothing
-    Dim m_CLIWordProcessor As String = Nothing
-    Dim EndPage As Integer
-    Dim LowerCase As Integer
-    Dim UpperCase As Integer
+    Dim oJob As Job = Nothing
+    Dim sEXE As String = Nothing
+    Dim sWordProcessor As String = Nothing
+    Dim iLinesPerPage As Integer
+    Dim iPrePages As Integer
+    Dim iPostPages As Integer
 
     Try
 
       ' A False result from RunCLI ends the method quietly: no output names are created, no
       ' configuration is written and no status message is shown.
-      If Not RunCLI(m_CLISources, oIndexJobs, m_CLIWordProcessor, EndPage,
-        LowerCase, UpperCase) Then Return
+      If Not RunCLI(sEXE, oJob, sWordProcessor, iLinesPerPage,
+        iPrePages, iPostPages) Then Return
 
       ' Output names are generated only when the job has none, so an existing path is kept and a
       ' repeated run for the same job targets the same files; a new name is built by
       ' Utils.UniqueNewFileName from PathData plus the prefix Bookmarked or PrintableIndex, with a
       ' pdf extension.
-      If oIndexJobs.BookmarkedFile.Length = 0 Then
-        oIndexJobs.BookmarkedFile = Utils.UniqueNewFileName(Main.gProduct.PathData & "Bookmarked", "pdf", Nothing, "", "", "")
+      If oJob.BookmarkedFile.Length = 0 Then
+        oJob.BookmarkedFile = Utils.UniqueNewFileName(Main.gProduct.PathData & "Bookmarked", "pdf", Nothing, "", "", "")
       End If
-      If oIndexJobs.PrintableIndexFile.Length = 0 Then
-        oIndexJobs.PrintableIndexFile = Utils.UniqueNewFileName(Main.gProduct.PathData & "PrintableIndex", "pdf", Nothing, "", "", "")
+      If oJob.PrintableIndexFile.Length = 0 Then
+        oJob.PrintableIndexFile = Utils.UniqueNewFileName(Main.gProduct.PathData & "PrintableIndex", "pdf", Nothing, "", "", "")
       End If
 
       ' EVDARIAValues supplies the header and footer text and the numbering and border flags that are
@@ -47,7 +47,7 @@ Partial Public Class JobMgr
 
       ' The comparison is exact and case-sensitive: only "WORD" selects Microsoft Word, and any
       ' other value, including "Word" or Nothing, selects Unknown.
-      If m_CLIWordProcessor = "WORD" Then
+      If sWordProcessor = "WORD" Then
         oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessor, EVDARIA.DocumentConfiguration.WordProcessorTypes.MicrosoftWord)
       Else
         oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessor, EVDARIA.DocumentConfiguration.WordProcessorTypes.Unknown)
@@ -55,12 +55,12 @@ Partial Public Class JobMgr
       ' Indexing is what separates this request from Condensing, which sends Compression with the
       ' same source, page range, header, footer and layout fields.
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.OperationType, EVDARIA.DocumentConfiguration.OperationTypes.Indexing)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.DocumentPath, oIndexJobs.PresentFile)
-      ' LowerCase, UpperCase and EndPage are passed through unchanged from the values RunCLI
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.DocumentPath, oJob.PresentFile)
+      ' iPrePages, iPostPages and iLinesPerPage are passed through unchanged from the values RunCLI
       ' returned in their places: the cover's pages, the certificate's pages and the lines per page.
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPreTextPages, LowerCase)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPostTextPages, UpperCase)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LinesPerPage, EndPage)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPreTextPages, iPrePages)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPostTextPages, iPostPages)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LinesPerPage, iLinesPerPage)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine1, evdariaValues.LeftHeaderLine1)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine2, evdariaValues.LeftHeaderLine2)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine3, evdariaValues.LeftHeaderLine3)
@@ -87,8 +87,8 @@ Partial Public Class JobMgr
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressionPageLayoutType, EVDARIA.DocumentConfiguration.CompressionPageLayoutTypes.BookIndex)
       ' For indexing, the bookmarked and printable outputs go to the job's own paths, while the
       ' compressed output goes to compress.pdf in PathTemp, the same name on every run.
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IndexBookmarkOutputPath, oIndexJobs.BookmarkedFile)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IndexPrintableOutputPath, oIndexJobs.PrintableIndexFile)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IndexBookmarkOutputPath, oJob.BookmarkedFile)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IndexPrintableOutputPath, oJob.PrintableIndexFile)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressionOutputPath, Main.gProduct.PathTemp & "compress.pdf")
       ' The configuration must be written before RunTranscriptCI is called because the tool is
       ' handed only the path of that file; Indexing and Condensing both use the same Config.xml in
@@ -139,37 +139,37 @@ Partial Public Class JobMgr
   ''' output goes to the job.
   ''' </summary>
   Private Sub Condensing()
-    Dim oIndexJobs As Job = Nothing
-    Dim m_CLISources As String = Nothing
-    Dim m_CLIWordProcessor As String = Nothing
-    Dim EndPage As Integer
-    Dim LowerCase As Integer
-    Dim UpperCase As Integer
+    Dim oJob As Job = Nothing
+    Dim sEXE As String = Nothing
+    Dim sWordProcessor As String = Nothing
+    Dim iLinesPerPage As Integer
+    Dim iPrePages As Integer
+    Dim iPostPages As Integer
 
     Try
 
-      If Not RunCLI(m_CLISources, oIndexJobs, m_CLIWordProcessor, EndPage,
-        LowerCase, UpperCase) Then Return
+      If Not RunCLI(sEXE, oJob, sWordProcessor, iLinesPerPage,
+        iPrePages, iPostPages) Then Return
 
       ' As in Indexing, a name is generated only when the job has none: a job with an empty
       ' CondensedFile gets a unique Condensed pdf name under PathData.
-      If oIndexJobs.CondensedFile.Length = 0 Then
-        oIndexJobs.CondensedFile = Utils.UniqueNewFileName(Main.gProduct.PathData & "Condensed", "pdf", Nothing, "", "", "")
+      If oJob.CondensedFile.Length = 0 Then
+        oJob.CondensedFile = Utils.UniqueNewFileName(Main.gProduct.PathData & "Condensed", "pdf", Nothing, "", "", "")
       End If
 
       Dim oConfig As New EVDARIA.DocumentConfiguration.DocumentConfigurationHelper
       Dim evdariaValues As New EVDARIAValues
 
-      If m_CLIWordProcessor = "WORD" Then
+      If sWordProcessor = "WORD" Then
         oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessor, EVDARIA.DocumentConfiguration.WordProcessorTypes.MicrosoftWord)
       Else
         oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.WordProcessor, EVDARIA.DocumentConfiguration.WordProcessorTypes.Unknown)
       End If
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.OperationType, EVDARIA.DocumentConfiguration.OperationTypes.Compression)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.DocumentPath, oIndexJobs.PresentFile)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPreTextPages, LowerCase)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPostTextPages, UpperCase)
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LinesPerPage, EndPage)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.DocumentPath, oJob.PresentFile)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPreTextPages, iPrePages)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.NumberPostTextPages, iPostPages)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LinesPerPage, iLinesPerPage)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine1, evdariaValues.LeftHeaderLine1)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine2, evdariaValues.LeftHeaderLine2)
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.LeftHeaderLine3, evdariaValues.LeftHeaderLine3)
@@ -199,7 +199,7 @@ Partial Public Class JobMgr
       ' the compressed result is written to the job's CondensedFile.
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IndexBookmarkOutputPath, Main.gProduct.PathTemp & "book.pdf")
       oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.IndexPrintableOutputPath, Main.gProduct.PathTemp & "index.pdf")
-      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressionOutputPath, oIndexJobs.CondensedFile)
+      oConfig.AddItem(EVDARIA.DocumentConfiguration.DocumentConfigurationFields.CompressionOutputPath, oJob.CondensedFile)
       oConfig.GenerateDocumentConfigurationFile(Main.gProduct.PathTemp & "Config.xml")
       EVDARIA.DocumentConfiguration.IntegrationHelper.RunTranscriptCI(Main.gProduct.PathTemp & "Config.xml")
 
