@@ -59,15 +59,13 @@ Public Class GarrozoBase
 	
 	Public Property LeftVolume(Byval iTrack as integer) As Integer
 		Get
-			Dim nReturn As Integer
 			Dim nValue As Integer
 			mIni.Section = "Track" & iTrack.ToString
 			mIni.Key = "LeftVolume"
 			mIni.GetValue(nValue, 0)
 			' The stored value is clamped to 0..100 on read, so 150 reads as 100 and -5 reads as
 			' 0.
-			nReturn = Math.Max(Math.Min(nValue, 100), 0)
-			Return nReturn
+			Return Math.Max(Math.Min(nValue, 100), 0)
 		End Get
 		Set(ByVal Value As Integer)
 			' The setter stores Value unclamped, so the INI can hold an out-of-range volume that
@@ -80,14 +78,12 @@ Public Class GarrozoBase
 	
 	Public Property RightVolume(Byval iTrack as integer) As Integer
 		Get
-			Dim nReturn As Integer
 			Dim nValue As Integer
 			mIni.Section = "Track" & iTrack.ToString
 			mIni.Key = "RightVolume"
 			mIni.GetValue(nValue, 0)
 			' This uses the same 0..100 clamp as LeftVolume, for example 120 reads as 100.
-			nReturn = Math.Max(Math.Min(nValue, 100), 0)
-			Return nReturn
+			Return Math.Max(Math.Min(nValue, 100), 0)
 		End Get
 		Set(ByVal Value As Integer)
 			mIni.Section = "Track" & iTrack.ToString

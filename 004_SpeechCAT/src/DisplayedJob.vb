@@ -79,7 +79,6 @@ Public Class DisplayedJob
     ''' </summary>
     Public Property EngineType() As jEngineType
         Get
-            Dim etTemp As jEngineType
             Dim iTemp As Integer
 
             Dim ini As Ini = Me.mIni
@@ -89,8 +88,7 @@ Public Class DisplayedJob
             ini.GetValue(iTemp, jEngineType.EngineType_NoneAvailable)
             ' The cast accepts any stored integer, so a value such as 7 comes back as an unnamed
             ' enum value instead of failing.
-            etTemp = CType(iTemp, jEngineType)
-            Return etTemp
+            Return CType(iTemp, jEngineType)
         End Get
         Set(ByVal Value As jEngineType)
             ' The enum is stored as its integer, so renumbering the enum members would change how

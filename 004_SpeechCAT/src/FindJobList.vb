@@ -21,9 +21,7 @@ Public Class FindJobList
 
     Public ReadOnly Property SearchText() As String
         Get
-            Dim strValue As String
-            strValue = txtPrompt.Text
-            Return strValue
+            Return txtPrompt.Text
         End Get
     End Property
 

@@ -11,10 +11,8 @@ Public Class JobSetZipped
     Public Overrides ReadOnly Property SetName() As String
         Get
             Dim sTemp As String = IO.Path.GetFileNameWithoutExtension(msFile)
-            Dim sName As String
             Dim iPos As Integer = InStr(sTemp, ".")
-            sName = Mid(sTemp, iPos + 1)
-            Return sName
+            Return Mid(sTemp, iPos + 1)
         End Get
     End Property
 
