@@ -301,7 +301,7 @@ Partial Public MustInherit Class Export
         mfIgnoreSelectionChange = True
 
         ' With an empty grid the range is 0 To -1, so the loop body never runs.
-        For iIndex = 0 To CInt(Me.grd.Rows.Count - 1)
+        For iIndex = 0 To Me.grd.Rows.Count - 1
             Me.grd.Rows(iIndex).Selected = True
         Next
 
@@ -320,7 +320,7 @@ Partial Public MustInherit Class Export
 
         mfIgnoreSelectionChange = True
 
-        For iIndex = 0 To CInt(Me.grd.Rows.Count - 1)
+        For iIndex = 0 To Me.grd.Rows.Count - 1
             Me.grd.Rows(iIndex).Selected = False
         Next
 

@@ -138,7 +138,7 @@ Public Class ExportExportJob
 
         With mZip
             .Clear()
-            .File = CStr(Main.gProduct.PathTemp + SpeechCAT.JobSet.Prefix(SpeechCAT.JobSet.SetType.Export) & "." & txtName.Text & ".zip")
+            .File = Main.gProduct.PathTemp + SpeechCAT.JobSet.Prefix(SpeechCAT.JobSet.SetType.Export) & "." & txtName.Text & ".zip"
         End With
         mBurner.Reset()
         With Status.Panels("Progress")
@@ -290,7 +290,7 @@ Public Class ExportExportJob
     Private Function GetDestinationFile() As String
         ' The destination text is concatenated as is, so it needs a trailing separator, e.g.
         ' "D:\Out\" and name "Set-3" give D:\Out\ followed by the export prefix and ".Set-3.zip".
-        Return CStr(txtDestination.Text & SpeechCAT.JobSet.Prefix(SpeechCAT.JobSet.SetType.Export) & "." & txtName.Text & ".zip")
+        Return txtDestination.Text & SpeechCAT.JobSet.Prefix(SpeechCAT.JobSet.SetType.Export) & "." & txtName.Text & ".zip"
 
     End Function
 
