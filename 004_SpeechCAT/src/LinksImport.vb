@@ -267,9 +267,9 @@ Public Class LinksImport
             ' form's window handle, and nothing else is copied or parsed here.
             If Utils.BrowseForPrintSetZipFile(Me, Nothing, "Print Set Zip File", sFile, True) Then
                 Cursor = Cursors.WaitCursor
-                Dim UService As Unzip = New Unzip(Me.Handle.ToInt32)
-                UService.File = sFile
-                UService.Extract(False, False, False, False, False)
+                Dim oUnzip As Unzip = New Unzip(Me.Handle.ToInt32)
+                oUnzip.File = sFile
+                oUnzip.Extract(False, False, False, False, False)
                 Cursor = Cursors.Default
                 MsgBox("Import Complete.", MsgBoxStyle.Information, "Import Complete")
             End If

@@ -121,7 +121,7 @@ Public Class Unzip
   End Property
 
   Private Sub ExtractRename(ByVal sFileSpec As String)
-    Using rarProcess As New System.Diagnostics.Process
+    Using Proc As New System.Diagnostics.Process
     Dim sArgs As String
     Dim iCount As Integer
     Dim sMapFileOriginal As String = UniqueNewFileName(Main.gProduct.PathTemp, "txt", Nothing, "", "", "")
@@ -139,10 +139,10 @@ Public Class Unzip
     End Using
     Dim Psi As New System.Diagnostics.ProcessStartInfo(Main.gProduct.PathBinary & "\BririZoZipper.exe", sArgs)
     Psi.UseShellExecute = False
-    rarProcess.StartInfo = Psi
-    rarProcess.Start()
+    Proc.StartInfo = Psi
+    Proc.Start()
     ' User cannot proceed until unzip is completed
-    While Not rarProcess.HasExited
+    While Not Proc.HasExited
       Application.DoEvents()
     End While
     End Using
