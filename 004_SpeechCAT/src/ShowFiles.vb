@@ -537,10 +537,10 @@ Public Class ShowFiles
     End Sub
 
     ''' <summary>
-    ''' Despite its name this handler is wired to the presented documents grid. It hides the File
-    ''' and NameOnly columns and puts Hidden in visible position 1.
+    ''' Hides the presented documents grid's File and NameOnly columns and puts Hidden in visible
+    ''' position 1.
     ''' </summary>
-    Private Sub grdHiddenFiles_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles grdPresented.InitializeLayout
+    Private Sub grdPresented_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles grdPresented.InitializeLayout
         Dim oBand As Infragistics.Win.UltraWinGrid.UltraGridBand = e.Layout.Bands(0)
 
         oBand.Override.RowAppearance.BackColor = Main.gAppAppearance.ColorGrid1
@@ -1401,10 +1401,9 @@ Public Class ShowFiles
     End Sub
 
     ''' <summary>
-    ''' Despite its name this handler is wired to the dictation grid, where it marks hidden
-    ''' dictation rows as white text on red.
+    ''' Marks hidden dictation rows as white text on red.
     ''' </summary>
-    Private Sub grdPresented_InitializeRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs) Handles grdDictation.InitializeRow
+    Private Sub grdDictation_InitializeRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs) Handles grdDictation.InitializeRow
         If e.Row.Cells("Hidden").Text = "Yes" Then
             e.Row.Cells("Hidden").Appearance.BackColor = Color.Red
             e.Row.Cells("Hidden").Appearance.ForeColor = Color.White
