@@ -53,10 +53,8 @@ Public Class ClientFile
         Get
             Use = mfUse
         End Get
-        Set(ByVal sDescription As Boolean)
-            ' The setter parameter named sDescription carries the Boolean Use value, not a
-            ' description.
-            mfUse = sDescription
+        Set(ByVal fUse As Boolean)
+            mfUse = fUse
         End Set
     End Property
 

@@ -212,37 +212,37 @@ Public Class DeleteExtraFiles
                     'Once we get a job to display, load it into the grid through a dataview which will eventually be bound to the grid.
                     'Once all this is done, bind the grid.
                     Dim dtdate As Date
-                    ' Despite its name, this one flag records a failure of any of the three
+                    ' This one flag records a failure of any of the three
                     ' filters: presented, date, or interval.
-                    Dim fExcludeBecauseOfPresentOptions As Boolean
+                    Dim fExclude As Boolean
                     Dim fIncludeJob As Boolean
 
-                    fExcludeBecauseOfPresentOptions = False
+                    fExclude = False
                     fIncludeJob = False
 
                     'Add jobs.
                     If chkShowPresented.Checked Then
-                        If Not jobd.Presented Then fExcludeBecauseOfPresentOptions = True
+                        If Not jobd.Presented Then fExclude = True
                     End If
 
                     ' DisplayDate is the only date either age filter compares.
                     dtdate = jobd.DisplayDate
 
-                    If fExcludeBecauseOfPresentOptions = False Then
+                    If fExclude = False Then
                         'Check the show by date checkbox option, and if we show by date, set the variable = true.
                         If chkShowByDate.Checked Then
                             If IsDate(txtDate.Text) Then
                                 ' Keeps jobs dated on or before the typed date. Text that is not a
                                 ' date turns this filter off instead of excluding every job.
                                 If dtdate > CDate(txtDate.Text) Then
-                                    fExcludeBecauseOfPresentOptions = True
+                                    fExclude = True
                                 End If
                             End If
                         End If
                     End If
 
                     'Do the same for the quantity (amount) of days to show.
-                    If fExcludeBecauseOfPresentOptions = False Then
+                    If fExclude = False Then
                         If chkShowByInterval.Checked Then
                             ' With numDays at 120, a job dated 100 days ago gives a date 20 days
                             ' ahead, which is later than today, so it is excluded. A job dated 130
@@ -250,13 +250,13 @@ Public Class DeleteExtraFiles
                             ' time of day, a job exactly 120 days old compares later than today's
                             ' midnight and is excluded.
                             If dtdate.AddDays(CDbl(numDays.Value)) > Now.Date Then
-                                fExcludeBecauseOfPresentOptions = True
+                                fExclude = True
                             End If
                         End If
                     End If
 
                     'Now evalute to see if the user even wants extraneous files listed.
-                    If fExcludeBecauseOfPresentOptions = False Then
+                    If fExclude = False Then
                         ' The kinds are ORed: any one existing kind includes the job. The homework
                         ' and hidden checks always run, but the stream and voice checks are
                         ' skipped once the job is already included. Length is used as a Boolean,
@@ -299,7 +299,7 @@ Public Class DeleteExtraFiles
 
                     End If
 
-                    If fExcludeBecauseOfPresentOptions = False Then
+                    If fExclude = False Then
                         If fIncludeJob Then
                             'Add this job.
                             If mJobs Is Nothing Then
