@@ -103,7 +103,7 @@ Public Class DTLiteJobInformation
     Private Sub btnApply_Click(ByVal sender As Object, ByVal e As EventArgs)
         Apply()
     End Sub
-    Private Sub btnOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRecord.Click
+    Private Sub btnRecord_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRecord.Click
         Dim b As UltraButton = CType(sender, UltraButton)
         If Apply() = False Then
             b.DialogResult = DialogResult.None
