@@ -261,7 +261,7 @@ Partial Public Class JobMgr
         Try
             ' Only the top-level band (index 0) is formatted; the local is just a shorter name for
             ' that band, so settings made through it stay on the grid.
-            Dim mDataSource As UltraGridBand = e.Layout.Bands(0)
+            Dim oBand As UltraGridBand = e.Layout.Bands(0)
             ' With no tab selected, reading Key would fail, so this case falls back to the same
             ' flags and plain grid colours as an unrecognised tab.
             If UltraTabStripControl.SelectedTab IsNot Nothing Then
@@ -271,39 +271,39 @@ Partial Public Class JobMgr
                         ' rows use ColorHistory1 and alternate rows ColorHistory2, giving a
                         ' two-colour stripe distinct from the other lists.
                         mJobFieldDisplayInfo.InitializeLayout(e.Layout.Bands(0), True, False, True)
-                        mDataSource.Override.RowAppearance.BackColor = gAppAppearance.ColorHistory1
-                        mDataSource.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorHistory2
+                        oBand.Override.RowAppearance.BackColor = gAppAppearance.ColorHistory1
+                        oBand.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorHistory2
                     Case "Current"
                         mJobFieldDisplayInfo.InitializeLayout(e.Layout.Bands(0), False, True, True)
-                        mDataSource.Override.RowAppearance.BackColor = gAppAppearance.ColorGrid1
-                        mDataSource.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorGrid2
+                        oBand.Override.RowAppearance.BackColor = gAppAppearance.ColorGrid1
+                        oBand.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorGrid2
                     Case "Courtroom List"
                         ' Courtroom List passes True for all three flags; Secure Courtroom below
                         ' is formatted identically, as Secure is to Current.
                         mJobFieldDisplayInfo.InitializeLayout(e.Layout.Bands(0), True, True, True)
-                        mDataSource.Override.RowAppearance.BackColor = gAppAppearance.ColorCourtroom1
-                        mDataSource.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorCourtroom2
+                        oBand.Override.RowAppearance.BackColor = gAppAppearance.ColorCourtroom1
+                        oBand.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorCourtroom2
                     Case "Secure"
                         ' Secure shares Current's flags (False, True, True) and ordinary grid
                         ' colours, so the two lists look the same in the grid.
                         mJobFieldDisplayInfo.InitializeLayout(e.Layout.Bands(0), False, True, True)
-                        mDataSource.Override.RowAppearance.BackColor = gAppAppearance.ColorGrid1
-                        mDataSource.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorGrid2
+                        oBand.Override.RowAppearance.BackColor = gAppAppearance.ColorGrid1
+                        oBand.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorGrid2
                     Case "Secure Courtroom"
                         mJobFieldDisplayInfo.InitializeLayout(e.Layout.Bands(0), True, True, True)
-                        mDataSource.Override.RowAppearance.BackColor = gAppAppearance.ColorCourtroom1
-                        mDataSource.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorCourtroom2
+                        oBand.Override.RowAppearance.BackColor = gAppAppearance.ColorCourtroom1
+                        oBand.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorCourtroom2
                     ' Any other tab key gets False, False, True; the third flag is True in every
                     ' branch.
                     Case Else
                         mJobFieldDisplayInfo.InitializeLayout(e.Layout.Bands(0), False, False, True)
-                        mDataSource.Override.RowAppearance.BackColor = gAppAppearance.ColorGrid1
-                        mDataSource.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorGrid2
+                        oBand.Override.RowAppearance.BackColor = gAppAppearance.ColorGrid1
+                        oBand.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorGrid2
                 End Select
             Else
                 mJobFieldDisplayInfo.InitializeLayout(e.Layout.Bands(0), False, False, True)
-                mDataSource.Override.RowAppearance.BackColor = gAppAppearance.ColorGrid1
-                mDataSource.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorGrid2
+                oBand.Override.RowAppearance.BackColor = gAppAppearance.ColorGrid1
+                oBand.Override.RowAlternateAppearance.BackColor = gAppAppearance.ColorGrid2
             End If
 
             ' The edition checks are independent, so a product with both MediaController and
@@ -311,20 +311,20 @@ Partial Public Class JobMgr
             If gProduct.MediaController Then
                 ' Columns are looked up by key; if a key is absent from the band, the exception
                 ' lands in the catch below after the row colours are already applied.
-                mDataSource.Columns("Status").Hidden = True
+                oBand.Columns("Status").Hidden = True
             End If
 
             If gProduct.GarrozoLite Then
-                mDataSource.Columns("EngineName").Hidden = True
-                mDataSource.Columns("CaseTitle").Hidden = True
-                mDataSource.Columns("StyleTitle").Hidden = True
+                oBand.Columns("EngineName").Hidden = True
+                oBand.Columns("CaseTitle").Hidden = True
+                oBand.Columns("StyleTitle").Hidden = True
             End If
 
             ' Set on every pass regardless of tab or edition, so this caption is the same in all
             ' lists.
-            mDataSource.Columns("RecordTime").Header.Caption = "Record Time"
+            oBand.Columns("RecordTime").Header.Caption = "Record Time"
 
-            mDataSource = Nothing
+            oBand = Nothing
         Catch ex As Exception
             ' A failure part way through leaves any colours and hidden columns already set in
             ' place; the user sees only a general formatting message.

@@ -16,7 +16,7 @@ Partial Public Class JobMgr
     Public Overrides Sub NewFile()
         Dim frmNew As Form
         Dim sFile As String
-        Dim gfPresent As Boolean
+        Dim fPresent As Boolean
 
         Try
             ' The wait cursor covers only the construction of the dialog. It is reset before
@@ -37,7 +37,7 @@ Partial Public Class JobMgr
 
             sFile = Nothing
             ' Cancel is the fallback. If ShowDialog throws, the result stays Cancel, no file
-            ' is added and gfPresent stays False, so nothing opens.
+            ' is added and fPresent stays False, so nothing opens.
             Dim dlgResult As DialogResult = DialogResult.Cancel
 
             Me.Visible = False
@@ -51,7 +51,7 @@ Partial Public Class JobMgr
 
             Me.Visible = True
             Me.BringToFront()
-            ' Any result other than Cancel creates the job. Only Yes also sets gfPresent,
+            ' Any result other than Cancel creates the job. Only Yes also sets fPresent,
             ' which opens the new job at once.
             If Not dlgResult = DialogResult.Cancel Then
 
@@ -73,13 +73,13 @@ Partial Public Class JobMgr
                 Dim oJob As New Job(sFile)
                 oJob.Status = Product.StatusNew
 
-                gfPresent = (DialogResult.Yes = dlgResult)
+                fPresent = (DialogResult.Yes = dlgResult)
             End If
             frmNew.Dispose()
 
             ' The opener is chosen by product flags in a fixed order: SpeechCATPro first, then
             ' Transcriptionist, then GarrozoPro or GarrozoLite, and otherwise Scope.
-            If gfPresent Then
+            If fPresent Then
                 ' Refreshes the grid so the new job's row is present before another form hides
                 ' this one.
                 grdFiles.Refresh()
