@@ -348,18 +348,18 @@ Partial Public Class JobMgr
             End If
             'Brings up a dialogue box asking if they want the accuracy information.
 
-            Dim mRes As MsgBoxResult
+            Dim eAnswer As MsgBoxResult
 
             Dim objJob As New Job(sFile)
-            mRes = MsgBoxResult.No
+            eAnswer = MsgBoxResult.No
             If objJob.UseStream Then
-                mRes = MsgBox("Would you like to see accuracy information for this job?  Accuracy Information is only relavent for jobs that have been voice corrected.", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "View Accuracy Information?")
+                eAnswer = MsgBox("Would you like to see accuracy information for this job?  Accuracy Information is only relavent for jobs that have been voice corrected.", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "View Accuracy Information?")
 
-                If mRes = MsgBoxResult.Cancel Then Exit Sub
+                If eAnswer = MsgBoxResult.Cancel Then Exit Sub
             End If
 
             Dim oAnalysis As Analysis2
-            oAnalysis = New Analysis2(sFile, mRes = MsgBoxResult.Yes)
+            oAnalysis = New Analysis2(sFile, eAnswer = MsgBoxResult.Yes)
 
             oAnalysis.ShowDialog(Me)
 
