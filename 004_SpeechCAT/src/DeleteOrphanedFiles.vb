@@ -42,9 +42,9 @@ Public Class DeleteOrphanedFiles
             mFileManagement.PopulateOrphanedAudio()
             ' With 3 audio files, ReDim gives indexes 0 to 2, each filled below; with 0 the array
             ' stays Nothing.
-            Dim mNumFiles As Integer = mFileManagement.OrphanedAudioFileCount
-            If mNumFiles > 0 Then
-                ReDim mFiles(mNumFiles - 1)
+            Dim iAudioCount As Integer = mFileManagement.OrphanedAudioFileCount
+            If iAudioCount > 0 Then
+                ReDim mFiles(iAudioCount - 1)
                 For i = 0 To mFiles.GetUpperBound(0)
                     mFiles(i) = New File(mFileManagement.OrphanedAudioFile(i))
                 Next
@@ -52,10 +52,10 @@ Public Class DeleteOrphanedFiles
 
             'Search for orphaned voice data files.
             mFileManagement.PopulateOrphanedVoiceData()
-            Dim mNumFilesIgnored As Integer = mFileManagement.OrphanedVoiceDataFileCount
+            Dim iVoiceDataCount As Integer = mFileManagement.OrphanedVoiceDataFileCount
             ' Voice data files are appended one at a time, skipping AWL files because btnDelete
             ' removes each AWL together with its DRA, VPS or MSS partner.
-            For i = 0 To mNumFilesIgnored - 1
+            For i = 0 To iVoiceDataCount - 1
                 'Ignore AWL files.
                 If Path.GetExtension(mFileManagement.OrphanedVoiceDataFile(i)).ToUpper() <> ".AWL" Then
                     If mFiles Is Nothing Then
@@ -174,12 +174,12 @@ Handles UltraToolbarsManager.ToolClick
     Private Sub PlayWaveFile()
         Try
 
-            Dim mName As String = Nothing
-            Dim mExtension As String = Nothing
-            ' When a row is selected, mName receives the full path from the hidden File column.
-            If (GetSelectedValue(grd, "File", mName, 0)) Then
-                mExtension = Path.GetExtension(mName).ToUpper
-                Select Case mExtension
+            Dim sFile As String = Nothing
+            Dim sExtension As String = Nothing
+            ' When a row is selected, sFile receives the full path from the hidden File column.
+            If (GetSelectedValue(grd, "File", sFile, 0)) Then
+                sExtension = Path.GetExtension(sFile).ToUpper
+                Select Case sExtension
                     ' Voice data extensions get a warning; any other file is opened by
                     ' Process.Start with whatever application the shell associates with its
                     ' extension.
@@ -187,7 +187,7 @@ Handles UltraToolbarsManager.ToolClick
                         mStatus.WarningMsg("The selected file is a Voice Data File.")
                     Case Else
                         mStatus.Reset()
-                        System.Diagnostics.Process.Start(mName)
+                        System.Diagnostics.Process.Start(sFile)
                 End Select
             Else
                 mStatus.WarningMsg("Please select the file to play.")
@@ -203,8 +203,8 @@ Handles UltraToolbarsManager.ToolClick
     ''' <param name="sender">Object that fired the event</param>
     ''' <param name="e">.NET supplied event args</param>
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim mName As String = Nothing
-        Dim mExtension As String = Nothing
+        Dim sFile As String = Nothing
+        Dim sExtension As String = Nothing
 
         mStatus.Reset()
         ' An empty selection warns and returns before the wait cursor is set, so no reset is
@@ -220,18 +220,18 @@ Handles UltraToolbarsManager.ToolClick
             For i = 0 To grd.Selected.Rows.Count - 1
                 ' ListObject is the bound File; File is resolved late-bound at run time,
                 ' so a wrong member name fails only when this runs.
-                mName = grd.Selected.Rows(i).ListObject.File
-                mExtension = Path.GetExtension(mName).ToUpper
+                sFile = grd.Selected.Rows(i).ListObject.File
+                sExtension = Path.GetExtension(sFile).ToUpper
 
                 'also delete the associated AWL file
-                If mExtension = ".DRA" OrElse mExtension = ".VPS" OrElse mExtension = ".MSS" Then
+                If sExtension = ".DRA" OrElse sExtension = ".VPS" OrElse sExtension = ".MSS" Then
                     ' Replaces the last three characters: C:\data\voice.DRA becomes
                     ' C:\data\voice.AWL, keeping the folder and dot.
-                    SafeDelete(Strings.Left(mName, mName.Length - 3) & "AWL")
+                    SafeDelete(Strings.Left(sFile, sFile.Length - 3) & "AWL")
                 End If
 
                 'delete the file
-                SafeDelete(mName)
+                SafeDelete(sFile)
             Next
 
             mStatus.AttentionMsg("The files have been moved to the recycle bin.")
