@@ -142,19 +142,19 @@ Partial Public Class JobMgr
     ''' same courtroom/secure-courtroom test decides the constructor flag.
     ''' </summary>
     Private Sub AudioArchive()
-        Dim ExportArchive As ExportArchiveAudio
+        Dim oExportArchive As ExportArchiveAudio
         Try
 
             Me.Cursor = Cursors.WaitCursor
-            ExportArchive = New ExportArchiveAudio(UltraTabStripControl.ActiveTab.Key = "Secure Courtroom" OrElse UltraTabStripControl.ActiveTab.Key = "Courtroom List")
+            oExportArchive = New ExportArchiveAudio(UltraTabStripControl.ActiveTab.Key = "Secure Courtroom" OrElse UltraTabStripControl.ActiveTab.Key = "Courtroom List")
             Me.Cursor = Cursors.Default
             Me.Visible = False
             ' The inner Try logs dialog errors without a user message, so the form is always made
             ' visible again before the refresh.
             Try
-                ExportArchive.ShowDialog(Me)
-                ExportArchive.Dispose()
-                ExportArchive = Nothing
+                oExportArchive.ShowDialog(Me)
+                oExportArchive.Dispose()
+                oExportArchive = Nothing
             Catch ex As Exception
                 Main.gLogger.WriteException(ex, "JobMgr", "AudioArchive")
             End Try
