@@ -35,8 +35,8 @@ Partial Public Class JobMgr
                 Dim sMsg = "Multiple Voice Data Files (Quick Correct Files) will be deleted!  You will NOT be able to add dictation to these Jobs!  Are you CERTAIN that this is what you want to do?"
 
                 Dim res As MsgBoxResult = _
-                    CType(MsgBox(sMsg, MsgBoxStyle.OkCancel + MsgBoxStyle.Question, _
-                    "Multiple Voice Data Files (Quick Correct Files) Will Be Deleted!"), MsgBoxResult)
+                    MsgBox(sMsg, MsgBoxStyle.OkCancel + MsgBoxStyle.Question, _
+                    "Multiple Voice Data Files (Quick Correct Files) Will Be Deleted!")
 
                 If res = MsgBoxResult.Ok Then
 
@@ -72,7 +72,7 @@ Partial Public Class JobMgr
                     Dim sMsg As String = "Voice Data will be deleted for the following Job: " & oJob.Title & ", " & oJob.Created & ".  You will NOT be able to add dictation to this Job!  Are you CERTAIN that this is what you want to do?"
                     mStatus.WarningMsg(sMsg)
 
-                    Dim res As MsgBoxResult = CType(MsgBox(sMsg, MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Delete Voice Data?"), MsgBoxResult)
+                    Dim res As MsgBoxResult = MsgBox(sMsg, MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Delete Voice Data?")
 
                     If res = MsgBoxResult.Ok Then
 
@@ -246,10 +246,10 @@ Partial Public Class JobMgr
             Dim sMsg As String = "Selected Job(s) display dates will be changed!"
             mStatus.WarningMsg(sMsg)
 
-            Dim res As MsgBoxResult = CType(MsgBox(sMsg _
+            Dim res As MsgBoxResult = MsgBox(sMsg _
                   & "  This change can not be undone!  Are you sure you want to continue?", _
                   MsgBoxStyle.OkCancel + MsgBoxStyle.Question, _
-                  "Date(s) Will Be Changed, Are You Sure?"), MsgBoxResult)
+                  "Date(s) Will Be Changed, Are You Sure?")
             If res = MsgBoxResult.Cancel Then
                 mStatus.Reset()
             Else
