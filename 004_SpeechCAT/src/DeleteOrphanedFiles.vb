@@ -120,7 +120,7 @@ Public Class DeleteOrphanedFiles
         ' 218.5, which CInt rounds to the even 218.
         Dim iWidth As Integer = CInt(grd.Width / 4 - 8)
 
-        Dim Band As UltraGridBand = CType(grd.DisplayLayout.Bands(0), UltraGridBand)
+        Dim Band As UltraGridBand = grd.DisplayLayout.Bands(0)
 
         Band.Columns("NameWithExtension").Width = iWidth
         Band.Columns("Created").Width = iWidth

@@ -476,7 +476,7 @@ Partial Public MustInherit Class FileMgr
                 ' <Top>
                 SummarySetUpperBound(rgFile.GetUpperBound(0))
                 For i = 0 To rgFile.GetUpperBound(0)
-                    SummaryAddFile(CType(rgFile(i), String))
+                    SummaryAddFile(rgFile(i))
                 Next
                 ' </Top>
             End If

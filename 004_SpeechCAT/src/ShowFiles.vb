@@ -96,7 +96,7 @@ Public Class ShowFiles
         InitializeComponent()
         ' Overrides the caption that InitializeComponent gives this tool, so it has to run after
         ' that call.
-        CType(UltraToolbarsManager.Tools("Show Boot Log").SharedProps, ToolPropsBase).Caption = "Show Boot Log"
+        UltraToolbarsManager.Tools("Show Boot Log").SharedProps.Caption = "Show Boot Log"
         msOriginalJobFile = sFile
         mJob = New Job(sFile)
         ' Status is created in InitializeComponent, and Gather resets this wrapper at load, so it
