@@ -81,11 +81,10 @@ Public Class DisplayedJob
         Get
             Dim iTemp As Integer
 
-            Dim ini As Ini = Me.mIni
-            ini.Section = "Speech"
-            ini.Key = "Engine"
+            mIni.Section = "Speech"
+            mIni.Key = "Engine"
             ' A missing Engine key reads as 0, NoneAvailable.
-            ini.GetValue(iTemp, jEngineType.EngineType_NoneAvailable)
+            mIni.GetValue(iTemp, jEngineType.EngineType_NoneAvailable)
             ' The cast accepts any stored integer, so a value such as 7 comes back as an unnamed
             ' enum value instead of failing.
             Return CType(iTemp, jEngineType)
@@ -93,11 +92,9 @@ Public Class DisplayedJob
         Set(ByVal Value As jEngineType)
             ' The enum is stored as its integer, so renumbering the enum members would change how
             ' existing settings files are read.
-            Dim current As Integer = CInt(Value)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "Speech"
-            ini.Key = "Engine"
-            ini.SetValue(current)
+            mIni.Section = "Speech"
+            mIni.Key = "Engine"
+            mIni.SetValue(CInt(Value))
         End Set
     End Property
 
@@ -127,51 +124,45 @@ Public Class DisplayedJob
     Public Property Note() As String
         Get
             Dim sTemp As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Note"
-            ini.GetValue(sTemp, "", False)
+            mIni.Section = "General"
+            mIni.Key = "Note"
+            mIni.GetValue(sTemp, "", False)
             Return sTemp
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Note"
-            ini.SetValue(Value, False)
+            mIni.Section = "General"
+            mIni.Key = "Note"
+            mIni.SetValue(Value, False)
         End Set
     End Property
 
     Public Property RecordTime() As String
         Get
             Dim sTemp As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "RecordTime"
-            ini.GetValue(sTemp, "", False)
+            mIni.Section = "General"
+            mIni.Key = "RecordTime"
+            mIni.GetValue(sTemp, "", False)
             Return sTemp
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "RecordTime"
-            ini.SetValue(Value, False)
+            mIni.Section = "General"
+            mIni.Key = "RecordTime"
+            mIni.SetValue(Value, False)
         End Set
     End Property
 
     Public Property Version() As String
         Get
             Dim sTemp As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Version"
-            ini.GetValue(sTemp, "", False)
+            mIni.Section = "General"
+            mIni.Key = "Version"
+            mIni.GetValue(sTemp, "", False)
             Return sTemp
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Version"
-            ini.SetValue(Value, False)
+            mIni.Section = "General"
+            mIni.Key = "Version"
+            mIni.SetValue(Value, False)
         End Set
     End Property
 
@@ -181,42 +172,38 @@ Public Class DisplayedJob
     Public Property DisplayDate() As String
         Get
             Dim sDate As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Display Date"
-            ini.GetValue(sDate, "", False)
+            mIni.Section = "General"
+            mIni.Key = "Display Date"
+            mIni.GetValue(sDate, "", False)
             ' An empty or missing Display Date makes the getter fall back to the job's Created
             ' value.
             If sDate.Length = 0 Then
                 ' set the date to the Created value and return it.
                 DisplayDate = Me.Created
-                ini.SetValue(Me.Created, False)
+                mIni.SetValue(Me.Created, False)
             Else
                 Return sDate
             End If
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Display Date"
-            ini.SetValue(Value, False)
+            mIni.Section = "General"
+            mIni.Key = "Display Date"
+            mIni.SetValue(Value, False)
         End Set
     End Property
 
     Public Property HasCompressedFiles() As Boolean
         Get
             Dim bArch As Boolean
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "HasCompressedFiles"
-            ini.GetValue(bArch, False)
+            mIni.Section = "General"
+            mIni.Key = "HasCompressedFiles"
+            mIni.GetValue(bArch, False)
             Return bArch
         End Get
         Set(ByVal Value As Boolean)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "HasCompressedFiles"
-            ini.SetValue(Value)
+            mIni.Section = "General"
+            mIni.Key = "HasCompressedFiles"
+            mIni.SetValue(Value)
         End Set
     End Property
 
@@ -258,17 +245,15 @@ Public Class DisplayedJob
     Public Property ArchivedJob() As Boolean
         Get
             Dim bArch As Boolean
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Archived Job"
-            ini.GetValue(bArch, False)
+            mIni.Section = "General"
+            mIni.Key = "Archived Job"
+            mIni.GetValue(bArch, False)
             Return bArch
         End Get
         Set(ByVal Value As Boolean)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Archived Job"
-            ini.SetValue(Value)
+            mIni.Section = "General"
+            mIni.Key = "Archived Job"
+            mIni.SetValue(Value)
         End Set
     End Property
 
@@ -276,17 +261,15 @@ Public Class DisplayedJob
     Public Property ArchivedAudio() As Boolean
         Get
             Dim bArch As Boolean
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Archived Audio"
-            ini.GetValue(bArch, False)
+            mIni.Section = "General"
+            mIni.Key = "Archived Audio"
+            mIni.GetValue(bArch, False)
             Return bArch
         End Get
         Set(ByVal Value As Boolean)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Archived Audio"
-            ini.SetValue(Value)
+            mIni.Section = "General"
+            mIni.Key = "Archived Audio"
+            mIni.SetValue(Value)
         End Set
     End Property
 
@@ -295,19 +278,17 @@ Public Class DisplayedJob
     Public Property Status() As String
         Get
             Dim sStatus As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Status"
+            mIni.Section = "General"
+            mIni.Key = "Status"
             ' A job that has never had a status written reads as "Not Set", not as an empty
             ' string.
-            ini.GetValue(sStatus, "Not Set", False)
+            mIni.GetValue(sStatus, "Not Set", False)
             Return sStatus
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Status"
-            ini.SetValue(Value, False)
+            mIni.Section = "General"
+            mIni.Key = "Status"
+            mIni.SetValue(Value, False)
         End Set
     End Property
 
@@ -315,19 +296,17 @@ Public Class DisplayedJob
     Public Property CaseFile() As String
         Get
             Dim sCase As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Case File"
-            ini.GetValue(sCase, "", False)
+            mIni.Section = "General"
+            mIni.Key = "Case File"
+            mIni.GetValue(sCase, "", False)
             Return sCase
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Case File"
+            mIni.Section = "General"
+            mIni.Key = "Case File"
             ' The setter writes the path and then rereads it through the getter, so the checks
             ' below see what the settings file now holds.
-            ini.SetValue(Value, False)
+            mIni.SetValue(Value, False)
             ' Clearing the path drops the case object and its style, as for a job that never had
             ' a case.
             If (Me.CaseFile.Length > 0) Then
@@ -365,17 +344,15 @@ Public Class DisplayedJob
     Public Property StyleFileOriginal() As String
         Get
             Dim sStyleFile As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "StyleFileOriginal"
-            ini.GetValue(sStyleFile, "", False)
+            mIni.Section = "General"
+            mIni.Key = "StyleFileOriginal"
+            mIni.GetValue(sStyleFile, "", False)
             Return sStyleFile
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "StyleFileOriginal"
-            ini.SetValue(Value, False)
+            mIni.Section = "General"
+            mIni.Key = "StyleFileOriginal"
+            mIni.SetValue(Value, False)
         End Set
     End Property
 
@@ -384,19 +361,17 @@ Public Class DisplayedJob
         Get
             Dim iPages As Integer = 0
             Dim iLines As Integer = countLines()
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Pages"
+            mIni.Section = "General"
+            mIni.Key = "Pages"
             ' Without a stored Pages value the default comes from countLines, so such a job
             ' reports -1, 0 or -2 pages.
-            ini.GetValue(iPages, iLines)
+            mIni.GetValue(iPages, iLines)
             Return iPages
         End Get
         Set(ByVal Value As Integer)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Pages"
-            ini.SetValue(Value)
+            mIni.Section = "General"
+            mIni.Key = "Pages"
+            mIni.SetValue(Value)
         End Set
     End Property
 
@@ -421,10 +396,9 @@ Public Class DisplayedJob
     Public ReadOnly Property tempRichTextFile() As String
         Get
             Dim sRich As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Rich Text File"
-            ini.GetValue(sRich, "", False)
+            mIni.Section = "General"
+            mIni.Key = "Rich Text File"
+            mIni.GetValue(sRich, "", False)
             Return sRich
         End Get
     End Property
@@ -458,19 +432,17 @@ Public Class DisplayedJob
     Public Property JobStyleFile() As String
         Get
             Dim sStyle As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "JobStyleFile"
-            ini.GetValue(sStyle, "", False)
+            mIni.Section = "General"
+            mIni.Key = "JobStyleFile"
+            mIni.GetValue(sStyle, "", False)
             Return sStyle
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "JobStyleFile"
+            mIni.Section = "General"
+            mIni.Key = "JobStyleFile"
             ' Writing the job's style path triggers a fresh style choice, which picks up the new
             ' path if the job style is in effect.
-            ini.SetValue(Value, False)
+            mIni.SetValue(Value, False)
             CaseOrJobStyleFileChanged()
         End Set
     End Property
@@ -478,19 +450,17 @@ Public Class DisplayedJob
     Public Property UseJobStyleFile() As Boolean
         Get
             Dim bUseJob As Boolean = False
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "UseJobStyleFile"
-            ini.GetValue(bUseJob, False)
+            mIni.Section = "General"
+            mIni.Key = "UseJobStyleFile"
+            mIni.GetValue(bUseJob, False)
             Return bUseJob
         End Get
         Set(ByVal Value As Boolean)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "UseJobStyleFile"
+            mIni.Section = "General"
+            mIni.Key = "UseJobStyleFile"
             ' Switching this flag redoes the style choice, so toggling it moves mStyle between the
             ' job's and the case's style file straight away.
-            ini.SetValue(Value)
+            mIni.SetValue(Value)
             CaseOrJobStyleFileChanged()
         End Set
     End Property
@@ -546,87 +516,77 @@ Public Class DisplayedJob
     Public Property Room() As String
         Get
             Dim sRoom As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Room"
+            mIni.Section = "General"
+            mIni.Key = "Room"
             ' Room and the four properties after it default to "None", the engine constant, when
             ' their key is missing.
-            ini.GetValue(sRoom, mksEngineUnsupported, False)
+            mIni.GetValue(sRoom, mksEngineUnsupported, False)
             Return sRoom
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Room"
-            ini.SetValue(Value, False)
+            mIni.Section = "General"
+            mIni.Key = "Room"
+            mIni.SetValue(Value, False)
         End Set
     End Property
 
     Public Property Judge() As String
         Get
             Dim sJudge As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Judge"
-            ini.GetValue(sJudge, mksEngineUnsupported, False)
+            mIni.Section = "General"
+            mIni.Key = "Judge"
+            mIni.GetValue(sJudge, mksEngineUnsupported, False)
             Return sJudge
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Judge"
-            ini.SetValue(Value, False)
+            mIni.Section = "General"
+            mIni.Key = "Judge"
+            mIni.SetValue(Value, False)
         End Set
     End Property
 
     Public Property Division() As String
         Get
             Dim sDivision As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Division"
-            ini.GetValue(sDivision, mksEngineUnsupported, False)
+            mIni.Section = "General"
+            mIni.Key = "Division"
+            mIni.GetValue(sDivision, mksEngineUnsupported, False)
             Return sDivision
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "Division"
-            ini.SetValue(Value, False)
+            mIni.Section = "General"
+            mIni.Key = "Division"
+            mIni.SetValue(Value, False)
         End Set
     End Property
 
     Public Property UserName() As String
         Get
             Dim sUserName As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "UserName"
-            ini.GetValue(sUserName, mksEngineUnsupported, False)
+            mIni.Section = "General"
+            mIni.Key = "UserName"
+            mIni.GetValue(sUserName, mksEngineUnsupported, False)
             Return sUserName
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "UserName"
-            ini.SetValue(Value, False)
+            mIni.Section = "General"
+            mIni.Key = "UserName"
+            mIni.SetValue(Value, False)
         End Set
     End Property
 
     Public Property SpeechGateSpeaker() As String
         Get
             Dim sSpeaker As String = ""
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "SpeechGateSpeaker"
-            ini.GetValue(sSpeaker, mksEngineUnsupported, False)
+            mIni.Section = "General"
+            mIni.Key = "SpeechGateSpeaker"
+            mIni.GetValue(sSpeaker, mksEngineUnsupported, False)
             Return sSpeaker
         End Get
         Set(ByVal Value As String)
-            Dim ini As Ini = Me.mIni
-            ini.Section = "General"
-            ini.Key = "SpeechGateSpeaker"
-            ini.SetValue(Value, False)
+            mIni.Section = "General"
+            mIni.Key = "SpeechGateSpeaker"
+            mIni.SetValue(Value, False)
         End Set
     End Property
 
