@@ -458,52 +458,52 @@ Public Class ExportStyle
 
                         ' A Style is loaded from each selected file to find its display set,
                         ' certificate, cover, layout and attachment files.
-                        Dim vDisplaySet As New Style(sFile)
+                        Dim oStyle As New Style(sFile)
 
                         ' Each missing related file is only logged and skipped, so one absent
                         ' file does not stop the export of the style.
-                        If vDisplaySet.DisplaySetFile <> "" Then
-                            If (IO.File.Exists(vDisplaySet.DisplaySetFile)) Then
-                                mZip.AddFile(vDisplaySet.DisplaySetFile)
+                        If oStyle.DisplaySetFile <> "" Then
+                            If (IO.File.Exists(oStyle.DisplaySetFile)) Then
+                                mZip.AddFile(oStyle.DisplaySetFile)
                             Else
-                                gLogger.Write(sFile & " Display Set File: " & vDisplaySet.DisplaySetFile & " is missing")
+                                gLogger.Write(sFile & " Display Set File: " & oStyle.DisplaySetFile & " is missing")
                             End If
                         End If
 
-                        If vDisplaySet.Cert <> "" Then
-                            If (IO.File.Exists(vDisplaySet.Cert)) Then
-                                mZip.AddFile(vDisplaySet.Cert)
+                        If oStyle.Cert <> "" Then
+                            If (IO.File.Exists(oStyle.Cert)) Then
+                                mZip.AddFile(oStyle.Cert)
                             Else
-                                gLogger.Write(sFile & " Cert file: " & vDisplaySet.Cert & " is missing")
+                                gLogger.Write(sFile & " Cert file: " & oStyle.Cert & " is missing")
 
-                            End If
-
-                        End If
-
-
-                        If vDisplaySet.Cover <> "" Then
-                            If (IO.File.Exists(vDisplaySet.Cover)) Then
-                                mZip.AddFile(vDisplaySet.Cover)
-                            Else
-                                gLogger.Write(sFile & " Cover file: " & vDisplaySet.Cover & " is missing")
                             End If
 
                         End If
 
-                        If vDisplaySet.Layout <> "" Then
-                            If (IO.File.Exists(vDisplaySet.Layout)) Then
-                                mZip.AddFile(vDisplaySet.Layout)
+
+                        If oStyle.Cover <> "" Then
+                            If (IO.File.Exists(oStyle.Cover)) Then
+                                mZip.AddFile(oStyle.Cover)
                             Else
-                                gLogger.Write(sFile & " Layout File: " & vDisplaySet.Layout & " is missing")
+                                gLogger.Write(sFile & " Cover file: " & oStyle.Cover & " is missing")
+                            End If
+
+                        End If
+
+                        If oStyle.Layout <> "" Then
+                            If (IO.File.Exists(oStyle.Layout)) Then
+                                mZip.AddFile(oStyle.Layout)
+                            Else
+                                gLogger.Write(sFile & " Layout File: " & oStyle.Layout & " is missing")
                             End If
                         End If
 
-                        If vDisplaySet.AttachmentCount <> 0 Then
-                            For I As Integer = 0 To vDisplaySet.AttachmentCount - 1 'Add attachments
-                                If (IO.File.Exists(vDisplaySet.Attachment(I))) Then
-                                    mZip.AddFile(vDisplaySet.Attachment(I))
+                        If oStyle.AttachmentCount <> 0 Then
+                            For I As Integer = 0 To oStyle.AttachmentCount - 1 'Add attachments
+                                If (IO.File.Exists(oStyle.Attachment(I))) Then
+                                    mZip.AddFile(oStyle.Attachment(I))
                                 Else
-                                    gLogger.Write(sFile & " Attachment File: " & vDisplaySet.Attachment(I) & " is missing")
+                                    gLogger.Write(sFile & " Attachment File: " & oStyle.Attachment(I) & " is missing")
 
                                 End If
                             Next
