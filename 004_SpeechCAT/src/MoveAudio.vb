@@ -71,41 +71,41 @@ Public Class MoveAudio
 
     Private Sub MoveJobFiles(ByVal sFile As String())
         Dim sFileName As String
-        Dim ofJob As Job
+        Dim oJob As Job
         Dim i As Integer
         Dim j As Integer
 
         Try
             If Not sFile Is Nothing Then
                 For i = 0 To sFile.GetUpperBound(0)
-                    ofJob = New Job(sFile(i))
+                    oJob = New Job(sFile(i))
                     ' Archived jobs are left alone but still count as one progress step.
-                    If Not ofJob.ArchivedAudio AndAlso Not ofJob.ArchivedJob Then
-                        For j = 0 To ofJob.WaveFileCount - 1
-                            lblFileName.Text = IO.Path.GetFileName(ofJob.WaveFile(j))
+                    If Not oJob.ArchivedAudio AndAlso Not oJob.ArchivedJob Then
+                        For j = 0 To oJob.WaveFileCount - 1
+                            lblFileName.Text = IO.Path.GetFileName(oJob.WaveFile(j))
                             lblFileName.Visible = True
                             ' Repaints the file name before the blocking move.
                             Application.DoEvents()
 
-                            If IO.File.Exists(ofJob.WaveFile(j)) Then
+                            If IO.File.Exists(oJob.WaveFile(j)) Then
                                 ' The folder path is joined by plain concatenation, so it must end
                                 ' with a separator.
-                                sFileName = gProduct.PathAudio & IO.Path.GetFileName(ofJob.WaveFile(j))
+                                sFileName = gProduct.PathAudio & IO.Path.GetFileName(oJob.WaveFile(j))
                                 ' Any failure here, such as an existing destination, ends the rest
                                 ' of this list.
-                                IO.File.Move(ofJob.WaveFile(j), sFileName)
-                                ofJob.WaveFile(j) = sFileName
+                                IO.File.Move(oJob.WaveFile(j), sFileName)
+                                oJob.WaveFile(j) = sFileName
                             End If
                         Next j
-                        For j = 0 To ofJob.AcquiredFileCount - 1
-                            lblFileName.Text = IO.Path.GetFileName(ofJob.AcquiredFile(j))
+                        For j = 0 To oJob.AcquiredFileCount - 1
+                            lblFileName.Text = IO.Path.GetFileName(oJob.AcquiredFile(j))
                             lblFileName.Visible = True
                             Application.DoEvents()
 
-                            If IO.File.Exists(ofJob.AcquiredFile(j)) Then
-                                sFileName = gProduct.PathAcquire & IO.Path.GetFileName(ofJob.AcquiredFile(j))
-                                IO.File.Move(ofJob.AcquiredFile(j), sFileName)
-                                ofJob.AcquiredFile(j) = sFileName
+                            If IO.File.Exists(oJob.AcquiredFile(j)) Then
+                                sFileName = gProduct.PathAcquire & IO.Path.GetFileName(oJob.AcquiredFile(j))
+                                IO.File.Move(oJob.AcquiredFile(j), sFileName)
+                                oJob.AcquiredFile(j) = sFileName
                             End If
                         Next j
                     End If

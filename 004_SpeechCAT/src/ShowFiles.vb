@@ -1083,7 +1083,7 @@ Public Class ShowFiles
     ''' status message.
     ''' </summary>
     Private Sub DeleteSelectedFile()
-        Dim oSound As HiddenFileSound, oMsg As String, oFile As HiddenFile
+        Dim oSound As HiddenFileSound, sMsg As String, oFile As HiddenFile
         Dim fFileIndex As Boolean
         Dim oDictation As HiddenDictation
 
@@ -1109,9 +1109,9 @@ Public Class ShowFiles
             ElseIf grdSound.Selected.Rows.Count > 0 Then
                 ' Sound file is selected
                 oSound = CType(grdSound.Selected.Rows(0).ListObject, HiddenFileSound)
-                oMsg = "The following sound file will be deleted: " & oSound.NameWithExtension & ", " & oSound.Description & ".  "
-                mStatus.GoodMsg(oMsg, "Msg")
-                If MsgBox(oMsg & "Are you sure you want to delete it?", MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Delete This Sound File?") = MsgBoxResult.OK Then
+                sMsg = "The following sound file will be deleted: " & oSound.NameWithExtension & ", " & oSound.Description & ".  "
+                mStatus.GoodMsg(sMsg, "Msg")
+                If MsgBox(sMsg & "Are you sure you want to delete it?", MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Delete This Sound File?") = MsgBoxResult.OK Then
                     Call SafeDelete(oSound.File)
                     If oSound.Hidden = "Yes" Then
                         Call RemoveFromHiddenSoundFiles(oSound)
@@ -1125,9 +1125,9 @@ Public Class ShowFiles
             ElseIf grdPresented.Selected.Rows.Count > 0 Then
                 ' Present file is selected
                 oFile = CType(grdPresented.Selected.Rows(0).ListObject, HiddenFile)
-                oMsg = "The following present file will be deleted: " & oFile.NameWithExtension & ", " & oFile.Created & ".  "
-                mStatus.GoodMsg(oMsg, "Msg")
-                If MsgBox(oMsg & "Are you sure you want to delete it?", MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Delete This Present File?") = MsgBoxResult.OK Then
+                sMsg = "The following present file will be deleted: " & oFile.NameWithExtension & ", " & oFile.Created & ".  "
+                mStatus.GoodMsg(sMsg, "Msg")
+                If MsgBox(sMsg & "Are you sure you want to delete it?", MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Delete This Present File?") = MsgBoxResult.OK Then
                     Call SafeDelete(oFile.File)
                     If oFile.Hidden = "Yes" Then
                         With mJob
