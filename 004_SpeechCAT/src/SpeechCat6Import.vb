@@ -447,12 +447,12 @@ Public Class SpeechCat6Import
         Dim sCaseKey As String
         Dim sNewFilePath As String
         Dim sOldFilePath As String
-        Dim fSrordScope As Boolean
+        Dim fHasScope As Boolean
         Dim i2 As Integer
         ' First pass: if any row is a Scope file, Dictate rows are neither copied nor assigned, so
         ' the scope file becomes the job's rich text file.
         For i = 0 To iCount - 1
-            If qryFileInfo.Item(i, "Type") = "Scope" Then fSrordScope = True
+            If qryFileInfo.Item(i, "Type") = "Scope" Then fHasScope = True
         Next
         For i = 0 To iCount - 1
             sFileType = qryFileInfo.Item(i, "Type")
@@ -484,7 +484,7 @@ Public Class SpeechCat6Import
                         '  the old scope file then copy it to other new names
                         sNewFilePath = UniqueNewFileName(gProduct.PathText(), "rtf",, sCaseKey)
                     Case "Dictate"
-                        If Not fSrordScope Then 'do not copy speaker and mask files
+                        If Not fHasScope Then 'do not copy speaker and mask files
                             sNewFilePath = UniqueNewFileName(gProduct.PathText(), "rtf",, sCaseKey)
                         End If
                 End Select
@@ -523,7 +523,7 @@ Public Class SpeechCat6Import
                 Case "Scope"
                     oJob.RichTextFile = sNewFilePath
                 Case "Dictate"
-                    If Not fSrordScope Then oJob.RichTextFile = sNewFilePath
+                    If Not fHasScope Then oJob.RichTextFile = sNewFilePath
                 Case "Speaker"
                     ' Speaker files are read for every row of an active case, and for history rows
                     ' only when they are not archived.
