@@ -567,7 +567,7 @@ Partial Public Class JobMgr
                 gSpchGate.EngineType = SpchGateLib.eEngineType.EngineType_DragonNaturallySpeaking
                 ShowWithHelp((Not (giCmdType = Options.CmdType.None)), giCmd, Nothing, Nothing)
                 giCmd = -1
-                giCmdType = -1
+                giCmdType = Options.CmdType.None
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "JobMgr", "CheckRunSpeechGate")

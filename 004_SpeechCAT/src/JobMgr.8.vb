@@ -650,12 +650,12 @@ Partial Public Class JobMgr
         Try
             Try
                 gSpchGate.Close(1)
-                gSpchGate.EngineType = CType(2, SpchGateLib.eEngineType)
+                gSpchGate.EngineType = SpchGateLib.eEngineType.EngineType_IBMViaVoice
             Catch ex As Exception
 
             End Try
 
-            ShowWithHelp(True, 6, Nothing, Nothing)
+            ShowWithHelp(True, SpchGateLib.eTopicCommand.TopicCommand_AccuracyMenu, Nothing, Nothing)
 
 
         Catch oEx As System.Exception
