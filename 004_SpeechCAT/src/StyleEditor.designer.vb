@@ -31,7 +31,7 @@ Partial Class StyleEditor
 			chkBlockBadWords.Enabled = False
 		End If
 		If Main.gProduct.SpeechCATPro Then
-			If Main.gOptions.ViewNumber = 2 Or Main.gOptions.ViewNumber = 3 Then
+			If Main.gOptions.ViewNumber = Options.View.CART Or Main.gOptions.ViewNumber = Options.View.Captioning Then
 				tabStyle.Tabs("Includes").Visible = False
 				tabStyle.Tabs("Attachments").Visible = False
 				tabStyle.Tabs("Indexes").Visible = False
