@@ -105,7 +105,7 @@ Public MustInherit Class Rtf
             Dim pf As New Win32API.STRUCT_PARAFORMAT2
             pf.cbSize = Runtime.InteropServices.Marshal.SizeOf(pf)
             pf.dwMask = Win32API.PFM_LINESPACING
-            pf.bLineSpacingRule = 3
+            pf.bLineSpacingRule = Win32API.LineSpacingRule.AtLeast
             Win32API.SendMessageParaFormat2(miHandle, Win32API.EM_GETPARAFORMAT, 0, pf)
             iVal = pf.dyLineSpacing
         Catch ex As Exception
@@ -125,7 +125,7 @@ Public MustInherit Class Rtf
             Dim pf As New Win32API.STRUCT_PARAFORMAT2
             pf.cbSize = Runtime.InteropServices.Marshal.SizeOf(pf)
             pf.dwMask = Win32API.PFM_LINESPACING
-            pf.bLineSpacingRule = 3
+            pf.bLineSpacingRule = Win32API.LineSpacingRule.AtLeast
             pf.dyLineSpacing = Value
             Win32API.SendMessageParaFormat2(miHandle, Win32API.EM_SETPARAFORMAT, 0, pf)
         End Set
