@@ -290,7 +290,7 @@ Partial Public Class JobEditor
     ''' Runs when the form is first shown and again on every resize, and restores the
     ''' speaker/untranslate splitter's orientation and position from the shared options.
     ''' </summary>
-    Private Sub echwhatever() Handles Me.Shown
+    Private Sub RestoreSpeakerUntransSplitter() Handles Me.Shown
         Try
             btn1Click()
             btn1Click()
@@ -325,7 +325,7 @@ Partial Public Class JobEditor
         Catch ex As Exception
             ' Layout errors are only logged, so the form stays open with whatever splitter state
             ' had already been applied.
-            gLogger.WriteException(ex, "JobEditor", "echwhatever")
+            gLogger.WriteException(ex, "JobEditor", "RestoreSpeakerUntransSplitter")
 
         End Try
     End Sub
@@ -335,8 +335,8 @@ Partial Public Class JobEditor
     ''' SplitContainer1, so dragged positions are replaced by the stored options unless those were
     ''' updated first.
     ''' </summary>
-    Private Sub ech2() Handles Me.ResizeEnd, SplitContainer1.SizeChanged
-        echwhatever()
+    Private Sub RestoreSpeakerUntransSplitterOnResize() Handles Me.ResizeEnd, SplitContainer1.SizeChanged
+        RestoreSpeakerUntransSplitter()
 
 
     End Sub
