@@ -711,7 +711,6 @@ Partial Public Class Dictation
                 .SelectionStart = iSel
                 .SelectionLength = iLen
             End With
-            ' fixing issue #2178
             ' put 2 spaces before punctuation and one after
             Select Case sText
                 Case ".", "?"
@@ -769,7 +768,7 @@ Partial Public Class Dictation
                 ' put it in the job so it will show up in the job timeline
                 mJob.SpeechGateSpeaker = sNewSpeaker
                 SetTitle()
-                ' Task #1554-- once they tell me to transcribe... compensate
+                ' once they tell me to transcribe... compensate
                 If Not mfTranscribing AndAlso Not IO.File.Exists(mJob.ASWordListFile) AndAlso msTranscribeFile.Length > 0 AndAlso IO.File.Exists(msTranscribeFile) Then
                     LocalTranscribe()
                 End If
@@ -800,7 +799,7 @@ Partial Public Class Dictation
                 SetTitle()
                 Me.Cursor = Cursors.Default
 
-                ' Task #1554-- once they tell me to transcribe... compensate
+                ' once they tell me to transcribe... compensate
                 If Not mfTranscribing AndAlso Not IO.File.Exists(mJob.ASWordListFile) AndAlso msTranscribeFile.Length > 0 AndAlso IO.File.Exists(msTranscribeFile) Then
                     LocalTranscribe()
                 End If
@@ -815,7 +814,7 @@ Partial Public Class Dictation
 
                 ' sometimes you have to hit the mic on again after a first transcription...
                 mTranscript.SetFocus()
-                ' Task #2974 -- kill the interim results when asked
+                ' kill the interim results when asked
                 If gOptions.KillDragonUIProcess Then
                     ' When the option is set, the named engine process is ended after each topic
                     ' change.

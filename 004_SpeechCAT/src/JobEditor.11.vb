@@ -38,7 +38,7 @@ Partial Public Class JobEditor
     ''' start.
     ''' </summary>
     Private Sub Paste()
-        'Bug 78 - Canhave issues with pasting during drawing because a paste will invalidate the iLine and iChar arrays
+        'Canhave issues with pasting during drawing because a paste will invalidate the iLine and iChar arrays
         If Me.mfInDrawWordArray Then
             gLogger.Write("blocking paste.")
             Exit Sub
@@ -478,8 +478,8 @@ Partial Public Class JobEditor
         'Added MicOn and MicOff
         'Added check for database collection mode - if in database collection typing, 
         'we have to turn on the caption mode in order to start. To fix this, the passthrough was put 
-        ' into effect in dictation and during typing  fixes db 051 bugs 008 and 009
-        'increased timeouts fixes db 052 bug 002
+        ' into effect in dictation and during typing
+        'increased timeouts
         '5/27/03 commented out send crlf for passthrough
         Try
             Dim fPassThrough As Boolean = False

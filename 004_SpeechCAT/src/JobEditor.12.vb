@@ -284,7 +284,7 @@ Partial Public Class JobEditor
                     ' that value decides the branch below.
                     iTime = mStream.PositionToTime(mTranscript.SelectionStart)
                 End If
-                If iTime > 0 Then 'Fix for ticket 190-Does not SetPlaybackTime.  Made a left mouse button click on text resent the time back to zero
+                If iTime > 0 Then 'Does not SetPlaybackTime.  Made a left mouse button click on text resent the time back to zero
                     ' Converts milliseconds to whole seconds and makes them relative to the job's
                     ' start. For example, 125400 ms becomes 125 s; with a start of 5 s it becomes
                     ' 120, which is then formatted by SecondsToGarrozoClock.
@@ -739,7 +739,6 @@ Partial Public Class JobEditor
                 mTranscript.SelectText(iFirstField, 0)
             End If
 
-            'This fixes bug 1466.
             If Not mFeed Is Nothing Then
                 If mFeed.Connected Then
                     SyncDisplays() ' this logs after the insert the way evey other edit does

@@ -147,7 +147,7 @@ Public Class RecordedNotelessDictation
                     ' In typing correction, Play switches Garrozo to channel 0 (the same
                     ' channel TypingCorrectionCheck selects) instead of starting normal
                     ' playback.
-                    If mfTypingCorrection Then 'Issue 2026
+                    If mfTypingCorrection Then
                         Me.GarrozoUI.SwitchChannel(0)
                     Else
                         Me.GarrozoUI.Play()
@@ -267,7 +267,7 @@ Public Class RecordedNotelessDictation
         Try
             'This needs to set the time stamp for the recording to the current length of the file.
 
-            Dim iTimeMS As Int32 = DateDiff(DateInterval.Second, CDate("00:00:00"), CDate(sRecordTime)) * 1000 'Needed Issue 1713
+            Dim iTimeMS As Int32 = DateDiff(DateInterval.Second, CDate("00:00:00"), CDate(sRecordTime)) * 1000
 
             'Gets ms from the beginning...
             Dim resetTimeStamprc As SpchGateLib.asrc = mSpchGate.ResetTimeStamp(0, iTimeMS)
@@ -409,7 +409,6 @@ Public Class RecordedNotelessDictation
         ' Checked after the branch above, so switching to channel 0 while Garrozo plays moves
         ' playback to PlayVoiceTrack.
         If iChannel = 0 AndAlso Me.GarrozoUI.IsPlaying() Then
-            'Issue 1825
             'This means that Garrozo is playing the voicetrack but SpchGate is playing the meidalayer.
             Me.GarrozoUI.PlayStop()
             Me.PlayVoiceTrack()
