@@ -583,11 +583,11 @@ Partial Public Class Dictation
     ''' </summary>
     Private Sub SetToolbarMusicMode(ByVal fOn As Boolean)
         Try
-            Dim blah = CType(UltraToolbarsManager.Tools("Music Mode"), Infragistics.Win.UltraWinToolbars.StateButtonTool)
-            If blah.Checked Then
-                If Not fOn Then blah.Checked = False
+            Dim musicModeTool = CType(UltraToolbarsManager.Tools("Music Mode"), Infragistics.Win.UltraWinToolbars.StateButtonTool)
+            If musicModeTool.Checked Then
+                If Not fOn Then musicModeTool.Checked = False
             Else
-                If fOn Then blah.Checked = True
+                If fOn Then musicModeTool.Checked = True
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "Dictation", "SetToolbarMusicMode")

@@ -165,22 +165,22 @@ Partial Public Class JobEditor
     ''' (Keys values 40 and 38). If fewer than three keys are queued, ElementAtOrDefault yields
     ''' Nothing and there is no match.
     ''' </summary>
-    Private Function queueCheck() As Boolean
+    Private Function IsDownDownUpQueued() As Boolean
         Try
             Return KeyList.Cast(Of Object)().ElementAtOrDefault(0) = "40" AndAlso KeyList.Cast(Of Object)().ElementAtOrDefault(1) = "40" AndAlso KeyList.Cast(Of Object)().ElementAtOrDefault(2) = "38"
         Catch ex As Exception
-            gLogger.WriteException(ex, "JobEditor", "queueCheck")
+            gLogger.WriteException(ex, "JobEditor", "IsDownDownUpQueued")
             Return False
         End Try
     End Function
     ''' <summary>
     ''' Matches three Shift key values (Keys.ShiftKey is 16) in a row.
     ''' </summary>
-    Private Function QueueCheck2() As Boolean
+    Private Function IsShiftShiftShiftQueued() As Boolean
         Try
             Return KeyList.Cast(Of Object)().ElementAtOrDefault(0) = "16" AndAlso KeyList.Cast(Of Object)().ElementAtOrDefault(1) = "16" AndAlso KeyList.Cast(Of Object)().ElementAtOrDefault(2) = "16"
         Catch ex As Exception
-            gLogger.WriteException(ex, "JobEditor", "QueueCheck2")
+            gLogger.WriteException(ex, "JobEditor", "IsShiftShiftShiftQueued")
             Return False
         End Try
     End Function
@@ -213,7 +213,7 @@ Partial Public Class JobEditor
         ' recent keys.
         KeyList.Enqueue(e.KeyValue.ToString())
         If KeyList.Count = 3 Then
-            If queueCheck() Then
+            If IsDownDownUpQueued() Then
                 ' The queue is cleared on a match so that the same keys cannot trigger a second
                 ' jump.
                 KeyList.Clear()

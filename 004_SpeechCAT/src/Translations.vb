@@ -423,20 +423,20 @@ Public Class Translations
             ' variant whose Source equals one already present is dropped by Add.
             If allUpper(t.Source) Then
                 Dim tlower As New Translation(t.Source.ToLower, t.Destination.ToLower)
-                Dim temp1 = t.Source.ToLower.ToCharArray
-                temp1(0) = Char.ToUpper(temp1(0))
-                Dim temp2 = t.Destination.ToLower.ToCharArray
-                temp2(0) = Char.ToUpper(temp2(0))
-                Dim tInit As New Translation(New String(temp1), New String(temp2))
+                Dim sourceChars = t.Source.ToLower.ToCharArray
+                sourceChars(0) = Char.ToUpper(sourceChars(0))
+                Dim destinationChars = t.Destination.ToLower.ToCharArray
+                destinationChars(0) = Char.ToUpper(destinationChars(0))
+                Dim tInit As New Translation(New String(sourceChars), New String(destinationChars))
                 Me.Add(tlower)
                 Me.Add(tInit)
             ElseIf allLower(t.Source) Then
                 Dim tUpper As New Translation(t.Source.ToUpper, t.Destination.ToUpper)
-                Dim temp1 = t.Source.ToCharArray
-                temp1(0) = Char.ToUpper(temp1(0))
-                Dim temp2 = t.Destination.ToCharArray
-                temp2(0) = Char.ToUpper(temp2(0))
-                Dim tInit As New Translation(New String(temp1), New String(temp2))
+                Dim sourceChars = t.Source.ToCharArray
+                sourceChars(0) = Char.ToUpper(sourceChars(0))
+                Dim destinationChars = t.Destination.ToCharArray
+                destinationChars(0) = Char.ToUpper(destinationChars(0))
+                Dim tInit As New Translation(New String(sourceChars), New String(destinationChars))
                 Me.Add(tUpper)
                 Me.Add(tInit)
             Else
