@@ -152,7 +152,7 @@ Partial Public Class Dictation
     Public Overrides Sub SetSize()
         ' Creates the saver under the key "Dictation" with the KeepOnScreen option, so a saved
         ' size is restored without leaving the form off screen.
-        mSizeSaver = New FormSizeSaver(CType(Me, Form), "Dictation", FormSizeSaver.enumSize.KeepOnScreen)
+        mSizeSaver = New FormSizeSaver(Me, "Dictation", FormSizeSaver.enumSize.KeepOnScreen)
     End Sub
 
     ''' <summary>

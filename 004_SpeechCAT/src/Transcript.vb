@@ -1899,8 +1899,7 @@ Public Class Transcript
   ''' </summary>
   Public Property SelectionFontSize() As Integer
     Get
-      Dim foo As Integer = mtxt.Selection.FontSize
-      Return foo
+      Return mtxt.Selection.FontSize
     End Get
     Set(value As Integer)
       mtxt.Selection.FontSize = value
@@ -1909,8 +1908,7 @@ Public Class Transcript
 
   Public Property SelectionFontSpacing() As Integer
     Get
-      Dim foo As Integer = mtxt.Selection.ParagraphFormat.LineSpacing
-      Return foo
+      Return mtxt.Selection.ParagraphFormat.LineSpacing
     End Get
     Set(value As Integer)
       mtxt.Selection.ParagraphFormat.LineSpacing = value
@@ -1919,8 +1917,7 @@ Public Class Transcript
 
   Public Property SelectionAbs() As Integer
     Get
-      Dim foo As Integer = mtxt.Selection.ParagraphFormat.AbsoluteLineSpacing
-      Return foo
+      Return mtxt.Selection.ParagraphFormat.AbsoluteLineSpacing
     End Get
     Set(value As Integer)
       mtxt.Selection.ParagraphFormat.AbsoluteLineSpacing = value
