@@ -236,7 +236,7 @@ Partial Public Class JobEditor
 #End Region
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        btn1Click()
+        ToggleSpeakersPanel()
     End Sub
 
     ''' <summary>
@@ -244,7 +244,7 @@ Partial Public Class JobEditor
     ''' the current orientation. In either case both button captions are then matched to the
     ''' collapsed state of their panels.
     ''' </summary>
-    Private Sub btn1Click()
+    Private Sub ToggleSpeakersPanel()
         If Me.SplitContainer1.Panel1Collapsed Then
             Me.SplitContainer1.Panel1Collapsed = False
 
@@ -280,7 +280,7 @@ Partial Public Class JobEditor
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        btn2click()
+        ToggleUntranslatesPanel()
     End Sub
 
     ''' <summary>
@@ -302,15 +302,15 @@ Partial Public Class JobEditor
     ''' Handles SplitterMoving, which only fires while the user drags the splitter. It sets the
     ''' flag so that the following SplitterMoved saves the final position.
     ''' </summary>
-    Private Sub SplitContainer1_SplitterMoved(sender As Object, e As SplitterCancelEventArgs) Handles SplitContainer1.SplitterMoving
+    Private Sub SplitContainer1_SplitterMoving(sender As Object, e As SplitterCancelEventArgs) Handles SplitContainer1.SplitterMoving
         SplitterManuallyMoved = True
     End Sub
 
     ''' <summary>
     ''' Toggles the untranslates panel (Panel2). When collapsing, it reapplies the saved splitter
-    ''' distance the same way btn1Click does on expand. It then matches Button1's caption to Panel1.
+    ''' distance the same way ToggleSpeakersPanel does on expand. It then matches Button1's caption to Panel1.
     ''' </summary>
-    Private Sub btn2click()
+    Private Sub ToggleUntranslatesPanel()
         If Me.SplitContainer1.Panel2Collapsed Then
             Me.SplitContainer1.Panel2Collapsed = False
             Me.Button2.Text = "Collapse Untranslates"

@@ -292,8 +292,8 @@ Partial Public Class JobEditor
     ''' </summary>
     Private Sub RestoreSpeakerUntransSplitter() Handles Me.Shown
         Try
-            btn1Click()
-            btn1Click()
+            ToggleSpeakersPanel()
+            ToggleSpeakersPanel()
 
             With gOptions
                 If .SpeakerUntransIsVeritcal Then

@@ -341,8 +341,8 @@ Partial Public Class JobEditor
                     Case "Synchronize SpeechCAT Viewer" : SyncDisplays()
                     Case "Show/Hide Speaker Untrans Options" : SpeakerUntransControlShift()
 
-                    Case "Show/Hide Column 1" : btn1Click()
-                    Case "Show/Hide Column 2" : btn2click()
+                    Case "Show/Hide Column 1" : ToggleSpeakersPanel()
+                    Case "Show/Hide Column 2" : ToggleUntranslatesPanel()
                     Case "Speaker/Untrans Vertical Switch" : speakerUntransVertSwitch()
                     Case "Untrans are Alphabetized" : alphabetizeUntrans()
 

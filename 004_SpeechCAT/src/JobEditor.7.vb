@@ -836,9 +836,9 @@ Partial Public Class JobEditor
             ' NumPad5 and NumPad6 press the first and second buttons, NumPad7 switches the
             ' speaker/untrans layout and NumPad8 sorts the untranslates.
             If e.KeyCode = Keys.NumPad5 Then
-                btn1Click()
+                ToggleSpeakersPanel()
             ElseIf e.KeyCode = Keys.NumPad6 Then
-                btn2click()
+                ToggleUntranslatesPanel()
             ElseIf e.KeyCode = Keys.NumPad7 Then
                 speakerUntransVertSwitch()
             ElseIf e.KeyCode = Keys.NumPad8 Then
