@@ -695,7 +695,7 @@ Public Class RecordedDictation
     End Sub
 
     ' Handle a mic off from SpchGate
-    Private Sub mScphGate_MicOff() Handles mSpchGate.MicOff
+    Private Sub mSpchGate_MicOff() Handles mSpchGate.MicOff
         ' Builds a delegate to SpchGateMicOff.
         Dim dTellSRGateMicWentOff As NoArgsDelegate = New NoArgsDelegate(AddressOf SpchGateMicOff)
         ' Queues SpchGateMicOff on the UI thread in the same way as mic-on.

@@ -635,13 +635,13 @@ letsGo:
                     Else
                         'Found
                         'Prevent overlapping replacement
-                        Dim nextNight As String = Mid(Me.msUtteranceText, lIndex + Me.mPhrases(i).PhraseText.Length, 1)
+                        Dim nextChar As String = Mid(Me.msUtteranceText, lIndex + Me.mPhrases(i).PhraseText.Length, 1)
 
                         ' A match ending in a letter that is followed by a letter lies inside a
                         ' longer word. For example, "cat" in "cats" is skipped and the search
                         ' resumes one character later. At the end of the text, Mid returns "" and
                         ' the match is accepted.
-                        If TextUtils.BadIsAlphaNoWhiteSpace(Right(Me.mPhrases(i).PhraseText, 1)) AndAlso TextUtils.BadIsAlphaNoWhiteSpace(nextNight) Then
+                        If TextUtils.BadIsAlphaNoWhiteSpace(Right(Me.mPhrases(i).PhraseText, 1)) AndAlso TextUtils.BadIsAlphaNoWhiteSpace(nextChar) Then
                             'Right char is alpha and the next char of the utterance is alpha too, ignore it cause its 
                             'part of another word.
                             lPositionOfLastReplacement = -99999
@@ -654,9 +654,9 @@ letsGo:
                         If lIndex > 1 Then
                             ' The same check at the start of the match, so "cat" inside "bobcat"
                             ' is skipped.
-                            Dim thisOne As String = Left(Me.mPhrases(i).PhraseText, 1)
-                            Dim tmpPos As String = Mid(Me.msUtteranceText, lIndex - 1, 1)
-                            If TextUtils.BadIsAlphaNoWhiteSpace(thisOne) AndAlso TextUtils.BadIsAlphaNoWhiteSpace(tmpPos) Then
+                            Dim firstChar As String = Left(Me.mPhrases(i).PhraseText, 1)
+                            Dim previousChar As String = Mid(Me.msUtteranceText, lIndex - 1, 1)
+                            If TextUtils.BadIsAlphaNoWhiteSpace(firstChar) AndAlso TextUtils.BadIsAlphaNoWhiteSpace(previousChar) Then
                                 lPositionOfLastReplacement = -99999
                                 'if this char is alpha and the adjoining char is also alpha, its not a word
                                 'We do not add the replacement
