@@ -167,7 +167,7 @@ Public Class GarrozoUI
         ' i walks recorder tracks while z walks channels; starting at 1 skips the SRE voice track.
         If Me.mfVoiceTrackIsSRE = True Then i = 1 Else i = 0
 
-        For z = 0 To CInt(gainChannels.GetUpperBound(0))
+        For z = 0 To gainChannels.GetUpperBound(0)
             gainChannels(z) = New GainChannel
             With gainChannels(z)
                 .Name = Me.mRecorder.Name(i)
