@@ -551,13 +551,13 @@ Public Class RecordedDictation2
   Private Sub mSpchGate_LoadSessionSuccess() Handles mSpchGate.LoadSessionSuccess
     ' BeginInvoke runs SetReadySRE on the form's thread, where toolbar changes belong, and returns
     ' without waiting. Both a loaded session and a topic change lead to the same ready signal.
-    Dim DlgtleaseSRE As New NoArgsDelegate(AddressOf SetReadySRE)
-    BeginInvoke(DlgtleaseSRE)
+    Dim dlgtSetReadySRE As New NoArgsDelegate(AddressOf SetReadySRE)
+    BeginInvoke(dlgtSetReadySRE)
   End Sub
 
   Private Sub mSpchGate_TopicChanged(ByVal sNewTopic As String) Handles mSpchGate.TopicChanged
-    Dim DlgtleaseSRE As New NoArgsDelegate(AddressOf SetReadySRE)
-    BeginInvoke(DlgtleaseSRE)
+    Dim dlgtSetReadySRE As New NoArgsDelegate(AddressOf SetReadySRE)
+    BeginInvoke(dlgtSetReadySRE)
   End Sub
 
 
