@@ -306,8 +306,8 @@ Partial Public Class JobEditor
 
 
                     SplitContainer1.Orientation = Orientation.Vertical
-                    Me.SplitContainer1.SplitterDistance = CInt(gOptions.splitSpeakerUntransVert)
-                    Me.SplitContainer1.SplitterDistance = CInt(gOptions.splitSpeakerUntransVert)
+                    Me.SplitContainer1.SplitterDistance = gOptions.splitSpeakerUntransVert
+                    Me.SplitContainer1.SplitterDistance = gOptions.splitSpeakerUntransVert
                     btnSpeakerUntransOreitnSwitch.Text = "Speaker/Untrans is Vertical"
 
                 Else

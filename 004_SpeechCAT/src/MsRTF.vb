@@ -1688,7 +1688,7 @@ MOVEMENT_DONE:
     ''' </summary>
     Property SelectionLength() As Integer
         Get
-            SelectionLength = CInt(mtxt.SelLength)
+            SelectionLength = mtxt.SelLength
         End Get
         Set(ByVal Value As Integer)
             mtxt.SelLength = Value
@@ -1744,7 +1744,7 @@ MOVEMENT_DONE:
     ''' </summary>
     Property SelectionStart() As Integer
         Get
-            SelectionStart = CInt(mtxt.SelStart)
+            SelectionStart = mtxt.SelStart
         End Get
         Set(ByVal Value As Integer)
             mtxt.SelStart = Value

@@ -1975,7 +1975,7 @@ Public Class Transcript
       If mtxt.Selection Is Nothing OrElse mtxt.Selection.ParagraphFormat Is Nothing Then
         Return 20
       Else
-        Return CInt(mtxt.Selection.ParagraphFormat.AbsoluteLineSpacing)
+        Return mtxt.Selection.ParagraphFormat.AbsoluteLineSpacing
       End If
     End Get
     Set(value As Integer)
@@ -2540,7 +2540,7 @@ Public Class Transcript
         End If
             Return 0
       Else
-        Return CInt(mtxt.Selection.ParagraphFormat.LeftIndent)
+        Return mtxt.Selection.ParagraphFormat.LeftIndent
       End If
     End Get
     Set(Value As Integer)
@@ -2563,7 +2563,7 @@ Public Class Transcript
         End If
         Return 0
       Else
-        Return CInt(mtxt.Selection.ParagraphFormat.HangingIndent)
+        Return mtxt.Selection.ParagraphFormat.HangingIndent
       End If
     End Get
     Set(Value As Integer)
@@ -2583,7 +2583,7 @@ Public Class Transcript
         End If
             Return 0
       Else
-        Return CInt(mtxt.Selection.ParagraphFormat.RightIndent)
+        Return mtxt.Selection.ParagraphFormat.RightIndent
       End If
     End Get
     Set(Value As Integer)
@@ -2896,7 +2896,7 @@ Public Class Transcript
           gLogger.Write("mtxt.Selection is nothing - SelFontSize")
         Return 0
       Else
-        Return CInt(mtxt.Selection.FontSize)
+        Return mtxt.Selection.FontSize
       End If
     End Get
   End Property
