@@ -4,7 +4,7 @@ Public Class Garrozo
         Try
             Try
                 Dim dSeconds As Double = iMilliseconds / 1000
-                timeString = CStr(Format(DateAdd(DateInterval.Second, Math.Round(dSeconds), CDate("00:00:00")), "HH:mm:ss"))
+                timeString = Format(DateAdd(DateInterval.Second, Math.Round(dSeconds), CDate("00:00:00")), "HH:mm:ss")
             Catch ex As Exception
                 gLogger.WriteException(ex, "Garrozo", "MillisecondsToGarrozoClock")
             End Try
@@ -17,7 +17,7 @@ Public Class Garrozo
         Return timeString
     End Function
     Public Shared Function SecondsToGarrozoClock(ByVal dSeconds As Double) As String
-        Return CStr(Format(DateAdd(DateInterval.Second, dSeconds, CDate("00:00:00")), "HH:mm:ss"))
+        Return Format(DateAdd(DateInterval.Second, dSeconds, CDate("00:00:00")), "HH:mm:ss")
     End Function
     Public Shared Function GarrozoClockToSeconds(ByVal sGarrozoTime As String) As Double
         Return CDbl(DateDiff(DateInterval.Second, CDate("00:00:00"), CDate(sGarrozoTime)))
