@@ -22,7 +22,7 @@ Public Class AWL
     Private Sub Load(ByVal sFileName As String)
         Try
 
-            Dim iFile As System.IO.StreamReader = New System.IO.StreamReader(sFileName)
+            Dim sr As System.IO.StreamReader = New System.IO.StreamReader(sFileName)
 
             Dim tWord As AWL.Word
 
@@ -32,7 +32,7 @@ Public Class AWL
 
 
             ' read in the header, we don't care about it
-            Dim sLine As String = iFile.ReadLine()
+            Dim sLine As String = sr.ReadLine()
 
             ' Clears earlier results so each load starts from an empty list.
             mUtterances = Nothing
@@ -42,12 +42,12 @@ Public Class AWL
 
             ' tWord is reused for every word. Because Word is a structure, AddWord stores a copy,
             ' so overwriting its fields on the next pass does not change stored words.
-            While Not iFile.EndOfStream
+            While Not sr.EndOfStream
                 ' add a word to the list, and check for audo markup
                 ' is a newparagraph or a newline
 
                 ' read the text line
-                tWord.sText = iFile.ReadLine()
+                tWord.sText = sr.ReadLine()
                 ' The marker lines written by AWLFaker become a paragraph break (two line breaks)
                 ' or a single line break.
                 If tWord.sText = AWLFaker.NewParagraph Then
@@ -65,16 +65,16 @@ Public Class AWL
                 tWord.sText = tWord.sText.Replace("<NL>", vbCrLf).Replace("<S>", " ").Replace("<T>", vbTab)
 
                 ' read the tag line
-                tWord.iViaVoiceTag = SafeCInt(iFile.ReadLine())
+                tWord.iViaVoiceTag = SafeCInt(sr.ReadLine())
 
                 ' read the time line
-                tWord.iTimestamp = SafeCInt(iFile.ReadLine())
+                tWord.iTimestamp = SafeCInt(sr.ReadLine())
 
                 ' read the correction line
-                tWord.fIsCorrection = (SafeCInt(iFile.ReadLine()) <> 0)
+                tWord.fIsCorrection = (SafeCInt(sr.ReadLine()) <> 0)
 
                 ' read the utterance id line
-                tWord.iUtteranceID = SafeCInt(iFile.ReadLine())
+                tWord.iUtteranceID = SafeCInt(sr.ReadLine())
 
                 ' We need to create a new one if this word has a new utterance ID
                 If mUtterances Is Nothing OrElse iPreviousUtteranceID <> tWord.iUtteranceID Then
@@ -97,7 +97,7 @@ Public Class AWL
 
             End While
 
-            iFile.Close()
+            sr.Close()
 
 
         Catch ex As Exception

@@ -111,42 +111,42 @@ Public Class AWLFaker
         Dim k As Long
         Dim iTime As Long
 
-        Dim iFile As System.IO.StreamWriter = Nothing
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
-            iFile = New System.IO.StreamWriter(msFileName, False)
+            sw = New System.IO.StreamWriter(msFileName, False)
 
             For k = 0 To msTokens.GetUpperBound(0)
                 Select Case msTokens(k)
                 Case vbCrLf & vbCrLf
-                    iFile.WriteLine(NewParagraph)
+                    sw.WriteLine(NewParagraph)
 
                 Case vbCrLf
-                    iFile.WriteLine(NewLine)
+                    sw.WriteLine(NewLine)
 
                 Case Else
-                    iFile.WriteLine(msTokens(k))
+                    sw.WriteLine(msTokens(k))
 
                 End Select
 
                 ' awl data
-                iFile.WriteLine("0") ' icode
+                sw.WriteLine("0") ' icode
                 ' Timestamps rise by 500 per token starting at 500, so three tokens get 500, 1000
                 ' and 1500.
                 iTime = iTime + 500
-                iFile.WriteLine(iTime.ToString)
+                sw.WriteLine(iTime.ToString)
 
-                iFile.WriteLine("0") ' UtteranceId
+                sw.WriteLine("0") ' UtteranceId
 
             Next k
 
-            iFile.Close()
+            sw.Close()
 
             Return True
 
 
         Catch ex As Exception
             gLogger.WriteException(ex, "AWL", "Create")
-            If Not iFile Is Nothing Then iFile.Close()
+            If Not sw Is Nothing Then sw.Close()
 
             Return False
 
