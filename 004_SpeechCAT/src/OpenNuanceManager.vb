@@ -48,14 +48,14 @@ Public Class OpenNuanceManager
             ' Probes version folders from 26 down to 15 and returns the first one found, so the
             ' newest wins. For example, if NS15 and NS16 both exist, NS16 is returned. Any
             ' exception, such as a path Directory.Exists cannot use, gives String.Empty.
-            Dim iii As Integer = 26
+            Dim iVersion As Integer = 26
             Do
-                Dim potentialFolder As String = Path.Combine(driveLetterAppData, $"Nuance\NS{iii}\Users")
+                Dim potentialFolder As String = Path.Combine(driveLetterAppData, $"Nuance\NS{iVersion}\Users")
                 If Directory.Exists(potentialFolder) Then
                     Return potentialFolder
                 End If
-                iii -= 1
-            Loop While iii >= 15
+                iVersion -= 1
+            Loop While iVersion >= 15
             Return String.Empty
         Catch
             Return String.Empty
@@ -68,14 +68,14 @@ Public Class OpenNuanceManager
     ''' </summary>
     Private Function DragonUserFolderProgramData(ByVal startingDrive As String) As String
         Try
-            Dim iii As Integer = 26
+            Dim iVersion As Integer = 26
             Do
-                Dim potentialFolder As String = Path.Combine(startingDrive, $"ProgramData\Nuance\NaturallySpeaking{iii}\Users")
+                Dim potentialFolder As String = Path.Combine(startingDrive, $"ProgramData\Nuance\NaturallySpeaking{iVersion}\Users")
                 If Directory.Exists(potentialFolder) Then
                     Return potentialFolder
                 End If
-                iii -= 1
-            Loop While iii >= 15
+                iVersion -= 1
+            Loop While iVersion >= 15
             Return String.Empty
         Catch
             Return String.Empty
