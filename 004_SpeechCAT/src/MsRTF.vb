@@ -1618,7 +1618,7 @@ MOVEMENT_DONE:
     ''' ActiveX wrapper's own methods.
     ''' </summary>
     Public Sub Undo()
-        Win32API.SendMessageByVal(miHandle, 199, 0, 0)
+        Win32API.SendMessageByVal(miHandle, Win32API.EM_UNDO, 0, 0)
     End Sub
 #End Region
 
@@ -1718,7 +1718,7 @@ MOVEMENT_DONE:
     ''' current selection.
     ''' </summary>
     Private Sub SetText(ByVal sText As String)
-        Win32API.SendMessageString(miHandle, 194, 1, sText)
+        Win32API.SendMessageString(miHandle, Win32API.EM_REPLACESEL, 1, sText)
     End Sub
 #End Region
 

@@ -250,13 +250,13 @@ Public Class RecordedDictation2
   Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
     Try
       Select Case m.Msg
-        Case &H112 'WM_SYSCOMMAND
+        Case Win32API.WM_SYSCOMMAND
           ' Mirrors minimize and restore of this window onto Garrozo so both windows change state
           ' together.
           Select Case m.WParam
-            Case &HF020 'MINIMIZE
+            Case Win32API.SC_MINIMIZE
               Win32API.PostMessage(mhWndGarrozo, WM_MINIMIZE, 0, 0)
-            Case &HF120 'RESTORE
+            Case Win32API.SC_RESTORE
               Win32API.PostMessage(mhWndGarrozo, WM_RESTORE, 0, 0)
           End Select
 
