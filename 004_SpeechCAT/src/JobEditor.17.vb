@@ -346,7 +346,7 @@ Partial Public Class JobEditor
     ''' Handles ValueChanged, so the speakers list, the untranslates list and the label follow every
     ''' slider change, whether it comes from the user or from code.
     ''' </summary>
-    Private Sub SpeakerUntransFontSizeSlider_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeakerUntransFontSizeSlider.ValueChanged
+    Private Sub SpeakerUntransFontSizeSlider_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeakerUntransFontSizeSlider.ValueChanged
         ucSpeakers.setfontSize(SpeakerUntransFontSizeSlider.Value)
         ucUntrans.setfontSize(SpeakerUntransFontSizeSlider.Value)
         Label1.Text = "Speaker/Untrans Size: " & SpeakerUntransFontSizeSlider.Value.ToString

@@ -154,7 +154,7 @@ Public Class OpenNuanceManager
         End If
     End Sub
 
-    Private Sub lbUserList_SelectedValueChanged(sender As Object, e As EventArgs) Handles lstUsers.SelectedValueChanged
+    Private Sub lstUsers_SelectedValueChanged(sender As Object, e As EventArgs) Handles lstUsers.SelectedValueChanged
         If lstUsers.SelectedValue IsNot Nothing Then
             lblUserName.Text = "User: " + lstUsers.SelectedValue
             ' Every listed name came from userFolders, so the lookup finds the folder that
