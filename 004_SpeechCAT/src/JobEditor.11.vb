@@ -656,9 +656,9 @@ Partial Public Class JobEditor
         Utils.CloseForm(Me.mfrmTestRealtimeFeedSender)
         Utils.CloseForm(Me.mfrmRealtimeSettings)
         If Not Me.UltraToolbarsManager.Toolbars("AdditionalToolbar") Is Nothing Then
-            CType(CType(Me.UltraToolbarsManager.Toolbars("AdditionalToolbar"), Infragistics.Win.UltraWinToolbars.UltraToolbarBase).Tools.Item("Send to Multiple SpeechCAT Scopists"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
+            CType(Me.UltraToolbarsManager.Toolbars("AdditionalToolbar").Tools.Item("Send to Multiple SpeechCAT Scopists"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
         Else
-            CType(CType(Me.UltraToolbarsManager.Toolbars("Toolbar"), Infragistics.Win.UltraWinToolbars.UltraToolbarBase).Tools.Item("Send to Multiple SpeechCAT Scopists"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
+            CType(Me.UltraToolbarsManager.Toolbars("Toolbar").Tools.Item("Send to Multiple SpeechCAT Scopists"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
         End If
     End Sub
 
