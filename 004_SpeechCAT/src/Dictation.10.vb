@@ -143,7 +143,7 @@ Partial Public Class Dictation
 		' Nothing happens when the microphone is already on.
 		If MicIsOn = False Then
 			Me.mfSkipWarning = True
-			Main.ShowWithHelp( True ,10 ,   Nothing ,  Nothing)
+			Main.ShowWithHelp( True ,SpchGateLib.eTopicCommand.TopicCommand_DictationSource ,   Nothing ,  Nothing)
 		End If		
 	End Sub
 

@@ -152,7 +152,7 @@ Partial Public Class Dictation
 
           Case "SpeechGATE"
             mfDictatedWords = True
-            Main.ShowWithHelp(True, 6, Nothing, Nothing)
+            Main.ShowWithHelp(True, SpchGateLib.eTopicCommand.TopicCommand_AccuracyMenu, Nothing, Nothing)
 
           Case "Save Speech Files"
             ' DefaultButton2 makes "No" the default, so pressing Enter does not save.

@@ -606,9 +606,9 @@ Partial Public Class Dictation
         If Not MicIsOn() Then
             Select Case mSpchGate.EngineType
                 Case SpchGateLib.eEngineType.EngineType_DragonNaturallySpeaking, SpchGateLib.eEngineType.EngineType_Insight
-                    Main.ShowWithHelp(True, 4, Nothing, Nothing)
+                    Main.ShowWithHelp(True, SpchGateLib.eTopicCommand.TopicCommand_TrainWords, Nothing, Nothing)
                 Case SpchGateLib.eEngineType.EngineType_SAPI
-                    Main.ShowWithHelp(True, 2, Nothing, Nothing)
+                    Main.ShowWithHelp(True, SpchGateLib.eTopicCommand.TopicCommand_Edit, Nothing, Nothing)
 
             End Select
         End If
@@ -628,7 +628,7 @@ Partial Public Class Dictation
             ' Like the other engine screens, this is skipped while the mic is on.
             If MicIsOn() Then Exit Sub
 
-            Main.ShowWithHelp(False, 0, Nothing, Nothing)
+            Main.ShowWithHelp(False, SpchGateLib.eSetupCommand.SetupCommand_Audio, Nothing, Nothing)
 
         Catch ex As Exception
             gLogger.WriteException(ex, "Dictation", "AudioSetupWizard")
@@ -639,7 +639,7 @@ Partial Public Class Dictation
     Private Sub DictationOptions()
         If Not MicIsOn() Then
             mfSkipWarning = True
-            Main.ShowWithHelp(False, 1, Nothing, Nothing)
+            Main.ShowWithHelp(False, SpchGateLib.eSetupCommand.SetupCommand_Dictation, Nothing, Nothing)
         End If
     End Sub
 
@@ -649,9 +649,9 @@ Partial Public Class Dictation
             ' Insight engines use a different screen index from all other engine types.
             Select Case mSpchGate.EngineType
                 Case SpchGateLib.eEngineType.EngineType_Insight
-                    Main.ShowWithHelp(True, 2, Nothing, Nothing)
+                    Main.ShowWithHelp(True, SpchGateLib.eTopicCommand.TopicCommand_Edit, Nothing, Nothing)
                 Case Else
-                    Main.ShowWithHelp(True, 4, Nothing, Nothing)
+                    Main.ShowWithHelp(True, SpchGateLib.eTopicCommand.TopicCommand_TrainWords, Nothing, Nothing)
             End Select
         End If
     End Sub
@@ -661,7 +661,7 @@ Partial Public Class Dictation
             mfSkipWarning = True
             ' This is the only screen opened with this form and its status bar. A False return is
             ' reported as an error.
-            If Not Main.ShowWithHelp(True, 5, Me, mStatus) Then
+            If Not Main.ShowWithHelp(True, SpchGateLib.eTopicCommand.TopicCommand_Train, Me, mStatus) Then
                 mStatus.ErrorMsg("Could not open General Training.  Please close SpeechCAT and open Dragon to General Training.")
             End If
         End If
@@ -670,7 +670,7 @@ Partial Public Class Dictation
     Private Sub VocabularyBuilder()
         If Not MicIsOn() Then
             mfSkipWarning = True
-            Main.ShowWithHelp(True, 3, Nothing, Nothing)
+            Main.ShowWithHelp(True, SpchGateLib.eTopicCommand.TopicCommand_Build, Nothing, Nothing)
         End If
     End Sub
 
