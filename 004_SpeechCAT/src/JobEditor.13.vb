@@ -516,7 +516,7 @@ Partial Public Class JobEditor
             mfrmKeyPadInspector.Show()
             mfrmKeyPadInspector.BringToFront()
 
-            If whatForm = 1 Then
+            If whatForm = FormType.Dictation Then
                 pnlGarrozoAndNotes.Visible = True
                 pnlGarrozo.Visible = False
             End If

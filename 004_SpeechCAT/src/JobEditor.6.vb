@@ -118,10 +118,10 @@ Partial Public Class JobEditor
 
     ''' <summary>
     ''' Runs when the user closes the seating chart, and hides pnlGarrozoAndNotes only when
-    ''' whatForm is 1.
+    ''' whatForm is FormType.Dictation.
     ''' </summary>
     Private Sub mfrmSeatingChart_Closed() Handles mfrmSeatingChart.FormClosed
-        If Me.whatForm = 1 Then
+        If Me.whatForm = FormType.Dictation Then
             Me.pnlGarrozoAndNotes.Visible = False
         End If
     End Sub
@@ -184,11 +184,11 @@ Partial Public Class JobEditor
     End Sub
 
     ''' <summary>
-    ''' Mirrors the seating chart close handler. When whatForm is 1, closing the key pad inspector
+    ''' Mirrors the seating chart close handler. When whatForm is FormType.Dictation, closing the key pad inspector
     ''' also hides pnlGarrozoAndNotes.
     ''' </summary>
     Private Sub mfrmKeyPadInspector_Closed() Handles mfrmKeyPadInspector.FormClosed
-        If Me.whatForm = 1 Then
+        If Me.whatForm = FormType.Dictation Then
             Me.pnlGarrozoAndNotes.Visible = False
         End If
     End Sub

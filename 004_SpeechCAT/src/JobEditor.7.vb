@@ -110,7 +110,7 @@ Partial Public Class JobEditor
                 mfClosing = False
                 timerAutoSave.Enabled = bAutosave
                 ' Both are reset to -1 when the close is abandoned.
-                giCmdType = -1
+                giCmdType = Options.CmdType.None
                 giCmd = -1
             Else
                 ' Captions are passed through before disconnecting the realtime feed.
