@@ -55,8 +55,7 @@ Public Class Job
         ' GetValue fills mfUseStream from General/UseStream and falls back to True when the key is
         ' absent. This is the only place the key is read; afterwards the UseStream getter returns
         ' the cached field.
-        Dim MyInifile = mIni
-        With MyInifile
+        With mIni
             .Section = "General"
             .Key = "UseStream"
             .GetValue(mfUseStream, True)
@@ -70,8 +69,7 @@ Public Class Job
             ' Empty when the key was never set. Every plain file-path property below follows this
             ' same read pattern under its own key.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Stream File"
                 .GetValue(s, "", False)
@@ -81,8 +79,7 @@ Public Class Job
         End Get
         Set(ByVal Value As String)
 
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Stream File"
                 .SetValue(Value, False)
@@ -98,8 +95,7 @@ Public Class Job
     Public Property RichTextFile() As String
         Get
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Rich Text File"
                 .GetValue(s, "", False)
@@ -109,8 +105,7 @@ Public Class Job
         End Get
         Set(ByVal Value As String)
 
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Rich Text File"
                 .SetValue(Value, False)
@@ -124,8 +119,7 @@ Public Class Job
             ' Listed as type Present only when all files are used. It adds to the total size only
             ' in that mode.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Present File"
                 .GetValue(s, "", False)
@@ -135,8 +129,7 @@ Public Class Job
         End Get
         Set(ByVal Value As String)
 
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Present File"
                 .SetValue(Value, False)
@@ -151,8 +144,7 @@ Public Class Job
             ' from this one by replacing the last three characters, and setting VoiceDataFile
             ' rewrites this key.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "AS Word List File"
                 .GetValue(s, "", False)
@@ -162,8 +154,7 @@ Public Class Job
         End Get
         Set(ByVal Value As String)
 
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "AS Word List File"
                 .SetValue(Value, False)
@@ -212,8 +203,7 @@ Public Class Job
     Public Property Presented() As Boolean
         Get
             ' Defaults to False when the key is missing.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Presented"
                 Dim b As Boolean
@@ -222,8 +212,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Presented"
                 .SetValue(Value)
@@ -237,8 +226,7 @@ Public Class Job
         Get
             ' Defaults to False. Nothing in this class sets it; other code records when the print
             ' set exists.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "HasPrintSet"
                 Dim b As Boolean
@@ -247,8 +235,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "HasPrintSet"
                 .SetValue(Value)
@@ -261,8 +248,7 @@ Public Class Job
         Get
             ' This flag is a separate key from HiddenSoundFileCount. Nothing here sets one from
             ' the other, so the flag can be False while hidden sound entries exist.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "HasHiddenSoundFile"
                 Dim b As Boolean
@@ -271,8 +257,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "HasHiddenSoundFile"
                 .SetValue(Value)
@@ -287,8 +272,7 @@ Public Class Job
             ' The Default modifier lets callers write job(i) for this property. Track 2, for
             ' example, reads key Wave in section "Track2". The loops here number tracks from 0.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "Wave"
                 .GetValue(s, "", False)
@@ -297,8 +281,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "Wave"
                 .SetValue(Value, False)
@@ -314,8 +297,7 @@ Public Class Job
             ' PopulateAudioSizeKb walks these entries from track 0 until it meets the first empty
             ' one.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "WaveMirror"
                 .GetValue(s, "", False)
@@ -324,8 +306,7 @@ Public Class Job
 
         End Get
         Set(ByVal value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "WaveMirror"
                 .SetValue(value, False)
@@ -341,8 +322,7 @@ Public Class Job
             ' A free-form string kept beside the mirror path in the track section. Nothing in this
             ' class reads it.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "WaveFileMirrorFormat"
                 .GetValue(s, "", False)
@@ -351,8 +331,7 @@ Public Class Job
 
         End Get
         Set(ByVal value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "WaveFileMirrorFormat"
                 .SetValue(value, False)
@@ -409,9 +388,7 @@ Public Class Job
             ' Feeds IsStereo. The value is whatever text was stored for the track; it is not
             ' checked against the wave file.
             Dim s As String = ""
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "Format"
                 .GetValue(s, "", False)
@@ -421,9 +398,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "Format"
                 .SetValue(Value, False)
@@ -438,9 +413,7 @@ Public Class Job
             ' Bounds the track loops in ShowInAudioArchive, PopulateFileLists and
             ' RecordedVoiceTrack. PopulateAudioSizeKb instead walks WaveFile entries until one is
             ' empty.
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "WaveFileCount"
                 Dim i As Integer
@@ -449,9 +422,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "WaveFileCount"
                 .SetValue(Value)
@@ -465,8 +436,7 @@ Public Class Job
             ' unless the key says otherwise.
             Dim Value As Boolean = True
 
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "DisplayLeft"
                 .GetValue(Value, True)
@@ -477,9 +447,7 @@ Public Class Job
         End Get
         Set(ByVal Value As Boolean)
 
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "DisplayLeft"
                 .SetValue(Value)
@@ -493,9 +461,7 @@ Public Class Job
             ' Like DisplayLeft, this defaults to True when the key is absent.
             Dim Value As Boolean = True
 
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "DisplayRight"
                 .GetValue(Value, True)
@@ -505,9 +471,7 @@ Public Class Job
         End Get
         Set(ByVal Value As Boolean)
 
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "DisplayRight"
                 .SetValue(Value)
@@ -521,9 +485,7 @@ Public Class Job
             ' the size and listing loops all run from 0 to this count minus one.
             Dim i As Integer = 0
 
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Acquired Audio"
                 .Key = "FileCount"
                 .GetValue(i, 0)
@@ -532,8 +494,7 @@ Public Class Job
             Return i
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Acquired Audio"
                 .Key = "FileCount"
                 .SetValue(Value)
@@ -547,8 +508,7 @@ Public Class Job
             ' Key File plus the index, such as File0, in the Acquired Audio section. The Other
             ' Files section reuses the same key names, but the sections keep them apart.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Acquired Audio"
                 .Key = "File" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -556,9 +516,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
 
                 .Section = "Acquired Audio"
                 .Key = "File" & iIndex.ToString
@@ -572,9 +530,7 @@ Public Class Job
             ' Kept in its own section, Acquired Audio Offset Section, while the matching offset
             ' lives in Acquired Audio. Index n in both sections refers to the same acquired file.
             Dim sOutput As String = ""
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Acquired Audio Offset Section"
                 .Key = "OriginalFile" & iIndex.ToString
                 .GetValue(sOutput, "", False)
@@ -583,9 +539,7 @@ Public Class Job
             Return sOutput
         End Get
         Set(ByVal value As String)
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Acquired Audio Offset Section"
                 .Key = "OriginalFile" & iIndex.ToString
                 .SetValue(value, False)
@@ -598,9 +552,7 @@ Public Class Job
         Get
             ' A Double read from Offset plus the index, defaulting to 0.0 when missing.
             Dim dOutput As Double = 0
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Acquired Audio"
                 .Key = "Offset" & iIndex.ToString
                 .GetValue(dOutput, 0.0)
@@ -609,9 +561,7 @@ Public Class Job
             Return dOutput
         End Get
         Set(ByVal value As Double)
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Acquired Audio"
                 .Key = "Offset" & iIndex.ToString
                 .SetValue(value)
@@ -624,9 +574,7 @@ Public Class Job
         Get
             ' Bounds the OtherFile loops in PopulateFileLists and PopulateTotalSizeKb. Those files
             ' are listed with type OtherAcquired.
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Other Files"
                 .Key = "FileCount"
                 Dim iOtherFileCount As Integer
@@ -635,9 +583,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-
-            With MyInifile
+            With mIni
                 .Section = "Other Files"
                 .Key = "FileCount"
                 .SetValue(Value)
@@ -648,8 +594,7 @@ Public Class Job
     Public Property OtherFile(ByVal iIndex As Integer) As String
         Get
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Other Files"
                 .Key = "File" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -657,8 +602,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Other Files"
                 .Key = "File" & iIndex.ToString
                 .SetValue(Value, False)
@@ -673,8 +617,7 @@ Public Class Job
             ' In all-files mode this path is listed and sized with the text files. Otherwise it is
             ' listed and sized with the audio, so it is never counted twice.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "TagFile"
                 .GetValue(s, "", False)
@@ -683,8 +626,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "TagFile"
                 .SetValue(Value, False)
@@ -698,8 +640,7 @@ Public Class Job
         Get
             ' Stored alongside TagFile but not listed, sized or mapped by FileByType or Paths.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "MirrorTagFile"
                 .GetValue(s, "", False)
@@ -708,8 +649,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "MirrorTagFile"
                 .SetValue(Value, False)
@@ -723,8 +663,7 @@ Public Class Job
         Get
             ' Listed as type DisplaySet only when all files are used.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "DisplaySetFile"
                 .GetValue(s, "", False)
@@ -733,8 +672,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "DisplaySetFile"
                 .SetValue(Value, False)
@@ -1429,8 +1367,7 @@ Public Class Job
             ' Key Value plus the index in section Replacement Field. Empty when unset, and there
             ' is no count key to bound the indexes.
             Dim sValue As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Replacement Field"
                 .Key = "Value" & iIndex.ToString
                 .GetValue(sValue, "", False)
@@ -1438,8 +1375,7 @@ Public Class Job
             Return sValue
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Replacement Field"
                 .Key = "Value" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1455,8 +1391,7 @@ Public Class Job
             ' Numbered Speaker entries in the Speaker section. That section also holds
             ' SpeakerBackup, Config and Created entries, told apart only by their key prefixes.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Speaker"
                 .Key = "Speaker" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1464,8 +1399,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Speaker"
                 .Key = "Speaker" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1477,8 +1411,7 @@ Public Class Job
             ' Key SpeakerBackup plus the index. It shares its numbering with Speakers, but nothing
             ' here copies one into the other.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Speaker"
                 .Key = "SpeakerBackup" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1486,8 +1419,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Speaker"
                 .Key = "SpeakerBackup" & iIndex.ToString
                 .SetValue(value, False)
@@ -1499,8 +1431,7 @@ Public Class Job
             ' Key UntransBackup plus the index, in the Untranslate section beside the Untranslate
             ' entries.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Untranslate"
                 .Key = "UntransBackup" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1508,8 +1439,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Untranslate"
                 .Key = "UntransBackup" & iIndex.ToString
                 .SetValue(value, False)
@@ -1521,8 +1451,7 @@ Public Class Job
         Get
             ' Defaults to the text Job when unset. UntransSource uses the same default.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Speaker"
                 .Key = "SpeakerSource"
                 .GetValue(s, "Job", False)
@@ -1530,8 +1459,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Speaker"
                 .Key = "SpeakerSource"
                 .SetValue(Value, False)
@@ -1544,8 +1472,7 @@ Public Class Job
         Get
             ' Independent of SpeakerSource, even though both default to Job.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Untranslate"
                 .Key = "UntransSource"
                 .GetValue(s, "Job", False)
@@ -1553,8 +1480,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Untranslate"
                 .Key = "UntransSource"
                 .SetValue(Value, False)
@@ -1566,8 +1492,7 @@ Public Class Job
         Get
             ' Key Config plus the index, in the Speaker section.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Speaker"
                 .Key = "Config" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1575,8 +1500,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Speaker"
                 .Key = "Config" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1590,8 +1514,7 @@ Public Class Job
             ' Kept as text exactly as given. Nothing here parses it as a date or checks its
             ' format.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Speaker"
                 .Key = "Created" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1599,8 +1522,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Speaker"
                 .Key = "Created" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1613,8 +1535,7 @@ Public Class Job
             ' Key Untranslate plus the index, in the same section as UntransBackup and
             ' UntransSource.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Untranslate"
                 .Key = "Untranslate" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1622,8 +1543,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Untranslate"
                 .Key = "Untranslate" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1645,8 +1565,7 @@ Public Class Job
             ' Unset tracks read the default name "Unknown Or Aquired". RecordedVoiceTrack compares
             ' against this property.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "Name"
                 .GetValue(s, "Unknown Or Aquired", False)
@@ -1654,8 +1573,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Track" & iTrack.ToString
                 .Key = "Name"
                 .SetValue(Value, False)
@@ -1667,8 +1585,7 @@ Public Class Job
         Get
             ' Count for the Hidden Present Files section. FileByType and Paths reach the entries
             ' through the HiddenPresent type.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Present Files"
                 .Key = "HiddenPresentFileCount"
                 Dim i As Integer
@@ -1677,8 +1594,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Present Files"
                 .Key = "HiddenPresentFileCount"
                 .SetValue(Value)
@@ -1692,8 +1608,7 @@ Public Class Job
             ' Key HiddenPresentFile plus the index. Nothing in this class writes these entries or
             ' the count.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Present Files"
                 .Key = "HiddenPresentFile" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1702,8 +1617,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Present Files"
                 .Key = "HiddenPresentFile" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1715,8 +1629,7 @@ Public Class Job
     Public Property UseJobReplacementFields() As Boolean
         Get
             ' Defaults to True, so a job without the key uses its own replacement fields.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "UseJobReplacementFields"
                 Dim b As Boolean
@@ -1725,8 +1638,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "UseJobReplacementFields"
                 .SetValue(Value)
@@ -1739,8 +1651,7 @@ Public Class Job
     Public Property QuikCorrected() As Boolean
         Get
             ' Defaults to False.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "QuikCorrected"
                 Dim b As Boolean
@@ -1749,8 +1660,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "QuikCorrected"
                 .SetValue(Value)
@@ -1763,8 +1673,7 @@ Public Class Job
         Get
             ' Count for the Hidden Sound Files section, whose paths, descriptions and formats
             ' share the same numbering.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Sound Files"
                 .Key = "HiddenSoundFileCount"
                 Dim i As Integer
@@ -1773,8 +1682,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Sound Files"
                 .Key = "HiddenSoundFileCount"
                 .SetValue(Value)
@@ -1788,8 +1696,7 @@ Public Class Job
             ' Reached as the HiddenWave type in FileByType and Paths. GetAllFiles leaves this type
             ' out of its result.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Sound Files"
                 .Key = "HiddenSoundFile" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1797,8 +1704,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Sound Files"
                 .Key = "HiddenSoundFile" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1811,8 +1717,7 @@ Public Class Job
             ' Key HiddenSoundFileDescription plus the index, in the same numbering as
             ' HiddenSoundFile.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Sound Files"
                 .Key = "HiddenSoundFileDescription" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1820,8 +1725,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Sound Files"
                 .Key = "HiddenSoundFileDescription" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1834,8 +1738,7 @@ Public Class Job
             ' Key HiddenSoundFileFormat plus the index. It is free text, read by nothing in this
             ' class.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Sound Files"
                 .Key = "HiddenSoundFileFormat" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1843,8 +1746,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Sound Files"
                 .Key = "HiddenSoundFileFormat" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1858,8 +1760,7 @@ Public Class Job
             ' Uses the backup slot numbering of BackupTextAndStream, which writes "" here for each
             ' new slot.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Voice Data Files"
                 .Key = "HiddenVoiceDataFile" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1868,8 +1769,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Voice Data Files"
                 .Key = "HiddenVoiceDataFile" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1882,8 +1782,7 @@ Public Class Job
         Get
             ' Like HiddenVoiceDataFile, this is cleared to "" for each new backup slot.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden ASWord List Files"
                 .Key = "HiddenASWordListFile" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1892,8 +1791,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden ASWord List Files"
                 .Key = "HiddenASWordListFile" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1908,8 +1806,7 @@ Public Class Job
             ' The stream copy for a backup slot, or "" when the job had no stream file at backup
             ' time.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Stream Files"
                 .Key = "HiddenStreamFile" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1918,8 +1815,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Stream Files"
                 .Key = "HiddenStreamFile" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1934,8 +1830,7 @@ Public Class Job
             ' The rich text copy for a backup slot. Its section also holds the slot count and
             ' times.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Rich Text Files"
                 .Key = "HiddenRichTextFile" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1944,8 +1839,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Rich Text Files"
                 .Key = "HiddenRichTextFile" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1961,8 +1855,7 @@ Public Class Job
             ' BackupTextAndStream writes Now.ToString here, which uses the current culture's date
             ' format. Code that reads it back must parse it under a matching format.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Rich Text Files"
                 .Key = "HiddenRichTextFileTime" & iIndex.ToString
                 .GetValue(s, "", False)
@@ -1971,8 +1864,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Rich Text Files"
                 .Key = "HiddenRichTextFileTime" & iIndex.ToString
                 .SetValue(Value, False)
@@ -1985,8 +1877,7 @@ Public Class Job
         Get
             ' The number of backup slots written so far, and also the index the next backup will
             ' use.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Rich Text Files"
                 .Key = "HiddenRichTextFileCount"
                 Dim i As Integer
@@ -1995,8 +1886,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Hidden Rich Text Files"
                 .Key = "HiddenRichTextFileCount"
                 .SetValue(Value)
@@ -2022,8 +1912,7 @@ Public Class Job
     Public Property TurnedOffStream() As Boolean
         Get
             ' A separate key from UseStream. Setting one never changes the other.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "TurnedOffStream"
                 Dim b As Boolean
@@ -2032,8 +1921,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "TurnedOffStream"
                 .SetValue(Value)
@@ -2045,8 +1933,7 @@ Public Class Job
     Public Property AllowSRE() As Boolean
         Get
             ' Defaults to True.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "AllowSRE"
                 Dim b As Boolean
@@ -2055,8 +1942,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "AllowSRE"
                 .SetValue(Value)
@@ -2074,8 +1960,7 @@ Public Class Job
         Set(ByVal Value As Boolean)
             ' Writes the key first and then updates the cache, so the two stay equal after a
             ' successful write.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "UseStream"
                 .SetValue(Value)
@@ -2090,8 +1975,7 @@ Public Class Job
         Get
             ' Defaults to True, so a job that was never opened in the scope view reads as a first
             ' visit.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "FirstTimeInScope"
                 Dim b As Boolean
@@ -2100,8 +1984,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "FirstTimeInScope"
                 .SetValue(Value)
@@ -2113,8 +1996,7 @@ Public Class Job
     Public Property ClosedProperly() As Boolean
         Get
             ' Defaults to True, so a missing key reads as a clean close.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "ClosedProperly"
                 Dim b As Boolean
@@ -2123,8 +2005,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "ClosedProperly"
                 .SetValue(Value)
@@ -2137,8 +2018,7 @@ Public Class Job
     Public Property LastScopePosition() As Integer
         Get
             ' An integer position, defaulting to 0.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "LastScopePosition"
                 Dim i As Integer
@@ -2147,8 +2027,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "LastScopePosition"
                 .SetValue(Value)
@@ -2160,8 +2039,7 @@ Public Class Job
     Public Property LastScopeChannel() As Integer
         Get
             ' Defaults to channel 1, while BookmarkChannel defaults to 0.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "LastScopeChannel"
                 Dim i As Integer
@@ -2170,8 +2048,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "LastScopeChannel"
                 .SetValue(Value)
@@ -2185,8 +2062,7 @@ Public Class Job
         Get
             ' Defaults to the text 00:00:00 rather than "".
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "LastScopeTime"
                 .GetValue(s, "00:00:00", False)
@@ -2195,8 +2071,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "LastScopeTime"
                 .SetValue(Value, False)
@@ -2209,8 +2084,7 @@ Public Class Job
         Get
             ' Empty when no bookmark time is stored.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "BookmarkPlayTime"
                 .GetValue(s, "", False)
@@ -2219,8 +2093,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "BookmarkPlayTime"
                 .SetValue(Value, False)
@@ -2231,8 +2104,7 @@ Public Class Job
     Public Property BookmarkChannel() As Integer
         Get
             ' Defaults to 0, unlike LastScopeChannel.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "BookmarkChannel"
                 Dim i As Integer
@@ -2241,8 +2113,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "BookmarkChannel"
                 .SetValue(Value)
@@ -2253,8 +2124,7 @@ Public Class Job
     Public Property Bookmark() As Integer
         Get
             ' An integer bookmark defaulting to 0. It is a separate key from BookmarkPlayTime.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Bookmark"
                 Dim i As Integer
@@ -2263,8 +2133,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Bookmark"
                 .SetValue(Value)
@@ -2276,8 +2145,7 @@ Public Class Job
         Get
             ' Stored next to the three Homework2 paths. Nothing here lists or sizes any of them.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "HomeworkFile"
                 .GetValue(s, "", False)
@@ -2286,8 +2154,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "HomeworkFile"
                 .SetValue(Value, False)
@@ -2299,8 +2166,7 @@ Public Class Job
         Get
             ' One of three independent keys; setting one does not touch the others.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Homework2AWLFile"
                 .GetValue(s, "", False)
@@ -2309,8 +2175,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Homework2AWLFile"
                 .SetValue(Value, False)
@@ -2321,8 +2186,7 @@ Public Class Job
     Public Property Homework2RichTextFile() As String
         Get
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Homework2RichTextFile"
                 .GetValue(s, "", False)
@@ -2331,8 +2195,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Homework2RichTextFile"
                 .SetValue(Value, False)
@@ -2344,8 +2207,7 @@ Public Class Job
         Get
             ' Like the other Homework2 paths, this is empty when unset.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Homework2StreamFile"
                 .GetValue(s, "", False)
@@ -2355,8 +2217,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Homework2StreamFile"
                 .SetValue(Value, False)
@@ -2368,8 +2229,7 @@ Public Class Job
         Get
             ' Index lists are numbered. The count key is IndexCount plus the list number, so list
             ' 3 uses key IndexCount3.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Indexes"
                 .Key = "IndexCount" & iListNumber.ToString
                 Dim i As Integer
@@ -2378,8 +2238,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Indexes"
                 .Key = "IndexCount" & iListNumber.ToString
                 .SetValue(Value)
@@ -2393,8 +2252,7 @@ Public Class Job
             ' The key joins the list number and the entry index with nothing between them. List 2,
             ' entry 5 uses key IndexName25.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Indexes"
                 .Key = "IndexName" & iListNumber.ToString & iIndex.ToString
                 .GetValue(s, "", False)
@@ -2402,8 +2260,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Indexes"
                 .Key = "IndexName" & iListNumber.ToString & iIndex.ToString
                 .SetValue(Value, False)
@@ -2417,8 +2274,7 @@ Public Class Job
         Get
             ' Built the same way as IndexName: IndexPage, then the list number, then the entry
             ' index.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Indexes"
                 .Key = "IndexPage" & iListNumber.ToString & iIndex.ToString
                 Dim i As Integer
@@ -2427,8 +2283,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Indexes"
                 .Key = "IndexPage" & iListNumber.ToString & iIndex.ToString
                 .SetValue(Value)
@@ -2439,8 +2294,7 @@ Public Class Job
     Public Property IndexLine(ByVal iListNumber As Integer, ByVal iIndex As Integer) As Integer
         Get
             ' IndexLine keys follow the same list-then-index pattern. The value defaults to 0.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Indexes"
                 .Key = "IndexLine" & iListNumber.ToString & iIndex.ToString
                 Dim i As Integer
@@ -2449,8 +2303,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Indexes"
                 .Key = "IndexLine" & iListNumber.ToString & iIndex.ToString
                 .SetValue(value)
@@ -2462,8 +2315,7 @@ Public Class Job
         Get
             ' Each entry's ID is stored on its own. LastIndexItemID is a separate key, and nothing
             ' here links the two.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Indexes"
                 .Key = "IndexItemID" & iListNumber.ToString & iIndex.ToString
                 Dim i As Integer
@@ -2472,8 +2324,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Indexes"
                 .Key = "IndexItemID" & iListNumber.ToString & iIndex.ToString
                 .SetValue(Value)
@@ -2536,8 +2387,7 @@ Public Class Job
     Public Property BustOutSecondsStart() As Double
         Get
             ' A Double in seconds, defaulting to 0.0.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "BustOutSecondsStart"
                 Dim d As Double = 0
@@ -2547,8 +2397,7 @@ Public Class Job
         End Get
 
         Set(ByVal Value As Double)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "BustOutSecondsStart"
                 .SetValue(Value)
@@ -2572,8 +2421,7 @@ Public Class Job
         Get
             ' Defaults to False. It is a separate key from RemovedTimeStamps, so both can be True
             ' at once.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "HasTimeStamps"
                 Dim b As Boolean
@@ -2582,8 +2430,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "HasTimeStamps"
                 .SetValue(Value)
@@ -2595,8 +2442,7 @@ Public Class Job
     Public Property RemovedTimeStamps() As Boolean
         Get
             ' Like HasTimeStamps, this defaults to False and is set only by callers.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "RemovedTimeStamps"
                 Dim b As Boolean
@@ -2605,8 +2451,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "RemovedTimeStamps"
                 .SetValue(Value)
@@ -2618,8 +2463,7 @@ Public Class Job
     Public Property IsFinalized() As Boolean
         Get
             ' Defaults to False.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "IsFinalized"
                 Dim b As Boolean
@@ -2628,8 +2472,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "IsFinalized"
                 .SetValue(Value)
@@ -2642,8 +2485,7 @@ Public Class Job
     Public Property IsTooLongForLineNumbers() As Boolean
         Get
             ' Defaults to False.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "IsTooLongForLineNumbers"
                 Dim b As Boolean
@@ -2652,8 +2494,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "IsTooLongForLineNumbers"
                 .SetValue(Value)
@@ -2666,8 +2507,7 @@ Public Class Job
         Get
             ' A path kept only in the settings file. It is not listed, sized or mapped by type.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "ScriptFile"
                 .GetValue(s, "", False)
@@ -2676,8 +2516,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "ScriptFile"
                 .SetValue(Value, False)
@@ -2688,8 +2527,7 @@ Public Class Job
     Public Property AutoSavedText() As Boolean
         Get
             ' Defaults to False, with a separate flag kept for the stream.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "AutoSavedText"
                 Dim b As Boolean
@@ -2698,8 +2536,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "AutoSavedText"
                 .SetValue(Value)
@@ -2710,8 +2547,7 @@ Public Class Job
     Public Property AutoSavedStream() As Boolean
         Get
             ' Defaults to False.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "AutoSavedStream"
                 Dim b As Boolean
@@ -2720,8 +2556,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "AutoSavedStream"
                 .SetValue(Value)
@@ -2732,8 +2567,7 @@ Public Class Job
     Public Property VideoSyncedToAudio() As Boolean
         Get
             ' Defaults to True, so a job without the key treats video as synced.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "VideoSyncedToAudio"
                 Dim b As Boolean
@@ -2742,8 +2576,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "VideoSyncedToAudio"
                 .SetValue(Value)
@@ -2755,8 +2588,7 @@ Public Class Job
         Get
             ' Free text, empty when unset.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Client"
                 .GetValue(s, "", False)
@@ -2765,8 +2597,7 @@ Public Class Job
 
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Client"
                 .SetValue(Value, False)
@@ -2777,8 +2608,7 @@ Public Class Job
     Public Property PlaybackSpeed() As Integer
         Get
             ' Defaults to 100.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "PlaybackSpeed"
                 Dim i As Integer
@@ -2787,8 +2617,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "PlaybackSpeed"
                 .SetValue(Value)
@@ -2799,8 +2628,7 @@ Public Class Job
     Public Property DidHomework() As Boolean
         Get
             ' Defaults to False. It does not check whether HomeworkFile is set.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "DidHomework"
                 Dim b As Boolean
@@ -2809,8 +2637,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "DidHomework"
                 .SetValue(Value)
@@ -2822,8 +2649,7 @@ Public Class Job
     Public Property LastSendPosition() As Integer
         Get
             ' Defaults to 0.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "LastSendPosition"
                 Dim i As Integer
@@ -2832,8 +2658,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "LastSendPosition"
                 .SetValue(Value)
@@ -2847,8 +2672,7 @@ Public Class Job
     Public Property CloseTicks() As Integer
         Get
             ' Integer, defaulting to 0.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "CloseTicks"
                 Dim i As Integer
@@ -2857,8 +2681,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "CloseTicks"
                 .SetValue(Value)
@@ -2870,8 +2693,7 @@ Public Class Job
     'Are we hiding lines numbers for LiveNote Captions?
     Public Property HideLineNumbers() As Boolean
         Get
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "HideLineNumbers"
                 Dim b As Boolean
@@ -2882,8 +2704,7 @@ Public Class Job
         End Get
 
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "HideLineNumbers"
                 .SetValue(Value)
@@ -2894,8 +2715,7 @@ Public Class Job
     Public Property IsCaptioningOrCart() As Boolean
         Get
             ' Defaults to False.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "IsCaptioningOrCart"
                 Dim b As Boolean
@@ -2905,8 +2725,7 @@ Public Class Job
         End Get
 
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "IsCaptioningOrCart"
                 .SetValue(Value)
@@ -2917,8 +2736,7 @@ Public Class Job
     Public Property LastIndexItemID() As Integer
         Get
             ' Defaults to 0. Nothing in this class raises it when index items are added.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "LastIndexItemID"
                 Dim i As Integer
@@ -2927,8 +2745,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "LastIndexItemID"
                 .SetValue(Value)
@@ -2938,8 +2755,7 @@ Public Class Job
 
     Public Property IndexFirstPage() As Integer
         Get
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "IndexFirstPage"
                 Dim i As Integer
@@ -2949,8 +2765,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "IndexFirstPage"
                 .SetValue(Value)
@@ -2963,8 +2778,7 @@ Public Class Job
         Get
             ' A separate key from CloudFolder. Setting one does not change the other.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "CloudFolderFullPath"
                 .GetValue(s, "", False)
@@ -2973,8 +2787,7 @@ Public Class Job
         End Get
 
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "CloudFolderFullPath"
                 .SetValue(Value, False)
@@ -2986,8 +2799,7 @@ Public Class Job
         Get
             ' Empty when unset. It is not built from CloudFolderFullPath.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "CloudFolder"
                 .GetValue(s, "", False)
@@ -2996,8 +2808,7 @@ Public Class Job
         End Get
 
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "CloudFolder"
                 .SetValue(Value, False)
@@ -3009,8 +2820,7 @@ Public Class Job
         Get
             ' Hours, minutes and seconds are three separate keys in section Last SRE Time. A
             ' reader that wants one time must read all three.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Last SRE Time"
                 .Key = "Hours"
                 Dim i As Integer
@@ -3019,8 +2829,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Last SRE Time"
                 .Key = "Hours"
                 .SetValue(Value)
@@ -3031,8 +2840,7 @@ Public Class Job
     Public Property SREMinutes() As Integer
         Get
             ' Defaults to 0.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Last SRE Time"
                 .Key = "Minutes"
                 Dim i As Integer
@@ -3041,8 +2849,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Last SRE Time"
                 .Key = "Minutes"
                 .SetValue(Value)
@@ -3053,8 +2860,7 @@ Public Class Job
     Public Property SRESeconds() As Integer
         Get
             ' Defaults to 0.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Last SRE Time"
                 .Key = "Seconds"
                 Dim i As Integer
@@ -3063,8 +2869,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Integer)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "Last SRE Time"
                 .Key = "Seconds"
                 .SetValue(Value)
@@ -3077,8 +2882,7 @@ Public Class Job
             ' First in the all-files listing, as type CondensedFile. Paths maps that type, but
             ' FileByType does not.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Condensed File"
                 .GetValue(s, "", False)
@@ -3086,8 +2890,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Condensed File"
                 .SetValue(Value, False)
@@ -3100,8 +2903,7 @@ Public Class Job
             ' Listed as type BookmarkedFile in all-files mode. It is reachable through Paths but
             ' not FileByType.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Bookmarked File"
                 .GetValue(s, "", False)
@@ -3109,8 +2911,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Bookmarked File"
                 .SetValue(Value, False)
@@ -3123,8 +2924,7 @@ Public Class Job
             ' Listed as type PrintableIndexFile in all-files mode. Like the condensed and
             ' bookmarked files, only Paths maps it.
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Printable Index File"
                 .GetValue(s, "", False)
@@ -3132,8 +2932,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "General"
                 .Key = "Printable Index File"
                 .SetValue(Value, False)
@@ -3144,8 +2943,7 @@ Public Class Job
     Public Property UsesLocalKeyPad() As Boolean
         Get
             ' Kept in its own section, KeyPadSettings, and defaults to False.
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "KeyPadSettings"
                 .Key = "UsesLocalKeyPad"
                 Dim b As Boolean
@@ -3154,8 +2952,7 @@ Public Class Job
             End With
         End Get
         Set(ByVal Value As Boolean)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "KeyPadSettings"
                 .Key = "UsesLocalKeyPad"
                 .SetValue(Value)
@@ -3168,8 +2965,7 @@ Public Class Job
     Public Property LocalKeyPadCommand(ByVal iIndex As Integer) As String
         Get
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "KeyPadSettings"
                 .Key = "LocalKeyPadCommand" & iIndex.ToString
                 ' Unset entries read the text Use Text rather than "".
@@ -3178,8 +2974,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "KeyPadSettings"
                 .Key = "LocalKeyPadCommand" & iIndex.ToString
                 .SetValue(Value, False)
@@ -3191,8 +2986,7 @@ Public Class Job
     Public Property LocalKeyPadText(ByVal iIndex As Integer) As String
         Get
             Dim s As String = ""
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "KeyPadSettings"
                 .Key = "LocalKeyPadText" & iIndex.ToString
                 ' Key LocalKeyPadText plus the index, and empty when unset.
@@ -3201,8 +2995,7 @@ Public Class Job
             Return s
         End Get
         Set(ByVal Value As String)
-            Dim MyInifile = mIni
-            With MyInifile
+            With mIni
                 .Section = "KeyPadSettings"
                 .Key = "LocalKeyPadText" & iIndex.ToString
                 .SetValue(Value, False)
