@@ -95,7 +95,7 @@ Public Class DisplaySetMgr
             Dim sFile As String
 
             'get new file name
-            sFile = CStr(UniqueNewFileName(gProduct.PathDisplaySet, "set", Nothing, "", "", ""))
+            sFile = UniqueNewFileName(gProduct.PathDisplaySet, "set", Nothing, "", "", "")
 
             'create new file so that it appears in the summary list
             With New Ini(sFile, "General", "Title")
@@ -254,7 +254,7 @@ Public Class DisplaySetMgr
             band = e.Layout.Bands(0)
 
             'label the title column
-            DirectCast(band.Columns("Title").Header, Infragistics.Win.UltraWinGrid.HeaderBase).Caption = "Display Set Title"
+            band.Columns("Title").Header.Caption = "Display Set Title"
 
             'hide all the junk i dont want to see
             band.Columns("LastLineSpacing").Hidden = True

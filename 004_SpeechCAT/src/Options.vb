@@ -230,7 +230,7 @@ Public Class Options
             iDefault = 0
             mIni.Key = "Default Speech Engine"
             ' A missing key yields 1, which is then cast to the enum.
-            mIni.GetValue(iDefault, 1)
+            mIni.GetValue(iDefault, eEngineType.EngineType_DragonNaturallySpeaking)
             ' CType does not check the integer against the enum's members. Any number found in
             ' the file becomes an eEngineType value, even one with no named member.
             EngineDefault = CType(iDefault, eEngineType)
@@ -2481,7 +2481,7 @@ Public Class Options
             ' The stored integer is compared with the enum's value. For example, with
             ' ViewNumber 0, CART with fIncludeAll True gives True and with False gives False.
             ' With ViewNumber 2 (CART), CART gives True either way.
-            If (fIncludeAll AndAlso gOptions.ViewNumber = 0) OrElse gOptions.ViewNumber = view Then
+            If (fIncludeAll AndAlso gOptions.ViewNumber = Options.View.All) OrElse gOptions.ViewNumber = view Then
                 ViewIs = True
             Else
                 ViewIs = False

@@ -96,7 +96,7 @@ Public Class ShowFiles
         InitializeComponent()
         ' Overrides the caption that InitializeComponent gives this tool, so it has to run after
         ' that call.
-        CType(UltraToolbarsManager.Tools("Show Boot Log").SharedProps, ToolPropsBase).Caption = "Show Boot Log"
+        UltraToolbarsManager.Tools("Show Boot Log").SharedProps.Caption = "Show Boot Log"
         msOriginalJobFile = sFile
         mJob = New Job(sFile)
         ' Status is created in InitializeComponent, and Gather resets this wrapper at load, so it
@@ -537,10 +537,10 @@ Public Class ShowFiles
     End Sub
 
     ''' <summary>
-    ''' Despite its name this handler is wired to the presented documents grid. It hides the File
-    ''' and NameOnly columns and puts Hidden in visible position 1.
+    ''' Hides the presented documents grid's File and NameOnly columns and puts Hidden in visible
+    ''' position 1.
     ''' </summary>
-    Private Sub grdHiddenFiles_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles grdPresented.InitializeLayout
+    Private Sub grdPresented_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles grdPresented.InitializeLayout
         Dim oBand As Infragistics.Win.UltraWinGrid.UltraGridBand = e.Layout.Bands(0)
 
         oBand.Override.RowAppearance.BackColor = Main.gAppAppearance.ColorGrid1
@@ -1083,7 +1083,7 @@ Public Class ShowFiles
     ''' status message.
     ''' </summary>
     Private Sub DeleteSelectedFile()
-        Dim oSound As HiddenFileSound, oMsg As String, oFile As HiddenFile
+        Dim oSound As HiddenFileSound, sMsg As String, oFile As HiddenFile
         Dim fFileIndex As Boolean
         Dim oDictation As HiddenDictation
 
@@ -1109,9 +1109,9 @@ Public Class ShowFiles
             ElseIf grdSound.Selected.Rows.Count > 0 Then
                 ' Sound file is selected
                 oSound = CType(grdSound.Selected.Rows(0).ListObject, HiddenFileSound)
-                oMsg = "The following sound file will be deleted: " & oSound.NameWithExtension & ", " & oSound.Description & ".  "
-                mStatus.GoodMsg(oMsg, "Msg")
-                If MsgBox(oMsg & "Are you sure you want to delete it?", MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Delete This Sound File?") = MsgBoxResult.OK Then
+                sMsg = "The following sound file will be deleted: " & oSound.NameWithExtension & ", " & oSound.Description & ".  "
+                mStatus.GoodMsg(sMsg, "Msg")
+                If MsgBox(sMsg & "Are you sure you want to delete it?", MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Delete This Sound File?") = MsgBoxResult.OK Then
                     Call SafeDelete(oSound.File)
                     If oSound.Hidden = "Yes" Then
                         Call RemoveFromHiddenSoundFiles(oSound)
@@ -1125,9 +1125,9 @@ Public Class ShowFiles
             ElseIf grdPresented.Selected.Rows.Count > 0 Then
                 ' Present file is selected
                 oFile = CType(grdPresented.Selected.Rows(0).ListObject, HiddenFile)
-                oMsg = "The following present file will be deleted: " & oFile.NameWithExtension & ", " & oFile.Created & ".  "
-                mStatus.GoodMsg(oMsg, "Msg")
-                If MsgBox(oMsg & "Are you sure you want to delete it?", MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Delete This Present File?") = MsgBoxResult.OK Then
+                sMsg = "The following present file will be deleted: " & oFile.NameWithExtension & ", " & oFile.Created & ".  "
+                mStatus.GoodMsg(sMsg, "Msg")
+                If MsgBox(sMsg & "Are you sure you want to delete it?", MsgBoxStyle.OKCancel + MsgBoxStyle.Question, "Delete This Present File?") = MsgBoxResult.OK Then
                     Call SafeDelete(oFile.File)
                     If oFile.Hidden = "Yes" Then
                         With mJob
@@ -1401,10 +1401,9 @@ Public Class ShowFiles
     End Sub
 
     ''' <summary>
-    ''' Despite its name this handler is wired to the dictation grid, where it marks hidden
-    ''' dictation rows as white text on red.
+    ''' Marks hidden dictation rows as white text on red.
     ''' </summary>
-    Private Sub grdPresented_InitializeRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs) Handles grdDictation.InitializeRow
+    Private Sub grdDictation_InitializeRow(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeRowEventArgs) Handles grdDictation.InitializeRow
         If e.Row.Cells("Hidden").Text = "Yes" Then
             e.Row.Cells("Hidden").Appearance.BackColor = Color.Red
             e.Row.Cells("Hidden").Appearance.ForeColor = Color.White
