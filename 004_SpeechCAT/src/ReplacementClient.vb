@@ -128,7 +128,7 @@ Public Class ReplacementClient : Inherits SpeechCAT.Replacement
             mNameValue(14) = New MemoryTextPair("*CLIENT(Spouse's Legal Name)*", mClient.LegalNameSpouse)
             mNameValue(15) = New MemoryTextPair("*CLIENT(Spouse's Birth Date)*", mClient.DateBirthSpouse)
             mNameValue(16) = New MemoryTextPair("*CLIENT(Spouse's SSN)*", mClient.SSNSpouse)
-            mNameValue(17) = New MemoryTextPair("*CLIENT(Number of Dependants)*", mClient.SSNSpouse)
+            mNameValue(17) = New MemoryTextPair("*CLIENT(Number of Dependants)*", mClient.Dependants.Count(Function(s) s <> "").ToString)
             mNameValue(18) = New MemoryTextPair("*CLIENT(Legal Needs)*", mClient.LegalNeeds)
             mNameValue(19) = New MemoryTextPair("*CLIENT(Additional Needs)*", mClient.LegalNeedsAdditional)
 
@@ -148,7 +148,7 @@ Public Class ReplacementClient : Inherits SpeechCAT.Replacement
             'Any pair with a blank Text2 should have the same value as Text1
             For i = 0 To 16
                 ' Only slots 0-16 get this fallback, so a blank value leaves the tag itself in
-                ' the output, while slots 17-29 can stay empty. Example: an empty PhoneCell
+                ' the output, while slots 18-29 can stay empty. Example: an empty PhoneCell
                 ' makes slot 3 map *CLIENT(Cell Phone)* to *CLIENT(Cell Phone)*.
                 If mNameValue(i).Text2.Length = 0 Then
                     mNameValue(i).SetText2(mNameValue(i).Text1)

@@ -300,6 +300,34 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A job's client tags take that client's record: the number of dependants is how many
+    ''' dependants are named, and the spouse's SSN stays with its own tag.
+    ''' </summary>
+    <Fact>
+    Public Sub ClientTagsTakeTheValuesOfTheJobsClient()
+        Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim asFields(30) As String
+        asFields(0) = sShort
+        asFields(18) = "123-45-6789"
+        asFields(19) = "Ann"
+        asFields(20) = "Bob"
+        IO.File.AppendAllText(Main.gProduct.FileClient, String.Join("|", asFields) & Environment.NewLine)
+        Main.gClients = New DatabaseClient()
+        Dim oJob As Job = JobManagerSupport.MakeJob("T" & Guid.NewGuid.ToString("N"))
+        Try
+            oJob.Client = sShort
+            Dim rc As New ReplacementClient(oJob.File)
+            rc.Populate()
+            Dim sText As String = "*CLIENT(Number of Dependants)* *CLIENT(Spouse's SSN)*"
+            rc.Replace(sText, False)
+            Assert.Equal("2 123-45-6789", sText)
+        Finally
+            IO.File.Delete(oJob.File)
+            RemoveClient(sShort)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SpeakerInformationMaintenanceSavesAnEditedSpeaker()
         Dim sShort As String = "T" & Guid.NewGuid.ToString("N").Substring(0, 8)
