@@ -62,6 +62,11 @@ Public Class FSPageNumbersEditor
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
         Try
+            ' CInt and Convert.ToInt32 throw on text such as "abc", so these are read first: the
+            ' exception is caught and logged before any field changes, DialogResult is not set,
+            ' and the dialog stays open with the section unchanged.
+            Dim newStartNumber As Integer = CInt(txtStartNumber.Text)
+            Dim newFontSize As Integer = Convert.ToInt32(txtFontSize.Text)
             With mfs
                 .Name = txtName.Text
                 .FirstPage = Utils.SafeCInt(txtFirstPage.Text, False)
@@ -72,12 +77,9 @@ Public Class FSPageNumbersEditor
                 .Top = Utils.SafeCDouble(txtTop.Text, False)
                 .Numbers = CType(cboNumbers.SelectedIndex, FormatSectionPageNumbering.NumberType)
                 .PageNumberFormat = txtPageNumberFormat.Text
-                ' CInt and Convert.ToInt32 throw on text such as "abc". The exception is caught
-                ' and logged, and DialogResult is not set, so the dialog stays open. Fields
-                ' written before the failure are already changed on the section.
-                .StartNumber = CInt(txtStartNumber.Text)
+                .StartNumber = newStartNumber
                 .FontName = CStr(cboFont.Value)
-                .FontSize = Convert.ToInt32(txtFontSize.Text)
+                .FontSize = newFontSize
             End With
 
             ' When the form is shown modally, setting DialogResult also closes it.

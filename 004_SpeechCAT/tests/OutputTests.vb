@@ -522,6 +522,49 @@ Public Class OutputJobTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A format section's editor given a number it can't read, OK pressed and then Cancel: the section
+    ''' stays as it was, so the name typed before OK doesn't reach the print set's file.
+    ''' </summary>
+    <Theory>
+    <InlineData(PrintSet.FormatType.PageNumbers, "txtStartNumber")>
+    <InlineData(PrintSet.FormatType.Borders, "txtHeight")>
+    <InlineData(PrintSet.FormatType.Images, "txtTop")>
+    Public Sub PrintSetEditorSectionCancelledAfterAnUnreadNumberStaysAsItWas(ByVal type As PrintSet.FormatType, ByVal sBox As String)
+        Dim sTitle As String = "Output " & Guid.NewGuid.ToString("N")
+        Click(mFrm, "Edit Print Sets",
+            Sub(f)
+                If TypeOf f Is PrintSetMgr Then
+                    f.BeginInvoke(Sub()
+                                      CType(f, PrintSetMgr).NewFile()
+                                      f.Close()
+                                  End Sub)
+                ElseIf TypeOf f Is PrintSetEditor Then
+                    Dim frm As PrintSetEditor = CType(f, PrintSetEditor)
+                    frm.txtName.Text = sTitle
+                    f.BeginInvoke(Sub()
+                                      Dim fsm As FormatSectionsManager = {frm.fsmPageNumbers, frm.fsmBorders, frm.fsmImages}.Single(Function(m) m.Type = type)
+                                      frm.tab.SelectedTab = frm.tab.Tabs.Cast(Of Infragistics.Win.UltraWinTabControl.UltraTab).First(Function(t) t.TabPage Is fsm.Parent)
+                                      fsm.btnAdd.PerformClick()
+                                      fsm.btnEdit.PerformClick()
+                                      frm.btnOK.PerformClick()
+                                  End Sub)
+                Else
+                    f.Controls.Find("txtName", True)(0).Text = "Changed"
+                    f.Controls.Find(sBox, True)(0).Text = "abc"
+                    CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                    CType(f.Controls.Find("btnCancel", True)(0), Button).PerformClick()
+                End If
+            End Sub)
+
+        Dim sFile As String = Directory.GetFiles(Main.gProduct.PathPrintSet).Single(Function(s) New PrintSet(s).Title = sTitle)
+        Try
+            Assert.Equal("Untitled", New PrintSet(sFile).FormatSection(type).Single.Name)
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
     ''' <summary>The choice of a links window that starts with that text, clicked; the window closed after.</summary>
     Private Sub FollowLink(ByVal f As Form, ByVal sChoice As String)
         f.BeginInvoke(Sub()
