@@ -374,7 +374,7 @@ Partial Public Class JobEditor
     End Sub
 
     ''' <summary>
-    ''' Same pattern again, assigning mStyle.IndentRight to the transcript's LeftIndent property.
+    ''' Same pattern again, assigning mStyle.IndentRight to the transcript's RightIndent property.
     ''' </summary>
     Private Sub RightIndent()
         mTranscript.BeginUpdate()
@@ -385,7 +385,7 @@ Partial Public Class JobEditor
                 mTranscript.SaveSelection(-1)
                 mTranscript.MarkLine(miLinesPerPage)
             End If
-            mTranscript.LeftIndent = mStyle.IndentRight
+            mTranscript.RightIndent = mStyle.IndentRight
             If fNoSelection Then mTranscript.RestoreSelection(-1)
         Catch ex As Exception
             gLogger.WriteException(ex, "JobEditor", "IndentRight")

@@ -112,6 +112,34 @@ Public Class TranscriptJobTests
     End Sub
 
     ''' <summary>
+    ''' Right Indent gives the paragraph the right indent of the job's style and leaves its left
+    ''' indent as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub RightIndentSetsTheStylesRightIndent()
+        Dim sStyle As String = Path.Combine(Support.NewFolder(), "indent.sty")
+        Dim oStyle As New Style(sStyle) With {.IndentRight = 720}
+        Dim iLeft As Integer = -1, iRight As Integer = -1
+        Dim run As JobRun = TranscriptJobs.RunScope(
+            Sub(sJob, mgr)
+                Dim oJob As New Job(sJob) With {.JobStyleFile = sStyle, .UseJobStyleFile = True}
+            End Sub,
+            Function(f)
+                Dim ed As JobEditor = TryCast(f, JobEditor)
+                If ed Is Nothing Then Return True
+                If Not TranscriptJobs.Ready(ed) Then Return False
+                ed.txtWords.SelectedText = "The witness was sworn."
+                TranscriptJobs.ClickTool(ed, "Right Indent")
+                iLeft = ed.txtWords.Selection.ParagraphFormat.LeftIndent
+                iRight = ed.txtWords.Selection.ParagraphFormat.RightIndent
+                Return True
+            End Function)
+
+        Assert.True(iRight = 720, run.Describe & " / " & iRight)
+        Assert.Equal(0, iLeft)
+    End Sub
+
+    ''' <summary>
     ''' On a job dictated through Open and saved as its window closed: Create Homework Files copies
     ''' its word list, voice data, transcript and stream; Homework and Open In Scratch Pad open the
     ''' dictated text in their correction windows.
