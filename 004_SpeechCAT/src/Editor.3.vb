@@ -216,7 +216,7 @@ Partial Public Class Editor
     End Sub
     Private Sub RightIndent()
         Try
-            mTranscript.LeftIndent = mStyle.IndentRight
+            mTranscript.RightIndent = mStyle.IndentRight
         Catch ex As Exception
             Main.gLogger.WriteException(ex, "JobEditor", "IndentRight")
         End Try
