@@ -473,6 +473,8 @@ Public Class RecordedDictation
 
             'If no time is sent back, then that means we don't have playback times.
             If iUttStartTime > 0 Then GarrozoUI.PlayTime = Garrozo.MillisecondsToGarrozoClock(iUttStartTime)
+            ' Hands the base time on to the caller.
+            Return iUttStartTime
         Catch ex As Exception
             ' Logs the failure.
             gLogger.WriteException(ex, "RecordedDictation", "HighlightUtterance")

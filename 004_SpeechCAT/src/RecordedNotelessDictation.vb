@@ -225,6 +225,7 @@ Public Class RecordedNotelessDictation
             Dim iTime As Integer = MyBase.HighlightUtterance(fSelect, fHighlight, fArrowKeyLeft, fArrowKeyRight, fDontPlay)
 
             If iTime > 0 Then Me.GarrozoUI.PlayTime = Garrozo.MillisecondsToGarrozoClock(iTime)
+            Return iTime
         Catch ex As Exception
             gLogger.WriteException(ex, "RecordedNotelessDictation", "HighlightUtterance")
             mStatus.ErrorMsg("Problem highlighting the utterance.")
