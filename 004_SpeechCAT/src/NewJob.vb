@@ -146,10 +146,10 @@ Public Class NewJob
                     Next
                     .TagFile = UniqueNewFileName(gProduct.PathNotes, "tag", Nothing, "", "", "")
                     If gOptions.UseLogin Then
-                        .UserName = .UserName
-                        .Room = .Room
-                        .Division = .Division
-                        .Judge = .Judge
+                        .UserName = gOptions.User
+                        .Room = gOptions.Room
+                        .Division = gOptions.Division
+                        .Judge = gOptions.Judge
                     End If
                 End With
                 ' Remembered so that the next NewJob starts on this case and style.

@@ -244,6 +244,36 @@ Public Class JobManagerTests
         Assert.True(IO.File.Exists(Reread(sFile).CaseFile), Reread(sFile).CaseFile)
     End Sub
 
+    ''' <summary>With Use Login on, New gives the job the user, room, division and judge last logged in.</summary>
+    <Fact>
+    Public Sub NewJobTakesTheLogin()
+        Dim fWas As Boolean = Main.gOptions.UseLogin, sWas As String() = {Main.gOptions.User, Main.gOptions.Room, Main.gOptions.Division, Main.gOptions.Judge}
+        Dim oStyle As New Style(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style"))
+        Dim oCase As New ASCase(Main.CreateCase(False, msTitle))
+        oCase.StyleFile = oStyle.File
+        mJobs.AddRange({oStyle.File, oCase.File})
+        Dim sFile As String = Nothing
+        Try
+            Main.gOptions.UseLogin = True
+            Main.gOptions.User = "Ann" : Main.gOptions.Room = "4B" : Main.gOptions.Division = "Civil" : Main.gOptions.Judge = "Lee"
+            NoFault(Run(mFrm, AddressOf mFrm.NewFile,
+                        Sub(f)
+                            With CType(f, NewJob)
+                                .txtTitle.Text = msTitle
+                                .cboCase.SelectedRow = .cboCase.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) r.Cells("Text2").Text = oCase.File)
+                                sFile = .File
+                            End With
+                            PressButton(f, "OK")
+                        End Sub))
+        Finally
+            Main.gOptions.UseLogin = fWas
+            Main.gOptions.User = sWas(0) : Main.gOptions.Room = sWas(1) : Main.gOptions.Division = sWas(2) : Main.gOptions.Judge = sWas(3)
+        End Try
+        mJobs.Add(sFile)
+        Dim oJob As Job = Reread(sFile)
+        Assert.Equal({"Ann", "4B", "Civil", "Lee"}, {oJob.UserName, oJob.Room, oJob.Division, oJob.Judge})
+    End Sub
+
     ''' <summary>Job Information shows the job and keeps what is changed in it: a note, and its case's speakers once Case is chosen as their source.</summary>
     <Fact>
     Public Sub JobInformation()
