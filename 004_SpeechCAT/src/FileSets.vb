@@ -225,7 +225,7 @@ Public Class FileSets
                                 ' Here each type is a list whose length comes from the job's count
                                 ' property for that type, and each indexed path is checked against
                                 ' the rename table in the same way.
-                                For iFileType = Job.SCATFileType.Wave To Job.SCATFileType.MirroredWave
+                                For iFileType = Job.SCATFileType.Wave To Job.SCATFileType.HiddenPresent
                                     Select Case iFileType
                                         Case Job.SCATFileType.Wave
                                             iCount = .WaveFileCount
@@ -236,7 +236,9 @@ Public Class FileSets
                                         Case Job.SCATFileType.OtherAcquired
                                             iCount = .OtherFileCount
                                         Case Job.SCATFileType.MirroredWave
-
+                                            iCount = .WaveFileCount
+                                        Case Else
+                                            iCount = 0
                                     End Select
                                     For k = 0 To iCount - 1
                                         If .Paths(iFileType, k) IsNot Nothing AndAlso .Paths(iFileType, k).Length > 0 Then

@@ -611,6 +611,12 @@ Public Class JobManagerTests
         oJob(0) = Main.gProduct.PathAudio & Path.GetFileNameWithoutExtension(oJob.File) & ".wav"
         IO.File.WriteAllBytes(oJob(0), {1, 2, 3})
         mJobs.Add(oJob(0))
+        oJob.AcquiredFileCount = 2
+        For i As Integer = 0 To 1
+            oJob.AcquiredFile(i) = Main.gProduct.PathAudio & Path.GetFileNameWithoutExtension(oJob.File) & i & ".mp3"
+            IO.File.WriteAllBytes(oJob.AcquiredFile(i), {4, 5})
+            mJobs.Add(oJob.AcquiredFile(i))
+        Next
         Dim sDest As String = Support.NewFolder() & "/"
         Assert.True(SelectJob(mFrm, oJob.File))
         NoFault(Click(mFrm, "Export", Sub(f)
@@ -667,8 +673,9 @@ Public Class JobManagerTests
         sAnswer = "No"
         import()
         Dim oCopy As Job = Reread(Win32API.ActualPath(Path.ChangeExtension(oJob.File, Nothing) & "-1.JOB"))
-        mJobs.AddRange({oCopy.File, oCopy.RichTextFile, oCopy(0)})
+        mJobs.AddRange({oCopy.File, oCopy.RichTextFile, oCopy(0), oCopy.AcquiredFile(0), oCopy.AcquiredFile(1)})
         Assert.EndsWith("-1.RTF", oCopy.RichTextFile, StringComparison.OrdinalIgnoreCase)
+        Assert.EndsWith("1-1.MP3", oCopy.AcquiredFile(1), StringComparison.OrdinalIgnoreCase)
         Assert.Equal(sText, IO.File.ReadAllText(oCopy.RichTextFile))
         Assert.Equal("{\rtf1 edited}", IO.File.ReadAllText(sTextFile))
     End Sub
