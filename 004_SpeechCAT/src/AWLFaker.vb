@@ -2,8 +2,9 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' Splits text into tokens and writes each to a word-list file as a text line followed by a zero
-''' tag line, a timestamp line and a zero ID line.
+''' Splits text into tokens and writes them to a word-list file after a header line, each as a text
+''' line followed by a zero tag line, a timestamp line, a zero correction line and a zero ID line,
+''' as AWL.Load reads them.
 ''' </summary>
 Public Class AWLFaker
 
@@ -114,6 +115,7 @@ Public Class AWLFaker
         Dim sw As System.IO.StreamWriter = Nothing
         Try
             sw = New System.IO.StreamWriter(msFileName, False)
+            sw.WriteLine("AWL") ' header, which the readers skip
 
             For k = 0 To msTokens.GetUpperBound(0)
                 Select Case msTokens(k)
@@ -134,6 +136,7 @@ Public Class AWLFaker
                 ' and 1500.
                 iTime = iTime + 500
                 sw.WriteLine(iTime.ToString)
+                sw.WriteLine("0") ' correction
 
                 sw.WriteLine("0") ' UtteranceId
 

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The rules of Utils and Sharp that the jobs rest on: unique file names, safe copy and delete,
-''' file lists, pages and archive sets, and the realtime rules' export and import.
+''' file lists, pages and archive sets, word lists, and the realtime rules' export and import.
 ''' </summary>
 Public Class UtilsTests
 
@@ -78,6 +78,16 @@ Public Class UtilsTests
         Assert.True(Sharp.FileUtils.GetFileList(sFolder, "job", asFiles, 2))
         Assert.Equal(New String() {"3.JOB", "2.JOB"}, asFiles.Select(Function(s) Path.GetFileName(s)).ToArray)
         Assert.False(Sharp.FileUtils.GetFileList(sFolder, "style", asFiles, 0))
+    End Sub
+
+    ''' <summary>A word list written from text is read back word for word, with its times.</summary>
+    <Fact>
+    Public Sub AWordListWrittenFromTextIsReadBack()
+        Dim faker As New AWLFaker With {.FileName = Path.Combine(Support.NewFolder(), "a.awl"), .Text = "Hi there" & vbCrLf & "you"}
+        Assert.True(faker.Create())
+        Dim words As AWL.Word() = New AWL(faker.FileName).Utterances.SelectMany(Function(u) u.Words).ToArray
+        Assert.Equal({"Hi", " ", "there", vbCrLf, "you"}, words.Select(Function(w) w.sText))
+        Assert.Equal({500, 1000, 1500, 2000, 2500}, words.Select(Function(w) w.iTimestamp))
     End Sub
 
     ''' <summary>
