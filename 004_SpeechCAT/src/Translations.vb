@@ -667,10 +667,10 @@ letsGo:
                             End If
                         End If
 
-                        ' A hit that starts inside the Source-length span starting at the last
+                        ' A hit that starts inside the replacement text put in at the last
                         ' replacement ends work on this phrase entirely, rather than only skipping
                         ' this occurrence.
-                        If lIndex = lPositionOfLastReplacement OrElse (lIndex > lPositionOfLastReplacement AndAlso lIndex < lPositionOfLastReplacement + Me.mPhrases(i).PhraseText.Length) Then
+                        If lIndex = lPositionOfLastReplacement OrElse (lIndex > lPositionOfLastReplacement AndAlso lIndex < lPositionOfLastReplacement + Me.mPhrases(i).Replacement.Length) Then
                             Continue For
                         End If
 

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The rules of Utils and Sharp that the jobs rest on: unique file names, safe copy and delete,
-''' file lists, pages and archive sets, word lists, and the realtime rules' export and import.
+''' file lists, pages and archive sets, word lists, and the realtime rules' phrases, export and
+''' import.
 ''' </summary>
 Public Class UtilsTests
 
@@ -103,6 +104,35 @@ Public Class UtilsTests
         Assert.False(Utils.GetSetName("C:\Data\Audio\A.WAV", "C:\Data\Audio\", sSetDir, sSetName))
         Assert.False(Utils.GetSetName("D:\Other\ARCHIVE.SET1.WAV", "C:\Data\Audio\", sSetDir, sSetName))
     End Sub
+
+    ''' <summary>
+    ''' A phrase rule applied to dictated words: a shorter replacement said twice in a row is made
+    ''' both times.
+    ''' </summary>
+    <Fact>
+    Public Sub PhraseRulesReplaceEachOccurrenceAndKeepPunctuation()
+        If Main.gProduct Is Nothing Then Main.CreateGlobals(True, False, False, False, False, False)
+        Dim sFile As String = RealtimeRulesPanel.GenerateFileName(RealtimeRulesPanel.RuleLocation.ViewCourt, Nothing, True, Nothing)
+        Dim sOld As String = If(IO.File.Exists(sFile), IO.File.ReadAllText(sFile), Nothing)
+        Dim sWord As String = "zq" & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Try
+            Utils.MakeDirs(Main.gProduct.PathRealtimeRules)
+            IO.File.WriteAllText(sFile, sWord & " then|OK" & vbCrLf)
+            Dim rules As New Translations()
+            rules.Load(Nothing, Options.View.CourtReporting)
+            Assert.Equal("OK OK go", Said(rules, sWord, "then", sWord, "then", "go"))
+        Finally
+            If sOld Is Nothing Then IO.File.Delete(sFile) Else IO.File.WriteAllText(sFile, sOld)
+        End Try
+    End Sub
+
+    ''' <summary>The words as the speech engine hands them, after the phrase rules.</summary>
+    Private Shared Function Said(ByVal rules As Translations, ByVal ParamArray asWords() As String) As String
+        Dim utterance As Array = asWords.Select(Function(s, i) New SpchGateLib.text_t With {.sWord = s, .lTime = 400 * (i + 1)}).ToArray
+        Dim attributes() As WordAttibutes = Nothing
+        rules.ReplacePhrases(utterance, attributes, True)
+        Return String.Join(" ", utterance.Cast(Of SpchGateLib.text_t).Select(Function(w) w.sWord))
+    End Function
 
     ''' <summary>
     ''' A realtime rules folder exported (Custom Rule Folders' Export) comes back whole from its
