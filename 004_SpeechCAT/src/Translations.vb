@@ -924,7 +924,7 @@ letsGo:
 
             ' The kept remainder, such as "," from "run,", is joined onto the last replacement
             ' word with the usual spacing adjustment.
-            If (leadingWordIndex > 0) AndAlso (str.Length > 0) AndAlso (MyWordArray IsNot Nothing) Then
+            If (leadingWordIndex >= 0) AndAlso (str.Length > 0) AndAlso (MyWordArray IsNot Nothing) Then
                 'because AdjustUtteranceTextPreviousSpace assumes a whole phrase
                 'needs to be outside parenthesis, contractions with missing apostrophy will be handled differently.
                 Me.AdjustUtteranceTextPreviousSpace(str, False)

@@ -107,7 +107,7 @@ Public Class UtilsTests
 
     ''' <summary>
     ''' A phrase rule applied to dictated words: a shorter replacement said twice in a row is made
-    ''' both times.
+    ''' both times, and a phrase that starts the utterance keeps the comma of its last word.
     ''' </summary>
     <Fact>
     Public Sub PhraseRulesReplaceEachOccurrenceAndKeepPunctuation()
@@ -121,6 +121,7 @@ Public Class UtilsTests
             Dim rules As New Translations()
             rules.Load(Nothing, Options.View.CourtReporting)
             Assert.Equal("OK OK go", Said(rules, sWord, "then", sWord, "then", "go"))
+            Assert.Equal("OK, go", Said(rules, sWord, "then,", "go"))
         Finally
             If sOld Is Nothing Then IO.File.Delete(sFile) Else IO.File.WriteAllText(sFile, sOld)
         End Try
