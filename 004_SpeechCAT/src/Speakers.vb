@@ -168,11 +168,6 @@ Public Class Speakers
         End Try
     End Sub
 
-    Private Sub Speakers_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        AddHandler Me.grd.KeyDown, AddressOf grd_KeyDown
-        AddHandler Me.grd.CellChange, AddressOf grd_CellChange
-    End Sub
-
     Public Overloads Overrides Sub GridResize()
         Try
             If Me.grd Is Nothing Then Exit Sub

@@ -265,6 +265,33 @@ Public Class JobManagerTests
         Assert.Equal("THE WITNESS", Reread(oJob.File).Speakers(0))
     End Sub
 
+    ''' <summary>
+    ''' Job Information's speakers: a name typed is completed from the speakers known, and once a
+    ''' Backspace takes the completion back, the next letter typed is not completed again.
+    ''' </summary>
+    <Fact>
+    Public Sub JobInformationSpeakerIsNotCompletedRightAfterABackspace()
+        Dim oJob As Job = NewJob()
+        Dim sName As String = "SPKTEST" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
+        Main.gSpeakerInfo.Add(New SpeakerInformation With {.ShortName = sName}, True)
+        Main.gSpeakerInfo.Dirty = False ' known to this run only, not saved to the data folder
+        Assert.True(SelectJob(mFrm, oJob.File))
+        Dim asShown As New List(Of String)
+        NoFault(Click(mFrm, "Job Information", Sub(f)
+                                                   Dim grd = CType(CType(f, JobInformation).ucSpeakers.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+                                                   grd.Rows(0).Cells("Text").Activate()
+                                                   grd.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.EnterEditMode)
+                                                   grd.EditingControl.Text = sName.Substring(0, 9)
+                                                   asShown.Add(grd.EditingControl.Text)
+                                                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd.EditingControl, {New KeyEventArgs(Keys.Back)})
+                                                   grd.EditingControl.Text = sName.Substring(0, 9)
+                                                   grd.EditingControl.Text = sName.Substring(0, 10)
+                                                   asShown.Add(grd.EditingControl.Text)
+                                                   PressButton(f, "Cancel")
+                                               End Sub))
+        Assert.Equal({sName, sName.Substring(0, 10)}, asShown)
+    End Sub
+
     ''' <summary>Job Information with the speakers from the case and the untranslates from the style: another style chosen gives the job that style's untranslates.</summary>
     <Fact>
     Public Sub JobInformationTakesTheChosenStylesUntranslates()
