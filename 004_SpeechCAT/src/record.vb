@@ -537,7 +537,7 @@ Public Class Record
                                 e.Handled = True
                             Case Keys.S       'radio button shortcut key
                                 If gOptionsRecorder.MicShortcutIsEnabled Then Me.GarrozoUI.ToggleMic(False)
-                                MsgBox("SC Stop called")
+                                If gfLogState Then gLogger.Write("SC Stop called")
                                 e.Handled = True
                             Case Keys.R       'radio button shortcut key
                                 Me.GarrozoUI.ToggleMic(True)
