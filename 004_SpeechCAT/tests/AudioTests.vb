@@ -14,13 +14,14 @@ Public Class AudioTests
     ''' <summary>
     ''' Sound Setup from the Job Manager behind the licence gate, on a machine with no sound card:
     ''' the dialog lists the stand-in device, its Apply saves a one-microphone configuration with
-    ''' it, and its test recording, stopped and started again for a longer take, leaves one WAV file
-    ''' to which the second take added more than the first, with nothing logged as a fault.
+    ''' it and records at the gain chosen for it, and its test recording, stopped and started again
+    ''' for a longer take, leaves one WAV file to which the second take added more than the first,
+    ''' with nothing logged as a fault.
     ''' </summary>
     <Fact>
     Public Sub SoundSetupSavesTheStandInDeviceAndRecordsForTheTimeRecorded()
         Dim asWaveIns() As String = Nothing
-        Dim iTick As Integer
+        Dim iTick As Integer, iGain As Integer
         Dim dFirstWave As Double
         Dim latestWave = Function() New SPEECHCATWAVEUTILLib.WaveHeader With {.SourceFileName = New DirectoryInfo(Main.gProduct.PathTemp).GetFiles("SoundSetup0-*.wav").OrderBy(Function(f) f.LastWriteTimeUtc).Last.FullName}
         Dim asFaults As List(Of String) = Audio.RunJobMgr("Sound Setup",
@@ -35,7 +36,9 @@ Public Class AudioTests
                         frm.btnUp.PerformClick()
                         frm.cboName1.SelectedIndex = 0
                         frm.cboFormat1.SelectedIndex = 0
+                        frm.tbGain0.Value = 3
                         frm.btnApply.PerformClick()
+                        iGain = CType(GetType(SoundSetup).GetProperty("mRecorder", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), MultiTrackRecorder)(0)
                         frm.chkRecord.Checked = True
                     Case 8, 23
                         frm.chkRecord.Checked = False
@@ -51,10 +54,45 @@ Public Class AudioTests
         Dim config As New GarrozoBase
         Assert.Equal(1, config.TrackCount)
         Assert.Equal(AudioScribeRecorder.RecordingDevices.SilentInputName, config.WaveIn(0))
+        Assert.Equal(3, iGain)
         Assert.Contains("WaveIn=|" & AudioScribeRecorder.RecordingDevices.SilentInputName & "|", IO.File.ReadAllText(Main.gProduct.FileApplicationINI))
         Dim header As SPEECHCATWAVEUTILLib.WaveHeader = latestWave()
         Assert.Equal(1, header.Channels)
         Assert.True(header.TotalTime - dFirstWave > dFirstWave, header.TotalTime & " after a first take of " & dFirstWave)
+    End Sub
+
+    ''' <summary>
+    ''' A stored sound setup configuration handed to the recorder, as Record does with the login's
+    ''' room: a mono channel becomes a track under its own name, and a stereo pair one track under
+    ''' both names.
+    ''' </summary>
+    <Fact>
+    Public Sub StoredConfigurationNamesEachTrackForTheRecorder()
+        Audio.EnsureGlobals()
+        Dim persist As New SoundSetupPersist
+        Dim iConfig As Integer = persist.ConfigurationCount
+        Dim asNames() As String = {"Judge", "Witness", "Counsel"}
+        persist.ConfigurationName(iConfig) = "Courtroom" & iConfig
+        persist.ChannelCount(iConfig) = asNames.Length
+        For i As Integer = 0 To asNames.Length - 1
+            persist.Name(iConfig, i) = asNames(i)
+            persist.WaveIn(iConfig, i) = AudioScribeRecorder.RecordingDevices.SilentInputName
+            persist.Format(iConfig, i) = If(i = 0, "11.025 kHz, mono, 16-bit", "11.025 kHz, stereo, 16-bit")
+            persist.Volume(iConfig, i) = 50
+            persist.Gain(iConfig, i) = 1
+        Next
+        persist.ConfigurationCount = iConfig + 1
+        Dim config As New GarrozoBase
+        Dim iTracks As Integer = config.TrackCount
+        config.Name(0) = ""
+
+        SoundSetupPersist.StoreConfigurationForGarrozo("Courtroom" & iConfig)
+        Dim asTracks() As String = {config.Name(0), config.Name(1)}
+        Dim iStored As Integer = config.TrackCount
+        config.TrackCount = iTracks
+
+        Assert.Equal(2, iStored)
+        Assert.Equal({"Judge", "Witness / Counsel"}, asTracks)
     End Sub
 
     ''' <summary>
