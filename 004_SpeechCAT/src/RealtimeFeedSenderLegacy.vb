@@ -89,7 +89,7 @@ Public Class RealtimeFeedSenderLegacy
                     Case "Odd"
                         eParity = Rs232.DataParity.Parity_Odd
                     Case "Space"
-                        eParity = Rs232.DataParity.Parity_None
+                        eParity = Rs232.DataParity.Parity_Space
                 End Select
                 Dim eStopBit As Rs232.DataStopBit = Rs232.DataStopBit.StopBit_1
                 ' Any StopBitSender value other than 1 selects two stop bits, for example 2.

@@ -14,6 +14,7 @@ Public Class Rs232
         Parity_Odd = Parity.Odd
         Parity_Even = Parity.Even
         Parity_Mark = Parity.Mark
+        Parity_Space = Parity.Space
     End Enum
 
     Public Enum DataStopBit
@@ -47,7 +48,7 @@ Public Class Rs232
             Try
                 oComm = New AxMSCommLib.AxMSComm
                 oComm.CommPort = CShort(iPort)
-                oComm.Settings = iBaudRate & "," & "NOEM".Chars(eParity) & "," & iDataBit & "," & CInt(eStopBit)
+                oComm.Settings = iBaudRate & "," & "NOEMS".Chars(eParity) & "," & iDataBit & "," & CInt(eStopBit)
                 oComm.PortOpen = True
             Catch
                 If oComm IsNot Nothing Then oComm.Dispose()

@@ -241,9 +241,10 @@ Public Class CaptioningFeedTests
     End Sub
 
     ''' <summary>
-    ''' The CaseView feed goes out on the style's serial port through Rs232: the text, then the
-    ''' end-of-line marker as it disconnects. Port 9 is one end of a pseudo-terminal pair (Debian's
-    ''' socat), named by COM9; socat writes what arrives to a file.
+    ''' The CaseView feed goes out on the style's serial port through Rs232, opened with the style's
+    ''' parity (space here): the text, then the end-of-line marker as it disconnects. Port 9 is one
+    ''' end of a pseudo-terminal pair (Debian's socat), named by COM9; socat writes what arrives to
+    ''' a file.
     ''' </summary>
     <Fact>
     Public Sub CaseViewFeedIsWrittenToTheSerialPort()
@@ -256,9 +257,14 @@ Public Class CaptioningFeedTests
                 Dim sStyle As String = NewFeedStyle("CaseView", "", 0)
                 Dim oStyle As New Style(sStyle)
                 oStyle.CommPortSender = 9
+                oStyle.ParitySender = "Space"
                 Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "Serial", sStyle)
                 Assert.IsType(Of RealtimeFeedSenderLegacy)(oSender)
                 Assert.True(oSender.Connect())
+                ' Off Windows the port is the comm control's, whose settings read "baud,parity,data bits,stop bits".
+                Dim oPort As Object = GetType(RealtimeFeedSenderLegacy).GetField("mPort", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(oSender)
+                Dim oComm As Object = GetType(Rs232).GetField("mComm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(oPort)
+                Assert.Equal("S", CStr(oComm.Settings).Split(","c)(1))
                 oSender.Send("Good morning. ")
                 oSender.Disconnect()
                 Assert.False(oSender.Connected)
