@@ -45,17 +45,18 @@ Public Class CaptionPositionEditorSimple
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Try
 
+            ' Non-numeric text throws here, before any field is stored, and keeps the dialog open.
+            Dim iCharactersPerLine As Integer = CInt(txtCharactersPerLine.Text)
             ' Text is read rather than SelectedIndex, so typed text is kept as entered.
             mCaptionPosition.DataService = cboDataService.Text
-            ' Non-numeric text throws here after DataService is already stored, leaving the later
-            ' fields unchanged.
-            mCaptionPosition.CharactersPerLine = CInt(txtCharactersPerLine.Text)
+            mCaptionPosition.CharactersPerLine = iCharactersPerLine
             mCaptionPosition.RollupRows = CInt(udRollupRows.Value)
             mCaptionPosition.DisplayRow = CInt(udDisplayRow.Value)
 
 
         Catch ex As Exception
             gLogger.WriteException(ex, "CaptionPositionEditorSimple", "btnOK_Click")
+            Me.DialogResult = DialogResult.None
         End Try
     End Sub
 

@@ -194,6 +194,24 @@ Public Class CaptioningJobTests
     End Sub
 
     ''' <summary>
+    ''' OK in the simple position editor with characters per line that are no number keeps the
+    ''' editor open and the position as it was, the data service included.
+    ''' </summary>
+    <Fact>
+    Public Sub SimplePositionEditorKeepsThePositionWhenTheWidthIsNoNumber()
+        Dim oPos As New CaptionPosition With {.DataService = "C1", .DisplayRow = 1, .RollupRows = 3, .CharactersPerLine = 32}
+        Using f As New CaptionPositionEditorSimple With {.CaptionPosition = oPos}
+            f.Show()
+            f.cboDataService.SelectedIndex = 1
+            f.txtCharactersPerLine.Text = "32abc"
+            f.udDisplayRow.Value = 5
+            f.btnOK.PerformClick()
+            Assert.NotEqual(DialogResult.OK, f.DialogResult)
+            Assert.Equal("C1 32 1", oPos.DataService & " " & oPos.CharactersPerLine & " " & oPos.DisplayRow)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Captioning through the other senders a style names, each connected by the window's Connect
     ''' and handed the transcript's new text: a caption encoder on Telnet (port 23 on this machine,
     ''' logging in with the style's user name and password), a file, and a YouTube caption post to
