@@ -260,7 +260,7 @@ Public Class RealTimeFeedSenderInternet
 
     ''' <summary>
     ''' The text is encoded once. Index -1 writes it to every slot that has a stream and skips empty
-    ''' slots. Write failures are logged, not rethrown, so callers never see them.
+    ''' slots. Write failures are logged and passed on, so LocalSend and Send return False.
     ''' </summary>
     Protected Overridable Sub EncodedSend(ByVal iIndex As Integer, ByVal sText As String)
         Try
@@ -276,6 +276,7 @@ Public Class RealTimeFeedSenderInternet
             End If
         Catch ex As Exception
             gLogger.WriteException(ex, "RealtimeFeedSenderInternet", "EncodedSend")
+            Throw
         End Try
     End Sub
 

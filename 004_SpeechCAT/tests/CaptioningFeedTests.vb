@@ -73,6 +73,31 @@ Public Class CaptioningFeedTests
     End Sub
 
     ''' <summary>
+    ''' Once the receiver has dropped the connection, a caption write fails and Send says so.
+    ''' </summary>
+    <Fact>
+    Public Sub FeedSendFailsOnceTheReceiverHasDropped()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "TCP", NewFeedStyle("SpeechCAT", "127.0.0.1", CType(listener.LocalEndpoint, IPEndPoint).Port))
+        Try
+            Assert.True(oSender.Connect())
+            listener.AcceptTcpClient().Close()
+            ' The first write after the close may still be taken; the peer's reset fails the next.
+            Dim fSent As Boolean = True
+            For i As Integer = 1 To 20
+                fSent = oSender.Send("Good morning. ")
+                If Not fSent Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.False(fSent)
+        Finally
+            oSender.Disconnect()
+            listener.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Ping in the window for several scopists, with a port box that holds no number, pings the
     ''' row's address alone and says so, and the wait cursor goes.
     ''' </summary>
