@@ -24,10 +24,11 @@ Public Class RealtimeFeedReceiverInternet
     Private mTcpListener As System.Net.Sockets.TcpListener
     ''' <summary>
     ''' This is the stream of the single accepted client. While it is Nothing, each tick looks for a
-    ''' client. Once it is set, ticks only read, so no second client is accepted until Cancel clears
-    ''' it.
+    ''' client. Once it is set, ticks only read, so no second client is accepted until the sender
+    ''' closes its connection or Cancel clears it.
     ''' </summary>
     Private mStream As System.Net.Sockets.NetworkStream
+    Private mTcpClient As System.Net.Sockets.TcpClient
     ''' <summary>
     ''' The Tick event runs on the UI thread, so accepting clients and reading data are done by
     ''' polling here instead of blocking calls.
@@ -102,6 +103,11 @@ Public Class RealtimeFeedReceiverInternet
                             End If
                             SendText(mEncoding.GetString(mBuffer, 0, iBytesRead))
                         End If
+                    ElseIf mTcpClient.Client.Poll(0, System.Net.Sockets.SelectMode.SelectRead) AndAlso mTcpClient.Available = 0 Then
+                        ' Readable with nothing to read: the sender closed its connection, so the
+                        ' next tick accepts its new one.
+                        .Close()
+                        mStream = Nothing
                     End If
                 End With
             Else
@@ -113,6 +119,7 @@ Public Class RealtimeFeedReceiverInternet
                         tcpClient = .AcceptTcpClient()
 
                         ' Save the network stream for future reading and writing
+                        mTcpClient = tcpClient
                         mStream = tcpClient.GetStream
                         ' The connection is marked as established when the client is accepted,
                         ' even before any text arrives.
@@ -144,6 +151,7 @@ Public Class RealtimeFeedReceiverInternet
         mtimer.Enabled = False
         ' Clearing the stream means the next Connect begins by accepting a new client.
         mStream = Nothing
+        mTcpClient = Nothing
 
         If Not mTcpListener Is Nothing Then
             mTcpListener.Stop()

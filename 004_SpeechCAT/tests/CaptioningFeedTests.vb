@@ -73,6 +73,35 @@ Public Class CaptioningFeedTests
     End Sub
 
     ''' <summary>
+    ''' A sender that disconnects and connects again is taken back by the TCP receiver, which shows
+    ''' the text it sends then.
+    ''' </summary>
+    <Fact>
+    Public Sub FeedReceiverTakesBackASenderThatReconnects()
+        Dim sLocal As String = ""
+        Assert.True(Utils.LocalIpAddress(sLocal))
+        Dim sStyle As String = NewFeedStyle("SpeechCAT", sLocal, FreePort())
+        Dim oReceiver As RealTimeFeedReceiver = RealTimeFeedReceiver.Allocate(Nothing, Nothing, "Internet", sStyle)
+        Dim sReceived As String = ""
+        AddHandler oReceiver.ReceivedText, Sub(s) sReceived &= s
+        Assert.True(oReceiver.Connect())
+        Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "TCP", sStyle)
+        Try
+            Assert.True(oSender.Connect())
+            Assert.True(oSender.Send("Good morning. "))
+            PumpUntil(Function() sReceived.Contains("morning. "))
+            oSender.Disconnect()
+            Assert.True(oSender.Connect())
+            Assert.True(oSender.Send("Good evening. "))
+            PumpUntil(Function() sReceived.Contains("evening. "))
+            Assert.Equal("Good morning. Good evening. ", sReceived)
+        Finally
+            oSender.Disconnect()
+            oReceiver.Cancel()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Once the receiver has dropped the connection, a caption write fails and Send says so.
     ''' </summary>
     <Fact>
