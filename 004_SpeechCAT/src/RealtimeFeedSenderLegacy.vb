@@ -14,8 +14,8 @@ Public Class RealtimeFeedSenderLegacy
     End Sub
 
     ''' <summary>
-    ''' Port write errors are logged and swallowed, so the text still reaches MyBase.Send, and the
-    ''' result comes from the base class rather than from the port write.
+    ''' A port write error is logged and returns False; after a write the result comes from the
+    ''' base class.
     ''' </summary>
     Public Overrides Function Send(ByVal sText As String, Optional ByVal iIndex As Integer = -1) As Boolean
         If mPort Is Nothing Then Return False
@@ -23,6 +23,7 @@ Public Class RealtimeFeedSenderLegacy
             mPort.Write(sText)
         Catch ex As Exception
             gLogger.WriteException(ex, "RealtimeFeedSenderLegacy", "Send")
+            Return False
         End Try
         Return MyBase.Send(sText, iIndex)
     End Function

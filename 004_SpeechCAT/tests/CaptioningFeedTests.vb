@@ -332,4 +332,28 @@ Public Class CaptioningFeedTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Once the device at the other end of the CaseView feed's serial port has gone (socat ends),
+    ''' a write fails and Send says so.
+    ''' </summary>
+    <Fact>
+    Public Sub CaseViewFeedSendFailsOnceTheDeviceHasGone()
+        Dim sFolder As String = Support.NewFolder()
+        Using socat As Process = Process.Start("socat", "-u pty,raw,echo=0,link=" & sFolder & "/tty OPEN:" & Path.Combine(sFolder, "received") & ",creat")
+            PumpUntil(Function() IO.File.Exists(sFolder & "/tty"), 5000)
+            Environment.SetEnvironmentVariable("COM9", sFolder & "/tty")
+            Dim sStyle As String = NewFeedStyle("CaseView", "", 0)
+            Dim oStyle As New Style(sStyle) With {.CommPortSender = 9}
+            Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "Serial", sStyle)
+            Try
+                Assert.True(oSender.Connect())
+                socat.Kill()
+                socat.WaitForExit()
+                Assert.False(oSender.Send("Good morning. "))
+            Finally
+                oSender.Disconnect()
+            End Try
+        End Using
+    End Sub
+
 End Class
