@@ -73,6 +73,60 @@ Public Class CaptioningFeedTests
     End Sub
 
     ''' <summary>
+    ''' A sender that disconnects and connects again is taken back by the TCP receiver, which shows
+    ''' the text it sends then.
+    ''' </summary>
+    <Fact>
+    Public Sub FeedReceiverTakesBackASenderThatReconnects()
+        Dim sLocal As String = ""
+        Assert.True(Utils.LocalIpAddress(sLocal))
+        Dim sStyle As String = NewFeedStyle("SpeechCAT", sLocal, FreePort())
+        Dim oReceiver As RealTimeFeedReceiver = RealTimeFeedReceiver.Allocate(Nothing, Nothing, "Internet", sStyle)
+        Dim sReceived As String = ""
+        AddHandler oReceiver.ReceivedText, Sub(s) sReceived &= s
+        Assert.True(oReceiver.Connect())
+        Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "TCP", sStyle)
+        Try
+            Assert.True(oSender.Connect())
+            Assert.True(oSender.Send("Good morning. "))
+            PumpUntil(Function() sReceived.Contains("morning. "))
+            oSender.Disconnect()
+            Assert.True(oSender.Connect())
+            Assert.True(oSender.Send("Good evening. "))
+            PumpUntil(Function() sReceived.Contains("evening. "))
+            Assert.Equal("Good morning. Good evening. ", sReceived)
+        Finally
+            oSender.Disconnect()
+            oReceiver.Cancel()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Once the receiver has dropped the connection, a caption write fails and Send says so.
+    ''' </summary>
+    <Fact>
+    Public Sub FeedSendFailsOnceTheReceiverHasDropped()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "TCP", NewFeedStyle("SpeechCAT", "127.0.0.1", CType(listener.LocalEndpoint, IPEndPoint).Port))
+        Try
+            Assert.True(oSender.Connect())
+            listener.AcceptTcpClient().Close()
+            ' The first write after the close may still be taken; the peer's reset fails the next.
+            Dim fSent As Boolean = True
+            For i As Integer = 1 To 20
+                fSent = oSender.Send("Good morning. ")
+                If Not fSent Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.False(fSent)
+        Finally
+            oSender.Disconnect()
+            listener.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Ping in the window for several scopists, with a port box that holds no number, pings the
     ''' row's address alone and says so, and the wait cursor goes.
     ''' </summary>
@@ -241,9 +295,10 @@ Public Class CaptioningFeedTests
     End Sub
 
     ''' <summary>
-    ''' The CaseView feed goes out on the style's serial port through Rs232: the text, then the
-    ''' end-of-line marker as it disconnects. Port 9 is one end of a pseudo-terminal pair (Debian's
-    ''' socat), named by COM9; socat writes what arrives to a file.
+    ''' The CaseView feed goes out on the style's serial port through Rs232, opened with the style's
+    ''' parity (space here): the text, then the end-of-line marker as it disconnects. Port 9 is one
+    ''' end of a pseudo-terminal pair (Debian's socat), named by COM9; socat writes what arrives to
+    ''' a file.
     ''' </summary>
     <Fact>
     Public Sub CaseViewFeedIsWrittenToTheSerialPort()
@@ -256,9 +311,14 @@ Public Class CaptioningFeedTests
                 Dim sStyle As String = NewFeedStyle("CaseView", "", 0)
                 Dim oStyle As New Style(sStyle)
                 oStyle.CommPortSender = 9
+                oStyle.ParitySender = "Space"
                 Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "Serial", sStyle)
                 Assert.IsType(Of RealtimeFeedSenderLegacy)(oSender)
                 Assert.True(oSender.Connect())
+                ' Off Windows the port is the comm control's, whose settings read "baud,parity,data bits,stop bits".
+                Dim oPort As Object = GetType(RealtimeFeedSenderLegacy).GetField("mPort", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(oSender)
+                Dim oComm As Object = GetType(Rs232).GetField("mComm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(oPort)
+                Assert.Equal("S", CStr(oComm.Settings).Split(","c)(1))
                 oSender.Send("Good morning. ")
                 oSender.Disconnect()
                 Assert.False(oSender.Connected)
@@ -268,6 +328,30 @@ Public Class CaptioningFeedTests
                 Assert.Equal(sExpected, fnReceived())
             Finally
                 If Not socat.HasExited Then socat.Kill()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Once the device at the other end of the CaseView feed's serial port has gone (socat ends),
+    ''' a write fails and Send says so.
+    ''' </summary>
+    <Fact>
+    Public Sub CaseViewFeedSendFailsOnceTheDeviceHasGone()
+        Dim sFolder As String = Support.NewFolder()
+        Using socat As Process = Process.Start("socat", "-u pty,raw,echo=0,link=" & sFolder & "/tty OPEN:" & Path.Combine(sFolder, "received") & ",creat")
+            PumpUntil(Function() IO.File.Exists(sFolder & "/tty"), 5000)
+            Environment.SetEnvironmentVariable("COM9", sFolder & "/tty")
+            Dim sStyle As String = NewFeedStyle("CaseView", "", 0)
+            Dim oStyle As New Style(sStyle) With {.CommPortSender = 9}
+            Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "Serial", sStyle)
+            Try
+                Assert.True(oSender.Connect())
+                socat.Kill()
+                socat.WaitForExit()
+                Assert.False(oSender.Send("Good morning. "))
+            Finally
+                oSender.Disconnect()
             End Try
         End Using
     End Sub
