@@ -667,10 +667,10 @@ letsGo:
                             End If
                         End If
 
-                        ' A hit that starts inside the Source-length span starting at the last
+                        ' A hit that starts inside the replacement text put in at the last
                         ' replacement ends work on this phrase entirely, rather than only skipping
                         ' this occurrence.
-                        If lIndex = lPositionOfLastReplacement OrElse (lIndex > lPositionOfLastReplacement AndAlso lIndex < lPositionOfLastReplacement + Me.mPhrases(i).PhraseText.Length) Then
+                        If lIndex = lPositionOfLastReplacement OrElse (lIndex > lPositionOfLastReplacement AndAlso lIndex < lPositionOfLastReplacement + Me.mPhrases(i).Replacement.Length) Then
                             Continue For
                         End If
 
@@ -924,7 +924,7 @@ letsGo:
 
             ' The kept remainder, such as "," from "run,", is joined onto the last replacement
             ' word with the usual spacing adjustment.
-            If (leadingWordIndex > 0) AndAlso (str.Length > 0) AndAlso (MyWordArray IsNot Nothing) Then
+            If (leadingWordIndex >= 0) AndAlso (str.Length > 0) AndAlso (MyWordArray IsNot Nothing) Then
                 'because AdjustUtteranceTextPreviousSpace assumes a whole phrase
                 'needs to be outside parenthesis, contractions with missing apostrophy will be handled differently.
                 Me.AdjustUtteranceTextPreviousSpace(str, False)

@@ -244,6 +244,36 @@ Public Class JobManagerTests
         Assert.True(IO.File.Exists(Reread(sFile).CaseFile), Reread(sFile).CaseFile)
     End Sub
 
+    ''' <summary>With Use Login on, New gives the job the user, room, division and judge last logged in.</summary>
+    <Fact>
+    Public Sub NewJobTakesTheLogin()
+        Dim fWas As Boolean = Main.gOptions.UseLogin, sWas As String() = {Main.gOptions.User, Main.gOptions.Room, Main.gOptions.Division, Main.gOptions.Judge}
+        Dim oStyle As New Style(Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style"))
+        Dim oCase As New ASCase(Main.CreateCase(False, msTitle))
+        oCase.StyleFile = oStyle.File
+        mJobs.AddRange({oStyle.File, oCase.File})
+        Dim sFile As String = Nothing
+        Try
+            Main.gOptions.UseLogin = True
+            Main.gOptions.User = "Ann" : Main.gOptions.Room = "4B" : Main.gOptions.Division = "Civil" : Main.gOptions.Judge = "Lee"
+            NoFault(Run(mFrm, AddressOf mFrm.NewFile,
+                        Sub(f)
+                            With CType(f, NewJob)
+                                .txtTitle.Text = msTitle
+                                .cboCase.SelectedRow = .cboCase.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) r.Cells("Text2").Text = oCase.File)
+                                sFile = .File
+                            End With
+                            PressButton(f, "OK")
+                        End Sub))
+        Finally
+            Main.gOptions.UseLogin = fWas
+            Main.gOptions.User = sWas(0) : Main.gOptions.Room = sWas(1) : Main.gOptions.Division = sWas(2) : Main.gOptions.Judge = sWas(3)
+        End Try
+        mJobs.Add(sFile)
+        Dim oJob As Job = Reread(sFile)
+        Assert.Equal({"Ann", "4B", "Civil", "Lee"}, {oJob.UserName, oJob.Room, oJob.Division, oJob.Judge})
+    End Sub
+
     ''' <summary>Job Information shows the job and keeps what is changed in it: a note, and its case's speakers once Case is chosen as their source.</summary>
     <Fact>
     Public Sub JobInformation()
@@ -263,6 +293,33 @@ Public Class JobManagerTests
         Assert.Equal(msTitle, sShown)
         Assert.Equal("noted", Reread(oJob.File).Note)
         Assert.Equal("THE WITNESS", Reread(oJob.File).Speakers(0))
+    End Sub
+
+    ''' <summary>
+    ''' Job Information's speakers: a name typed is completed from the speakers known, and once a
+    ''' Backspace takes the completion back, the next letter typed is not completed again.
+    ''' </summary>
+    <Fact>
+    Public Sub JobInformationSpeakerIsNotCompletedRightAfterABackspace()
+        Dim oJob As Job = NewJob()
+        Dim sName As String = "SPKTEST" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
+        Main.gSpeakerInfo.Add(New SpeakerInformation With {.ShortName = sName}, True)
+        Main.gSpeakerInfo.Dirty = False ' known to this run only, not saved to the data folder
+        Assert.True(SelectJob(mFrm, oJob.File))
+        Dim asShown As New List(Of String)
+        NoFault(Click(mFrm, "Job Information", Sub(f)
+                                                   Dim grd = CType(CType(f, JobInformation).ucSpeakers.Controls.Find("grd", True)(0), Infragistics.Win.UltraWinGrid.UltraGrid)
+                                                   grd.Rows(0).Cells("Text").Activate()
+                                                   grd.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.EnterEditMode)
+                                                   grd.EditingControl.Text = sName.Substring(0, 9)
+                                                   asShown.Add(grd.EditingControl.Text)
+                                                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd.EditingControl, {New KeyEventArgs(Keys.Back)})
+                                                   grd.EditingControl.Text = sName.Substring(0, 9)
+                                                   grd.EditingControl.Text = sName.Substring(0, 10)
+                                                   asShown.Add(grd.EditingControl.Text)
+                                                   PressButton(f, "Cancel")
+                                               End Sub))
+        Assert.Equal({sName, sName.Substring(0, 10)}, asShown)
     End Sub
 
     ''' <summary>Job Information with the speakers from the case and the untranslates from the style: another style chosen gives the job that style's untranslates.</summary>
@@ -581,6 +638,12 @@ Public Class JobManagerTests
         oJob(0) = Main.gProduct.PathAudio & Path.GetFileNameWithoutExtension(oJob.File) & ".wav"
         IO.File.WriteAllBytes(oJob(0), {1, 2, 3})
         mJobs.Add(oJob(0))
+        oJob.AcquiredFileCount = 2
+        For i As Integer = 0 To 1
+            oJob.AcquiredFile(i) = Main.gProduct.PathAudio & Path.GetFileNameWithoutExtension(oJob.File) & i & ".mp3"
+            IO.File.WriteAllBytes(oJob.AcquiredFile(i), {4, 5})
+            mJobs.Add(oJob.AcquiredFile(i))
+        Next
         Dim sDest As String = Support.NewFolder() & "/"
         Assert.True(SelectJob(mFrm, oJob.File))
         NoFault(Click(mFrm, "Export", Sub(f)
@@ -637,8 +700,9 @@ Public Class JobManagerTests
         sAnswer = "No"
         import()
         Dim oCopy As Job = Reread(Win32API.ActualPath(Path.ChangeExtension(oJob.File, Nothing) & "-1.JOB"))
-        mJobs.AddRange({oCopy.File, oCopy.RichTextFile, oCopy(0)})
+        mJobs.AddRange({oCopy.File, oCopy.RichTextFile, oCopy(0), oCopy.AcquiredFile(0), oCopy.AcquiredFile(1)})
         Assert.EndsWith("-1.RTF", oCopy.RichTextFile, StringComparison.OrdinalIgnoreCase)
+        Assert.EndsWith("1-1.MP3", oCopy.AcquiredFile(1), StringComparison.OrdinalIgnoreCase)
         Assert.Equal(sText, IO.File.ReadAllText(oCopy.RichTextFile))
         Assert.Equal("{\rtf1 edited}", IO.File.ReadAllText(sTextFile))
     End Sub
