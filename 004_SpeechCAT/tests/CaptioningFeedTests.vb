@@ -43,7 +43,8 @@ Public Class CaptioningFeedTests
 
     ''' <summary>
     ''' The sender chosen for a TCP connection to a SpeechCAT viewer connects to the receiver
-    ''' listening on this machine; its trim command and its text arrive as the receiver's events.
+    ''' listening on this machine; its trim command and its text arrive as the receiver's events, and
+    ''' after it disconnects and connects again, so does its next text.
     ''' </summary>
     <Fact>
     Public Sub FeedSentOverTcpIsReceivedBack()
@@ -66,30 +67,7 @@ Public Class CaptioningFeedTests
             PumpUntil(Function() sReceived.Contains("morning. "))
             Assert.Equal("Good morning. ", sReceived)
             Assert.Equal(0, iTrim)
-        Finally
-            oSender.Disconnect()
-            oReceiver.Cancel()
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' A sender that disconnects and connects again is taken back by the TCP receiver, which shows
-    ''' the text it sends then.
-    ''' </summary>
-    <Fact>
-    Public Sub FeedReceiverTakesBackASenderThatReconnects()
-        Dim sLocal As String = ""
-        Assert.True(Utils.LocalIpAddress(sLocal))
-        Dim sStyle As String = NewFeedStyle("SpeechCAT", sLocal, FreePort())
-        Dim oReceiver As RealTimeFeedReceiver = RealTimeFeedReceiver.Allocate(Nothing, Nothing, "Internet", sStyle)
-        Dim sReceived As String = ""
-        AddHandler oReceiver.ReceivedText, Sub(s) sReceived &= s
-        Assert.True(oReceiver.Connect())
-        Dim oSender As RealTimeFeedSender = RealTimeFeedSender.Allocate(False, Nothing, Nothing, Nothing, "TCP", sStyle)
-        Try
-            Assert.True(oSender.Connect())
-            Assert.True(oSender.Send("Good morning. "))
-            PumpUntil(Function() sReceived.Contains("morning. "))
+            ' A sender that disconnects and connects again is taken back.
             oSender.Disconnect()
             Assert.True(oSender.Connect())
             Assert.True(oSender.Send("Good evening. "))

@@ -486,33 +486,14 @@ Public Class OutputJobTests
     ''' </summary>
     <Fact>
     Public Sub PrintSetEditorKeepsASectionOfEachKind()
-        Dim sTitle As String = "Output " & Guid.NewGuid.ToString("N")
-        NoFault(Click(mFrm, "Edit Print Sets",
-            Sub(f)
-                If TypeOf f Is PrintSetMgr Then
-                    f.BeginInvoke(Sub()
-                                      CType(f, PrintSetMgr).NewFile()
-                                      f.Close()
-                                  End Sub)
-                ElseIf TypeOf f Is PrintSetEditor Then
-                    Dim frm As PrintSetEditor = CType(f, PrintSetEditor)
-                    frm.txtName.Text = sTitle
-                    f.BeginInvoke(Sub()
-                                      For Each fsm As FormatSectionsManager In {frm.fsmPageNumbers, frm.fsmLineNumbers, frm.fsmImages, frm.fsmBorders, frm.fsmTextBlocks}
-                                          frm.tab.SelectedTab = frm.tab.Tabs.Cast(Of Infragistics.Win.UltraWinTabControl.UltraTab).First(Function(t) t.TabPage Is fsm.Parent)
-                                          fsm.btnAdd.PerformClick()
-                                          fsm.btnEdit.PerformClick()
-                                      Next
-                                      frm.btnOK.PerformClick()
-                                  End Sub)
-                Else
-                    ' A format section's editor: the section named after the editor.
-                    f.Controls.Find("txtName", True)(0).Text = f.GetType.Name
-                    CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
-                End If
-            End Sub))
+        Dim sFile As String = Nothing
+        NoFault(NewPrintSet(Function(frm) {frm.fsmPageNumbers, frm.fsmLineNumbers, frm.fsmImages, frm.fsmBorders, frm.fsmTextBlocks},
+                            Sub(f)
+                                ' A format section's editor: the section named after the editor.
+                                f.Controls.Find("txtName", True)(0).Text = f.GetType.Name
+                                CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                            End Sub, sFile))
 
-        Dim sFile As String = Directory.GetFiles(Main.gProduct.PathPrintSet).Single(Function(s) New PrintSet(s).Title = sTitle)
         Try
             Dim oSet As New PrintSet(sFile)
             Assert.Equal({"FSPageNumbersEditor", "FSLineNumbersEditor", "FSImagesEditor", "FSBordersEditor", "FSTextBlocksEditor"},
@@ -531,8 +512,30 @@ Public Class OutputJobTests
     <InlineData(PrintSet.FormatType.Borders, "txtHeight")>
     <InlineData(PrintSet.FormatType.Images, "txtTop")>
     Public Sub PrintSetEditorSectionCancelledAfterAnUnreadNumberStaysAsItWas(ByVal type As PrintSet.FormatType, ByVal sBox As String)
+        Dim sFile As String = Nothing
+        NewPrintSet(Function(frm) {{frm.fsmPageNumbers, frm.fsmBorders, frm.fsmImages}.Single(Function(m) m.Type = type)},
+                    Sub(f)
+                        f.Controls.Find("txtName", True)(0).Text = "Changed"
+                        f.Controls.Find(sBox, True)(0).Text = "abc"
+                        CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                        CType(f.Controls.Find("btnCancel", True)(0), Button).PerformClick()
+                    End Sub, sFile)
+
+        Try
+            Assert.Equal("Untitled", New PrintSet(sFile).FormatSection(type).Single.Name)
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A new print set from Edit Print Sets, under a title of its own: on the tab of each section
+    ''' manager given, a section added and opened in its editor, where the step given acts; then OK.
+    ''' Returns what was logged, and the print set's file in sFile.
+    ''' </summary>
+    Private Function NewPrintSet(ByVal managers As Func(Of PrintSetEditor, FormatSectionsManager()), ByVal editSection As Action(Of Form), ByRef sFile As String) As String
         Dim sTitle As String = "Output " & Guid.NewGuid.ToString("N")
-        Click(mFrm, "Edit Print Sets",
+        Dim sLogged As String = Click(mFrm, "Edit Print Sets",
             Sub(f)
                 If TypeOf f Is PrintSetMgr Then
                     f.BeginInvoke(Sub()
@@ -543,27 +546,20 @@ Public Class OutputJobTests
                     Dim frm As PrintSetEditor = CType(f, PrintSetEditor)
                     frm.txtName.Text = sTitle
                     f.BeginInvoke(Sub()
-                                      Dim fsm As FormatSectionsManager = {frm.fsmPageNumbers, frm.fsmBorders, frm.fsmImages}.Single(Function(m) m.Type = type)
-                                      frm.tab.SelectedTab = frm.tab.Tabs.Cast(Of Infragistics.Win.UltraWinTabControl.UltraTab).First(Function(t) t.TabPage Is fsm.Parent)
-                                      fsm.btnAdd.PerformClick()
-                                      fsm.btnEdit.PerformClick()
+                                      For Each fsm As FormatSectionsManager In managers(frm)
+                                          frm.tab.SelectedTab = frm.tab.Tabs.Cast(Of Infragistics.Win.UltraWinTabControl.UltraTab).First(Function(t) t.TabPage Is fsm.Parent)
+                                          fsm.btnAdd.PerformClick()
+                                          fsm.btnEdit.PerformClick()
+                                      Next
                                       frm.btnOK.PerformClick()
                                   End Sub)
                 Else
-                    f.Controls.Find("txtName", True)(0).Text = "Changed"
-                    f.Controls.Find(sBox, True)(0).Text = "abc"
-                    CType(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
-                    CType(f.Controls.Find("btnCancel", True)(0), Button).PerformClick()
+                    editSection(f)
                 End If
             End Sub)
-
-        Dim sFile As String = Directory.GetFiles(Main.gProduct.PathPrintSet).Single(Function(s) New PrintSet(s).Title = sTitle)
-        Try
-            Assert.Equal("Untitled", New PrintSet(sFile).FormatSection(type).Single.Name)
-        Finally
-            IO.File.Delete(sFile)
-        End Try
-    End Sub
+        sFile = Directory.GetFiles(Main.gProduct.PathPrintSet).Single(Function(s) New PrintSet(s).Title = sTitle)
+        Return sLogged
+    End Function
 
     ''' <summary>The choice of a links window that starts with that text, clicked; the window closed after.</summary>
     Private Sub FollowLink(ByVal f As Form, ByVal sChoice As String)
