@@ -325,10 +325,9 @@ Public Class SpeechCat6Import
         'reduce RTF codes to only the major types allowed
         sRtfCodeStart = TrimRtfCode(sRtfCodeStart, sCodeAllowedBefore)
         sRtfCodeStop = TrimRtfCode(sRtfCodeStop, sCodeAllowedAfter)
-        ' Always drops the final character of the trimmed stop codes, so the stop string needs one
-        ' extra trailing character once braces and Q are gone. An empty string here makes Remove
-        ' throw.
-        sRtfCodeStop = sRtfCodeStop.Remove(sRtfCodeStop.Length - 1, 1)
+        ' Drops the final character of the trimmed stop codes, the one extra trailing character
+        ' left once braces and Q are gone. Stop codes of only a brace leave nothing to drop.
+        If sRtfCodeStop.Length > 0 Then sRtfCodeStop = sRtfCodeStop.Remove(sRtfCodeStop.Length - 1, 1)
         'determine formatting from remaining rtf codes
         sSubRtfCodeStart = Split(sRtfCodeStart, "\")
         sSubRtfCodeStop = Split(sRtfCodeStop, "\")

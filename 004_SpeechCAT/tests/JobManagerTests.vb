@@ -780,6 +780,22 @@ Public Class JobManagerTests
     End Sub
 
     ''' <summary>
+    ''' The version 6 import reads a style's speaker codes: a bold name whose stop codes are only
+    ''' the closing brace gives a bold style with nothing after it.
+    ''' </summary>
+    <Fact>
+    Public Sub SpeechCat6ImportTakesStopCodesOfOnlyABrace()
+        Dim sFile As String = Utils.UniqueNewFileName(Main.gProduct.PathStyle, "style", Nothing, "", "", "")
+        mJobs.Add(sFile)
+        Dim oStyle As New Style(sFile)
+        Using frm As New SpeechCat6Import
+            GetType(SpeechCat6Import).GetMethod("ParseRtfCodes", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {"{\b ", "}", oStyle, Style.SCATRtfType.Speaker})
+        End Using
+        Assert.True(oStyle.UseBoldByType(Style.SCATRtfType.Speaker))
+        Assert.False(oStyle.UseSymbolFollowingByType(Style.SCATRtfType.Speaker))
+    End Sub
+
+    ''' <summary>
     ''' Import Speaker/Untrans for the job, untranslates only, over the existing entries: the job's
     ''' untranslates are the imported ones alone, and its speakers stay.
     ''' </summary>
