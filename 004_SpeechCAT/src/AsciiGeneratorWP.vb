@@ -69,15 +69,16 @@ Public Class AsciiGeneratorWP
             fWpOpen = True
             mWp.SetSelEx(0, 0)
 
-            ' Each pass selects one line down and reads the cursor's line number. When that number
-            ' does not change, the cursor has stopped moving, which is treated as the end of the
-            ' document.
+            ' Each pass selects one line down and reads the cursor's line number. On the last line
+            ' the number does not change while that line is still selected, so the end of the
+            ' document is reached when the number stays the same and nothing is selected.
             Do
                 mWp.SelectMode(0)
                 mWp.SelectLineDown()
                 uLine = mWp.envLine
                 If uLine.Equals(iLastLine) Then
-                    Exit Do
+                    mWp.CopyAndPaste()
+                    If GetClipboard().Length = 0 Then Exit Do
                 End If
                 ReDim Preserve mLines(iLineCount)
                 mLines(iLineCount).iLine = iLine
@@ -173,7 +174,7 @@ Public Class AsciiGeneratorWP
         Dim dataObjectFromClipboard As System.Windows.Forms.IDataObject
         Try
             dataObjectFromClipboard = System.Windows.Forms.Clipboard.GetDataObject
-            If (dataObjectFromClipboard.GetDataPresent(System.Windows.Forms.DataFormats.Text)) Then
+            If dataObjectFromClipboard IsNot Nothing AndAlso dataObjectFromClipboard.GetDataPresent(System.Windows.Forms.DataFormats.Text) Then
                 Return CType(dataObjectFromClipboard.GetData(System.Windows.Forms.DataFormats.Text), String)
             End If
         Catch exExcp As Exception

@@ -294,6 +294,28 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' Generate Ascii File from a WordPerfect present file whose last line has no paragraph mark:
+    ''' that last line is written too.
+    ''' </summary>
+    <Fact>
+    Public Sub GenerateAsciiFileFromTheWordPerfectPresentFileKeepsTheLastLine()
+        NewJob("WordPerfect", "Two lines")
+        Dim oJob As New Job(mJobFile)
+        oJob.PresentFile = Path.Combine(mFolder, "present.rtf")
+        IO.File.WriteAllText(oJob.PresentFile, "{\rtf1\ansi One\par Two}")
+        Dim sAscii As String = Path.Combine(mFolder, "present.txt")
+        Using frm As New GenerateASCIIFile(mJobFile)
+            frm.Show()
+            Application.DoEvents()
+            frm.cboSource.SelectedIndex = 1
+            frm.txtFileName.Text = sAscii
+            frm.btnGo.PerformClick()
+            frm.Close()
+        End Using
+        Assert.Equal({"01   One", "02   Two"}, IO.File.ReadAllLines(sAscii).Skip(1))
+    End Sub
+
+    ''' <summary>
     ''' The Client Media Creator stages its case in the temp folder and copies it to the destination,
     ''' where it then looks for the Temp folder itself.
     ''' </summary>
