@@ -1047,9 +1047,8 @@ letsGo:
 
     Public Function phraseList() As List(Of Phrase)
         ' ToList returns a new list holding the same Phrase references. While mPhrases is Nothing,
-        ' as after a Load that found no phrase rule, Enumerable.ToList throws
-        ' ArgumentNullException.
-        Return Me.mPhrases.ToList
+        ' as after a Load that found no phrase rule, the list is empty.
+        Return If(Me.mPhrases, New Phrase() {}).ToList
     End Function
 
 End Class

@@ -127,6 +127,15 @@ Public Class UtilsTests
         End Try
     End Sub
 
+    ''' <summary>A load that found no phrase file lists no phrase rules.</summary>
+    <Fact>
+    Public Sub PhraseListIsEmptyAfterALoadWithNoPhraseFile()
+        If Main.gProduct Is Nothing Then Main.CreateGlobals(True, False, False, False, False, False)
+        Dim rules As New Translations()
+        rules.Load(Nothing, Options.View.Garrozo)
+        Assert.Empty(rules.phraseList())
+    End Sub
+
     ''' <summary>The words as the speech engine hands them, after the phrase rules.</summary>
     Private Shared Function Said(ByVal rules As Translations, ByVal ParamArray asWords() As String) As String
         Dim utterance As Array = asWords.Select(Function(s, i) New SpchGateLib.text_t With {.sWord = s, .lTime = 400 * (i + 1)}).ToArray
