@@ -674,7 +674,7 @@ Partial Public Class Dictation
 
     ''' <summary>
     ''' Removes the last dictated word. When sPrevWord is given, that many characters are cut from
-    ''' the end of the transcript and fRemoveFromStream is set, so the caller drops its pending
+    ''' where it was drawn and fRemoveFromStream is set, so the caller drops its pending
     ''' entry. With Nothing, it deletes the stream's last token and its screen range, or deletes
     ''' characters from the screen when there is no stream. The caller's selection is saved and
     ''' restored around either path.
@@ -722,10 +722,12 @@ Partial Public Class Dictation
                 End If
                 ' Delete the last word from the screen
             Else
-                ' This assumes the transcript ends with exactly the text of sPrevWord, which holds
-                ' right after DrawWordArray appends it.
-                mTranscript.SelectText(mTranscript.TextLength - sPrevWord.Length, sPrevWord.Length)
+                ' The text of sPrevWord ends where DrawWordArray drew it: at the dictation cursor in
+                ' dictation-cursor mode, else at the end of the transcript. The cursor moves back
+                ' over it.
+                mTranscript.SelectText(If(mfUseDictationCursor, miDictationStart, mTranscript.TextLength) - sPrevWord.Length, sPrevWord.Length)
                 mTranscript.SelectedText = ""
+                If mfUseDictationCursor Then miDictationStart -= sPrevWord.Length
                 fRemoveFromStream = True
 
             End If
