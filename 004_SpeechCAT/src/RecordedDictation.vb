@@ -271,9 +271,9 @@ Public Class RecordedDictation
     Private Sub RecordedDictation_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Any error during teardown is logged and does not stop the close.
         Try
-            ' A cancelled close, for example one stopped by FormClosing while recording, leaves
-            ' Garrozo and Notes running.
-            If Not e.Cancel Then
+            ' A cancelled close leaves Garrozo and Notes running, as does one while recording:
+            ' FormClosing, which is raised after Closing, then cancels it.
+            If Not e.Cancel AndAlso Not GarrozoUI.Recording Then
                 ' Logs the start of the close with its tick count.
                 gLogger.WriteTicks("CLOSING starts: Recorded Dictation.")
 
