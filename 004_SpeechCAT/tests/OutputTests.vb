@@ -275,19 +275,7 @@ Public Class OutputTests
     ''' </summary>
     <Fact>
     Public Sub GenerateAsciiFileFromTheWordPresentFile()
-        NewJob("Word", "See 5")
-        Dim oJob As New Job(mJobFile)
-        oJob.PresentFile = Path.Combine(mFolder, "present.rtf")
-        IO.File.WriteAllText(oJob.PresentFile, "{\rtf1\ansi See \'a75}")
-        Dim sAscii As String = Path.Combine(mFolder, "present.txt")
-        Using frm As New GenerateASCIIFile(mJobFile)
-            frm.Show()
-            Application.DoEvents()
-            frm.cboSource.SelectedIndex = 1
-            frm.txtFileName.Text = sAscii
-            frm.btnGo.PerformClick()
-            frm.Close()
-        End Using
+        Dim sAscii As String = GenerateFromPresentFile("Word", "See 5", "{\rtf1\ansi See \'a75}")
         Assert.Contains("See 5", IO.File.ReadAllText(sAscii))
         Dim oWord As Microsoft.Office.Interop.Word.Application = New Microsoft.Office.Interop.Word.Document().Application
         Assert.DoesNotContain("present.rtf", oWord.Documents.Cast(Of Microsoft.Office.Interop.Word.Document).Select(Function(d) d.Name))
@@ -299,10 +287,19 @@ Public Class OutputTests
     ''' </summary>
     <Fact>
     Public Sub GenerateAsciiFileFromTheWordPerfectPresentFileKeepsTheLastLine()
-        NewJob("WordPerfect", "Two lines")
+        Dim sAscii As String = GenerateFromPresentFile("WordPerfect", "Two lines", "{\rtf1\ansi One\par Two}")
+        Assert.Equal({"01   One", "02   Two"}, IO.File.ReadAllLines(sAscii).Skip(1))
+    End Sub
+
+    ''' <summary>
+    ''' Generate Ascii File from the present file, holding sRtf, of a new job on a style of the word
+    ''' processor given; the ASCII file's path is returned.
+    ''' </summary>
+    Private Function GenerateFromPresentFile(ByVal sWordProcessor As String, ByVal sText As String, ByVal sRtf As String) As String
+        NewJob(sWordProcessor, sText)
         Dim oJob As New Job(mJobFile)
         oJob.PresentFile = Path.Combine(mFolder, "present.rtf")
-        IO.File.WriteAllText(oJob.PresentFile, "{\rtf1\ansi One\par Two}")
+        IO.File.WriteAllText(oJob.PresentFile, sRtf)
         Dim sAscii As String = Path.Combine(mFolder, "present.txt")
         Using frm As New GenerateASCIIFile(mJobFile)
             frm.Show()
@@ -312,8 +309,8 @@ Public Class OutputTests
             frm.btnGo.PerformClick()
             frm.Close()
         End Using
-        Assert.Equal({"01   One", "02   Two"}, IO.File.ReadAllLines(sAscii).Skip(1))
-    End Sub
+        Return sAscii
+    End Function
 
     ''' <summary>
     ''' The Client Media Creator stages its case in the temp folder and copies it to the destination,
