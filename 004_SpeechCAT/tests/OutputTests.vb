@@ -275,10 +275,31 @@ Public Class OutputTests
     ''' </summary>
     <Fact>
     Public Sub GenerateAsciiFileFromTheWordPresentFile()
-        NewJob("Word", "See 5")
+        Dim sAscii As String = GenerateFromPresentFile("Word", "See 5", "{\rtf1\ansi See \'a75}")
+        Assert.Contains("See 5", IO.File.ReadAllText(sAscii))
+        Dim oWord As Microsoft.Office.Interop.Word.Application = New Microsoft.Office.Interop.Word.Document().Application
+        Assert.DoesNotContain("present.rtf", oWord.Documents.Cast(Of Microsoft.Office.Interop.Word.Document).Select(Function(d) d.Name))
+    End Sub
+
+    ''' <summary>
+    ''' Generate Ascii File from a WordPerfect present file whose last line has no paragraph mark:
+    ''' that last line is written too.
+    ''' </summary>
+    <Fact>
+    Public Sub GenerateAsciiFileFromTheWordPerfectPresentFileKeepsTheLastLine()
+        Dim sAscii As String = GenerateFromPresentFile("WordPerfect", "Two lines", "{\rtf1\ansi One\par Two}")
+        Assert.Equal({"01   One", "02   Two"}, IO.File.ReadAllLines(sAscii).Skip(1))
+    End Sub
+
+    ''' <summary>
+    ''' Generate Ascii File from the present file, holding sRtf, of a new job on a style of the word
+    ''' processor given; the ASCII file's path is returned.
+    ''' </summary>
+    Private Function GenerateFromPresentFile(ByVal sWordProcessor As String, ByVal sText As String, ByVal sRtf As String) As String
+        NewJob(sWordProcessor, sText)
         Dim oJob As New Job(mJobFile)
         oJob.PresentFile = Path.Combine(mFolder, "present.rtf")
-        IO.File.WriteAllText(oJob.PresentFile, "{\rtf1\ansi See \'a75}")
+        IO.File.WriteAllText(oJob.PresentFile, sRtf)
         Dim sAscii As String = Path.Combine(mFolder, "present.txt")
         Using frm As New GenerateASCIIFile(mJobFile)
             frm.Show()
@@ -288,10 +309,8 @@ Public Class OutputTests
             frm.btnGo.PerformClick()
             frm.Close()
         End Using
-        Assert.Contains("See 5", IO.File.ReadAllText(sAscii))
-        Dim oWord As Microsoft.Office.Interop.Word.Application = New Microsoft.Office.Interop.Word.Document().Application
-        Assert.DoesNotContain("present.rtf", oWord.Documents.Cast(Of Microsoft.Office.Interop.Word.Document).Select(Function(d) d.Name))
-    End Sub
+        Return sAscii
+    End Function
 
     ''' <summary>
     ''' The Client Media Creator stages its case in the temp folder and copies it to the destination,
