@@ -977,7 +977,7 @@ Public Class SettingsTests
     ''' <summary>
     ''' Runs test on the rules file sFile, with a word of its own; the file is put back as it was.
     ''' </summary>
-    Private Shared Sub KeepRulesFile(ByVal sFile As String, ByVal test As Action(Of String))
+    Friend Shared Sub KeepRulesFile(ByVal sFile As String, ByVal test As Action(Of String))
         Dim sOld As String = If(IO.File.Exists(sFile), IO.File.ReadAllText(sFile), Nothing)
         Try
             Utils.MakeDirs(Main.gProduct.PathRealtimeRules)

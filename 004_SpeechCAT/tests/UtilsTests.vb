@@ -113,18 +113,13 @@ Public Class UtilsTests
     Public Sub PhraseRulesReplaceEachOccurrenceAndKeepPunctuation()
         If Main.gProduct Is Nothing Then Main.CreateGlobals(True, False, False, False, False, False)
         Dim sFile As String = RealtimeRulesPanel.GenerateFileName(RealtimeRulesPanel.RuleLocation.ViewCourt, Nothing, True, Nothing)
-        Dim sOld As String = If(IO.File.Exists(sFile), IO.File.ReadAllText(sFile), Nothing)
-        Dim sWord As String = "zq" & Guid.NewGuid.ToString("N").Substring(0, 6)
-        Try
-            Utils.MakeDirs(Main.gProduct.PathRealtimeRules)
+        SettingsTests.KeepRulesFile(sFile, Sub(sWord)
             IO.File.WriteAllText(sFile, sWord & " then|OK" & vbCrLf)
             Dim rules As New Translations()
             rules.Load(Nothing, Options.View.CourtReporting)
             Assert.Equal("OK OK go", Said(rules, sWord, "then", sWord, "then", "go"))
             Assert.Equal("OK, go", Said(rules, sWord, "then,", "go"))
-        Finally
-            If sOld Is Nothing Then IO.File.Delete(sFile) Else IO.File.WriteAllText(sFile, sOld)
-        End Try
+        End Sub)
     End Sub
 
     ''' <summary>A load that found no phrase file lists no phrase rules.</summary>
